@@ -1,0 +1,57 @@
+Partial Class PoolChemistryForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents hscTemp As System.Windows.Forms.HScrollBar
+    Friend WithEvents hscpH As System.Windows.Forms.HScrollBar
+    Friend WithEvents hscTDS As System.Windows.Forms.HScrollBar
+    Friend WithEvents hscCaHard As System.Windows.Forms.HScrollBar
+    Friend WithEvents hscTotAlk As System.Windows.Forms.HScrollBar
+    Friend WithEvents hscICA As System.Windows.Forms.HScrollBar
+    Friend WithEvents txtpH As System.Windows.Forms.TextBox
+    Friend WithEvents gbx1 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlpH As System.Windows.Forms.Panel
+    Friend WithEvents pnlCaHard As System.Windows.Forms.Panel
+    Friend WithEvents pnlTemp As System.Windows.Forms.Panel
+    Friend WithEvents pnlTDS As System.Windows.Forms.Panel
+    Friend WithEvents pnlTotAlk As System.Windows.Forms.Panel
+    Friend WithEvents pnlICA As System.Windows.Forms.Panel
+    Friend WithEvents txtICA As System.Windows.Forms.TextBox
+    Friend WithEvents txtTDS As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotAlkMain As System.Windows.Forms.TextBox
+    Friend WithEvents txtCaHardMain As System.Windows.Forms.TextBox
+    Friend WithEvents txtTempMain As System.Windows.Forms.TextBox
+    Friend WithEvents lblTempMain As System.Windows.Forms.Label
+    Friend WithEvents txtTempSecond As System.Windows.Forms.TextBox
+    Friend WithEvents lblTempSecond As System.Windows.Forms.Label
+    Friend WithEvents lblpHCaption As System.Windows.Forms.Label
+    Friend WithEvents lblICACaption As System.Windows.Forms.Label
+    Friend WithEvents lblTDSCaption As System.Windows.Forms.Label
+    Friend WithEvents lblTotAlkCaption As System.Windows.Forms.Label
+    Friend WithEvents lblCaHardCaption As System.Windows.Forms.Label
+    Friend WithEvents lblTempCaption As System.Windows.Forms.Label
+    Friend WithEvents lblCaHardSecond As System.Windows.Forms.Label
+    Friend WithEvents txtCaHardSecond As System.Windows.Forms.TextBox
+    Friend WithEvents lblCaHardMain As System.Windows.Forms.Label
+    Friend WithEvents lblTotAlkMain As System.Windows.Forms.Label
+    Friend WithEvents lblTotAlkSecond As System.Windows.Forms.Label
+    Friend WithEvents txtTotAlkSecond As System.Windows.Forms.TextBox
+    Friend WithEvents lblTDS As System.Windows.Forms.Label
+    Friend WithEvents lblICA As System.Windows.Forms.Label
+    Friend WithEvents grpCorrectionType As System.Windows.Forms.GroupBox
+    Friend WithEvents radManual As System.Windows.Forms.RadioButton
+    Friend WithEvents radAutomatic As System.Windows.Forms.RadioButton
+    Friend WithEvents picCorrMethod As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbStartParameters As System.Windows.Forms.ToolStripButton
+    Friend WithEvents grpStartParameters As System.Windows.Forms.GroupBox
+    Friend WithEvents picWaterBalance As System.Windows.Forms.PictureBox
+    Friend WithEvents grpOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents picStartParam As System.Windows.Forms.PictureBox
+    Friend WithEvents chkTDSunknown As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTAcorrection As System.Windows.Forms.CheckBox
+    Friend WithEvents picOptions As System.Windows.Forms.PictureBox
+    Friend WithEvents grpStartCorrection As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbStartCorrection As System.Windows.Forms.ToolStripButton
+    Friend WithEvents picStartCorrection As System.Windows.Forms.PictureBox
+End Class

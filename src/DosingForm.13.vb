@@ -7,7 +7,7 @@ Partial Public Class DosingForm
         Me.WaitLabel.Visible = True
         Procurar_Atualizar()
     End Sub
-    Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImprimir.Click
+    Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WarningButton.Click
         WarningPanel.Visible = False
         UnitUpDown.Focus()
     End Sub
@@ -39,16 +39,16 @@ Partial Public Class DosingForm
         ' Previous is disabled at page 0 even when the decrement above did not run.
         If PrintPreview.StartPage = 0 Then ButtonThird.Enabled = False
     End Sub
-    Private Sub ConfigurarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ConfigurarToolStripMenuItem.Click
+    Private Sub ConfigurarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonFirst.Click
         MessageBox.Show(dosageUnit)
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureIcon.Click
         PanelDetail.Visible = False
     End Sub
-    Private Sub btnAbortar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAbortar.Click
+    Private Sub btnAbortar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureLogo.Click
         PositionHelpPanel()
     End Sub
-    Private Sub btnConfigurar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfigurar.Click
+    Private Sub btnConfigurar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFourth.Click
         ' Centres the options form over this form, e.g. Left 100, Width 800 and dialog width 400
         ' give 300.
         App.Forms.PrintOptionsForm.Left = CInt(Me.Left + Me.Width / 2 - App.Forms.PrintOptionsForm.Width / 2)

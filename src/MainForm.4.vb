@@ -504,7 +504,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Function ValidateInput() As Boolean
+    Private Function ValidatePoolEntry() As Boolean
         ' FirstInputBox is not trimmed, so one holding only spaces passes this check and fails in
         ' CInt instead. ThirdTextBox2 is only checked for being non-blank.
         If ThirdTextBox2.Text.Trim <> "" And FourthTextBox.Text.Trim <> "" And FirstInputBox.Text <> "" Then

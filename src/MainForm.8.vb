@@ -20,7 +20,7 @@ Partial Public Class MainForm
     ''' then the customer itself. The counters record (record 1 of file 1) is written after every
     ''' single closure, so counts already written stay on disk if a later step stops.
     ''' </summary>
-    Private Sub ConfirmAndResetRecords(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseStartButton.Click
+    Private Sub ConfirmAndResetRecords(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondToolButton.Click
 
         Dim result As DialogResult
         Dim i As Integer
@@ -252,11 +252,11 @@ Partial Public Class MainForm
     ''' Marking KeyDown handled alone still lets KeyPress insert the character, so both events are
     ''' handled to keep typing out of this box.
     ''' </summary>
-    Private Sub SuppressKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LockedTextBox.KeyDown
+    Private Sub SuppressKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SecondInputBox.KeyDown
         e.Handled = True
     End Sub
 
-    Private Sub SuppressKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LockedTextBox.KeyPress
+    Private Sub SuppressKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles SecondInputBox.KeyPress
         e.Handled = True
     End Sub
 
@@ -488,7 +488,7 @@ Partial Public Class MainForm
     ''' A second click while the editor is open returns at once, so the window is not moved or
     ''' reset.
     ''' </summary>
-    Private Sub ShowNoteEditor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditNoteButton.Click
+    Private Sub ShowNoteEditor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthToolButton.Click
 
         'only if not loadet
         If App.Forms.MemoForm.Visible Then Exit Sub

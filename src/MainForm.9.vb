@@ -216,7 +216,7 @@ Partial Public Class MainForm
         PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Filter = NinthComboBox.SelectedIndex + 1
     End Sub
 
-    Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
+    Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
 
         If PoolSettings.ActiveCustomer.PoolCount > 0 Then
 
@@ -351,7 +351,7 @@ Partial Public Class MainForm
         e.Handled = True
     End Sub
 
-    Private Sub ResultsButton_Click(sender As Object, e As EventArgs) Handles ResultsButton.Click
+    Private Sub ResultsButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         ' With no customer chosen, open forms are closed and a warning is shown instead.
         If PoolSettings.ActiveCustomer.CustomerNumber < 1 Then
@@ -373,7 +373,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub DescriptionButton_Click(sender As Object, e As EventArgs) Handles DescriptionButton.Click
+    Private Sub DescriptionButton_Click(sender As Object, e As EventArgs) Handles PreviousButton.Click
 
         ' A second click while the memo is shown does nothing.
         If PoolMemoForm.Visible Then Exit Sub
@@ -476,7 +476,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub NumberTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles NumberTextBox.KeyPress
+    Private Sub NumberTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles FirstInputBox.KeyPress
 
         ' Only the characters 0 to 9 pass. Control keys such as Backspace are blocked too.
         If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then

@@ -4,7 +4,7 @@ Partial Public Class MainForm3
     Inherits System.Windows.Forms.Form
 
     'Define event handlers.
-    Private Sub PengindMorphSpec_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PengindMorphSpec.Click
+    Private Sub PengindMorphSpec_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         ' IsLoaded is left unchanged while PendingChanges is set, but IsLocked is set either way.
         If Not PoolSettings.CurrentFlags.PendingChanges Then PoolSettings.IsLoaded = True
         PoolSettings.IsLocked = True
@@ -15,7 +15,7 @@ Partial Public Class MainForm3
         My.Forms.MainForm3.Select()
         Cursor = Cursors.Default
     End Sub
-    Private Sub ExitToolStripButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExitToolStripButton.Click
+    Private Sub ExitToolStripButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         ' Child forms are closed only when no edit is in progress. Errors while closing are
         ' swallowed so that the exit still goes ahead.
         If Not PoolSettings.IsEditing Then
@@ -56,7 +56,7 @@ Partial Public Class MainForm3
         PoolSettings.IsConnected = True
         System.Windows.Forms.Application.Exit()
     End Sub
-    Private Sub ShowFishSampleToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ShowFishSampleToolStripMenuItem.Click
+    Private Sub ShowFishSampleToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         If My.Forms.FishLotSearchString.Visible = False Then
             ' The lot-sample dialog opens instead of the search window in two cases: when
             ' Lot_Sample_Click is False, or when it is True and ReportYear is 3 or more. Both
@@ -97,7 +97,7 @@ Partial Public Class MainForm3
             Me.Cursor = Cursors.WaitCursor
         End If
     End Sub
-    Private Sub CookingChoiceToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CalculatorToolStripButton.Click
+    Private Sub CookingChoiceToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         ' Setting MdiParent needs this form to be an MDI container. The child is then shown,
         ' restored to Normal and brought to the front. The wait cursor only covers Show.
         My.Forms.MainForm2.MdiParent = Me
@@ -107,7 +107,7 @@ Partial Public Class MainForm3
         My.Forms.MainForm2.Select()
         Cursor = Cursors.Default
     End Sub
-    Private Sub PrintLabelWrapperToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PrintLabelWrapperToolStripMenuItem.Click
+    Private Sub PrintLabelWrapperToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         My.Forms.MainForm4.MdiParent = Me
         Cursor = Cursors.WaitCursor
         My.Forms.MainForm4.Show()
@@ -391,7 +391,7 @@ Partial Public Class MainForm3
         My.Forms.ExportForm.Select()
         Cursor = Cursors.Default
     End Sub
-    Private Sub ChemicalListToolStripButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChemicalListToolStripButton.Click
+    Private Sub ChemicalListToolStripButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         My.Forms.ChemicalListForm.MdiParent = Me
         Cursor = Cursors.WaitCursor
         My.Forms.ChemicalListForm.Show()

@@ -548,7 +548,7 @@ Partial Public Class MainForm4
 
     End Sub
 
-    Private Sub DeleteSelectedRecord(sender As Object, e As EventArgs) Handles DeleteToolButton.Click
+    Private Sub DeleteSelectedRecord(sender As Object, e As EventArgs) Handles HelpToolButton.Click
 
         Dim backupPath As String
         Dim dataPath As String

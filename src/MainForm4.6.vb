@@ -36,11 +36,11 @@ Partial Public Class MainForm4
         Next
     End Sub
 
-    Private Sub CalculateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculateButton.Click
+    Private Sub CalculateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         CalculateResult()
     End Sub
 
-    Private Sub CopiesTextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CopiesTextBox.KeyPress
+    Private Sub CopiesTextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PageRangeTextBox.KeyPress
         ' Only digits (48 to 57) and Backspace (8) get through.
         If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) And Asc(e.KeyChar) <> 8 Then
             e.Handled = True

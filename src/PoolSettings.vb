@@ -103,6 +103,7 @@ Module PoolSettings
     Public SettingEntry As PoolSettings.SettingEntry2
     Public TreatmentLog As PoolSettings.TreatmentRecord
     Public IsDirty As Boolean = False
+    Public MemoChanged As Boolean
     Public ZoomFactor As Single = 1.0!
     Public ScaleFactor As Single = 1.0!
 
@@ -258,6 +259,7 @@ Module PoolSettings
     End Enum
 
     Public Enum Language
+        NoneLanguage_0 = 0
         English_US = 1
         English_UK = 2
         German = 3
@@ -279,8 +281,10 @@ Module PoolSettings
     End Enum
 
     Public Enum WeightUnit
+        UNDEFINED = 0
         gram_1 = 1
         ounce_2 = 2
+        Metric = 0
     End Enum
 
     Public Enum NameFormat
@@ -290,6 +294,7 @@ Module PoolSettings
     End Enum
 
     Public Enum UsageLevel
+        None = 0
         Low_1 = 1
         Average_2 = 2
         High_3 = 3
@@ -299,6 +304,7 @@ Module PoolSettings
     End Enum
 
     Public Enum LocationType
+        None = 0
         Outdoor_1 = 1
         OutdoorCovered_2 = 2
         Indoor_3 = 3
@@ -306,6 +312,7 @@ Module PoolSettings
     End Enum
 
     Public Enum SunExposure
+        None = 0
         None_1 = 1
         Little_2 = 2
         Average_3 = 3
@@ -314,7 +321,8 @@ Module PoolSettings
     End Enum
 
     Public Enum CirculationLevel
-        VeryLow_1 = 2
+        None = 0
+        VeryLow_1 = 1
         AverageIrrgular_2 = 2
         AverageConstant_3 = 3
         IntensiveConstant_4 = 4
@@ -765,8 +773,8 @@ Module PoolSettings
     Public Structure TestLimits
         Public MinChlorine As Decimal
         Public MaxChlorine As Decimal
-        Public MinPh As Long
-        Public MaxPh As Long
+        Public MinPh As Single
+        Public MaxPh As Single
         Public MinAlkalinity As Long
         Public MaxAlkalinity As Long
         Public MinHardness As Long
@@ -825,6 +833,7 @@ Module PoolSettings
     End Structure
 
     Public Enum PoolUsage
+        None = 0
         Family_1 = 1
         Residential_2 = 2
         Hotel_etc_3 = 3
@@ -833,6 +842,7 @@ Module PoolSettings
     End Enum
 
     Public Enum PoolSurface
+        None = 0
         PCVliner_1 = 1
         PolyestMonobloc_2 = 2
         Tiled_3 = 3
@@ -846,6 +856,7 @@ Module PoolSettings
     End Enum
 
     Public Enum Sanitizer
+        None = 0
         Chlorine_1 = 1
         Bromine_2 = 2
         SaltChlorination_3 = 3
@@ -855,6 +866,7 @@ Module PoolSettings
     End Enum
 
     Public Enum FilterType
+        None = 0
         Sand_1 = 1
         Cartridge_2 = 2
         DE_3 = 3
@@ -1070,6 +1082,7 @@ Module PoolSettings
     End Structure
 
     Public Enum TestFrequency
+        None = 0
         Irregular_1 = 1
         RegularShort_2 = 2
         RegularProlonged_3 = 3

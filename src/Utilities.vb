@@ -81,8 +81,8 @@ Friend Module Utilities
     ''' Returns True if any config was found
     ''' </summary>
     Public Function HasAnyRegistrationValue() As Boolean
-        If Not PoolSettings.ActiveCustomer.CustomerNumber = "" Or Not PoolSettings.ActiveCustomer.PoolNumber = "" Or _
-        Not PoolSettings.ActiveCustomer.PoolNumbersPath = "" Then
+        If Not PoolSettings.ActiveCustomer.Street2 = "" Or Not PoolSettings.ActiveCustomer.Phone2 = "" Or _
+        Not PoolSettings.ActiveCustomer.Mobile = "" Then
             Return True
         Else
             Return False
@@ -472,16 +472,12 @@ Friend Module Utilities
     ''' </summary>
     Public Sub CloseOpenForms()
         Try
-            If My.Forms.ProductSelection.Created Then My.Forms.ProductSelection.Close()
-            If My.Forms.frmMsgBoxMultiLanguages.Created Then My.Forms.frmMsgBoxMultiLanguages.Close()
-            If My.Forms.MainForm.Created Then
-                My.Forms.MainForm.blnOpenByMainForm = False
-                My.Forms.MainForm.Close()
+            If My.Forms.ProductSelectionForm.Created Then My.Forms.ProductSelectionForm.Close()
+            If My.Forms.AnalysesTableForm.Created Then
+                My.Forms.AnalysesTableForm.HasUnsavedChanges = False
+                My.Forms.AnalysesTableForm.Close()
             End If
-            If PoolSettings.IsVisible Then My.Forms.CenteredForm.Close()
-            If My.Forms.DisplayEditProductProperties.Created Then My.Forms.DisplayEditProductProperties.Close()
-            If My.Forms.DisplayChangeTestName.Created Then My.Forms.DisplayChangeTestName.Close()
-            If My.Forms.frmAllAccessories.Created Then My.Forms.frmAllAccessories.Close()
+            If PoolSettings.IsVisible Then My.Forms.DosingForm.Close()
         Catch ex As Exception
         End Try
     End Sub
@@ -568,17 +564,17 @@ Friend Module Utilities
         Dim Count As Integer = varRemplacement.Length
         Dim Result As String
 
-        If PoolSettings.SecondaryProfile.CurrentLanguage = PoolSettings.Language.English_US Then
+        If PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_US Then
             Result = My.Resources.ResEnglishUS.ResourceManager.GetString(resID)
-        ElseIf PoolSettings.SecondaryProfile.CurrentLanguage = PoolSettings.Language.English_UK Then
+        ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK Then
             Result = My.Resources.ResEnglishUK.ResourceManager.GetString(resID)
-        ElseIf PoolSettings.SecondaryProfile.CurrentLanguage = PoolSettings.Language.German Then
+        ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.German Then
             Result = My.Resources.ResGermanDE.ResourceManager.GetString(resID)
-        ElseIf PoolSettings.SecondaryProfile.CurrentLanguage = PoolSettings.Language.Italian Then
+        ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.Italian Then
             Result = My.Resources.ResItalianIT.ResourceManager.GetString(resID)
-        ElseIf PoolSettings.SecondaryProfile.CurrentLanguage = PoolSettings.Language.French Then
+        ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.French Then
             Result = My.Resources.ResFrenchFR.ResourceManager.GetString(resID)
-        ElseIf PoolSettings.SecondaryProfile.CurrentLanguage = PoolSettings.Language.Spanish Then
+        ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.Spanish Then
             Result = My.Resources.ResSpanishES.ResourceManager.GetString(resID)
         End If
 
@@ -645,14 +641,14 @@ Friend Module Utilities
 
         Try
             If Not ApplyTAcorrection Then
-                Return pHvalue + PoolSettings.DosageSet.TemperatureFactor(CInt(TempCelsius)) + PoolSettings.DosageSet.CalciumFactor(CaHardness) + PoolSettings.DosageSet.AlkalinityFactor(TA) - PoolSettings.DosageSet.TdsFactor(CInt(TDS / 10))
+                Return pHvalue + PoolSettings.DosageSet.Chlorine(CInt(TempCelsius)) + PoolSettings.DosageSet.Ph(CaHardness) + PoolSettings.DosageSet.Alkalinity(TA) - PoolSettings.DosageSet.Hardness(CInt(TDS / 10))
             End If
             If ApplyTAcorrection Then
-                Dim CorrectedTA As Integer = CInt(TA - PoolSettings.DosageSet.CyanuricCorrection(CInt(pHvalue * 10)) * ICA)
+                Dim CorrectedTA As Integer = CInt(TA - PoolSettings.DosageSet.Salt(CInt(pHvalue * 10)) * ICA)
                 If CorrectedTA < 0 Then
                     CorrectedTA = 0
                 End If
-                Return pHvalue + PoolSettings.DosageSet.TemperatureFactor(CInt(TempCelsius)) + PoolSettings.DosageSet.CalciumFactor(CaHardness) + PoolSettings.DosageSet.AlkalinityFactor(CorrectedTA) - PoolSettings.DosageSet.TdsFactor(CInt(TDS / 10))
+                Return pHvalue + PoolSettings.DosageSet.Chlorine(CInt(TempCelsius)) + PoolSettings.DosageSet.Ph(CaHardness) + PoolSettings.DosageSet.Alkalinity(CorrectedTA) - PoolSettings.DosageSet.Hardness(CInt(TDS / 10))
             End If
         Catch ex As Exception
             Return -1000
@@ -1024,9 +1020,9 @@ Friend Module Utilities
             Return ""
         End If
 
-        If GramValue >= PoolSettings.CurrentAlkalinity.GramsPerOunce Then
-            Ounces = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce))
-            OunceRest = CSng(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce - Ounces)
+        If GramValue >= PoolSettings.CurrentAlkalinity.Target Then
+            Ounces = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.Target))
+            OunceRest = CSng(GramValue / PoolSettings.CurrentAlkalinity.Target - Ounces)
             If Ounces < 6 Then
                 Fraction = ToFraction(OunceRest, True)
             Else
@@ -1039,21 +1035,21 @@ Friend Module Utilities
             If Ounces >= 12 Then
                 Fraction = ""
             End If
-            Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
-        ElseIf GramValue < PoolSettings.CurrentAlkalinity.GramsPerOunce Then
-            Fraction = ToFraction(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce, True)
+            Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
+        ElseIf GramValue < PoolSettings.CurrentAlkalinity.Target Then
+            Fraction = ToFraction(GramValue / PoolSettings.CurrentAlkalinity.Target, True)
             If Fraction = "+1" Then
                 Ounces += 1
                 Fraction = ""
             End If
             If Not Ounces = 0 Or Not Fraction = "" Then
                 If Ounces > 0 Then
-                    Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 Else
-                    Result = Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Result = Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 End If
             Else
-                Result = "0 " & PoolSettings.CurrentAlkalinity.OunceUnit
+                Result = "0 " & PoolSettings.CurrentAlkalinity.TargetNote
             End If
         End If
 
@@ -1082,36 +1078,36 @@ Friend Module Utilities
 
         RunningTotal = GramValue
 
-        If GramValue >= PoolSettings.CurrentAlkalinity.GramsPerPound Then
-            Pounds = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.GramsPerPound))
+        If GramValue >= PoolSettings.CurrentAlkalinity.Level Then
+            Pounds = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.Level))
             If Pounds >= 20 Then
-                Pounds = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.GramsPerPound + 0.5))
-                Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                Pounds = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.Level + 0.5))
+                Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.LevelNote
             ElseIf Pounds < 20 Then
-                OunceGrams = CSng(GramValue - Pounds * PoolSettings.CurrentAlkalinity.GramsPerPound)
-                Ounces = CInt(Math.Floor(OunceGrams / PoolSettings.CurrentAlkalinity.GramsPerOunce + 0.5))
+                OunceGrams = CSng(GramValue - Pounds * PoolSettings.CurrentAlkalinity.Level)
+                Ounces = CInt(Math.Floor(OunceGrams / PoolSettings.CurrentAlkalinity.Target + 0.5))
                 If Ounces = 16 Then
                     Pounds += 1
                     Ounces = 0
                 End If
                 If Ounces <> 0 Then
-                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.PoundUnit & " " & Ounces.ToString & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.LevelNote & " " & Ounces.ToString & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 Else
-                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.LevelNote
                 End If
             End If
-        ElseIf GramValue >= PoolSettings.CurrentAlkalinity.GramsPerOunce Then
-            Ounces = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce))
+        ElseIf GramValue >= PoolSettings.CurrentAlkalinity.Target Then
+            Ounces = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.Target))
             If Ounces >= 12 Then
-                Ounces = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce + 0.5))
+                Ounces = CInt(Math.Floor(GramValue / PoolSettings.CurrentAlkalinity.Target + 0.5))
                 If Ounces = 16 Then
                     Pounds += 1
-                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.LevelNote
                 Else
-                    Result = Ounces.ToString & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Result = Ounces.ToString & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 End If
             ElseIf Ounces < 12 Then
-                OunceRest = CSng(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce Mod Ounces)
+                OunceRest = CSng(GramValue / PoolSettings.CurrentAlkalinity.Target Mod Ounces)
                 If Ounces < 6 Then
                     Fraction = ToFraction(OunceRest, True)
                 Else
@@ -1126,25 +1122,25 @@ Friend Module Utilities
                     Fraction = ""
                 End If
                 If Not Ounces = 0 And Pounds > 0 Then
-                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.PoundUnit & " " & Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.LevelNote & " " & Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 ElseIf Pounds > 0 Then
-                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                    Result = Pounds.ToString & " " & PoolSettings.CurrentAlkalinity.LevelNote
                 Else
-                    Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 End If
             End If
-        ElseIf GramValue < PoolSettings.CurrentAlkalinity.GramsPerOunce Then
-            Fraction = ToFraction(GramValue / PoolSettings.CurrentAlkalinity.GramsPerOunce, True)
+        ElseIf GramValue < PoolSettings.CurrentAlkalinity.Target Then
+            Fraction = ToFraction(GramValue / PoolSettings.CurrentAlkalinity.Target, True)
             If Fraction = "+1" Then
                 Ounces += 1
                 Fraction = ""
             End If
             If Ounces <> 0 Then
-                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
             ElseIf Fraction <> "" Then
-                Result = Fraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                Result = Fraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
             Else
-                Result = "0 " & PoolSettings.CurrentAlkalinity.OunceUnit
+                Result = "0 " & PoolSettings.CurrentAlkalinity.TargetNote
             End If
         End If
 
@@ -1171,9 +1167,9 @@ Friend Module Utilities
             Return ""
         End If
 
-        If MlValue >= PoolSettings.CurrentReadings.MlPerFluidOunce Then
-            Ounces = CInt(Math.Floor(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce))
-            OunceRest = CSng(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce - Ounces)
+        If MlValue >= PoolSettings.CurrentReadings.Temperature Then
+            Ounces = CInt(Math.Floor(MlValue / PoolSettings.CurrentReadings.Temperature))
+            OunceRest = CSng(MlValue / PoolSettings.CurrentReadings.Temperature - Ounces)
             If Ounces < 6 Then
                 Fraction = ToFraction(OunceRest, True)
             Else
@@ -1186,21 +1182,21 @@ Friend Module Utilities
             If Ounces >= 12 Then
                 Fraction = ""
             End If
-            Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
-        ElseIf MlValue < PoolSettings.CurrentReadings.MlPerFluidOunce Then
-            Fraction = ToFraction(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce, True)
+            Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
+        ElseIf MlValue < PoolSettings.CurrentReadings.Temperature Then
+            Fraction = ToFraction(MlValue / PoolSettings.CurrentReadings.Temperature, True)
             If Fraction = "+1" Then
                 Ounces += 1
                 Fraction = ""
             End If
             If Not Ounces = 0 Or Not Fraction = "" Then
                 If Ounces > 0 Then
-                    Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                    Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
                 Else
-                    Result = Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                    Result = Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
                 End If
             Else
-                Result = "0 " & PoolSettings.CurrentReadings.FluidOunceUnit
+                Result = "0 " & PoolSettings.CurrentReadings.TemperatureNote
             End If
         End If
 
@@ -1227,55 +1223,55 @@ Friend Module Utilities
             Return ""
         End If
 
-        If MlValue >= PoolSettings.CurrentReadings.MlPerGallon Then
-            Quantity = CSng(MlValue / PoolSettings.CurrentReadings.MlPerGallon)
+        If MlValue >= PoolSettings.CurrentReadings.Chlorine Then
+            Quantity = CSng(MlValue / PoolSettings.CurrentReadings.Chlorine)
             If Quantity < 5 Then
-                Result = Format(Quantity, "0.00") & " " & PoolSettings.CurrentReadings.GallonUnit
+                Result = Format(Quantity, "0.00") & " " & PoolSettings.CurrentReadings.ChlorineNote
             ElseIf Quantity < 25 Then
-                Result = Format(Quantity, "0.0") & " " & PoolSettings.CurrentReadings.GallonUnit
+                Result = Format(Quantity, "0.0") & " " & PoolSettings.CurrentReadings.ChlorineNote
             Else
-                Result = Format(Quantity, "0") & " " & PoolSettings.CurrentReadings.GallonUnit
+                Result = Format(Quantity, "0") & " " & PoolSettings.CurrentReadings.ChlorineNote
             End If
-        ElseIf MlValue >= PoolSettings.CurrentReadings.MlPerQuart Then
-            Quantity = CSng(MlValue / PoolSettings.CurrentReadings.MlPerQuart)
-            Result = Format(Quantity, "0.00") & " " & PoolSettings.CurrentReadings.QuartUnit
-        ElseIf MlValue >= PoolSettings.CurrentReadings.MlPerCup Then
-            Quantity = CSng(MlValue / PoolSettings.CurrentReadings.MlPerCup)
-            Result = Format(Quantity, "0.0") & " " & PoolSettings.CurrentReadings.CupUnit
-        ElseIf MlValue >= PoolSettings.CurrentReadings.MlPerFluidOunce Then
-            Ounces = CInt(Math.Floor(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce))
-            If MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce < 6 Then
-                OunceRest = CSng(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce - Ounces)
+        ElseIf MlValue >= PoolSettings.CurrentReadings.Ph Then
+            Quantity = CSng(MlValue / PoolSettings.CurrentReadings.Ph)
+            Result = Format(Quantity, "0.00") & " " & PoolSettings.CurrentReadings.PhNote
+        ElseIf MlValue >= PoolSettings.CurrentReadings.Hardness Then
+            Quantity = CSng(MlValue / PoolSettings.CurrentReadings.Hardness)
+            Result = Format(Quantity, "0.0") & " " & PoolSettings.CurrentReadings.HardnessNote
+        ElseIf MlValue >= PoolSettings.CurrentReadings.Temperature Then
+            Ounces = CInt(Math.Floor(MlValue / PoolSettings.CurrentReadings.Temperature))
+            If MlValue / PoolSettings.CurrentReadings.Temperature < 6 Then
+                OunceRest = CSng(MlValue / PoolSettings.CurrentReadings.Temperature - Ounces)
                 Fraction = ToFraction(OunceRest, True)
                 If Fraction = "+1" Then
                     Ounces += 1
                     Fraction = ""
                 End If
-                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
-            ElseIf MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce < 12 Then
-                OunceRest = CSng(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce - Ounces)
+                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
+            ElseIf MlValue / PoolSettings.CurrentReadings.Temperature < 12 Then
+                OunceRest = CSng(MlValue / PoolSettings.CurrentReadings.Temperature - Ounces)
                 Fraction = ToFraction(OunceRest, False)
                 If Fraction = "+1" Then
                     Ounces += 1
                     Fraction = ""
                 End If
-                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
             Else
-                Ounces = CInt(Int(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce))
-                Result = Ounces.ToString & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                Ounces = CInt(Int(MlValue / PoolSettings.CurrentReadings.Temperature))
+                Result = Ounces.ToString & " " & PoolSettings.CurrentReadings.TemperatureNote
             End If
-        ElseIf MlValue < PoolSettings.CurrentReadings.MlPerFluidOunce Then
-            Fraction = ToFraction(MlValue / PoolSettings.CurrentReadings.MlPerFluidOunce, True)
+        ElseIf MlValue < PoolSettings.CurrentReadings.Temperature Then
+            Fraction = ToFraction(MlValue / PoolSettings.CurrentReadings.Temperature, True)
             If Fraction = "+1" Then
                 Ounces += 1
                 Fraction = ""
             End If
             If Ounces <> 0 Then
-                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                Result = Ounces.ToString & Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
             ElseIf Fraction <> "" Then
-                Result = Fraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                Result = Fraction & " " & PoolSettings.CurrentReadings.TemperatureNote
             Else
-                Result = "0 " & PoolSettings.CurrentReadings.FluidOunceUnit
+                Result = "0 " & PoolSettings.CurrentReadings.TemperatureNote
             End If
         End If
 
@@ -1332,7 +1328,7 @@ Friend Module Utilities
         ElseIf VolumeMain = 3 Then
             CubicMeters = CDec(VolumeToConvert * PoolSettings.DensityFactor / 1000)
         ElseIf VolumeMain = 4 Then
-            CubicMeters = CDec(VolumeToConvert * PoolSettings.CurrentReadings.MlPerGallon / 1000000)
+            CubicMeters = CDec(VolumeToConvert * PoolSettings.CurrentReadings.Chlorine / 1000000)
         ElseIf VolumeMain = 1 Then
             CubicMeters = VolumeToConvert / 1000
         End If
@@ -1345,7 +1341,7 @@ Friend Module Utilities
         ElseIf VolumeSecond = 3 Then
             Result = CDec(CubicMeters * 1000 / PoolSettings.DensityFactor)
         ElseIf VolumeSecond = 4 Then
-            Result = CDec(CubicMeters * 1000000 / PoolSettings.CurrentReadings.MlPerGallon)
+            Result = CDec(CubicMeters * 1000000 / PoolSettings.CurrentReadings.Chlorine)
         End If
 
         Return Result
@@ -1432,7 +1428,7 @@ Friend Module Utilities
                 Case PoolSettings.VolumeUnit.USgallons_4
                     For i = 0 To ArrayDimension
                         Fraction = 0
-                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentAlkalinity.OunceUnit)
+                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentAlkalinity.TargetNote)
                         If Position > 0 Then
                             k = Position
                             Do
@@ -1451,7 +1447,7 @@ Friend Module Utilities
                             Loop While Mid(CStr(Value(i)), k, 1) <> " "
                             Quantities(i) += CDec(Numbers(i)) + Fraction
                         End If
-                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentAlkalinity.PoundUnit)
+                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentAlkalinity.LevelNote)
                         If Position > 0 Then
                             Numbers(i) = Mid(CStr(Value(i)), 1, Position - 1)
                             Quantities(i) += CDec(Numbers(i)) * 16
@@ -1483,7 +1479,7 @@ Friend Module Utilities
                 Case PoolSettings.VolumeUnit.USgallons_4
                     For i = 0 To ArrayDimension
                         Fraction = 0
-                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.FluidOunceUnit)
+                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.TemperatureNote)
                         If Position > 0 Then
                             k = Position
                             Do
@@ -1502,17 +1498,17 @@ Friend Module Utilities
                             Loop While Mid(CStr(Value(i)), k, 1) <> " "
                             Quantities(i) = CDec(Numbers(i)) + Fraction
                         End If
-                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.CupUnit)
+                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.HardnessNote)
                         If Position > 0 Then
                             Numbers(i) = Mid(CStr(Value(i)), 1, Position - 1)
                             Quantities(i) = CDec(Numbers(i)) * 8
                         End If
-                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.QuartUnit)
+                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.PhNote)
                         If Position > 0 Then
                             Numbers(i) = Mid(CStr(Value(i)), 1, Position - 1)
                             Quantities(i) = CDec(Numbers(i)) * 32
                         End If
-                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.GallonUnit)
+                        Position = InStr(CStr(Value(i)), " " & PoolSettings.CurrentReadings.ChlorineNote)
                         If Position > 0 Then
                             Numbers(i) = Mid(CStr(Value(i)), 1, Position - 1)
                             Quantities(i) = CDec(Numbers(i)) * 128
@@ -1536,7 +1532,7 @@ Friend Module Utilities
         Dim Ounces As Decimal
         Dim Digits As String = ""
 
-        Position = InStr(USweightFormat, " " & PoolSettings.CurrentAlkalinity.OunceUnit)
+        Position = InStr(USweightFormat, " " & PoolSettings.CurrentAlkalinity.TargetNote)
         If Position > 0 Then
             Dim k As Integer = CInt(Position)
             Do
@@ -1560,13 +1556,13 @@ Friend Module Utilities
             End If
         End If
 
-        Position = InStr(USweightFormat, " " & PoolSettings.CurrentAlkalinity.PoundUnit)
+        Position = InStr(USweightFormat, " " & PoolSettings.CurrentAlkalinity.LevelNote)
         If Position > 0 Then
             Digits = Mid(USweightFormat, 1, Position - 1)
             Ounces = Ounces + CDec(Digits) * 16
         End If
 
-        Return Ounces * PoolSettings.CurrentAlkalinity.GramsPerOunce
+        Return Ounces * PoolSettings.CurrentAlkalinity.Target
     End Function
 
     ''' <summary>
@@ -1729,16 +1725,16 @@ Friend Module Utilities
                 If AddFraction = "+1" Then
                     ozORflozValue = CDec(TotalUnit + 1)
                 Else
-                    Return (TotalUnit).ToString & AddFraction & " " & PoolSettings.CurrentAlkalinity.OunceUnit
+                    Return (TotalUnit).ToString & AddFraction & " " & PoolSettings.CurrentAlkalinity.TargetNote
                 End If
             End If
             Select Case ozORflozValue / 16
                 Case Is < 10
-                    Return Format(ozORflozValue / 16, "0.00") & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                    Return Format(ozORflozValue / 16, "0.00") & " " & PoolSettings.CurrentAlkalinity.LevelNote
                 Case Is < 25
-                    Return Format(ozORflozValue / 16, "0.0") & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                    Return Format(ozORflozValue / 16, "0.0") & " " & PoolSettings.CurrentAlkalinity.LevelNote
                 Case Else
-                    Return Format(ozORflozValue / 16, "0") & " " & PoolSettings.CurrentAlkalinity.PoundUnit
+                    Return Format(ozORflozValue / 16, "0") & " " & PoolSettings.CurrentAlkalinity.LevelNote
             End Select
 
         ElseIf WeightOrVolume = WeightOrVolumeKind.Volume_2 Then
@@ -1748,23 +1744,23 @@ Friend Module Utilities
                 If AddFraction = "+1" Then
                     ozORflozValue = TotalUnit + 1
                 Else
-                    Return (TotalUnit).ToString & AddFraction & " " & PoolSettings.CurrentReadings.FluidOunceUnit
+                    Return (TotalUnit).ToString & AddFraction & " " & PoolSettings.CurrentReadings.TemperatureNote
                 End If
             End If
             If ozORflozValue >= 8 And ozORflozValue < 32 Then
-                Return Format(ozORflozValue / 8, "0.00") & " " & PoolSettings.CurrentReadings.CupUnit
+                Return Format(ozORflozValue / 8, "0.00") & " " & PoolSettings.CurrentReadings.HardnessNote
             End If
             If ozORflozValue >= 32 And ozORflozValue < 128 Then
-                Return Format(ozORflozValue / 32, "0.00") & " " & PoolSettings.CurrentReadings.QuartUnit
+                Return Format(ozORflozValue / 32, "0.00") & " " & PoolSettings.CurrentReadings.PhNote
             End If
             If ozORflozValue >= 128 Then
                 Select Case ozORflozValue / 128
                     Case Is < 10
-                        Return Format(ozORflozValue / 128, "0.00") & " " & PoolSettings.CurrentReadings.GallonUnit
+                        Return Format(ozORflozValue / 128, "0.00") & " " & PoolSettings.CurrentReadings.ChlorineNote
                     Case Is < 25
-                        Return Format(ozORflozValue / 128, "0.0") & " " & PoolSettings.CurrentReadings.GallonUnit
+                        Return Format(ozORflozValue / 128, "0.0") & " " & PoolSettings.CurrentReadings.ChlorineNote
                     Case Else
-                        Return Format(ozORflozValue / 128, "0") & " " & PoolSettings.CurrentReadings.GallonUnit
+                        Return Format(ozORflozValue / 128, "0") & " " & PoolSettings.CurrentReadings.ChlorineNote
                 End Select
             End If
         End If
@@ -1856,7 +1852,7 @@ Friend Module Utilities
         If OldLanguage = PoolSettings.Language.NoneLanguage_0 Or NewLanguage = PoolSettings.Language.NoneLanguage_0 Then Exit Sub
 
         'prepard old language to replace
-        PoolSettings.SecondaryProfile.CurrentLanguage = OldLanguage
+        PoolSettings.SecondaryProfile.Language = OldLanguage
 
         Dim ArrayOldLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
         ArrayOldLanguage(1, 0) = "g"
@@ -1913,7 +1909,7 @@ Friend Module Utilities
         ArraUpDwnChemOldLang(40).Barcode = "ICA"
 
         ' start to convert to the new language
-        PoolSettings.SecondaryProfile.CurrentLanguage = NewLanguage
+        PoolSettings.SecondaryProfile.Language = NewLanguage
 
         Dim ArrayNewLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
         ArrayNewLanguage(1, 0) = "g"
@@ -1970,27 +1966,27 @@ Friend Module Utilities
         ArraUpDwnChemNewLang(40).Sku = GetLocalizedString("T0055")
 
         'replace database language
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.FreeChlorine)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.CatalogStore.FreeChlorine(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.FreeChlorine(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                If PoolSettings.CatalogStore.PhReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
+                PoolSettings.CatalogStore.PhReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
-                    PoolSettings.CatalogStore.FreeChlorine(x).ChemName = ArraUpDwnChemNewLang(y).Code
-                    PoolSettings.CatalogStore.FreeChlorine(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
+                    PoolSettings.CatalogStore.PhReducers(x).ChemName = ArraUpDwnChemNewLang(y).Code
+                    PoolSettings.CatalogStore.PhReducers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
                     For i As Integer = 1 To PoolSettings.SelectedPoolIndex
-                        If PoolSettings.CatalogStore.FreeChlorine(x).UnitSingle = ArrayOldLanguage(i, 0) Then
-                            PoolSettings.CatalogStore.FreeChlorine(x).UnitSingle = ArrayNewLanguage(i, 0)
-                            PoolSettings.CatalogStore.FreeChlorine(x).UnitPlural = ArrayNewLanguage(i, 1)
+                        If PoolSettings.CatalogStore.PhReducers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
+                            PoolSettings.CatalogStore.PhReducers(x).UnitSingle = ArrayNewLanguage(i, 0)
+                            PoolSettings.CatalogStore.PhReducers(x).UnitPlural = ArrayNewLanguage(i, 1)
                             Exit For
                         End If
                     Next
 
                     ' convert Shape text
                     For i As Integer = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.FreeChlorine(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
-                            PoolSettings.CatalogStore.FreeChlorine(x).UnitShape = ArrayNewLanguageSingleLines(i)
+                        If PoolSettings.CatalogStore.PhReducers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
+                            PoolSettings.CatalogStore.PhReducers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
                         End If
                     Next
@@ -2000,27 +1996,27 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.TotalChlorine)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.CatalogStore.TotalChlorine(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.TotalChlorine(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                If PoolSettings.CatalogStore.PhIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
+                PoolSettings.CatalogStore.PhIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
-                    PoolSettings.CatalogStore.TotalChlorine(x).ChemName = ArraUpDwnChemNewLang(y).Code
-                    PoolSettings.CatalogStore.TotalChlorine(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
+                    PoolSettings.CatalogStore.PhIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
+                    PoolSettings.CatalogStore.PhIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
                     For i As Integer = 1 To PoolSettings.SelectedPoolIndex
-                        If PoolSettings.CatalogStore.TotalChlorine(x).UnitSingle = ArrayOldLanguage(i, 0) Then
-                            PoolSettings.CatalogStore.TotalChlorine(x).UnitSingle = ArrayNewLanguage(i, 0)
-                            PoolSettings.CatalogStore.TotalChlorine(x).UnitPlural = ArrayNewLanguage(i, 1)
+                        If PoolSettings.CatalogStore.PhIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
+                            PoolSettings.CatalogStore.PhIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
+                            PoolSettings.CatalogStore.PhIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
                             Exit For
                         End If
                     Next
 
                     ' convert Shape text
                     For i As Integer = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.TotalChlorine(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
-                            PoolSettings.CatalogStore.TotalChlorine(x).UnitShape = ArrayNewLanguageSingleLines(i)
+                        If PoolSettings.CatalogStore.PhIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
+                            PoolSettings.CatalogStore.PhIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
                         End If
                     Next
@@ -2030,27 +2026,27 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.BromineTotal)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.CatalogStore.BromineTotal(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.BromineTotal(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                If PoolSettings.CatalogStore.AlkalinityReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
+                PoolSettings.CatalogStore.AlkalinityReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
-                    PoolSettings.CatalogStore.BromineTotal(x).ChemName = ArraUpDwnChemNewLang(y).Code
-                    PoolSettings.CatalogStore.BromineTotal(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
+                    PoolSettings.CatalogStore.AlkalinityReducers(x).ChemName = ArraUpDwnChemNewLang(y).Code
+                    PoolSettings.CatalogStore.AlkalinityReducers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
                     For i As Integer = 1 To PoolSettings.SelectedPoolIndex
-                        If PoolSettings.CatalogStore.BromineTotal(x).UnitSingle = ArrayOldLanguage(i, 0) Then
-                            PoolSettings.CatalogStore.BromineTotal(x).UnitSingle = ArrayNewLanguage(i, 0)
-                            PoolSettings.CatalogStore.BromineTotal(x).UnitPlural = ArrayNewLanguage(i, 1)
+                        If PoolSettings.CatalogStore.AlkalinityReducers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
+                            PoolSettings.CatalogStore.AlkalinityReducers(x).UnitSingle = ArrayNewLanguage(i, 0)
+                            PoolSettings.CatalogStore.AlkalinityReducers(x).UnitPlural = ArrayNewLanguage(i, 1)
                             Exit For
                         End If
                     Next
 
                     ' convert Shape text
                     For i As Integer = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.BromineTotal(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
-                            PoolSettings.CatalogStore.BromineTotal(x).UnitShape = ArrayNewLanguageSingleLines(i)
+                        If PoolSettings.CatalogStore.AlkalinityReducers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
+                            PoolSettings.CatalogStore.AlkalinityReducers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
                         End If
                     Next
@@ -2060,27 +2056,27 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDioxide)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.CatalogStore.ChlorineDioxide(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.ChlorineDioxide(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
+                PoolSettings.CatalogStore.AlkalinityIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
-                    PoolSettings.CatalogStore.ChlorineDioxide(x).ChemName = ArraUpDwnChemNewLang(y).Code
-                    PoolSettings.CatalogStore.ChlorineDioxide(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
+                    PoolSettings.CatalogStore.AlkalinityIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
+                    PoolSettings.CatalogStore.AlkalinityIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
                     For i As Integer = 1 To PoolSettings.SelectedPoolIndex
-                        If PoolSettings.CatalogStore.ChlorineDioxide(x).UnitSingle = ArrayOldLanguage(i, 0) Then
-                            PoolSettings.CatalogStore.ChlorineDioxide(x).UnitSingle = ArrayNewLanguage(i, 0)
-                            PoolSettings.CatalogStore.ChlorineDioxide(x).UnitPlural = ArrayNewLanguage(i, 1)
+                        If PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
                             Exit For
                         End If
                     Next
 
                     ' convert Shape text
                     For i As Integer = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.ChlorineDioxide(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
-                            PoolSettings.CatalogStore.ChlorineDioxide(x).UnitShape = ArrayNewLanguageSingleLines(i)
+                        If PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
                         End If
                     Next
@@ -2090,27 +2086,27 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PH)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.CatalogStore.PH(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.PH(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                If PoolSettings.CatalogStore.CalciumIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
+                PoolSettings.CatalogStore.CalciumIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
-                    PoolSettings.CatalogStore.PH(x).ChemName = ArraUpDwnChemNewLang(y).Code
-                    PoolSettings.CatalogStore.PH(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
+                    PoolSettings.CatalogStore.CalciumIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
+                    PoolSettings.CatalogStore.CalciumIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
                     For i As Integer = 1 To PoolSettings.SelectedPoolIndex
-                        If PoolSettings.CatalogStore.PH(x).UnitSingle = ArrayOldLanguage(i, 0) Then
-                            PoolSettings.CatalogStore.PH(x).UnitSingle = ArrayNewLanguage(i, 0)
-                            PoolSettings.CatalogStore.PH(x).UnitPlural = ArrayNewLanguage(i, 1)
+                        If PoolSettings.CatalogStore.CalciumIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
+                            PoolSettings.CatalogStore.CalciumIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
+                            PoolSettings.CatalogStore.CalciumIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
                             Exit For
                         End If
                     Next
 
                     ' convert Shape text
                     For i As Integer = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.PH(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
-                            PoolSettings.CatalogStore.PH(x).UnitShape = ArrayNewLanguageSingleLines(i)
+                        If PoolSettings.CatalogStore.CalciumIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
+                            PoolSettings.CatalogStore.CalciumIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
                         End If
                     Next
@@ -2120,27 +2116,27 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.TotalAlkalinity)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.CatalogStore.TotalAlkalinity(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.TotalAlkalinity(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                If PoolSettings.CatalogStore.CyanuricIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
+                PoolSettings.CatalogStore.CyanuricIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
-                    PoolSettings.CatalogStore.TotalAlkalinity(x).ChemName = ArraUpDwnChemNewLang(y).Code
-                    PoolSettings.CatalogStore.TotalAlkalinity(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
+                    PoolSettings.CatalogStore.CyanuricIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
+                    PoolSettings.CatalogStore.CyanuricIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
                     For i As Integer = 1 To PoolSettings.SelectedPoolIndex
-                        If PoolSettings.CatalogStore.TotalAlkalinity(x).UnitSingle = ArrayOldLanguage(i, 0) Then
-                            PoolSettings.CatalogStore.TotalAlkalinity(x).UnitSingle = ArrayNewLanguage(i, 0)
-                            PoolSettings.CatalogStore.TotalAlkalinity(x).UnitPlural = ArrayNewLanguage(i, 1)
+                        If PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
+                            PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
                             Exit For
                         End If
                     Next
 
                     ' convert Shape text
                     For i As Integer = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.TotalAlkalinity(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
-                            PoolSettings.CatalogStore.TotalAlkalinity(x).UnitShape = ArrayNewLanguageSingleLines(i)
+                        If PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
+                            PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
                         End If
                     Next
@@ -2163,23 +2159,23 @@ Friend Module Utilities
         PathToSaveProjectFile = Application.StartupPath & "\" & PoolSettings.ResourceName09
         FileOpen(5, PathToSaveProjectFile, OpenMode.Random, , , 400)
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.FreeChlorine)
-            FilePut(5, PoolSettings.CatalogStore.FreeChlorine(x))
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+            FilePut(5, PoolSettings.CatalogStore.PhReducers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.TotalChlorine)
-            FilePut(5, PoolSettings.CatalogStore.TotalChlorine(x))
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+            FilePut(5, PoolSettings.CatalogStore.PhIncreasers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.BromineTotal)
-            FilePut(5, PoolSettings.CatalogStore.BromineTotal(x))
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+            FilePut(5, PoolSettings.CatalogStore.AlkalinityReducers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDioxide)
-            FilePut(5, PoolSettings.CatalogStore.ChlorineDioxide(x))
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+            FilePut(5, PoolSettings.CatalogStore.AlkalinityIncreasers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PH)
-            FilePut(5, PoolSettings.CatalogStore.PH(x))
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+            FilePut(5, PoolSettings.CatalogStore.CalciumIncreasers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.TotalAlkalinity)
-            FilePut(5, PoolSettings.CatalogStore.TotalAlkalinity(x))
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+            FilePut(5, PoolSettings.CatalogStore.CyanuricIncreasers(x))
         Next
 
     End Sub
@@ -2277,7 +2273,7 @@ Friend Module Utilities
         If OldLanguage = 0 Or NewLanguage = 0 Then Exit Sub
 
         'prepard old language to replace
-        PoolSettings.SecondaryProfile.CurrentLanguage = CType(OldLanguage, PoolSettings.Language)
+        PoolSettings.SecondaryProfile.Language = CType(OldLanguage, PoolSettings.Language)
 
         Dim ArrayOldLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
         ArrayOldLanguage(1, 0) = "g"
@@ -2321,7 +2317,7 @@ Friend Module Utilities
         ArraUpDwnChemOldLang(15).Code = GetLocalizedString("T0093")
 
         ' start to convert to the new language
-        PoolSettings.SecondaryProfile.CurrentLanguage = CType(NewLanguage, PoolSettings.Language)
+        PoolSettings.SecondaryProfile.Language = CType(NewLanguage, PoolSettings.Language)
 
         Dim ArrayNewLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
         ArrayNewLanguage(1, 0) = "g"
@@ -2380,7 +2376,7 @@ Friend Module Utilities
         ArraUpDwnChemNewLang(15).Sku = GetLocalizedString("T0094") & PoolSettings.SpaceText & GetLocalizedString("T0095")
 
         'replace database language
-        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.TestRecords)
+        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
             FileGet(10, PoolSettings.DefaultPackage, i)
 
             For u As Integer = 1 To PoolSettings.SummaryCount

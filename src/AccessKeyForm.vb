@@ -170,7 +170,7 @@ Public Class AccessKeyForm
                     LicenseManager.IsInitialized = True
 
                     'show the main form
-                    My.Forms.MainForm5.Show()
+                    My.Forms.MainForm3.Show()
                     Me.Hide()
                     Exit Sub
 
@@ -220,7 +220,7 @@ Public Class AccessKeyForm
                 MessageBox.Show(Utilities.GetLocalizedString("M221"))
                 Application.Exit()
             End Try
-            My.Forms.MainForm5.Show()
+            My.Forms.MainForm3.Show()
             Me.Hide()
             Exit Sub
         End If
@@ -406,11 +406,11 @@ Public Class AccessKeyForm
         sEULA = ""
 
         Try
-            If PoolSettings.SecondaryProfile.Culture = PoolSettings.Language.English_US Then
+            If PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_US Then
                 sRTF = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)
-            ElseIf PoolSettings.SecondaryProfile.Culture = PoolSettings.Language.English_UK Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK Then
                 sRTF = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName22)
-            ElseIf PoolSettings.SecondaryProfile.Culture = PoolSettings.Language.German Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.German Then
                 sRTF = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName21)
             Else
                 sRTF = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)
@@ -728,11 +728,11 @@ Public Class AccessKeyForm
         Dim sEULA As String
         'make text for Licence Agreement
         Try
-            If PoolSettings.SecondaryProfile.Culture = PoolSettings.Language.English_US Then
+            If PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_US Then
                 sEULA = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)
-            ElseIf PoolSettings.SecondaryProfile.Culture = PoolSettings.Language.English_UK Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK Then
                 sEULA = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName22)
-            ElseIf PoolSettings.SecondaryProfile.Culture = PoolSettings.Language.German Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.German Then
                 sEULA = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName21)
             Else
                 sEULA = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)

@@ -63,7 +63,7 @@ Partial Public Class LicenseForm
         '
         ' Status    checked 
 
-        My.Forms.MainForm5.DataManagement.Enabled = False
+        My.Forms.MainForm3.MainToolStrip.Enabled = False
 
     End Sub
 
@@ -85,7 +85,7 @@ Partial Public Class LicenseForm
         '
         ' Status    checked 
 
-        My.Forms.MainForm5.DataManagement.Enabled = True
+        My.Forms.MainForm3.MainToolStrip.Enabled = True
     End Sub
 
     ' Window Informationsfenster zur Lizenzinfo auf die Windowsoberfläche
@@ -142,11 +142,11 @@ Partial Public Class LicenseForm
             ' US English and every language not listed use ResourceName23; UK English uses
             ' ResourceName22 and German uses ResourceName21. SaveButton_Click repeats this choice
             ' and must be changed with it.
-            If PoolSettings.SecondaryProfile.GuiLanguage = PoolSettings.Language.English_US Then
+            If PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_US Then
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)
-            ElseIf PoolSettings.SecondaryProfile.GuiLanguage = PoolSettings.Language.English_UK Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK Then
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName22)
-            ElseIf PoolSettings.SecondaryProfile.GuiLanguage = PoolSettings.Language.German Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.German Then
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName21)
             Else
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)
@@ -293,11 +293,11 @@ Partial Public Class LicenseForm
         Dim fileContent As Object
 
         Try
-            If PoolSettings.SecondaryProfile.GuiLanguage = PoolSettings.Language.English_US Then
+            If PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_US Then
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)
-            ElseIf PoolSettings.SecondaryProfile.GuiLanguage = PoolSettings.Language.English_UK Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK Then
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName22)
-            ElseIf PoolSettings.SecondaryProfile.GuiLanguage = PoolSettings.Language.German Then
+            ElseIf PoolSettings.SecondaryProfile.Language = PoolSettings.Language.German Then
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName21)
             Else
                 filePath = Utilities.ReadFileText(Application.StartupPath & "\" & PoolSettings.ResourceName23)

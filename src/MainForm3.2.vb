@@ -420,8 +420,27 @@ Partial Public Class MainForm3
 
     End Sub
 
+    ''' <summary>
+    ''' Start-up checks of Load: the version check first; the data files are compacted only when
+    ''' it leaves the program neither busy nor closing, and before Load opens them again.
+    ''' </summary>
+    Private Sub InitializeSettings()
+        CheckSoftwareVersion()
+        If isBusy Or _isClosing Then Exit Sub
+        CheckAndCompactDataFiles()
+    End Sub
+
+    Private Sub InitializeControls()
+        AddHandler FirstButton.Click, AddressOf ExitToolStripButton_Click
+        AddHandler SecondButton.Click, AddressOf ChemicalListToolStripButton_Click
+        AddHandler ThirdButton.Click, AddressOf PrintLabelWrapperToolStripMenuItem_Click
+        AddHandler FourthButton.Click, AddressOf PengindMorphSpec_Click
+        AddHandler FifthButton.Click, AddressOf ShowFishSampleToolStripMenuItem_Click
+        AddHandler SixthButton.Click, AddressOf CookingChoiceToolStripMenuItem_Click
+    End Sub
+
     Public Sub ActivateCenteredForm()
-        My.Forms.CenteredForm.Activate()
+        My.Forms.DosingForm.Activate()
     End Sub
 
 End Class

@@ -239,32 +239,32 @@ Partial Public Class MainForm3
         PoolSettings.TargetAlkalinity = CDbl(PoolSettings.CompanyCountry)
         PoolSettings.PrintCopies = CInt(PoolSettings.CompanyState)
 
-        PoolSettings.Limits.Percent01 = 40
-        PoolSettings.Limits.Percent02 = 60
-        PoolSettings.Limits.Percent03 = 125
-        PoolSettings.Limits.Percent04 = 175
-        PoolSettings.Limits.Percent05 = 200
-        PoolSettings.Limits.Percent06 = 250
-        PoolSettings.Limits.Percent07 = 30
-        PoolSettings.Limits.Percent08 = 150
-        PoolSettings.Limits.Percent09 = 60
-        PoolSettings.Limits.Percent10 = 250
+        PoolSettings.Limits.MinChlorine = 40
+        PoolSettings.Limits.MaxChlorine = 60
+        PoolSettings.Limits.MinAlkalinity = 125
+        PoolSettings.Limits.MaxAlkalinity = 175
+        PoolSettings.Limits.MinHardness = 200
+        PoolSettings.Limits.MaxHardness = 250
+        PoolSettings.Limits.MinTemperature = 30
+        PoolSettings.Limits.MaxTemperature = 150
+        PoolSettings.Limits.MinSalt = 60
+        PoolSettings.Limits.MaxSalt = 250
 
-        PoolSettings.CurrentAlkalinity.PoundGrams = 453.59237
-        PoolSettings.CurrentAlkalinity.PoundUnit = "lb"
-        PoolSettings.CurrentAlkalinity.OunceGrams = PoolSettings.CurrentAlkalinity.PoundGrams / 16
-        PoolSettings.CurrentAlkalinity.OunceUnit = "oz"
+        PoolSettings.CurrentAlkalinity.Level = 453.59237
+        PoolSettings.CurrentAlkalinity.LevelNote = "lb"
+        PoolSettings.CurrentAlkalinity.Target = PoolSettings.CurrentAlkalinity.Level / 16
+        PoolSettings.CurrentAlkalinity.TargetNote = "oz"
 
-        PoolSettings.CurrentReadings.GallonMillilitres = 3785.41178
-        PoolSettings.CurrentReadings.GallonUnit = "gal"
-        PoolSettings.CurrentReadings.QuartMillilitres = PoolSettings.CurrentReadings.GallonMillilitres / 4
-        PoolSettings.CurrentReadings.QuartUnit = "qt"
-        PoolSettings.CurrentReadings.PintMillilitres = PoolSettings.CurrentReadings.GallonMillilitres / 8
-        PoolSettings.CurrentReadings.PintUnit = "pt"
-        PoolSettings.CurrentReadings.CupMillilitres = PoolSettings.CurrentReadings.GallonMillilitres / 16
-        PoolSettings.CurrentReadings.CupUnit = "cup"
-        PoolSettings.CurrentReadings.FluidOunceMillilitres = PoolSettings.CurrentReadings.GallonMillilitres / 128
-        PoolSettings.CurrentReadings.FluidOunceUnit = "fl.oz"
+        PoolSettings.CurrentReadings.Chlorine = 3785.41178
+        PoolSettings.CurrentReadings.ChlorineNote = "gal"
+        PoolSettings.CurrentReadings.Ph = PoolSettings.CurrentReadings.Chlorine / 4
+        PoolSettings.CurrentReadings.PhNote = "qt"
+        PoolSettings.CurrentReadings.Alkalinity = PoolSettings.CurrentReadings.Chlorine / 8
+        PoolSettings.CurrentReadings.AlkalinityNote = "pt"
+        PoolSettings.CurrentReadings.Hardness = PoolSettings.CurrentReadings.Chlorine / 16
+        PoolSettings.CurrentReadings.HardnessNote = "cup"
+        PoolSettings.CurrentReadings.Temperature = PoolSettings.CurrentReadings.Chlorine / 128
+        PoolSettings.CurrentReadings.TemperatureNote = "fl.oz"
 
         PoolSettings.SelectedPoolIndex = 5
         ReDim PoolSettings.ReadingGrid(PoolSettings.SelectedPoolIndex, 1)
@@ -302,17 +302,17 @@ Partial Public Class MainForm3
         PoolSettings.ImageCache(7) = My.Resources.ResLanguageIndep.calcium_chloride
         PoolSettings.ImageCache(8) = My.Resources.ResLanguageIndep.cyanuric_acid
 
-        PoolSettings.FlowCurveSettings.Factor01 = 7
-        PoolSettings.FlowCurveSettings.Factor02 = 8
-        PoolSettings.FlowCurveSettings.Factor03 = 1.68
-        PoolSettings.FlowCurveSettings.Factor04 = 2.4
-        PoolSettings.FlowCurveSettings.Factor05 = 1.11
-        PoolSettings.FlowCurveSettings.Factor06 = 1
-        PoolSettings.FlowCurveSettings.Factor07 = 30
-        PoolSettings.FlowCurveSettings.Factor08 = 30
-        PoolSettings.FlowCurveSettings.Factor09 = 30
-        PoolSettings.FlowCurveSettings.Factor10 = 30
-        PoolSettings.FlowCurveSettings.Factor11 = 50
+        PoolSettings.FlowCurveSettings.FlowAt0 = 7
+        PoolSettings.FlowCurveSettings.FlowAt1 = 8
+        PoolSettings.FlowCurveSettings.FlowAt2 = 1.68
+        PoolSettings.FlowCurveSettings.FlowAt3 = 2.4
+        PoolSettings.FlowCurveSettings.FlowAt4 = 1.11
+        PoolSettings.FlowCurveSettings.FlowAt5 = 1
+        PoolSettings.FlowCurveSettings.FlowAt6 = 30
+        PoolSettings.FlowCurveSettings.FlowAt7 = 30
+        PoolSettings.FlowCurveSettings.FlowAt8 = 30
+        PoolSettings.FlowCurveSettings.FlowAt9 = 30
+        PoolSettings.FlowCurveSettings.FlowAt10 = 50
 
 
         PoolSettings.LogoImage = My.Resources.ResLanguageIndep.Help
@@ -857,105 +857,105 @@ Partial Public Class MainForm3
             Next j
         Next i
 
-        ReDim PoolSettings.DosageSet.FactorTableA(53)
-        PoolSettings.DosageSet.FactorTableA(0) = 0.00000001
-        PoolSettings.DosageSet.FactorTableA(3) = 0.1
-        PoolSettings.DosageSet.FactorTableA(8) = 0.2
-        PoolSettings.DosageSet.FactorTableA(12) = 0.3
-        PoolSettings.DosageSet.FactorTableA(16) = 0.4
-        PoolSettings.DosageSet.FactorTableA(19) = 0.5
-        PoolSettings.DosageSet.FactorTableA(24) = 0.6
-        PoolSettings.DosageSet.FactorTableA(29) = 0.7
-        PoolSettings.DosageSet.FactorTableA(34) = 0.8
-        PoolSettings.DosageSet.FactorTableA(41) = 0.9
-        PoolSettings.DosageSet.FactorTableA(53) = 1
+        ReDim PoolSettings.DosageSet.Chlorine(53)
+        PoolSettings.DosageSet.Chlorine(0) = 0.00000001
+        PoolSettings.DosageSet.Chlorine(3) = 0.1
+        PoolSettings.DosageSet.Chlorine(8) = 0.2
+        PoolSettings.DosageSet.Chlorine(12) = 0.3
+        PoolSettings.DosageSet.Chlorine(16) = 0.4
+        PoolSettings.DosageSet.Chlorine(19) = 0.5
+        PoolSettings.DosageSet.Chlorine(24) = 0.6
+        PoolSettings.DosageSet.Chlorine(29) = 0.7
+        PoolSettings.DosageSet.Chlorine(34) = 0.8
+        PoolSettings.DosageSet.Chlorine(41) = 0.9
+        PoolSettings.DosageSet.Chlorine(53) = 1
 
-        ReDim PoolSettings.DosageSet.FactorTableB(1000)
-        PoolSettings.DosageSet.FactorTableB(0) = 0.3
-        PoolSettings.DosageSet.FactorTableB(20) = 1
-        PoolSettings.DosageSet.FactorTableB(50) = 1.3
-        PoolSettings.DosageSet.FactorTableB(75) = 1.5
-        PoolSettings.DosageSet.FactorTableB(100) = 1.6
-        PoolSettings.DosageSet.FactorTableB(150) = 1.8
-        PoolSettings.DosageSet.FactorTableB(200) = 1.9
-        PoolSettings.DosageSet.FactorTableB(250) = 2
-        PoolSettings.DosageSet.FactorTableB(300) = 2.1
-        PoolSettings.DosageSet.FactorTableB(400) = 2.2
-        PoolSettings.DosageSet.FactorTableB(600) = 2.35
-        PoolSettings.DosageSet.FactorTableB(800) = 2.5
-        PoolSettings.DosageSet.FactorTableB(1000) = 2.6
+        ReDim PoolSettings.DosageSet.Ph(1000)
+        PoolSettings.DosageSet.Ph(0) = 0.3
+        PoolSettings.DosageSet.Ph(20) = 1
+        PoolSettings.DosageSet.Ph(50) = 1.3
+        PoolSettings.DosageSet.Ph(75) = 1.5
+        PoolSettings.DosageSet.Ph(100) = 1.6
+        PoolSettings.DosageSet.Ph(150) = 1.8
+        PoolSettings.DosageSet.Ph(200) = 1.9
+        PoolSettings.DosageSet.Ph(250) = 2
+        PoolSettings.DosageSet.Ph(300) = 2.1
+        PoolSettings.DosageSet.Ph(400) = 2.2
+        PoolSettings.DosageSet.Ph(600) = 2.35
+        PoolSettings.DosageSet.Ph(800) = 2.5
+        PoolSettings.DosageSet.Ph(1000) = 2.6
 
-        ReDim PoolSettings.DosageSet.FactorTableC(800)
-        PoolSettings.DosageSet.FactorTableC(0) = 0.7
-        PoolSettings.DosageSet.FactorTableC(5) = 0.7
-        PoolSettings.DosageSet.FactorTableC(25) = 1.4
-        PoolSettings.DosageSet.FactorTableC(50) = 1.7
-        PoolSettings.DosageSet.FactorTableC(75) = 1.9
-        PoolSettings.DosageSet.FactorTableC(100) = 2
-        PoolSettings.DosageSet.FactorTableC(125) = 2.1
-        PoolSettings.DosageSet.FactorTableC(150) = 2.2
-        PoolSettings.DosageSet.FactorTableC(200) = 2.3
-        PoolSettings.DosageSet.FactorTableC(300) = 2.5
-        PoolSettings.DosageSet.FactorTableC(400) = 2.6
-        PoolSettings.DosageSet.FactorTableC(800) = 2.9
+        ReDim PoolSettings.DosageSet.Alkalinity(800)
+        PoolSettings.DosageSet.Alkalinity(0) = 0.7
+        PoolSettings.DosageSet.Alkalinity(5) = 0.7
+        PoolSettings.DosageSet.Alkalinity(25) = 1.4
+        PoolSettings.DosageSet.Alkalinity(50) = 1.7
+        PoolSettings.DosageSet.Alkalinity(75) = 1.9
+        PoolSettings.DosageSet.Alkalinity(100) = 2
+        PoolSettings.DosageSet.Alkalinity(125) = 2.1
+        PoolSettings.DosageSet.Alkalinity(150) = 2.2
+        PoolSettings.DosageSet.Alkalinity(200) = 2.3
+        PoolSettings.DosageSet.Alkalinity(300) = 2.5
+        PoolSettings.DosageSet.Alkalinity(400) = 2.6
+        PoolSettings.DosageSet.Alkalinity(800) = 2.9
 
-        ReDim PoolSettings.DosageSet.FactorTableD(1200)
-        PoolSettings.DosageSet.FactorTableD(0) = 12
-        PoolSettings.DosageSet.FactorTableD(100) = 12.1
-        PoolSettings.DosageSet.FactorTableD(200) = 12.2
-        PoolSettings.DosageSet.FactorTableD(300) = 12.25
-        PoolSettings.DosageSet.FactorTableD(400) = 12.3
-        PoolSettings.DosageSet.FactorTableD(500) = 12.35
-        PoolSettings.DosageSet.FactorTableD(600) = 12.4
-        PoolSettings.DosageSet.FactorTableD(700) = 12.42
-        PoolSettings.DosageSet.FactorTableD(800) = 12.44
-        PoolSettings.DosageSet.FactorTableD(900) = 12.45
-        PoolSettings.DosageSet.FactorTableD(1000) = 12.46
-        PoolSettings.DosageSet.FactorTableD(1100) = 12.47
-        PoolSettings.DosageSet.FactorTableD(1200) = 12.48
+        ReDim PoolSettings.DosageSet.Hardness(1200)
+        PoolSettings.DosageSet.Hardness(0) = 12
+        PoolSettings.DosageSet.Hardness(100) = 12.1
+        PoolSettings.DosageSet.Hardness(200) = 12.2
+        PoolSettings.DosageSet.Hardness(300) = 12.25
+        PoolSettings.DosageSet.Hardness(400) = 12.3
+        PoolSettings.DosageSet.Hardness(500) = 12.35
+        PoolSettings.DosageSet.Hardness(600) = 12.4
+        PoolSettings.DosageSet.Hardness(700) = 12.42
+        PoolSettings.DosageSet.Hardness(800) = 12.44
+        PoolSettings.DosageSet.Hardness(900) = 12.45
+        PoolSettings.DosageSet.Hardness(1000) = 12.46
+        PoolSettings.DosageSet.Hardness(1100) = 12.47
+        PoolSettings.DosageSet.Hardness(1200) = 12.48
 
-        ReDim PoolSettings.DosageSet.FactorTableE(90)
-        PoolSettings.DosageSet.FactorTableE(0) = 0.00000001
-        PoolSettings.DosageSet.FactorTableE(50) = 0.00000001
-        PoolSettings.DosageSet.FactorTableE(60) = 0.0000001
-        PoolSettings.DosageSet.FactorTableE(65) = 0.11
-        PoolSettings.DosageSet.FactorTableE(70) = 0.22
-        PoolSettings.DosageSet.FactorTableE(72) = 0.26
-        PoolSettings.DosageSet.FactorTableE(74) = 0.3
-        PoolSettings.DosageSet.FactorTableE(76) = 0.33
-        PoolSettings.DosageSet.FactorTableE(78) = 0.35
-        PoolSettings.DosageSet.FactorTableE(80) = 0.36
-        PoolSettings.DosageSet.FactorTableE(85) = 0.38
-        PoolSettings.DosageSet.FactorTableE(90) = 0.39
+        ReDim PoolSettings.DosageSet.Salt(90)
+        PoolSettings.DosageSet.Salt(0) = 0.00000001
+        PoolSettings.DosageSet.Salt(50) = 0.00000001
+        PoolSettings.DosageSet.Salt(60) = 0.0000001
+        PoolSettings.DosageSet.Salt(65) = 0.11
+        PoolSettings.DosageSet.Salt(70) = 0.22
+        PoolSettings.DosageSet.Salt(72) = 0.26
+        PoolSettings.DosageSet.Salt(74) = 0.3
+        PoolSettings.DosageSet.Salt(76) = 0.33
+        PoolSettings.DosageSet.Salt(78) = 0.35
+        PoolSettings.DosageSet.Salt(80) = 0.36
+        PoolSettings.DosageSet.Salt(85) = 0.38
+        PoolSettings.DosageSet.Salt(90) = 0.39
 
 
-        ReDim PoolSettings.DosageSet.FactorTableF(300)
-        PoolSettings.DosageSet.FactorTableF(0) = 0.00000001
-        PoolSettings.DosageSet.FactorTableF(5) = 0.1
-        PoolSettings.DosageSet.FactorTableF(10) = 0.25
-        PoolSettings.DosageSet.FactorTableF(20) = 0.35
-        PoolSettings.DosageSet.FactorTableF(30) = 0.57
-        PoolSettings.DosageSet.FactorTableF(50) = 0.74
-        PoolSettings.DosageSet.FactorTableF(70) = 0.81
-        PoolSettings.DosageSet.FactorTableF(90) = 0.86
-        PoolSettings.DosageSet.FactorTableF(100) = 0.88
-        PoolSettings.DosageSet.FactorTableF(130) = 0.9
-        PoolSettings.DosageSet.FactorTableF(150) = 0.91
-        PoolSettings.DosageSet.FactorTableF(200) = 0.92
-        PoolSettings.DosageSet.FactorTableF(300) = 0.93
+        ReDim PoolSettings.DosageSet.Cyanuric(300)
+        PoolSettings.DosageSet.Cyanuric(0) = 0.00000001
+        PoolSettings.DosageSet.Cyanuric(5) = 0.1
+        PoolSettings.DosageSet.Cyanuric(10) = 0.25
+        PoolSettings.DosageSet.Cyanuric(20) = 0.35
+        PoolSettings.DosageSet.Cyanuric(30) = 0.57
+        PoolSettings.DosageSet.Cyanuric(50) = 0.74
+        PoolSettings.DosageSet.Cyanuric(70) = 0.81
+        PoolSettings.DosageSet.Cyanuric(90) = 0.86
+        PoolSettings.DosageSet.Cyanuric(100) = 0.88
+        PoolSettings.DosageSet.Cyanuric(130) = 0.9
+        PoolSettings.DosageSet.Cyanuric(150) = 0.91
+        PoolSettings.DosageSet.Cyanuric(200) = 0.92
+        PoolSettings.DosageSet.Cyanuric(300) = 0.93
 
         firstIndex = 0
         gapCount = 0
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 53
-            If PoolSettings.DosageSet.FactorTableA(i) = 0 Then
+            If PoolSettings.DosageSet.Chlorine(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 53
-                    If PoolSettings.DosageSet.FactorTableA(j) <> 0 Then
+                    If PoolSettings.DosageSet.Chlorine(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -968,7 +968,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.FactorTableA(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.FactorTableA(gapStarts(i) - 1), PoolSettings.DosageSet.FactorTableA(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.Chlorine(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Chlorine(gapStarts(i) - 1), PoolSettings.DosageSet.Chlorine(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -977,13 +977,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 1000
-            If PoolSettings.DosageSet.FactorTableB(i) = 0 Then
+            If PoolSettings.DosageSet.Ph(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 1000
-                    If PoolSettings.DosageSet.FactorTableB(j) <> 0 Then
+                    If PoolSettings.DosageSet.Ph(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -996,7 +996,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.FactorTableB(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.FactorTableB(gapStarts(i) - 1), PoolSettings.DosageSet.FactorTableB(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.Ph(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Ph(gapStarts(i) - 1), PoolSettings.DosageSet.Ph(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1005,13 +1005,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 800
-            If PoolSettings.DosageSet.FactorTableC(i) = 0 Then
+            If PoolSettings.DosageSet.Alkalinity(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 800
-                    If PoolSettings.DosageSet.FactorTableC(j) <> 0 Then
+                    If PoolSettings.DosageSet.Alkalinity(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1024,7 +1024,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.FactorTableC(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.FactorTableC(gapStarts(i) - 1), PoolSettings.DosageSet.FactorTableC(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.Alkalinity(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Alkalinity(gapStarts(i) - 1), PoolSettings.DosageSet.Alkalinity(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1033,13 +1033,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 1200
-            If PoolSettings.DosageSet.FactorTableD(i) = 0 Then
+            If PoolSettings.DosageSet.Hardness(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 1200
-                    If PoolSettings.DosageSet.FactorTableD(j) <> 0 Then
+                    If PoolSettings.DosageSet.Hardness(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1052,7 +1052,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.FactorTableD(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.FactorTableD(gapStarts(i) - 1), PoolSettings.DosageSet.FactorTableD(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.Hardness(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Hardness(gapStarts(i) - 1), PoolSettings.DosageSet.Hardness(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1061,13 +1061,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 90
-            If PoolSettings.DosageSet.FactorTableE(i) = 0 Then
+            If PoolSettings.DosageSet.Salt(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 90
-                    If PoolSettings.DosageSet.FactorTableE(j) <> 0 Then
+                    If PoolSettings.DosageSet.Salt(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1080,7 +1080,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.FactorTableE(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.FactorTableE(gapStarts(i) - 1), PoolSettings.DosageSet.FactorTableE(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.Salt(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Salt(gapStarts(i) - 1), PoolSettings.DosageSet.Salt(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1089,13 +1089,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 300
-            If PoolSettings.DosageSet.FactorTableF(i) = 0 Then
+            If PoolSettings.DosageSet.Cyanuric(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 300
-                    If PoolSettings.DosageSet.FactorTableF(j) <> 0 Then
+                    If PoolSettings.DosageSet.Cyanuric(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1108,7 +1108,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.FactorTableF(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.FactorTableF(gapStarts(i) - 1), PoolSettings.DosageSet.FactorTableF(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.Cyanuric(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Cyanuric(gapStarts(i) - 1), PoolSettings.DosageSet.Cyanuric(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1163,10 +1163,10 @@ Partial Public Class MainForm3
         If System.IO.File.Exists(optionsPath) = False Then
 
             For i = 0 To 15
-                PoolSettings.CurrentOptions.ColumnWidths(i) = vbWhite
+                PoolSettings.CurrentOptions.ColumnWidths(i) = &HFFFFFF
             Next i
             PoolSettings.CurrentOptions.ShowColumns = False
-            PoolSettings.CurrentOptions.DoseUnit = PoolSettings.WeightUnit.gram_1
+            PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1
             PoolSettings.CurrentOptions.ShowHeading = True
             PoolSettings.CurrentOptions.HeadingIndent = Color.DarkBlue.ToArgb
 
@@ -1398,29 +1398,29 @@ Partial Public Class MainForm3
             FilePut(9, PoolSettings.LabelSet, 1)
         End Try
 
-        ReDim PoolSettings.ActiveCustomer.Entries1(5)
-        ReDim PoolSettings.ActiveCustomer.Entries2(5)
-        ReDim PoolSettings.ActiveCustomer.Entries3(5)
-        ReDim PoolSettings.ActiveCustomer.Entries4(5)
-        ReDim PoolSettings.ActiveCustomer.Entries5(5)
-        ReDim PoolSettings.ActiveCustomer.Entries6(5)
-        ReDim PoolSettings.ActiveCustomer.Entries7(5)
-        ReDim PoolSettings.ActiveCustomer.Entries8(5)
-        ReDim PoolSettings.ActiveCustomer.ShortEntries1(3)
-        ReDim PoolSettings.ActiveCustomer.ShortEntries2(3)
+        ReDim PoolSettings.ActiveCustomer.Tags(5)
+        ReDim PoolSettings.ActiveCustomer.Emails(5)
+        ReDim PoolSettings.ActiveCustomer.Addresses(5)
+        ReDim PoolSettings.ActiveCustomer.Phones(5)
+        ReDim PoolSettings.ActiveCustomer.Pools(5)
+        ReDim PoolSettings.ActiveCustomer.Services(5)
+        ReDim PoolSettings.ActiveCustomer.Contacts(5)
+        ReDim PoolSettings.ActiveCustomer.Invoices(5)
+        ReDim PoolSettings.ActiveCustomer.Payments(3)
+        ReDim PoolSettings.ActiveCustomer.Receipts(3)
         For i = 0 To 5
-            PoolSettings.ActiveCustomer.Entries1(i) = ""
-            PoolSettings.ActiveCustomer.Entries2(i) = ""
-            PoolSettings.ActiveCustomer.Entries3(i) = ""
-            PoolSettings.ActiveCustomer.Entries4(i) = ""
-            PoolSettings.ActiveCustomer.Entries5(i) = ""
-            PoolSettings.ActiveCustomer.Entries6(i) = ""
-            PoolSettings.ActiveCustomer.Entries7(i) = ""
-            PoolSettings.ActiveCustomer.Entries8(i) = ""
+            PoolSettings.ActiveCustomer.Tags(i) = ""
+            PoolSettings.ActiveCustomer.Emails(i) = ""
+            PoolSettings.ActiveCustomer.Addresses(i) = ""
+            PoolSettings.ActiveCustomer.Phones(i) = ""
+            PoolSettings.ActiveCustomer.Pools(i) = ""
+            PoolSettings.ActiveCustomer.Services(i) = ""
+            PoolSettings.ActiveCustomer.Contacts(i) = ""
+            PoolSettings.ActiveCustomer.Invoices(i) = ""
         Next i
         For i = 0 To 3
-            PoolSettings.ActiveCustomer.ShortEntries1(i) = ""
-            PoolSettings.ActiveCustomer.ShortEntries2(i) = ""
+            PoolSettings.ActiveCustomer.Payments(i) = ""
+            PoolSettings.ActiveCustomer.Receipts(i) = ""
         Next i
 
         Dim customerPath As String = Application.StartupPath & "\" & PoolSettings.ResourceName02

@@ -31,7 +31,7 @@ Partial Public Class MainForm3
             firstItem.Image = ImageList.Images(2)
             firstItem.ImageScaling = ToolStripItemImageScaling.None
             .DropDownItems.Add(firstItem)
-            AddHandler firstItem.Click, AddressOf WindowMenuItem1_Click
+            AddHandler firstItem.Click, AddressOf ChlorineDosageToolStripMenuItem_Click
 
 
 
@@ -41,7 +41,7 @@ Partial Public Class MainForm3
             secondItem.Image = ImageList.Images(1)
             secondItem.ImageScaling = ToolStripItemImageScaling.None
             .DropDownItems.Add(secondItem)
-            AddHandler secondItem.Click, AddressOf WindowMenuItem2_Click
+            AddHandler secondItem.Click, AddressOf AcidDemandToolStripMenuItem_Click
 
 
             Dim thirdItem As New ToolStripMenuItem()
@@ -50,7 +50,7 @@ Partial Public Class MainForm3
             thirdItem.Image = ImageList.Images(4)
             thirdItem.ImageScaling = ToolStripItemImageScaling.None
             .DropDownItems.Add(thirdItem)
-            AddHandler thirdItem.Click, AddressOf WindowMenuItem3_Click
+            AddHandler thirdItem.Click, AddressOf PrintFormToolStripMenuItem_Click
 
 
             Dim fourthItem As New ToolStripMenuItem()
@@ -59,7 +59,7 @@ Partial Public Class MainForm3
             fourthItem.Image = ImageList.Images(5)
             fourthItem.ImageScaling = ToolStripItemImageScaling.None
             .DropDownItems.Add(fourthItem)
-            AddHandler fourthItem.Click, AddressOf WindowMenuItem4_Click
+            AddHandler fourthItem.Click, AddressOf ExportToolStripMenuItem_Click
 
 
         End With
@@ -99,9 +99,9 @@ Partial Public Class MainForm3
                 .DropDownItems.Add(customerItem1)
                 .DropDownItems.Add(customerItem2)
                 .DropDownItems.Add(customerItem3)
-                AddHandler customerItem1.Click, AddressOf CustomerMenuItem1_Click
-                AddHandler customerItem2.Click, AddressOf CustomerMenuItem2_Click
-                AddHandler customerItem3.Click, AddressOf CustomerMenuItem3_Click
+                AddHandler customerItem1.Click, AddressOf SavedIndivRoamSpecToolStripMenuItem_Click
+                AddHandler customerItem2.Click, AddressOf IntroductoryToolStripMenuItem_Click
+                AddHandler customerItem3.Click, AddressOf OtherGeneralToolStripMenuItem_Click
 
                 ' The first entry needs an active customer with a positive id; zero or a negative
                 ' id disables it.
@@ -111,7 +111,7 @@ Partial Public Class MainForm3
 
 
                 ' With no customers counted, the second and third entries have nothing to act on.
-                If PoolSettings.CurrentCounters.Customers = 0 Then
+                If PoolSettings.CurrentCounters.DoseCount01 = 0 Then
                     customerItem2.Enabled = False
                     customerItem3.Enabled = False
                 End If
@@ -124,15 +124,15 @@ Partial Public Class MainForm3
                 waterBalanceItem.Text = Utilities.GetLocalizedString("T0163")
                 .DropDownItems.Add(waterBalanceItem)
 
-                ' Reading My.Forms.ChemicalListForm creates that form's default instance if none
+                ' Reading My.Forms.PoolChemistryForm creates that form's default instance if none
                 ' exists yet. The entry is enabled only while its grid has rows.
-                If My.Forms.ChemicalListForm.DGV1.RowCount = 0 Then
+                If My.Forms.PoolChemistryForm.DGV1.RowCount = 0 Then
                     waterBalanceItem.Enabled = False
                 Else
                     waterBalanceItem.Enabled = True
                 End If
 
-                AddHandler waterBalanceItem.Click, AddressOf WaterBalanceMenuItem_Click
+                AddHandler waterBalanceItem.Click, AddressOf PrintChemicalListToolStripMenuItem_Click
 
             ElseIf strname = "frmProducts" Then
 
@@ -142,14 +142,14 @@ Partial Public Class MainForm3
 
                 ' Enabled when any of the six product group counters is above zero, e.g.
                 ' 0,0,3,0,0,0 enables it.
-                If PoolSettings.CurrentCounters.ProductGroup1 > 0 Or PoolSettings.CurrentCounters.ProductGroup2 > 0 Or PoolSettings.CurrentCounters.ProductGroup3 > 0 Or PoolSettings.CurrentCounters.ProductGroup4 > 0 Or PoolSettings.CurrentCounters.ProductGroup5 > 0 Or PoolSettings.CurrentCounters.ProductGroup6 > 0 Then
+                If PoolSettings.CurrentCounters.DoseCount08 > 0 Or PoolSettings.CurrentCounters.DoseCount09 > 0 Or PoolSettings.CurrentCounters.DoseCount10 > 0 Or PoolSettings.CurrentCounters.DoseCount11 > 0 Or PoolSettings.CurrentCounters.DoseCount12 > 0 Or PoolSettings.CurrentCounters.DoseCount13 > 0 Then
                     productsItem.Enabled = True
                 Else
                     productsItem.Enabled = False
                 End If
 
 
-                AddHandler productsItem.Click, AddressOf ProductsMenuItem_Click
+                AddHandler productsItem.Click, AddressOf PrintInitialRoamingToolStripMenuItem_Click
 
             ElseIf strname = "frmAcidDemand" Then
 
@@ -166,7 +166,7 @@ Partial Public Class MainForm3
                     acidDemandItem.Enabled = False
                 End If
 
-                AddHandler acidDemandItem.Click, AddressOf AcidDemandMenuItem_Click
+                AddHandler acidDemandItem.Click, AddressOf PrinterToolStripMenuItem_Click
 
             ElseIf strname = "frmChlorineDosage" Then
 
@@ -174,13 +174,13 @@ Partial Public Class MainForm3
                 chlorineDosageItem.Text = Utilities.GetLocalizedString("T0167")
                 .DropDownItems.Add(chlorineDosageItem)
 
-                If My.Forms.ChlorineDosageForm.txtResult.Text <> "" Then
+                If My.Forms.ChlorineDosageForm.ResultBox.Text <> "" Then
                     chlorineDosageItem.Enabled = True
                 Else
                     chlorineDosageItem.Enabled = False
                 End If
 
-                AddHandler chlorineDosageItem.Click, AddressOf ChlorineDosageMenuItem_Click
+                AddHandler chlorineDosageItem.Click, AddressOf CustomerToolStripMenuItem_Click
 
             ElseIf strname = "frmSaltChlorination" Then
 
@@ -189,13 +189,13 @@ Partial Public Class MainForm3
                 saltChlorinationItem.Text = Utilities.GetLocalizedString("T0167")
                 .DropDownItems.Add(saltChlorinationItem)
 
-                If My.Forms.PrintForm.txtDosage.Text <> "" Then
+                If My.Forms.SaltChlorinationForm.txtDosage.Text <> "" Then
                     saltChlorinationItem.Enabled = True
                 Else
                     saltChlorinationItem.Enabled = False
                 End If
 
-                AddHandler saltChlorinationItem.Click, AddressOf SaltChlorinationMenuItem_Click
+                AddHandler saltChlorinationItem.Click, AddressOf PrintDeterminationToolStripMenuItem_Click
 
 
             ElseIf strname = "frmPhosphateRemoval" Then
@@ -204,13 +204,13 @@ Partial Public Class MainForm3
                 phosphateItem.Text = Utilities.GetLocalizedString("T0167")
                 .DropDownItems.Add(phosphateItem)
 
-                If My.Forms.ExportForm.txtResult.Text <> "" Then
+                If My.Forms.MainForm4.HeaderTextBox.Text <> "" Then
                     phosphateItem.Enabled = True
                 Else
                     phosphateItem.Enabled = False
                 End If
 
-                AddHandler phosphateItem.Click, AddressOf PhosphateRemovalMenuItem_Click
+                AddHandler phosphateItem.Click, AddressOf PrintDeterminationToolStripMenuItem1_Click
 
             Else
 
@@ -293,7 +293,7 @@ Partial Public Class MainForm3
             ' FileGet record numbers start at 1, so the loop covers records 1 through the counter.
             ' A counter of zero skips it. File number 7 must already be open for random access
             ' with records of this structure.
-            For idx As Integer = 1 To PoolSettings.CurrentCounters.Customers
+            For idx As Integer = 1 To PoolSettings.CurrentCounters.DoseCount01
                 FileGet(7, customer, idx)
                 If customer.IsActive Then
                     deletedCustomers += 1
@@ -301,7 +301,7 @@ Partial Public Class MainForm3
             Next
             Dim deletedPools As Integer
             Dim profile As New PoolSettings.CustomerProfile
-            For idx As Integer = 1 To PoolSettings.CurrentCounters.Pools
+            For idx As Integer = 1 To PoolSettings.CurrentCounters.DoseCount02
                 ' File number 8 must be open with CustomerProfile records.
                 FileGet(8, profile, idx)
                 If profile.IsActive Then
@@ -312,7 +312,7 @@ Partial Public Class MainForm3
             ' Deleted Series
             Dim deletedSeries As Integer
             Dim testResult As New PoolSettings.TestResults
-            For idx As Integer = 1 To PoolSettings.CurrentCounters.Series
+            For idx As Integer = 1 To PoolSettings.CurrentCounters.DoseCount04
                 ' File number 3 must be open with TestResults records.
                 FileGet(3, testResult, idx)
                 If testResult.IsValid Then
@@ -349,28 +349,28 @@ Partial Public Class MainForm3
             CodeTextBox.Text &= "Startup Path: " & Application.StartupPath & vbNewLine & vbNewLine
 
             CodeTextBox.Text &= "ini values" & vbNewLine
-            CodeTextBox.Text &= "Customers: " & PoolSettings.CurrentCounters.Customers & vbNewLine
+            CodeTextBox.Text &= "Customers: " & PoolSettings.CurrentCounters.DoseCount01 & vbNewLine
             CodeTextBox.Text &= "Deleted customers: " & deletedCustomers & vbNewLine
-            CodeTextBox.Text &= "Deleted customers (Recs): " & PoolSettings.CurrentCounters.DeletedCustomerRecs & vbNewLine
+            CodeTextBox.Text &= "Deleted customers (Recs): " & PoolSettings.CurrentCounters.DoseCount05 & vbNewLine
             ' In VB, - binds tighter than &, so the difference is computed first: 10 customers
             ' with 3 counted shows 7.
-            CodeTextBox.Text &= "Remaining customers: " & PoolSettings.CurrentCounters.Customers - deletedCustomers & vbNewLine
-            CodeTextBox.Text &= "Pools: " & PoolSettings.CurrentCounters.Pools & vbNewLine
+            CodeTextBox.Text &= "Remaining customers: " & PoolSettings.CurrentCounters.DoseCount01 - deletedCustomers & vbNewLine
+            CodeTextBox.Text &= "Pools: " & PoolSettings.CurrentCounters.DoseCount02 & vbNewLine
             CodeTextBox.Text &= "Deleted pools: " & deletedPools & vbNewLine
-            CodeTextBox.Text &= "Deleted pools (Recs): " & PoolSettings.CurrentCounters.DeletedPoolRecs & vbNewLine
-            CodeTextBox.Text &= "Remaining pools: " & PoolSettings.CurrentCounters.Pools - deletedPools & vbNewLine
-            CodeTextBox.Text &= "Tests: " & PoolSettings.CurrentCounters.Tests & vbNewLine
-            CodeTextBox.Text &= "Series: " & PoolSettings.CurrentCounters.Series & vbNewLine
+            CodeTextBox.Text &= "Deleted pools (Recs): " & PoolSettings.CurrentCounters.DoseCount06 & vbNewLine
+            CodeTextBox.Text &= "Remaining pools: " & PoolSettings.CurrentCounters.DoseCount02 - deletedPools & vbNewLine
+            CodeTextBox.Text &= "Tests: " & PoolSettings.CurrentCounters.DoseCount03 & vbNewLine
+            CodeTextBox.Text &= "Series: " & PoolSettings.CurrentCounters.DoseCount04 & vbNewLine
             CodeTextBox.Text &= "Deleted series: " & deletedSeries & vbNewLine
-            CodeTextBox.Text &= "Deleted series (Recs): " & PoolSettings.CurrentCounters.DeletedSeriesRecs & vbNewLine
-            CodeTextBox.Text &= "Remaining series: " & PoolSettings.CurrentCounters.Series - deletedSeries & vbNewLine
+            CodeTextBox.Text &= "Deleted series (Recs): " & PoolSettings.CurrentCounters.DoseCount07 & vbNewLine
+            CodeTextBox.Text &= "Remaining series: " & PoolSettings.CurrentCounters.DoseCount04 - deletedSeries & vbNewLine
             ' + binds tighter than &, so the six group counters are summed before concatenation:
             ' 4+0+2+0+1+0 shows 7.
-            CodeTextBox.Text &= "Products: " & PoolSettings.CurrentCounters.ProductGroup1 + PoolSettings.CurrentCounters.ProductGroup2 + PoolSettings.CurrentCounters.ProductGroup3 + PoolSettings.CurrentCounters.ProductGroup4 + PoolSettings.CurrentCounters.ProductGroup5 + PoolSettings.CurrentCounters.ProductGroup6 & vbNewLine
-            CodeTextBox.Text &= "Chlorine donors: " & PoolSettings.CurrentCounters.ChlorineDonors & vbNewLine
-            CodeTextBox.Text &= "SWC devices: " & PoolSettings.CurrentCounters.SwcDevices & vbNewLine
-            CodeTextBox.Text &= "SWC unique #: " & PoolSettings.CurrentCounters.SwcUnique & vbNewLine
-            CodeTextBox.Text &= "Phosphate removers: " & PoolSettings.CurrentCounters.PhosphateRemovers & vbNewLine
+            CodeTextBox.Text &= "Products: " & PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + PoolSettings.CurrentCounters.DoseCount13 & vbNewLine
+            CodeTextBox.Text &= "Chlorine donors: " & PoolSettings.CurrentCounters.DoseCount14 & vbNewLine
+            CodeTextBox.Text &= "SWC devices: " & PoolSettings.CurrentCounters.DoseCount15 & vbNewLine
+            CodeTextBox.Text &= "SWC unique #: " & PoolSettings.CurrentCounters.DoseCount17 & vbNewLine
+            CodeTextBox.Text &= "Phosphate removers: " & PoolSettings.CurrentCounters.DoseCount16 & vbNewLine
 
 
         End If

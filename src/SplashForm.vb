@@ -16,10 +16,10 @@ Public Class SplashForm
         If mnVersionCCID = forcechangepassword And mnNumberCCID = forcechangepassword Then
             LicenseManager.IsInitialized = True
             Me.Hide()
-            MainForm5.Show()
+            MainForm3.Show()
         Else
             Me.Hide()
-            RegistrationForm.Show()
+            AccessKeyForm.Show()
         End If
     End Sub
 

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Shown before fish data is transferred. Continue stores the checkbox state and opens
-''' frmFishTransfer; Cancel only closes.
+''' PhotometerForm; Cancel only closes.
 ''' </summary>
 Public Class WarningForm
 
@@ -65,11 +65,11 @@ Public Class WarningForm
         If DoNotShowCheckBox.Checked Then
             ' Either branch sets FishIDConnectWarning to the checkbox state and writes the options
             ' as record 1 of file number 6, which must already be open or FilePut throws.
-            PoolSettings.CurrentOptions.FishIDConnectWarning = True
+            PoolSettings.CurrentOptions.ShowBorders = True
             FilePut(6, PoolSettings.CurrentOptions, 1)
         Else
             If Not DoNotShowCheckBox.Checked Then
-                PoolSettings.CurrentOptions.FishIDConnectWarning = False
+                PoolSettings.CurrentOptions.ShowBorders = False
                 FilePut(6, PoolSettings.CurrentOptions, 1)
             End If
         End If
@@ -81,15 +81,15 @@ Public Class WarningForm
         System.Windows.Forms.Application.DoEvents()
 
         ' Zugehörigkeit zu MdiParent holen, sonst wird das Fenster hinter Hauptprogramm angezeigt
-        frmFishTransfer.MdiParent = My.Forms.MainForm5
-        frmFishTransfer.Show()
-        frmFishTransfer.Select()
+        PhotometerForm.MdiParent = My.Forms.MainForm3
+        PhotometerForm.Show()
+        PhotometerForm.Select()
 
         ' If the transfer form's message contains the T0751 or T0752 text, the cursors stay
         ' unchanged; otherwise both show the wait cursor.
-        If InStr(frmFishTransfer.GW_Message.Text, Utilities.GetLocalizedString("T0751")) > 0 Or InStr(frmFishTransfer.GW_Message.Text, Utilities.GetLocalizedString("T0752")) > 0 Then
+        If InStr(PhotometerForm.StatusLabel.Text, Utilities.GetLocalizedString("T0751")) > 0 Or InStr(PhotometerForm.StatusLabel.Text, Utilities.GetLocalizedString("T0752")) > 0 Then
         Else
-            frmFishTransfer.Cursor = Cursors.WaitCursor
+            PhotometerForm.Cursor = Cursors.WaitCursor
             Me.Cursor = Cursors.WaitCursor
         End If
     End Sub

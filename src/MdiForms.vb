@@ -1,0 +1,19 @@
+''' <summary>
+''' Windows that the code closes or hides when they are open but that the first commit does not
+''' hold: their callers only ask whether they were created, and close or hide them.
+''' </summary>
+Public Class MainMation
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class FindPending
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class HelpForm
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class WaitForm
+    Inherits System.Windows.Forms.Form
+End Class

@@ -91,7 +91,7 @@ Public Class AnalysesTableForm
             FileGet(3, rec, PoolSettings.DaysSinceTest(i))
             rec.IsValid = True
 
-            PoolSettings.CurrentCounters.DeletedCount += 1
+            PoolSettings.CurrentCounters.DoseCount07 += 1
             FilePut(1, PoolSettings.CurrentCounters, 1)
 
             FilePut(3, rec, PoolSettings.DaysSinceTest(i))
@@ -112,9 +112,9 @@ Public Class AnalysesTableForm
         ' number padded to two digits. Example: customer 123 with pool 4 gives "12304", stored as
         ' 12304. A pool number above 99 is not padded, and a joined string beyond Integer range
         ' makes CType throw.
-        year = PoolSettings.ActiveCustomer.CustomerNumber.ToString
+        year = PoolSettings.ActiveCustomer.CustomerId.ToString
         Dim month As String
-        month = PoolSettings.CustomerProfiles(My.Forms.MainForm3.PoolSelector.Value).PoolNumber.ToString
+        month = PoolSettings.CustomerProfiles(My.Forms.MainForm.SecondNumericUpDown2.Value).Number.ToString
         If month.Length = 1 Then month = "0" + month
         Dim yearDotMonth As String
         yearDotMonth = year + month
@@ -237,7 +237,7 @@ Public Class AnalysesTableForm
                     ' Temperature_Main 1 means the grid shows Fahrenheit, which is stored
                     ' converted to Celsius with three decimals. Otherwise the grid value is stored
                     ' as Celsius with one decimal. Commas become dots either way.
-                    If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
                         tsiou = Utilities.FahrenheitToCelsius(CType(Me.DataGrid.Item(11, k).Value, Single))
                         st1 = Replace(Format(tsiou, "0.000"), ",", ".")
                     Else
@@ -260,8 +260,8 @@ Public Class AnalysesTableForm
             If k <= PoolSettings.ReadCount Then
                 FilePut(3, results(k), PoolSettings.ExposureHours(k))
             Else
-                PoolSettings.CurrentCounters.RecordCount += 1
-                FilePut(3, results(k), PoolSettings.CurrentCounters.RecordCount)
+                PoolSettings.CurrentCounters.DoseCount04 += 1
+                FilePut(3, results(k), PoolSettings.CurrentCounters.DoseCount04)
             End If
         Next
 
@@ -269,15 +269,15 @@ Public Class AnalysesTableForm
         FilePut(1, PoolSettings.CurrentCounters, 1)
 
         If PoolSettings.IsExporting = True Then
-            My.Forms.ChemicalListForm.RefreshList()
+            My.Forms.PoolChemistryForm.LoadPoolRecords()
         End If
 
         If PoolSettings.IsChanged = True Then
-            My.Forms.AcidDemandForm.RefreshValues()
+            My.Forms.AcidDemandForm.ApplyLocalizedText()
         End If
 
         If PoolSettings.IsSelected = True Then
-            My.Forms.ChlorineDosageForm.RefreshValues()
+            My.Forms.ChlorineDosageForm.UpdateSummaryLabels()
         End If
 
 
@@ -292,11 +292,11 @@ Public Class AnalysesTableForm
     ''' activation.
     ''' </summary>
     Private Sub AnalysesTableForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        My.Forms.MainForm5.MenuBar.Enabled = False
+        My.Forms.MainForm3.MainToolStrip.Enabled = False
     End Sub
 
     Private Sub AnalysesTableForm_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        My.Forms.MainForm5.MenuBar.Enabled = True
+        My.Forms.MainForm3.MainToolStrip.Enabled = True
     End Sub
 
     Private Sub AnalysesTableForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -350,9 +350,9 @@ MessageBoxDefaultButton.Button1)
         PoolSettings.ProductDescriptions(2) = Utilities.GetLocalizedString("X017")
         ' Temperature_Main selects entry 1 or 2 of ProductDescriptions, so it must be 1 or 2 to
         ' get a name set here.
-        PoolSettings.SecondaryProfile.UnitNames.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.Units.Temperature_Main)
+        PoolSettings.SecondaryProfile.TextParameters.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Main)
 
-        Me.DataGrid.Columns.Add("Temperature_", Utilities.GetLocalizedString("T0323", New String() {"|1", PoolSettings.SecondaryProfile.UnitNames.Temperature_Main}))
+        Me.DataGrid.Columns.Add("Temperature_", Utilities.GetLocalizedString("T0323", New String() {"|1", PoolSettings.SecondaryProfile.TextParameters.Temperature_Main}))
         Me.DataGrid.Columns.Add("SatIndex", Utilities.GetLocalizedString("T0324"))
         Me.DataGrid.Columns.Add("AcidDemand", Utilities.GetLocalizedString("T0325"))
 
@@ -436,14 +436,14 @@ MessageBoxDefaultButton.Button1)
         myPath.CloseFigure()
         Me.WarningLabel.Region = New Region(myPath)
         Me.WarningLabel.Text = Utilities.GetLocalizedString("T0302")
-        If PoolSettings.CurrentOptions.UseCyanuric Then
+        If PoolSettings.CurrentOptions.ShowDates Then
             Me.WarningLabel.Text += (vbCr + Utilities.GetLocalizedString("T0303"))
         End If
-        If PoolSettings.CurrentOptions.UseDefaultTds Then
-            Me.WarningLabel.Text += (vbCr + Utilities.GetLocalizedString("T0304", New String() {"|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)}))
+        If PoolSettings.CurrentOptions.ShowTotals Then
+            Me.WarningLabel.Text += (vbCr + Utilities.GetLocalizedString("T0304", New String() {"|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)}))
         End If
 
-        If PoolSettings.CurrentOptions.UseCyanuric = True Or PoolSettings.CurrentOptions.UseDefaultTds = True Then
+        If PoolSettings.CurrentOptions.ShowDates = True Or PoolSettings.CurrentOptions.ShowTotals = True Then
             Me.WarningLabel.Visible = True
         End If
 
@@ -502,7 +502,7 @@ MessageBoxDefaultButton.Button1)
             ElseIf Me.DataGrid.CurrentCell.ColumnIndex = 11 Then 'TEMP
                 If Me.DataGrid.CurrentCell.Value IsNot Nothing Then
                     Me.DataGrid.CurrentCell.Value = Utilities.ReplaceConfiguredSeparator(CType(Me.DataGrid.CurrentCell.Value, String))
-                    If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
                         Try
                             Me.DataGrid.CurrentCell.Value = Format(CType(Me.DataGrid.CurrentCell.Value, Single), "0")
                         Catch
@@ -521,49 +521,49 @@ MessageBoxDefaultButton.Button1)
             End If
             ' The saturation index in column 12 is recomputed from the whole row on every edit,
             ' and empty cells pass -1. An empty or unreadable pH throws here and leaves column 12
-            ' as it was. With cyanuric use off, an empty cell leaves DefaultGeometry.CyanuricAcid
+            ' as it was. With cyanuric use off, an empty cell leaves DefaultGeometry.Capacity
             ' as set by an earlier row. A Temperature_Main other than 1 or 2 does the same for
             ' Temperature.
             Try
-                PoolSettings.DefaultGeometry.PH = CType(Me.DataGrid.Item(6, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
+                PoolSettings.DefaultGeometry.Length = CType(Me.DataGrid.Item(6, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
                 If Me.DataGrid.Item(7, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
-                    PoolSettings.DefaultGeometry.Alkalinity = CType(Me.DataGrid.Item(7, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
+                    PoolSettings.DefaultGeometry.Shape = CType(Me.DataGrid.Item(7, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
                 Else
-                    PoolSettings.DefaultGeometry.Alkalinity = -1
+                    PoolSettings.DefaultGeometry.Shape = -1
                 End If
                 If Me.DataGrid.Item(8, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
-                    PoolSettings.DefaultGeometry.CalciumHardness = CType(Me.DataGrid.Item(8, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
+                    PoolSettings.DefaultGeometry.Depth = CType(Me.DataGrid.Item(8, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
                 Else
-                    PoolSettings.DefaultGeometry.CalciumHardness = -1
+                    PoolSettings.DefaultGeometry.Depth = -1
                 End If
                 If Me.DataGrid.Item(9, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
-                    PoolSettings.DefaultGeometry.CyanuricAcid = CType(Me.DataGrid.Item(9, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
-                ElseIf PoolSettings.CurrentOptions.UseCyanuric Then
-                    PoolSettings.DefaultGeometry.CyanuricAcid = -1
+                    PoolSettings.DefaultGeometry.Capacity = CType(Me.DataGrid.Item(9, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
+                ElseIf PoolSettings.CurrentOptions.ShowDates Then
+                    PoolSettings.DefaultGeometry.Capacity = -1
                 End If
                 If Me.DataGrid.Item(10, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
-                    PoolSettings.DefaultGeometry.Tds = CType(Me.DataGrid.Item(10, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
+                    PoolSettings.DefaultGeometry.Corners = CType(Me.DataGrid.Item(10, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
                 Else
-                    PoolSettings.DefaultGeometry.Tds = -1
+                    PoolSettings.DefaultGeometry.Corners = -1
                 End If
                 If Me.DataGrid.Item(11, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
                     Dim temp As Single
                     temp = CType(Me.DataGrid.Item(11, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
-                    If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-                        PoolSettings.DefaultGeometry.Temperature = Utilities.FahrenheitToCelsius(temp)
-                    ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-                        PoolSettings.DefaultGeometry.Temperature = temp
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                        PoolSettings.DefaultGeometry.Width = Utilities.FahrenheitToCelsius(temp)
+                    ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+                        PoolSettings.DefaultGeometry.Width = temp
                     End If
                 Else
-                    PoolSettings.DefaultGeometry.Temperature = -1.0!
+                    PoolSettings.DefaultGeometry.Width = -1.0!
                 End If
                 Dim stCalcDataBy As String
                 ' 1000 is passed as TDS only when UseDefaultTds is on and the cell is empty;
                 ' otherwise the -1 goes through.
-                If PoolSettings.CurrentOptions.UseDefaultTds = True And PoolSettings.DefaultGeometry.Tds = -1 Then
-                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyanuric, PoolSettings.DefaultGeometry.PH, PoolSettings.DefaultGeometry.Temperature, PoolSettings.DefaultGeometry.CalciumHardness, PoolSettings.DefaultGeometry.Alkalinity, PoolSettings.DefaultGeometry.CyanuricAcid, 1000), "0.00")
+                If PoolSettings.CurrentOptions.ShowTotals = True And PoolSettings.DefaultGeometry.Corners = -1 Then
+                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowDates, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
                 Else
-                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyanuric, PoolSettings.DefaultGeometry.PH, PoolSettings.DefaultGeometry.Temperature, PoolSettings.DefaultGeometry.CalciumHardness, PoolSettings.DefaultGeometry.Alkalinity, PoolSettings.DefaultGeometry.CyanuricAcid, PoolSettings.DefaultGeometry.Tds), "0.00")
+                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowDates, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
                 End If
 
                 ' The comparison converts the formatted text to a number, so a result of -1000
@@ -886,45 +886,45 @@ MessageBoxDefaultButton.Button1)
         ' The title holds the customer number, then company, first and last name in parentheses,
         ' each part only if non-empty. It continues with pool number and name, then the same
         ' warning lines the form shows.
-        PrintTitle = Utilities.GetLocalizedString("T0326") + PoolSettings.SpaceText + PoolSettings.ActiveCustomer.CustomerNumber.ToString + " ("
+        PrintTitle = Utilities.GetLocalizedString("T0326") + PoolSettings.SpaceText + PoolSettings.ActiveCustomer.CustomerId.ToString + " ("
 
-        If PoolSettings.ActiveCustomer.CompanyName <> "" Then
-            PrintTitle += PoolSettings.ActiveCustomer.CompanyName
-            If PoolSettings.ActiveCustomer.FirstName <> "" Or PoolSettings.ActiveCustomer.LastName <> "" Then
+        If PoolSettings.ActiveCustomer.Street2 <> "" Then
+            PrintTitle += PoolSettings.ActiveCustomer.Street2
+            If PoolSettings.ActiveCustomer.Mobile <> "" Or PoolSettings.ActiveCustomer.Phone2 <> "" Then
                 PrintTitle += " - "
-                If PoolSettings.ActiveCustomer.FirstName <> "" Then
-                    PrintTitle += PoolSettings.ActiveCustomer.FirstName
-                    If PoolSettings.ActiveCustomer.LastName <> "" Then
-                        PrintTitle += " " + (PoolSettings.ActiveCustomer.LastName)
+                If PoolSettings.ActiveCustomer.Mobile <> "" Then
+                    PrintTitle += PoolSettings.ActiveCustomer.Mobile
+                    If PoolSettings.ActiveCustomer.Phone2 <> "" Then
+                        PrintTitle += " " + (PoolSettings.ActiveCustomer.Phone2)
                     End If
                 Else
-                    PrintTitle += (PoolSettings.ActiveCustomer.LastName)
+                    PrintTitle += (PoolSettings.ActiveCustomer.Phone2)
                 End If
             End If
         Else
-            If PoolSettings.ActiveCustomer.FirstName <> "" Or PoolSettings.ActiveCustomer.LastName <> "" Then
-                If PoolSettings.ActiveCustomer.FirstName <> "" Then
-                    PrintTitle += PoolSettings.ActiveCustomer.FirstName
-                    If PoolSettings.ActiveCustomer.LastName <> "" Then
-                        PrintTitle += " " + (PoolSettings.ActiveCustomer.LastName)
+            If PoolSettings.ActiveCustomer.Mobile <> "" Or PoolSettings.ActiveCustomer.Phone2 <> "" Then
+                If PoolSettings.ActiveCustomer.Mobile <> "" Then
+                    PrintTitle += PoolSettings.ActiveCustomer.Mobile
+                    If PoolSettings.ActiveCustomer.Phone2 <> "" Then
+                        PrintTitle += " " + (PoolSettings.ActiveCustomer.Phone2)
                     End If
                 Else
-                    PrintTitle += (PoolSettings.ActiveCustomer.LastName)
+                    PrintTitle += (PoolSettings.ActiveCustomer.Phone2)
                 End If
             End If
         End If
         PrintTitle += ")" + vbCrLf
 
-        Me.PrintTitle += Utilities.GetLocalizedString("T0263", New String() {"|1", PoolSettings.CustomerProfiles(My.Forms.MainForm3.PoolSelector.Value).PoolNumber.ToString})
-        PrintTitle += PoolSettings.SpaceText + "(" & PoolSettings.CustomerProfiles(My.Forms.MainForm3.PoolSelector.Value).PoolName & ")"
+        Me.PrintTitle += Utilities.GetLocalizedString("T0263", New String() {"|1", PoolSettings.CustomerProfiles(My.Forms.MainForm.SecondNumericUpDown2.Value).Number.ToString})
+        PrintTitle += PoolSettings.SpaceText + "(" & PoolSettings.CustomerProfiles(My.Forms.MainForm.SecondNumericUpDown2.Value).Name & ")"
 
-        If PoolSettings.CurrentOptions.UseCyanuric = True Or PoolSettings.CurrentOptions.UseDefaultTds = True Then
+        If PoolSettings.CurrentOptions.ShowDates = True Or PoolSettings.CurrentOptions.ShowTotals = True Then
             PrintTitle += vbCrLf + Utilities.GetLocalizedString("T0302")
-            If PoolSettings.CurrentOptions.UseCyanuric = True Then
+            If PoolSettings.CurrentOptions.ShowDates = True Then
                 PrintTitle += (vbCrLf + Utilities.GetLocalizedString("T0303"))
             End If
-            If PoolSettings.CurrentOptions.UseDefaultTds = True Then
-                PrintTitle += (vbCrLf + Utilities.GetLocalizedString("T0304", New String() {"|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)}))
+            If PoolSettings.CurrentOptions.ShowTotals = True Then
+                PrintTitle += (vbCrLf + Utilities.GetLocalizedString("T0304", New String() {"|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)}))
             End If
         End If
 

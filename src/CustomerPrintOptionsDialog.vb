@@ -49,7 +49,7 @@ Public Class CustomerPrintOptionsDialog
         ReDim gSavedCustomer.Receipts(3)
         bSkipLine = False
 
-        For rctSavedCustomersRecord = 1 To PoolSettings.CurrentCounters.NumberCustomerRecords
+        For rctSavedCustomersRecord = 1 To PoolSettings.CurrentCounters.DoseCount01
             FileGet(7, gSavedCustomer, rctSavedCustomersRecord)
 
             ' In active-customer mode, bNewCustomer marks a record to skip. Only the record that
@@ -90,22 +90,22 @@ Public Class CustomerPrintOptionsDialog
             End If
 
             If Not gSavedCustomer.IsActive And Not bNewCustomer Then
-                If PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumOnly_3 Or PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1 Then
+                If PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumOnly_3 Or PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1 Then
                     sPrintText = sPrintText & Utilities.GetLocalizedString("T0326") & PoolSettings.SpaceText & CStr(gSavedCustomer.CustomerId) & vbCrLf
                 End If
 
-                If PoolSettings.CurrentOptions.bPrintCreationDate Then
+                If PoolSettings.CurrentOptions.ShowErrors Then
                     sPrintText = sPrintText & Utilities.GetLocalizedString("T0831") & PoolSettings.SpaceText & CStr(gSavedCustomer.CreatedOn) & vbCrLf
                 End If
 
-                If PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.CompanyAndName_2 Or PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1 Then
+                If PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.CompanyAndName_2 Or PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1 Then
                     If Trim(gSavedCustomer.Street2) <> "" Then
                         sPrintText = sPrintText & gSavedCustomer.Street2 & vbCrLf
                     End If
                     If Trim(gSavedCustomer.Mobile & gSavedCustomer.Phone2) <> "" Then
                         ' The title prefix is left out when State2 equals the localized
                         ' placeholder in parentheses.
-                        If PoolSettings.CurrentOptions.bPrintTitle And gSavedCustomer.State2 <> "(" & Utilities.GetLocalizedString("X013") & ")" Then
+                        If PoolSettings.CurrentOptions.ShowExtras And gSavedCustomer.State2 <> "(" & Utilities.GetLocalizedString("X013") & ")" Then
                             sPrintText = sPrintText & gSavedCustomer.State2 & " "
                         End If
                         sPrintText = sPrintText & gSavedCustomer.Mobile & " " & gSavedCustomer.Phone2 & vbCrLf
@@ -115,18 +115,18 @@ Public Class CustomerPrintOptionsDialog
                 ' The fields each option flag prints are fixed by these blocks, whatever the
                 ' flag's name: bPrintFunction prints Fax2, bPrintDivision prints City2, and
                 ' bPrintAddress prints Email, Company2, Website with Contact, and Notes.
-                If PoolSettings.CurrentOptions.bPrintFunction Then
+                If PoolSettings.CurrentOptions.ShowWarnings Then
                     If Trim(gSavedCustomer.Fax2) <> "" Then
                         sPrintText = sPrintText & gSavedCustomer.Fax2 & vbCrLf
                     End If
                 End If
-                If PoolSettings.CurrentOptions.bPrintDivision Then
+                If PoolSettings.CurrentOptions.ShowAlerts Then
                     If Trim(gSavedCustomer.City2) <> "" Then
                         sPrintText = sPrintText & gSavedCustomer.City2 & vbCrLf
                     End If
                 End If
 
-                If PoolSettings.CurrentOptions.bPrintAddress Then
+                If PoolSettings.CurrentOptions.ShowInfo Then
                     If Trim(gSavedCustomer.Email) <> "" Then
                         sPrintText = sPrintText & gSavedCustomer.Email & vbCrLf
                     End If
@@ -144,7 +144,7 @@ Public Class CustomerPrintOptionsDialog
                 ' bPrintTelNum prints the Emails/Tags and Phones/Addresses pairs. A pair line is
                 ' written when either half is non-blank, and the " - " separator and label still
                 ' appear when one half is empty.
-                If PoolSettings.CurrentOptions.bPrintTelNum Then
+                If PoolSettings.CurrentOptions.ShowDetails Then
                     For jCount = 1 To 5
                         If Trim(gSavedCustomer.Emails(jCount) & gSavedCustomer.Tags(jCount)) <> "" Then
                             sPrintText = sPrintText & gSavedCustomer.Emails(jCount) & " - " & Utilities.GetLocalizedString("T0832") & PoolSettings.SpaceText & gSavedCustomer.Tags(jCount) & vbCrLf
@@ -157,7 +157,7 @@ Public Class CustomerPrintOptionsDialog
                     Next jCount
                 End If
 
-                If PoolSettings.CurrentOptions.bPrintFaxNum Then
+                If PoolSettings.CurrentOptions.ShowOptions Then
                     For jCount = 1 To 5
                         If Trim(gSavedCustomer.Services(jCount) & gSavedCustomer.Pools(jCount)) <> "" Then
                             sPrintText = sPrintText & gSavedCustomer.Services(jCount) & " - " & Utilities.GetLocalizedString("T0834") & PoolSettings.SpaceText & gSavedCustomer.Pools(jCount) & vbCrLf
@@ -165,7 +165,7 @@ Public Class CustomerPrintOptionsDialog
                     Next jCount
                 End If
 
-                If PoolSettings.CurrentOptions.bPrintEmail Then
+                If PoolSettings.CurrentOptions.ShowFlags Then
                     For jCount = 1 To 5
                         If Trim(gSavedCustomer.Invoices(jCount) & gSavedCustomer.Contacts(jCount)) <> "" Then
                             sPrintText = sPrintText & gSavedCustomer.Invoices(jCount) & " - " & Utilities.GetLocalizedString("T0835") & PoolSettings.SpaceText & gSavedCustomer.Contacts(jCount) & vbCrLf
@@ -173,7 +173,7 @@ Public Class CustomerPrintOptionsDialog
                     Next jCount
                 End If
 
-                If PoolSettings.CurrentOptions.bPrintWebs Then
+                If PoolSettings.CurrentOptions.ShowAdvanced Then
                     For jCount = 1 To 3
                         If Trim(gSavedCustomer.Receipts(jCount) & gSavedCustomer.Payments(jCount)) <> "" Then
                             sPrintText = sPrintText & gSavedCustomer.Receipts(jCount) & " - " & Utilities.GetLocalizedString("T0836") & PoolSettings.SpaceText & gSavedCustomer.Payments(jCount) & vbCrLf
@@ -181,11 +181,11 @@ Public Class CustomerPrintOptionsDialog
                     Next jCount
                 End If
 
-                If PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolLimited_2 Or PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolDetailed_3 Then
+                If PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolLimited_2 Or PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolDetailed_3 Then
                     ' The whole pool file is read once for every printed customer, so the work
                     ' grows with customers times pool records. A pool is listed under a customer
                     ' when its Id equals CustomerId and its IsActive flag is False.
-                    For kPoolRecord = 1 To PoolSettings.CurrentCounters.NumberPoolRecords
+                    For kPoolRecord = 1 To PoolSettings.CurrentCounters.DoseCount02
                         FileGet(8, gSavedPoolRecord, kPoolRecord)
                         With gSavedPoolRecord
                             If Not .IsActive And (.Id = gSavedCustomer.CustomerId) Then
@@ -197,28 +197,28 @@ Public Class CustomerPrintOptionsDialog
                                 ' under 25 keep two decimals and larger ones print whole with
                                 ' thousands separators, so 12.5 prints as 12.50 and 1234.6 as
                                 ' 1,235. Converted values always print whole.
-                                If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 2 Then
+                                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 Then
                                     If .Balance < 25 Then
-                                        sPrintText = sPrintText & Format(.Balance, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)
+                                        sPrintText = sPrintText & Format(.Balance, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                                     Else
-                                        sPrintText = sPrintText & Format(.Balance, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)
+                                        sPrintText = sPrintText & Format(.Balance, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                                     End If
                                 Else
-                                    sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Balance, 2, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)
+                                    sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Balance, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                                 End If
                                 ' A second unit of 0 means none. Either branch ends the volume
                                 ' line with exactly one line break, through the closing
                                 ' parenthesis or through bSkipLine.
-                                If PoolSettings.SecondaryProfile.VolumeKind.Volume_Second <> 0 Then
+                                If PoolSettings.SecondaryProfile.MainParameters.Volume_Second <> 0 Then
                                     sPrintText = sPrintText & "  ("
-                                    If PoolSettings.SecondaryProfile.VolumeKind.Volume_Second = 2 Then
+                                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 2 Then
                                         If .Balance < 25 Then
-                                            sPrintText = sPrintText & Format(.Balance, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second)
+                                            sPrintText = sPrintText & Format(.Balance, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second)
                                         Else
-                                            sPrintText = sPrintText & Format(.Balance, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second)
+                                            sPrintText = sPrintText & Format(.Balance, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second)
                                         End If
                                     Else
-                                        sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Balance, 2, PoolSettings.SecondaryProfile.VolumeKind.Volume_Second), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second)
+                                        sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Balance, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second)
                                     End If
                                     sPrintText = sPrintText & ")" & vbCrLf
                                 Else
@@ -228,7 +228,7 @@ Public Class CustomerPrintOptionsDialog
                                     bSkipLine = False
                                     sPrintText = sPrintText & vbCrLf
                                 End If
-                                If PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolDetailed_3 Then
+                                If PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolDetailed_3 Then
                                     If .Usage <> PoolSettings.PoolUsage.None Then
                                         ' Each enum value indexes its own name table, and a value
                                         ' of None prints no line.
@@ -261,16 +261,16 @@ Public Class CustomerPrintOptionsDialog
                                         If .Rank = 0 Then
                                             sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & Utilities.GetLocalizedString("X057") & vbCrLf
                                         ElseIf .Rank > 0 Then
-                                            For jCount = 1 To PoolSettings.CurrentCounters.NumberPoolStrength
+                                            For jCount = 1 To PoolSettings.CurrentCounters.DoseCount15
                                                 FileGet(12, PoolSettings.SettingEntry, jCount)
                                                 If .Rank = PoolSettings.SettingEntry.Index Then
-                                                    sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & PoolSettings.SettingEntry.Key & PoolSettings.SpaceText & "/" & PoolSettings.SpaceText & PoolSettings.SettingEntry.Label & PoolSettings.SpaceText & "(" & Format(PoolSettings.SettingEntry.Order, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0854") & ")" & vbCrLf
+                                                    sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & PoolSettings.SettingEntry.Key & PoolSettings.SpaceText & "/" & PoolSettings.SpaceText & PoolSettings.SettingEntry.Label & PoolSettings.SpaceText & "(" & Format(PoolSettings.SettingEntry.Order, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0854") & ")" & vbCrLf
                                                     Exit For
                                                 End If
                                             Next jCount
                                             ' jCount passes NumberPoolStrength only when the loop
                                             ' ran out without Exit For.
-                                            If jCount = PoolSettings.CurrentCounters.NumberPoolStrength + 1 Then
+                                            If jCount = PoolSettings.CurrentCounters.DoseCount15 + 1 Then
                                                 sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & Utilities.GetLocalizedString("X057") & vbCrLf
                                             End If
                                         End If
@@ -286,25 +286,25 @@ Public Class CustomerPrintOptionsDialog
                                     ' left out when Rate is zero or less.
                                     If .Rate > 0 Then
                                         sPrintText = sPrintText & Utilities.GetLocalizedString("X036") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText
-                                        If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 2 Then
+                                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 Then
                                             If .Rate < 25 Then
-                                                sPrintText = sPrintText & Format(.Rate, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main) & Utilities.GetLocalizedString("X048")
+                                                sPrintText = sPrintText & Format(.Rate, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & Utilities.GetLocalizedString("X048")
                                             Else
-                                                sPrintText = sPrintText & Format(.Rate, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main) & Utilities.GetLocalizedString("X048")
+                                                sPrintText = sPrintText & Format(.Rate, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & Utilities.GetLocalizedString("X048")
                                             End If
                                         Else
-                                            sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Rate, 2, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main) & Utilities.GetLocalizedString("X048")
+                                            sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Rate, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & Utilities.GetLocalizedString("X048")
                                         End If
-                                        If PoolSettings.SecondaryProfile.VolumeKind.Volume_Second <> 0 Then
+                                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Second <> 0 Then
                                             sPrintText = sPrintText & "  ("
-                                            If PoolSettings.SecondaryProfile.VolumeKind.Volume_Second = 2 Then
+                                            If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 2 Then
                                                 If .Rate < 25 Then
-                                                    sPrintText = sPrintText & Format(.Rate, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second) & Utilities.GetLocalizedString("X048")
+                                                    sPrintText = sPrintText & Format(.Rate, "0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & Utilities.GetLocalizedString("X048")
                                                 Else
-                                                    sPrintText = sPrintText & Format(.Rate, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second) & Utilities.GetLocalizedString("X048")
+                                                    sPrintText = sPrintText & Format(.Rate, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & Utilities.GetLocalizedString("X048")
                                                 End If
                                             Else
-                                                sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Rate, 2, PoolSettings.SecondaryProfile.VolumeKind.Volume_Second), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second) & Utilities.GetLocalizedString("X048")
+                                                sPrintText = sPrintText & Format(Utilities.ConvertVolumeUnits(.Rate, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & Utilities.GetLocalizedString("X048")
                                             End If
                                             sPrintText = sPrintText & ")" & vbCrLf
                                         Else
@@ -377,9 +377,9 @@ Public Class CustomerPrintOptionsDialog
         FontButton.ToolTipText = Utilities.GetLocalizedString("X041")
         ' The opening parenthesis is closed below, after the optional bold marker.
         ' FontButton_Click builds the same text the same way.
-        FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.sFontName & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.nFontSize) & Utilities.GetLocalizedString("X042")
+        FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Version & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.VersionSize) & Utilities.GetLocalizedString("X042")
         PageSetupLabel.Text = Utilities.GetLocalizedString("X043")
-        If PoolSettings.CurrentOptions.bFontBold Then
+        If PoolSettings.CurrentOptions.ShowTitle Then
             FontLabel.Text = FontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
         Else
             FontLabel.Text = FontLabel.Text & ")"
@@ -410,33 +410,33 @@ Public Class CustomerPrintOptionsDialog
 
         SelectAllCheckBox.Text = Utilities.GetLocalizedString("T0851")
 
-        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.bPrintHeader
+        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.ShowHistory
 
         ' A stored value other than these three leaves every ID radio unchecked, and
         ' ApplyButton_Click then keeps that stored value.
-        If PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1 Then
+        If PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1 Then
             IdNumCompanyAndNameRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.CompanyAndName_2 Then
+        ElseIf PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.CompanyAndName_2 Then
             CompanyAndNameRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumOnly_3 Then
+        ElseIf PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumOnly_3 Then
             IdNumOnlyRadio.Checked = True
         End If
-        TitleCheckBox.Checked = PoolSettings.CurrentOptions.bPrintTitle
-        DivisionCheckBox.Checked = PoolSettings.CurrentOptions.bPrintDivision
-        FunctionCheckBox.Checked = PoolSettings.CurrentOptions.bPrintFunction
+        TitleCheckBox.Checked = PoolSettings.CurrentOptions.ShowExtras
+        DivisionCheckBox.Checked = PoolSettings.CurrentOptions.ShowAlerts
+        FunctionCheckBox.Checked = PoolSettings.CurrentOptions.ShowWarnings
 
-        CreationDateCheckBox.Checked = PoolSettings.CurrentOptions.bPrintCreationDate
-        AddressCheckBox.Checked = PoolSettings.CurrentOptions.bPrintAddress
-        TelNumbersCheckBox.Checked = PoolSettings.CurrentOptions.bPrintTelNum
-        FaxNumbersCheckBox.Checked = PoolSettings.CurrentOptions.bPrintFaxNum
-        EmailsCheckBox.Checked = PoolSettings.CurrentOptions.bPrintEmail
-        WebsitesCheckBox.Checked = PoolSettings.CurrentOptions.bPrintWebs
+        CreationDateCheckBox.Checked = PoolSettings.CurrentOptions.ShowErrors
+        AddressCheckBox.Checked = PoolSettings.CurrentOptions.ShowInfo
+        TelNumbersCheckBox.Checked = PoolSettings.CurrentOptions.ShowDetails
+        FaxNumbersCheckBox.Checked = PoolSettings.CurrentOptions.ShowOptions
+        EmailsCheckBox.Checked = PoolSettings.CurrentOptions.ShowFlags
+        WebsitesCheckBox.Checked = PoolSettings.CurrentOptions.ShowAdvanced
 
-        If PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolNone_1 Then
+        If PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolNone_1 Then
             PoolsNoneRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolLimited_2 Then
+        ElseIf PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolLimited_2 Then
             PoolLimitedRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolDetailed_3 Then
+        ElseIf PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolDetailed_3 Then
             PoolCompleteRadio.Checked = True
         End If
 
@@ -444,10 +444,10 @@ Public Class CustomerPrintOptionsDialog
         ' negative values with an exception. The catch keeps the values set before the failing one
         ' and skips the rest.
         Try
-            CustomerPrintDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.nMarginTop
-            CustomerPrintDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.nMarginLeft
-            CustomerPrintDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.nMarginRight
-            CustomerPrintDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.nMarginBottom
+            CustomerPrintDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.TitleWidth
+            CustomerPrintDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.TitleRows
+            CustomerPrintDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.TitleIndent
+            CustomerPrintDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.TitleSpacing
         Catch
             ' do nothing
         End Try
@@ -515,8 +515,8 @@ Public Class CustomerPrintOptionsDialog
         Dim bChanged As Boolean = False
         Dim etemp(2) As Integer
 
-        etemp(1) = PoolSettings.CurrentOptions.eCustomerID
-        etemp(2) = PoolSettings.CurrentOptions.ePoolPrintInfo
+        etemp(1) = PoolSettings.CurrentOptions.DisplayMode
+        etemp(2) = PoolSettings.CurrentOptions.DetailLevel
 
         ' The two radio groups are compared with their stored values first. The check boxes are
         ' compared only while nothing has been found changed.
@@ -550,46 +550,46 @@ Public Class CustomerPrintOptionsDialog
                 End If
         End Select
 
-        If Not bChanged AndAlso (HeaderCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintHeader _
-                Or TitleCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintTitle _
-                Or DivisionCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintDivision _
-                Or FunctionCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintFunction _
-                Or CreationDateCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintCreationDate _
-                Or AddressCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintAddress _
-                Or TelNumbersCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintTelNum _
-                Or FaxNumbersCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintFaxNum _
-                Or EmailsCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintEmail _
-                Or WebsitesCheckBox.Checked <> PoolSettings.CurrentOptions.bPrintWebs) Then
+        If Not bChanged AndAlso (HeaderCheckBox.Checked <> PoolSettings.CurrentOptions.ShowHistory _
+                Or TitleCheckBox.Checked <> PoolSettings.CurrentOptions.ShowExtras _
+                Or DivisionCheckBox.Checked <> PoolSettings.CurrentOptions.ShowAlerts _
+                Or FunctionCheckBox.Checked <> PoolSettings.CurrentOptions.ShowWarnings _
+                Or CreationDateCheckBox.Checked <> PoolSettings.CurrentOptions.ShowErrors _
+                Or AddressCheckBox.Checked <> PoolSettings.CurrentOptions.ShowInfo _
+                Or TelNumbersCheckBox.Checked <> PoolSettings.CurrentOptions.ShowDetails _
+                Or FaxNumbersCheckBox.Checked <> PoolSettings.CurrentOptions.ShowOptions _
+                Or EmailsCheckBox.Checked <> PoolSettings.CurrentOptions.ShowFlags _
+                Or WebsitesCheckBox.Checked <> PoolSettings.CurrentOptions.ShowAdvanced) Then
             bChanged = True
         End If
 
         ' CurrentOptions must hold the dialog's choices before GetPrintText runs below, because
         ' the listing reads its settings from there, not from the controls.
         If bChanged Then
-            PoolSettings.CurrentOptions.bPrintHeader = HeaderCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowHistory = HeaderCheckBox.Checked
             If IdNumCompanyAndNameRadio.Checked Then
-                PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1
+                PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumCompanyAndName_1
             ElseIf CompanyAndNameRadio.Checked Then
-                PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.CompanyAndName_2
+                PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.CompanyAndName_2
             ElseIf IdNumOnlyRadio.Checked Then
-                PoolSettings.CurrentOptions.eCustomerID = PoolSettings.CustomerDisplayMode.IDnumOnly_3
+                PoolSettings.CurrentOptions.DisplayMode = PoolSettings.CustomerDisplayMode.IDnumOnly_3
             End If
-            PoolSettings.CurrentOptions.bPrintTitle = TitleCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintDivision = DivisionCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintFunction = FunctionCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintCreationDate = CreationDateCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintAddress = AddressCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintTelNum = TelNumbersCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintFaxNum = FaxNumbersCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintEmail = EmailsCheckBox.Checked
-            PoolSettings.CurrentOptions.bPrintWebs = WebsitesCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowExtras = TitleCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowAlerts = DivisionCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowWarnings = FunctionCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowErrors = CreationDateCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowInfo = AddressCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowDetails = TelNumbersCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowOptions = FaxNumbersCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowFlags = EmailsCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowAdvanced = WebsitesCheckBox.Checked
 
             If PoolsNoneRadio.Checked Then
-                PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolNone_1
+                PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolNone_1
             ElseIf PoolLimitedRadio.Checked Then
-                PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolLimited_2
+                PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolLimited_2
             ElseIf PoolCompleteRadio.Checked Then
-                PoolSettings.CurrentOptions.ePoolPrintInfo = PoolSettings.PoolDetailLevel.PoolDetailed_3
+                PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolDetailed_3
             End If
             ' Options live in record 1 of file 6, which is written only when something changed.
             FilePut(6, PoolSettings.CurrentOptions, 1)
@@ -597,9 +597,9 @@ Public Class CustomerPrintOptionsDialog
 
         ' An earlier printer choice preselects the print dialog. If setting it fails, the dialog
         ' keeps its default printer.
-        If PoolSettings.CurrentOptions.sPrinterName <> "" Then
+        If PoolSettings.CurrentOptions.Title <> "" Then
             Try
-                PrintChooser.PrinterSettings.PrinterName = PoolSettings.CurrentOptions.sPrinterName
+                PrintChooser.PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Title
             Catch ex As Exception
                 ' do nothing
             End Try
@@ -624,10 +624,10 @@ Public Class CustomerPrintOptionsDialog
                 CustomerPrintDocument.DefaultPageSettings.Landscape = PrintChooser.PrinterSettings.DefaultPageSettings.Landscape
                 CustomerPrintDocument.Print()
                 If PrintChooser.PrinterSettings.PrinterName <> "" Then
-                    Dim sPrinterName As Object = PoolSettings.CurrentOptions.sPrinterName
+                    Dim sPrinterName As Object = PoolSettings.CurrentOptions.Title
 
-                    PoolSettings.CurrentOptions.sPrinterName = PrintChooser.PrinterSettings.PrinterName
-                    If sPrinterName <> PoolSettings.CurrentOptions.sPrinterName Then
+                    PoolSettings.CurrentOptions.Title = PrintChooser.PrinterSettings.PrinterName
+                    If sPrinterName <> PoolSettings.CurrentOptions.Title Then
                         FilePut(6, PoolSettings.CurrentOptions, 1)
                     End If
                 End If
@@ -671,15 +671,15 @@ Public Class CustomerPrintOptionsDialog
                 If Utilities.GetCultureLcid() <> 1033 Then    ' converting cm to inches
                     sngFactor = 2.54
                 End If
-                .Margins.Top = CInt(sngFactor * PoolSettings.CurrentOptions.nMarginTop)
-                .Margins.Left = CInt(sngFactor * PoolSettings.CurrentOptions.nMarginLeft)
-                .Margins.Right = CInt(sngFactor * PoolSettings.CurrentOptions.nMarginRight)
-                .Margins.Bottom = CInt(sngFactor * PoolSettings.CurrentOptions.nMarginBottom)
+                .Margins.Top = CInt(sngFactor * PoolSettings.CurrentOptions.TitleWidth)
+                .Margins.Left = CInt(sngFactor * PoolSettings.CurrentOptions.TitleRows)
+                .Margins.Right = CInt(sngFactor * PoolSettings.CurrentOptions.TitleIndent)
+                .Margins.Bottom = CInt(sngFactor * PoolSettings.CurrentOptions.TitleSpacing)
                 ' The dialog always opens in portrait, but the orientation chosen there is still
                 ' copied to the document on OK.
                 .Landscape = False  ' always portrait
-                If PoolSettings.CurrentOptions.sPrinterName <> "" Then
-                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.sPrinterName
+                If PoolSettings.CurrentOptions.Title <> "" Then
+                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Title
                 End If
             End With
         Catch Ex As Exception
@@ -701,11 +701,11 @@ Public Class CustomerPrintOptionsDialog
                 CustomerPrintDocument.DefaultPageSettings.Landscape = pgSettings.Landscape
                 CustomerPrintDocument.DefaultPageSettings.PrinterSettings.PrinterName = pgSettings.PrinterSettings.PrinterName
 
-                PoolSettings.CurrentOptions.sPrinterName = pgSettings.PrinterSettings.PrinterName
-                PoolSettings.CurrentOptions.nMarginTop = pgSettings.Margins.Top
-                PoolSettings.CurrentOptions.nMarginLeft = pgSettings.Margins.Left
-                PoolSettings.CurrentOptions.nMarginRight = pgSettings.Margins.Right
-                PoolSettings.CurrentOptions.nMarginBottom = pgSettings.Margins.Bottom
+                PoolSettings.CurrentOptions.Title = pgSettings.PrinterSettings.PrinterName
+                PoolSettings.CurrentOptions.TitleWidth = pgSettings.Margins.Top
+                PoolSettings.CurrentOptions.TitleRows = pgSettings.Margins.Left
+                PoolSettings.CurrentOptions.TitleIndent = pgSettings.Margins.Right
+                PoolSettings.CurrentOptions.TitleSpacing = pgSettings.Margins.Bottom
                 FilePut(6, PoolSettings.CurrentOptions, 1)
                 pgSettings = Nothing
             End If
@@ -729,8 +729,8 @@ Public Class CustomerPrintOptionsDialog
         Dim sngSize As Single
         Dim sName As String
 
-        If Not PoolSettings.CurrentOptions.bFontBold Then
-            oldfont = New Font(PoolSettings.CurrentOptions.sFontName, PoolSettings.CurrentOptions.nFontSize, FontStyle.Regular)
+        If Not PoolSettings.CurrentOptions.ShowTitle Then
+            oldfont = New Font(PoolSettings.CurrentOptions.Version, PoolSettings.CurrentOptions.VersionSize, FontStyle.Regular)
             With FontChooser
                 .Font = oldfont
                 .ShowEffects = False
@@ -739,7 +739,7 @@ Public Class CustomerPrintOptionsDialog
                 .FontMustExist = True
             End With
         Else
-            oldfontbold = New Font(PoolSettings.CurrentOptions.sFontName, PoolSettings.CurrentOptions.nFontSize, FontStyle.Bold)
+            oldfontbold = New Font(PoolSettings.CurrentOptions.Version, PoolSettings.CurrentOptions.VersionSize, FontStyle.Bold)
             With FontChooser
                 .Font = oldfontbold
                 .ShowEffects = False
@@ -756,13 +756,13 @@ Public Class CustomerPrintOptionsDialog
                 newfontbold = New Font(sName, sngSize, FontStyle.Bold)
                 newfontnormal = New Font(sName, sngSize, FontStyle.Regular)
 
-                PoolSettings.CurrentOptions.sFontName = FontChooser.Font.Name
-                PoolSettings.CurrentOptions.nFontSize = FontChooser.Font.Size
-                PoolSettings.CurrentOptions.bFontBold = FontChooser.Font.Bold
+                PoolSettings.CurrentOptions.Version = FontChooser.Font.Name
+                PoolSettings.CurrentOptions.VersionSize = FontChooser.Font.Size
+                PoolSettings.CurrentOptions.ShowTitle = FontChooser.Font.Bold
                 FilePut(6, PoolSettings.CurrentOptions, 1)
 
-                FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.sFontName & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.nFontSize) & Utilities.GetLocalizedString("X042")
-                If PoolSettings.CurrentOptions.bFontBold Then
+                FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Version & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.VersionSize) & Utilities.GetLocalizedString("X042")
+                If PoolSettings.CurrentOptions.ShowTitle Then
                     FontLabel.Text = FontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
                 Else
                     FontLabel.Text = FontLabel.Text & ")"
@@ -824,19 +824,19 @@ Public Class CustomerPrintOptionsDialog
         ' The letterhead goes on the first page only. Its lines move sngStartY1 downward, and
         ' wherever it ends becomes the top of the body on this page.
         If PoolSettings.LastSaveTicks <= 1 Then     ' header only with page 1
-            If PoolSettings.CurrentOptions.bPrintHeader Then
+            If PoolSettings.CurrentOptions.ShowHistory Then
                 ' The letterhead title is drawn larger than sFontSize: 3 more up to 14, 4 more up
                 ' to 18, otherwise 6 more. A size of 12 gives a 15-point bold title.
-                If PoolSettings.CurrentOptions.sFontSize <= 14 Then
+                If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
                     Shift = 3
-                ElseIf PoolSettings.CurrentOptions.sFontSize <= 18 Then
+                ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
                     Shift = 4
                 Else
                     Shift = 6
                 End If
 
-                Dim fontheader2 As New Font(PoolSettings.CurrentOptions.sHeaderFontName, _
-                        PoolSettings.CurrentOptions.sFontSize + Shift, FontStyle.Bold)
+                Dim fontheader2 As New Font(PoolSettings.CurrentOptions.Heading, _
+                        PoolSettings.CurrentOptions.HeadingSize + Shift, FontStyle.Bold)
                 Dim ilinesperpage As Integer = nPageWidth / fontheader2.Height
                 Dim rctfLocnHaeder1 As New RectangleF(iMarginLeft, iMarginTop, nPageHeight, nPageWidth)
                 Dim fmtHeader As New StringFormat(StringFormatFlags.LineLimit)
@@ -855,42 +855,42 @@ Public Class CustomerPrintOptionsDialog
                     kBrush(lngAlpha) = Brushes.Black
                 Next lngAlpha
 
-                Dim brushStamp As SolidBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.nColorHeader))
-                If PoolSettings.CurrentOptions.bFillHeader Then
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.Company Then
+                Dim brushStamp As SolidBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
+                If PoolSettings.CurrentOptions.ShowHeading Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Company Then
                         kBrush(1) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.Slogan Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Slogan Then
                         kBrush(2) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.Street Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Street Then
                         kBrush(3) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.City Then
+                    If PoolSettings.CurrentOptions.ColorFlags.City Then
                         kBrush(4) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.State Then
+                    If PoolSettings.CurrentOptions.ColorFlags.State Then
                         kBrush(5) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.Country Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Country Then
                         kBrush(6) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.Phone Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Phone Then
                         kBrush(7) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.CellPhone Then
+                    If PoolSettings.CurrentOptions.ColorFlags.CellPhone Then
                         kBrush(8) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.Fax Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Fax Then
                         kBrush(9) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.eMail Then
+                    If PoolSettings.CurrentOptions.ColorFlags.eMail Then
                         kBrush(10) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.WebSite Then
+                    If PoolSettings.CurrentOptions.ColorFlags.WebSite Then
                         kBrush(11) = brushStamp
                     End If
-                    If PoolSettings.CurrentOptions.udtFillHeaderItem.MessageText Then
+                    If PoolSettings.CurrentOptions.ColorFlags.MessageText Then
                         kBrush(12) = brushStamp
                     End If
                 End If
@@ -898,13 +898,13 @@ Public Class CustomerPrintOptionsDialog
                 ' sngStartY1 is an Integer, so this value and every later advance by font height
                 ' times a factor is rounded to whole units. The start comes from the stored top
                 ' margin, not from the document's settings.
-                sngStartY1 = PoolSettings.CurrentOptions.nMarginTop / objFactor
+                sngStartY1 = PoolSettings.CurrentOptions.TitleWidth / objFactor
                 ' Any exception inside this block, such as Trim on a field that is Nothing, drops
                 ' the remaining letterhead lines without a message. The body then starts at the
                 ' position reached so far.
                 Try
-                    If PoolSettings.SecondaryProfile.Name.Trim <> "" Then
-                        nSectText = PoolSettings.SecondaryProfile.Name.Trim
+                    If PoolSettings.SecondaryProfile.PoolName.Trim <> "" Then
+                        nSectText = PoolSettings.SecondaryProfile.PoolName.Trim
                         e.Graphics.MeasureString(nSectText, fontheader2, nPageHeight)
                         ' The x position is half the paper width: the printable width plus both
                         ' margins, halved, for example (650 + 100 + 100) / 2 = 425. With centered
@@ -913,25 +913,25 @@ Public Class CustomerPrintOptionsDialog
                         e.Graphics.DrawString(nSectText, fontheader2, kBrush(1), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                     End If
 
-                    Dim fontheader As New Font(PoolSettings.CurrentOptions.sHeaderFontName, _
-                            PoolSettings.CurrentOptions.sFontSize, FontStyle.Italic)
-                    If PoolSettings.SecondaryProfile.Slogan.Trim <> "" Then
-                        nSectText = PoolSettings.SecondaryProfile.Slogan.Trim
+                    Dim fontheader As New Font(PoolSettings.CurrentOptions.Heading, _
+                            PoolSettings.CurrentOptions.HeadingSize, FontStyle.Italic)
+                    If PoolSettings.SecondaryProfile.OwnerName.Trim <> "" Then
+                        nSectText = PoolSettings.SecondaryProfile.OwnerName.Trim
                         e.Graphics.MeasureString(nSectText, fontheader, nPageHeight)
                         sngStartY1 = sngStartY1 + fontheader.Height
-                        If PoolSettings.CurrentOptions.bFillHeader Then
+                        If PoolSettings.CurrentOptions.ShowHeading Then
                             e.Graphics.DrawString(nSectText, fontheader, kBrush(2), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                         Else
                             e.Graphics.DrawString(nSectText, fontheader, kBrush(2), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                         End If
                     End If
-                    Dim fontbody As New Font(PoolSettings.CurrentOptions.sHeaderFontName, PoolSettings.CurrentOptions.sFontSize)
-                    If PoolSettings.SecondaryProfile.Street.Trim <> "" Then
-                        nSectText = PoolSettings.SecondaryProfile.Street.Trim
+                    Dim fontbody As New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize)
+                    If PoolSettings.SecondaryProfile.Location.Trim <> "" Then
+                        nSectText = PoolSettings.SecondaryProfile.Location.Trim
                         ' A street with a line break is spaced wider. The factor chosen here also
                         ' sets the gap before the city line, which then resets it to 1. With a
                         ' 19-unit font, 1.4 advances 27 and 1.8 advances 34.
-                        If InStr(PoolSettings.SecondaryProfile.Street, vbCrLf) > 0 Then ' more than one line
+                        If InStr(PoolSettings.SecondaryProfile.Location, vbCrLf) > 0 Then ' more than one line
                             sngFactor = 1.8
                         Else
                             sngFactor = 1.4
@@ -941,20 +941,20 @@ Public Class CustomerPrintOptionsDialog
                         e.Graphics.DrawString(nSectText, fontbody, kBrush(3), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                     End If
 
-                    If PoolSettings.SecondaryProfile.City.Trim <> "" Then
-                        nSectText = PoolSettings.SecondaryProfile.City.Trim
+                    If PoolSettings.SecondaryProfile.[Operator].Trim <> "" Then
+                        nSectText = PoolSettings.SecondaryProfile.[Operator].Trim
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
                         e.Graphics.DrawString(nSectText, fontbody, kBrush(4), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                         sngFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.State.Trim <> "" Or PoolSettings.SecondaryProfile.NrCIF.Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.State.Trim <> "" And PoolSettings.SecondaryProfile.NrCIF.Trim <> "" Then
-                            nSectText = PoolSettings.SecondaryProfile.State.Trim & "  -  " & PoolSettings.SecondaryProfile.NrCIF.Trim
-                        ElseIf PoolSettings.SecondaryProfile.State.Trim <> "" Then
-                            nSectText = PoolSettings.SecondaryProfile.State.Trim
-                        ElseIf PoolSettings.SecondaryProfile.NrCIF.Trim <> "" Then
-                            nSectText = PoolSettings.SecondaryProfile.NrCIF.Trim
+                    If PoolSettings.SecondaryProfile.Technician.Trim <> "" Or PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Technician.Trim <> "" And PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            nSectText = PoolSettings.SecondaryProfile.Technician.Trim & "  -  " & PoolSettings.SecondaryProfile.Notes.Trim
+                        ElseIf PoolSettings.SecondaryProfile.Technician.Trim <> "" Then
+                            nSectText = PoolSettings.SecondaryProfile.Technician.Trim
+                        ElseIf PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            nSectText = PoolSettings.SecondaryProfile.Notes.Trim
                         End If
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
@@ -962,26 +962,26 @@ Public Class CustomerPrintOptionsDialog
                         sngFactor = 1
                     End If
 
-                    If PoolSettings.SecondaryProfile.aPhone(0).Trim <> "" Or PoolSettings.SecondaryProfile.aPhone(1).Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.aPhone(0).Trim <> "" And PoolSettings.SecondaryProfile.aPhone(1).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0628") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aPhone(0).Trim & " / " & PoolSettings.SecondaryProfile.aPhone(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.aPhone(0).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0628") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aPhone(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.aPhone(1).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0628") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aPhone(1).Trim
+                    If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0628") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0628") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0628") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim
                         End If
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
                         e.Graphics.DrawString(nSectText, fontbody, kBrush(7), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                         sngFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.aCell(0).Trim <> "" Or PoolSettings.SecondaryProfile.aCell(1).Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.aCell(0).Trim <> "" And PoolSettings.SecondaryProfile.aCell(1).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0853") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aCell(0).Trim & " / " & PoolSettings.SecondaryProfile.aCell(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.aCell(0).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0853") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aCell(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.aCell(1).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0853") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aCell(1).Trim
+                    If PoolSettings.SecondaryProfile.Models(0).Trim <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Models(0).Trim <> "" And PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0853") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim & " / " & PoolSettings.SecondaryProfile.Models(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Models(0).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0853") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0853") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim
                         End If
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
@@ -989,13 +989,13 @@ Public Class CustomerPrintOptionsDialog
                         sngFactor = 1
                     End If
 
-                    If PoolSettings.SecondaryProfile.aFax(0).Trim <> "" Or PoolSettings.SecondaryProfile.aFax(1).Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.aFax(0).Trim <> "" And PoolSettings.SecondaryProfile.aFax(1).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0634") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aFax(0).Trim & " / " & PoolSettings.SecondaryProfile.aFax(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.aFax(0).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0634") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aFax(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.aFax(1).Trim <> "" Then
-                            nSectText = Utilities.GetLocalizedString("T0634") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.aFax(1).Trim
+                    If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0634") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0634") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            nSectText = Utilities.GetLocalizedString("T0634") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim
                         End If
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
@@ -1003,38 +1003,38 @@ Public Class CustomerPrintOptionsDialog
                         sngFactor = 1
                     End If
 
-                    If PoolSettings.SecondaryProfile.EMail.Trim <> "" Then
-                        nSectText = Utilities.GetLocalizedString("T0636") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.EMail.Trim
+                    If PoolSettings.SecondaryProfile.Manufacturer.Trim <> "" Then
+                        nSectText = Utilities.GetLocalizedString("T0636") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
                         e.Graphics.DrawString(nSectText, fontbody, kBrush(10), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                         sngFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.WWW.Trim <> "" Then
-                        nSectText = Utilities.GetLocalizedString("T0638") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WWW.Trim
+                    If PoolSettings.SecondaryProfile.Serial.Trim <> "" Then
+                        nSectText = Utilities.GetLocalizedString("T0638") & Utilities.GetLocalizedString("X047") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim
                         e.Graphics.MeasureString(nSectText, fontbody, nPageHeight)
                         sngStartY1 = sngStartY1 + fontbody.Height * sngFactor
                         e.Graphics.DrawString(nSectText, fontbody, kBrush(11), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
                         sngFactor = 1
                     End If
 
-                    Dim fontnote As New Font(PoolSettings.CurrentOptions.sHeaderFontName, PoolSettings.CurrentOptions.sFontSize, FontStyle.Bold)
-                    If PoolSettings.SecondaryProfile.Message.Trim <> "" Then
+                    Dim fontnote As New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Bold)
+                    If PoolSettings.SecondaryProfile.Installer.Trim <> "" Then
                         ' The gap before the message grows with its line count, counted by
                         ' carriage returns in the trimmed text: 1.3 for one line, 1.9 for two, 2.6
                         ' for three or more.
-                        nPos = InStr(PoolSettings.SecondaryProfile.Message.Trim, vbCr)
+                        nPos = InStr(PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
                         If nPos > 0 Then
                             sngFactor = 1.9
                             nPos = nPos + 1
-                            nPos = InStr(nPos, PoolSettings.SecondaryProfile.Message.Trim, vbCr)
+                            nPos = InStr(nPos, PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
                             If nPos > 0 Then
                                 sngFactor = 2.6
                             End If
                         Else
                             sngFactor = 1.3
                         End If
-                        nSectText = PoolSettings.SecondaryProfile.Message.Trim
+                        nSectText = PoolSettings.SecondaryProfile.Installer.Trim
                         e.Graphics.MeasureString(nSectText, fontnote, nPageHeight)
                         sngStartY1 = sngStartY1 + fontnote.Height * sngFactor
                         e.Graphics.DrawString(nSectText, fontnote, kBrush(12), (nPageHeight + iMarginLeft + iMarginRight) / 2, sngStartY1, fmtHeader2)
@@ -1052,8 +1052,8 @@ Public Class CustomerPrintOptionsDialog
 
         ' Later pages, and page 1 when the letterhead is off, start the body at the stored top
         ' margin.
-        If PoolSettings.LastSaveTicks > 1 Or Not PoolSettings.CurrentOptions.bPrintHeader Then
-            sngStartY1 = PoolSettings.CurrentOptions.nMarginTop  ' no header
+        If PoolSettings.LastSaveTicks > 1 Or Not PoolSettings.CurrentOptions.ShowHistory Then
+            sngStartY1 = PoolSettings.CurrentOptions.TitleWidth  ' no header
         End If
         '--------------------
         Dim iCharactersInLine As Integer
@@ -1065,10 +1065,10 @@ Public Class CustomerPrintOptionsDialog
         Dim fntText As Object       ' font for text
         ' The body font is separate from the letterhead fonts, which use sHeaderFontName and
         ' sFontSize.
-        If Not PoolSettings.CurrentOptions.bFontBold Then
-            fntText = New Font(PoolSettings.CurrentOptions.sFontName, PoolSettings.CurrentOptions.nFontSize, FontStyle.Regular)
+        If Not PoolSettings.CurrentOptions.ShowTitle Then
+            fntText = New Font(PoolSettings.CurrentOptions.Version, PoolSettings.CurrentOptions.VersionSize, FontStyle.Regular)
         Else
-            fntText = New Font(PoolSettings.CurrentOptions.sFontName, PoolSettings.CurrentOptions.nFontSize, FontStyle.Bold)
+            fntText = New Font(PoolSettings.CurrentOptions.Version, PoolSettings.CurrentOptions.VersionSize, FontStyle.Bold)
         End If
         '--------------------
         ' settings (current page) to continue printing

@@ -18,12 +18,12 @@ Partial Public Class CustomerSearchForm
                 Dim F1CustFileString As String = "CM" & PoolSettings.ActiveCustomer.CustomerId & ".txt"
 
                 ' Save F1 Remark
-                If MemoForm.MemoText.Text.Trim <> "" And PoolSettings.CustomerRemarksChanged = True Then
+                If MemoForm.MemoText.Text.Trim <> "" And PoolSettings.MemoChanged = True Then
 
                     ' Set Current Path
                     My.Computer.FileSystem.WriteAllText(Windows.Forms.Application.StartupPath & PoolSettings.ResourceName31 & "\" & F1CustFileString, MemoForm.MemoText.Text, False)
 
-                ElseIf MemoForm.MemoText.Text = "" And PoolSettings.CustomerRemarksChanged = True Then
+                ElseIf MemoForm.MemoText.Text = "" And PoolSettings.MemoChanged = True Then
                     ' Delete any existing file
                     Try
                         ' A failed delete, such as when there is no file, is ignored.
@@ -33,14 +33,14 @@ Partial Public Class CustomerSearchForm
                     End Try
 
                 End If
-                PoolSettings.CustomerRemarksChanged = False
+                PoolSettings.MemoChanged = False
 
             End If
             ' Pool Remarks
             If PoolMemoForm.Created = True Then
                 ' This must run before CustomerProfiles is erased and ActiveCustomer is replaced
                 ' below. The memo file name depends on the current customer and pool.
-                PoolNo = PoolSettings.CustomerProfiles(CInt(MainForm3.PoolNumberUpDown.Value)).Number
+                PoolNo = PoolSettings.CustomerProfiles(CInt(MainForm.SecondNumericUpDown2.Value)).Number
 
                 Dim F1PoolFileString As String = "PM" & Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, PoolNo) & ".txt"
                 ' Save F1 Remark
@@ -62,7 +62,7 @@ Partial Public Class CustomerSearchForm
             End If
 
             ' Now clear recent search array
-            MainForm3.ClearRecentCustomerArray()
+            MainForm.ClearInputs()
 
             SearchText = ""
             If CustomerComboBox.Text <> "" Then
@@ -86,7 +86,7 @@ Partial Public Class CustomerSearchForm
                 Exit Sub
             End Try
 
-            For I = 1 To CInt(PoolSettings.CurrentCounters.CustomerRecordCount)
+            For I = 1 To CInt(PoolSettings.CurrentCounters.DoseCount01)
                 FileGet(7, PoolSettings.ActiveCustomer, I)
                 If PoolSettings.ActiveCustomer.IsActive = False Then
                     If CustKey <> PoolSettings.ActiveCustomer.CustomerId Then
@@ -106,7 +106,7 @@ Partial Public Class CustomerSearchForm
             PoolCount = 0
 
             If PoolSettings.ActiveCustomer.ZipCode > 0 Then
-                For I = 1 To CInt(PoolSettings.CurrentCounters.PoolRecordCount)    ' each pool in the file
+                For I = 1 To CInt(PoolSettings.CurrentCounters.DoseCount02)    ' each pool in the file
                     FileGet(8, ArrayPool, I)
                     If ArrayPool.IsActive = False Then
                         If ArrayPool.Id = PoolSettings.ActiveCustomer.CustomerId Then
@@ -124,14 +124,14 @@ Partial Public Class CustomerSearchForm
                                 ' when they differ. Rate is converted only when Balance is above
                                 ' 0. The copies made at the end of this method hold the converted
                                 ' values.
-                                If PoolSettings.SecondaryProfile.Volume.Volume_Main <> 2 Then
+                                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> 2 Then
                                     PoolSettings.CustomerProfiles(PoolCount).Balance = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(PoolCount).Balance, _
                                         2, _
-                                        PoolSettings.SecondaryProfile.Volume.Volume_Main)
+                                        PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
                                     PoolSettings.CustomerProfiles(PoolCount).Rate = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(PoolCount).Rate, _
                                         2, _
-                                        PoolSettings.SecondaryProfile.Volume.Volume_Main)
+                                        PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                                 End If
                             End If
                         End If
@@ -145,75 +145,75 @@ Partial Public Class CustomerSearchForm
             PoolSettings.ActiveCustomer.ZipCode = PoolCount
 
             ' Clear Array Pop Data
-            MainForm3.ClearPopArray()
+            MainForm.ShowCustomerDetails()
 
             If PoolSettings.ActiveCustomer.ZipCode > 0 Then
-                MainForm3.PoolCountLabel.Text = "1 / " & PoolSettings.ActiveCustomer.ZipCode
+                MainForm.TwentyFourthLabel.Text = "1 / " & PoolSettings.ActiveCustomer.ZipCode
                 ' Maximum is set before Value; setting Maximum clamps any larger current value.
-                MainForm3.PoolNumberUpDown.Maximum = PoolSettings.ActiveCustomer.ZipCode
-                MainForm3.PoolNumberUpDown.Value = 1
+                MainForm.SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                MainForm.SecondNumericUpDown2.Value = 1
                 If PoolSettings.IsExporting Then
-                    ChemicalListForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
-                    ChemicalListForm.nudPoolDescription.Value = 1
+                    PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                    PoolChemistryForm.nudPoolDescription.Value = 1
                 End If
-                MainForm3.ShowPoolDetails(1)
+                MainForm.LoadPoolDetails(1)
             Else
                 ' With no pools, slot 1 from the ReDim above is kept as an empty pool. It gets
                 ' today's date and number 1, so the up-down and the later copies still have one
                 ' entry to work on.
                 PoolSettings.ActiveCustomer.ZipCode = 1
-                MainForm3.PoolNumberUpDown.Maximum = PoolSettings.ActiveCustomer.ZipCode
-                MainForm3.PoolNumberUpDown.Value = 1
+                MainForm.SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                MainForm.SecondNumericUpDown2.Value = 1
                 If PoolSettings.IsExporting Then
-                    ChemicalListForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
-                    ChemicalListForm.nudPoolDescription.Value = 1
+                    PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                    PoolChemistryForm.nudPoolDescription.Value = 1
                 End If
-                MainForm3.ShowPoolDetails(1)
+                MainForm.LoadPoolDetails(1)
                 Dim testDate = Date.Now()
-                MainForm3.WaterQualityDateTextBox.Text = testDate.Date
-                PoolSettings.CustomerProfiles(1).Created = MainForm3.WaterQualityDateTextBox.Text
-                MainForm3.PoolNumberTextBox.Text = "1"
+                MainForm.ValueTextBox.Text = testDate.Date
+                PoolSettings.CustomerProfiles(1).Created = MainForm.ValueTextBox.Text
+                MainForm.NoteTextBox.Text = "1"
                 PoolSettings.CustomerProfiles(1).Number = 1
             End If
 
             'display customer details on which ever form is active
             Try
-                If MainForm.Created Then
+                If AnalysesTableForm.Created Then
                     'Clear Data in samples grid
-                    MainForm.SamplesGrid.Rows.Clear()
-                    MainForm3.RefreshPoolDetails()
+                    AnalysesTableForm.DataGrid.Rows.Clear()
+                    MainForm.PopulateResultsGrid()
                 End If
             Catch
                 ' continue do nothing
             End Try
             Try
                 If PoolSettings.IsExporting Then
-                    ChemicalListForm.RefreshPoolDetails()
+                    PoolChemistryForm.InitPoolDescription()
                 End If
             Catch ex As Exception
             End Try
             Try
                 If PoolSettings.IsChanged Then
-                    AcidDemandForm.LoadPoolDetails()
+                    AcidDemandForm.ApplyLocalizedText()
                 End If
             Catch ex As Exception
             End Try
             Try
                 If PoolSettings.IsSelected Then
-                    ChlorineDosageForm.RefreshDisplay()
+                    ChlorineDosageForm.UpdateSummaryLabels()
                 End If
             Catch ex As Exception
             End Try
             Try
                 If PoolSettings.IsHidden Then
-                    PrintForm.RefreshDisplay()
+                    SaltChlorinationForm.DisplayData()
                 End If
             Catch ex As Exception
             End Try
             Try
                 If PoolSettings.IsReadOnly Then
-                    ExportForm.ClearDisplay()
-                    ExportForm.RefreshDisplay()
+                    MainForm4.ClearDisplay()
+                    MainForm4.RefreshDisplay()
                 End If
             Catch ex As Exception
             End Try
@@ -232,10 +232,10 @@ Partial Public Class CustomerSearchForm
             ' Load the pool remarks
             If PoolMemoForm.Created Then
                 ' The up-down was reset to 1 above, so this loads the memo for the first pool.
-                PoolNo = PoolSettings.CustomerProfiles(CInt(MainForm3.PoolNumberUpDown.Value)).Number
+                PoolNo = PoolSettings.CustomerProfiles(CInt(MainForm.SecondNumericUpDown2.Value)).Number
                 Dim PoolMemoFile As String = "PM" & Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, PoolNo) & ".txt"
                 Try
-                    PoolMemoForm.Text = Utilities.GetLocalizedString("T0648", "|1", PoolSettings.ActiveCustomer.CustomerId, "|2", PoolSettings.CustomerProfiles(CInt(MainForm3.PoolNumberUpDown.Value)).Number)
+                    PoolMemoForm.Text = Utilities.GetLocalizedString("T0648", "|1", PoolSettings.ActiveCustomer.CustomerId, "|2", PoolSettings.CustomerProfiles(CInt(MainForm.SecondNumericUpDown2.Value)).Number)
                     PoolMemoForm.PoolMemoText.Text = My.Computer.FileSystem.ReadAllText(Windows.Forms.Application.StartupPath & PoolSettings.ResourceName31 & "\" & PoolMemoFile)
                 Catch
                     PoolMemoForm.PoolMemoText.Text = ""
@@ -315,7 +315,7 @@ Partial Public Class CustomerSearchForm
         ' Both places must build it the same way.
         CustomerComboBox.Text = "- - - " & Utilities.GetLocalizedString("T0971") & " - - -"
 
-        For I = 1 To CInt(PoolSettings.CurrentCounters.CustomerRecordCount)
+        For I = 1 To CInt(PoolSettings.CurrentCounters.DoseCount01)
             FileGet(7, ArrayCustomer, I)
 
             'Skip Deleted Tentants
@@ -444,19 +444,19 @@ Partial Public Class CustomerSearchForm
         bIgnoreEvents = True
 
 
-        If PoolSettings.CurrentOptions.SearchType = PoolSettings.NameFormat.FamName_GivName_Comp_1 Then
+        If PoolSettings.CurrentOptions.NameFormat = PoolSettings.NameFormat.FamName_GivName_Comp_1 Then
             SortFamilyNFirstCompanyRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.SearchType = PoolSettings.NameFormat.GivName_FamName_Comp_2 Then
+        ElseIf PoolSettings.CurrentOptions.NameFormat = PoolSettings.NameFormat.GivName_FamName_Comp_2 Then
             SortFirstNFamilyNCompanyRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.SearchType = PoolSettings.NameFormat.Comp_FamName_GivName_3 Then
+        ElseIf PoolSettings.CurrentOptions.NameFormat = PoolSettings.NameFormat.Comp_FamName_GivName_3 Then
             SortCompanyFamilyNFirstNRadio.Checked = True
         End If
 
-        If PoolSettings.CurrentOptions.SearchCorp = PoolSettings.CustomerType.All_1 Then
+        If PoolSettings.CurrentOptions.CustomerType = PoolSettings.CustomerType.All_1 Then
             ShowAllRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.SearchCorp = PoolSettings.CustomerType.Private_2 Then
+        ElseIf PoolSettings.CurrentOptions.CustomerType = PoolSettings.CustomerType.Private_2 Then
             ShowPrivateRadio.Checked = True
-        ElseIf PoolSettings.CurrentOptions.SearchCorp = PoolSettings.CustomerType.Corporate_3 Then
+        ElseIf PoolSettings.CurrentOptions.CustomerType = PoolSettings.CustomerType.Corporate_3 Then
             ShowCorporateRadio.Checked = True
         End If
 
@@ -469,9 +469,9 @@ Partial Public Class CustomerSearchForm
 
     Private Sub SearchButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SearchButton.Click
         ' The flag is cleared only if ReloadCustomerData returns normally.
-        MainForm3.IsCustomerSearchOpen = True
+        PoolSettings.IsLoaded = True
         ReloadCustomerData()
-        MainForm3.IsCustomerSearchOpen = False
+        PoolSettings.IsLoaded = False
         ' With ScrollThru checked, the dialog stays open, and each selection loads at once through
         ' SelectedIndexChanged.
         If ScrollThruCheckBox.Checked = False Then
@@ -487,7 +487,7 @@ Partial Public Class CustomerSearchForm
         ' CheckedChanged also fires on the radio being unchecked; acting only on Checked gives one
         ' save and one rebuild per switch.
         If SortFirstNFamilyNCompanyRadio.Checked Then
-            PoolSettings.CurrentOptions.SearchType = PoolSettings.NameFormat.GivName_FamName_Comp_2
+            PoolSettings.CurrentOptions.NameFormat = PoolSettings.NameFormat.GivName_FamName_Comp_2
             ' The options are kept in record 1 of file 6, so the sort choice is restored on the
             ' next Load.
             FilePut(6, PoolSettings.CurrentOptions, 1)
@@ -497,7 +497,7 @@ Partial Public Class CustomerSearchForm
 
     Private Sub SortFamilyNFirstCompanyRadio_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SortFamilyNFirstCompanyRadio.CheckedChanged
         If SortFamilyNFirstCompanyRadio.Checked Then
-            PoolSettings.CurrentOptions.SearchType = PoolSettings.NameFormat.FamName_GivName_Comp_1
+            PoolSettings.CurrentOptions.NameFormat = PoolSettings.NameFormat.FamName_GivName_Comp_1
             FilePut(6, PoolSettings.CurrentOptions, 1)
             PopulateCustomerList()
         End If
@@ -505,7 +505,7 @@ Partial Public Class CustomerSearchForm
 
     Private Sub SortCompanyFamilyNFirstNRadio_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SortCompanyFamilyNFirstNRadio.CheckedChanged
         If SortCompanyFamilyNFirstNRadio.Checked Then
-            PoolSettings.CurrentOptions.SearchType = PoolSettings.NameFormat.Comp_FamName_GivName_3
+            PoolSettings.CurrentOptions.NameFormat = PoolSettings.NameFormat.Comp_FamName_GivName_3
             FilePut(6, PoolSettings.CurrentOptions, 1)
             PopulateCustomerList()
         End If
@@ -513,7 +513,7 @@ Partial Public Class CustomerSearchForm
 
     Private Sub ShowAllRadio_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ShowAllRadio.CheckedChanged
         If ShowAllRadio.Checked Then
-            PoolSettings.CurrentOptions.SearchCorp = PoolSettings.CustomerType.All_1
+            PoolSettings.CurrentOptions.CustomerType = PoolSettings.CustomerType.All_1
             FilePut(6, PoolSettings.CurrentOptions, 1)
             PopulateCustomerList()
         End If
@@ -521,7 +521,7 @@ Partial Public Class CustomerSearchForm
 
     Private Sub ShowPrivateRadio_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ShowPrivateRadio.CheckedChanged
         If ShowPrivateRadio.Checked Then
-            PoolSettings.CurrentOptions.SearchCorp = PoolSettings.CustomerType.Private_2
+            PoolSettings.CurrentOptions.CustomerType = PoolSettings.CustomerType.Private_2
             FilePut(6, PoolSettings.CurrentOptions, 1)
             PopulateCustomerList()
         End If
@@ -529,7 +529,7 @@ Partial Public Class CustomerSearchForm
 
     Private Sub ShowCorporateRadio_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ShowCorporateRadio.CheckedChanged
         If ShowCorporateRadio.Checked Then
-            PoolSettings.CurrentOptions.SearchCorp = PoolSettings.CustomerType.Corporate_3
+            PoolSettings.CurrentOptions.CustomerType = PoolSettings.CustomerType.Corporate_3
             FilePut(6, PoolSettings.CurrentOptions, 1)
             PopulateCustomerList()
         End If

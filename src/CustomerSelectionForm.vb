@@ -7,7 +7,7 @@ Public Class CustomerSelectionForm
 
         CustomerList.Items.Clear()
 
-        CustomerCount = CInt(PoolSettings.CurrentCounters.CustomerCount)
+        CustomerCount = CInt(PoolSettings.CurrentCounters.DoseCount01)
 
         For CurrentCustomerNumber = 1 To CustomerCount
             ' File 7 must already be open, and it is read by record numbers 1 to CustomerCount.
@@ -124,10 +124,10 @@ Public Class CustomerSelectionForm
             Exit Sub
         End If
 
-        My.Forms.WaitFormStart.Show()
-        My.Forms.WaitFormStart.Left = (My.Forms.MainForm5.Left + (My.Forms.MainForm5.Width / 2)) - (My.Forms.WaitFormStart.Width / 2)
-        My.Forms.WaitFormStart.Top = (My.Forms.MainForm5.Top + (My.Forms.MainForm5.Height / 2)) - (My.Forms.WaitFormStart.Height / 2)
-        My.Forms.WaitFormStart.TopMost = True
+        My.Forms.CustomerPrintOptionsDialog.Show()
+        My.Forms.CustomerPrintOptionsDialog.Left = (My.Forms.MainForm3.Left + (My.Forms.MainForm3.Width / 2)) - (My.Forms.CustomerPrintOptionsDialog.Width / 2)
+        My.Forms.CustomerPrintOptionsDialog.Top = (My.Forms.MainForm3.Top + (My.Forms.MainForm3.Height / 2)) - (My.Forms.CustomerPrintOptionsDialog.Height / 2)
+        My.Forms.CustomerPrintOptionsDialog.TopMost = True
 
         Call Me.Close()
 

@@ -29,7 +29,7 @@ Partial Public Class MainForm
                 End If
             ElseIf FourthTextBox.Text.Trim <> "" Then
                 Utilities.CloseOpenForms()
-                Dim Response As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M091") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M095", "|1", FourthTextBox.Text, "|2", ChemicalFormulas(SecondaryProfile.Units.Volume_Main)) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M093"), Utilities.GetLocalizedString("M094"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
+                Dim Response As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M091") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M095", "|1", FourthTextBox.Text, "|2", ChemicalFormulas(SecondaryProfile.MainParameters.Volume_Main)) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M093"), Utilities.GetLocalizedString("M094"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                 If Response = Windows.Forms.DialogResult.No Then
                     Me.cancelRequested = True
                     Return False
@@ -38,8 +38,8 @@ Partial Public Class MainForm
                 End If
             End If
 
-        ElseIf SelectedCustomer.PoolCount <> ActiveCustomer.PoolCount Then
-            For V As Integer = 1 To ActiveCustomer.PoolCount
+        ElseIf SelectedCustomer.ZipCode <> ActiveCustomer.ZipCode Then
+            For V As Integer = 1 To ActiveCustomer.ZipCode
                 If CustomerProfiles(V).Name <> "" And CustomerProfiles(V).Balance = 0 Then
                     Utilities.CloseOpenForms()
                     Dim Response As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M091") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M092", "|1", CustomerProfiles(V).Name) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M093"), Utilities.GetLocalizedString("M094"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
@@ -51,7 +51,7 @@ Partial Public Class MainForm
                     End If
                 ElseIf CustomerProfiles(V).Balance > 0 And CustomerProfiles(V).Name = "" Then
                     Utilities.CloseOpenForms()
-                    Dim Response As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M091") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M095", "|1", CustomerProfiles(V).Balance, "|2", ChemicalFormulas(SecondaryProfile.Units.Volume_Main)) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M093"), Utilities.GetLocalizedString("M094"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
+                    Dim Response As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M091") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M095", "|1", CustomerProfiles(V).Balance, "|2", ChemicalFormulas(SecondaryProfile.MainParameters.Volume_Main)) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M093"), Utilities.GetLocalizedString("M094"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                     If Response = Windows.Forms.DialogResult.No Then
                         Me.cancelRequested = True
                         Return False
@@ -63,51 +63,51 @@ Partial Public Class MainForm
         End If
 
         ' Any difference in the eleven description fields counts as an unsaved change.
-        If ActiveCustomer.Description1 <> SelectedCustomer.Description1 Or
-            ActiveCustomer.Description2 <> SelectedCustomer.Description2 Or
-            ActiveCustomer.Description3 <> SelectedCustomer.Description3 Or
-            ActiveCustomer.Description4 <> SelectedCustomer.Description4 Or
-            ActiveCustomer.Description5 <> SelectedCustomer.Description5 Or
-            ActiveCustomer.Description6 <> SelectedCustomer.Description6 Or
-            ActiveCustomer.Description7 <> SelectedCustomer.Description7 Or
-            ActiveCustomer.Description8 <> SelectedCustomer.Description8 Or
-            ActiveCustomer.Description9 <> SelectedCustomer.Description9 Or
-            ActiveCustomer.Description10 <> SelectedCustomer.Description10 Or
-            ActiveCustomer.Description11 <> SelectedCustomer.Description11 Then
+        If ActiveCustomer.Street2 <> SelectedCustomer.Street2 Or
+            ActiveCustomer.City2 <> SelectedCustomer.City2 Or
+            ActiveCustomer.State2 <> SelectedCustomer.State2 Or
+            ActiveCustomer.Phone2 <> SelectedCustomer.Phone2 Or
+            ActiveCustomer.Mobile <> SelectedCustomer.Mobile Or
+            ActiveCustomer.Fax2 <> SelectedCustomer.Fax2 Or
+            ActiveCustomer.Email <> SelectedCustomer.Email Or
+            ActiveCustomer.Website <> SelectedCustomer.Website Or
+            ActiveCustomer.Company2 <> SelectedCustomer.Company2 Or
+            ActiveCustomer.Contact <> SelectedCustomer.Contact Or
+            ActiveCustomer.Notes <> SelectedCustomer.Notes Then
             Return True
         End If
 
         ' Groups three to six hold five slots each, indexed from 1.
         For V As Integer = 1 To 5
-            If ActiveCustomer.ThirdValues(V) <> SelectedCustomer.ThirdValues(V) Or
-                ActiveCustomer.ThirdNames(V) <> SelectedCustomer.ThirdNames(V) Or
-                ActiveCustomer.FourthValues(V) <> SelectedCustomer.FourthValues(V) Or
-                ActiveCustomer.FourthNames(V) <> SelectedCustomer.FourthNames(V) Or
-                ActiveCustomer.FifthValues(V) <> SelectedCustomer.FifthValues(V) Or
-                ActiveCustomer.FifthNames(V) <> SelectedCustomer.FifthNames(V) Or
-                ActiveCustomer.SixthValues(V) <> SelectedCustomer.SixthValues(V) Or
-                ActiveCustomer.SixthNames(V) <> SelectedCustomer.SixthNames(V) Then
+            If ActiveCustomer.Emails(V) <> SelectedCustomer.Emails(V) Or
+                ActiveCustomer.Tags(V) <> SelectedCustomer.Tags(V) Or
+                ActiveCustomer.Phones(V) <> SelectedCustomer.Phones(V) Or
+                ActiveCustomer.Addresses(V) <> SelectedCustomer.Addresses(V) Or
+                ActiveCustomer.Services(V) <> SelectedCustomer.Services(V) Or
+                ActiveCustomer.Pools(V) <> SelectedCustomer.Pools(V) Or
+                ActiveCustomer.Invoices(V) <> SelectedCustomer.Invoices(V) Or
+                ActiveCustomer.Contacts(V) <> SelectedCustomer.Contacts(V) Then
                 Return True
             End If
         Next
         ' The seventh group holds only three slots.
         For V As Integer = 1 To 3
-            If ActiveCustomer.SeventhValues(V) <> SelectedCustomer.SeventhValues(V) Or
-                ActiveCustomer.SeventhNames(V) <> SelectedCustomer.SeventhNames(V) Then
+            If ActiveCustomer.Receipts(V) <> SelectedCustomer.Receipts(V) Or
+                ActiveCustomer.Payments(V) <> SelectedCustomer.Payments(V) Then
                 Return True
             End If
         Next
         ' With no pools saved or added, both boxes filled means a new pool has been typed in but
         ' not stored.
-        If SelectedCustomer.PoolCount = 0 And ActiveCustomer.PoolCount = 0 Then
+        If SelectedCustomer.ZipCode = 0 And ActiveCustomer.ZipCode = 0 Then
             If ThirdTextBox2.Text.Trim <> "" And FourthTextBox.Text.Trim <> "" Then
                 Return True
             End If
         Else
-            If ActiveCustomer.PoolCount <> SelectedCustomer.PoolCount Then
+            If ActiveCustomer.ZipCode <> SelectedCustomer.ZipCode Then
                 Dim Marker As Boolean = True
 
-                For i As Integer = 1 To ActiveCustomer.PoolCount
+                For i As Integer = 1 To ActiveCustomer.ZipCode
                     ' Marker stays True only if every pool has both a name and a positive Balance.
                     ' Any half-filled or blank entry means a changed count alone is not reported,
                     ' and the per-pool comparison below decides.
@@ -123,16 +123,16 @@ Partial Public Class MainForm
 
         ' Keeps the saved pool count so every exit below can ReDim BackupProfiles back to its
         ' earlier size.
-        Dim POVC As Object = SelectedCustomer.PoolCount
+        Dim POVC As Object = SelectedCustomer.ZipCode
         ' Resizes BackupProfiles to the active pool count so indexing up to
-        ' ActiveCustomer.PoolCount stays in range; slots added here hold default values.
-        If ActiveCustomer.PoolCount <> SelectedCustomer.PoolCount Then ReDim Preserve BackupProfiles(ActiveCustomer.PoolCount)
-        For V As Integer = 1 To ActiveCustomer.PoolCount
+        ' ActiveCustomer.ZipCode stays in range; slots added here hold default values.
+        If ActiveCustomer.ZipCode <> SelectedCustomer.ZipCode Then ReDim Preserve BackupProfiles(ActiveCustomer.ZipCode)
+        For V As Integer = 1 To ActiveCustomer.ZipCode
             If CustomerProfiles(V).Balance > 0 And CustomerProfiles(V).Name <> "" Then
                 ' With unit setting 2, volumes under 25 are compared at hundredths: 12.344 and
                 ' 12.341 both become 1234 and count as equal, while 12.35 and 12.34 differ.
                 ' Convert.ToInt64 rounds halves to even.
-                If SecondaryProfile.Units.Volume_Main = 2 And CustomerProfiles(V).Balance < 25 Then
+                If SecondaryProfile.MainParameters.Volume_Main = 2 And CustomerProfiles(V).Balance < 25 Then
                     If CustomerProfiles(V).Name <> BackupProfiles(V).Name Or Convert.ToInt64(CustomerProfiles(V).Balance * 100) <> Convert.ToInt64(BackupProfiles(V).Balance * 100) Or Convert.ToInt64(CustomerProfiles(V).Rate * 100) <> Convert.ToInt64(BackupProfiles(V).Rate * 100) Then
                         ReDim Preserve BackupProfiles(POVC)
                         Return True
@@ -162,7 +162,7 @@ Partial Public Class MainForm
     Private Sub UpdateHighlightColors()
         Dim CHECKMAUNAL As Integer = 0
         For V As Integer = 1 To 5
-            If ActiveCustomer.ThirdNames(V) <> "" Or ActiveCustomer.ThirdValues(V) <> "" Then CHECKMAUNAL += 1
+            If ActiveCustomer.Tags(V) <> "" Or ActiveCustomer.Emails(V) <> "" Then CHECKMAUNAL += 1
         Next
         ' Gold marks a group where more than one slot has a name or value; a single filled slot or
         ' none keeps the default color.
@@ -174,7 +174,7 @@ Partial Public Class MainForm
         End If
         CHECKMAUNAL = 0
         For V As Integer = 1 To 5
-            If ActiveCustomer.FourthNames(V) <> "" Or ActiveCustomer.FourthValues(V) <> "" Then CHECKMAUNAL += 1
+            If ActiveCustomer.Addresses(V) <> "" Or ActiveCustomer.Phones(V) <> "" Then CHECKMAUNAL += 1
         Next
         If CHECKMAUNAL > 1 Then
             FourthLabel.BackColor = Color.Gold
@@ -183,7 +183,7 @@ Partial Public Class MainForm
         End If
         CHECKMAUNAL = 0
         For V As Integer = 1 To 5
-            If ActiveCustomer.FifthNames(V) <> "" Or ActiveCustomer.FifthValues(V) <> "" Then CHECKMAUNAL += 1
+            If ActiveCustomer.Pools(V) <> "" Or ActiveCustomer.Services(V) <> "" Then CHECKMAUNAL += 1
         Next
         If CHECKMAUNAL > 1 Then
             FifthLabel2.BackColor = Color.Gold
@@ -192,7 +192,7 @@ Partial Public Class MainForm
         End If
         CHECKMAUNAL = 0
         For V As Integer = 1 To 5
-            If ActiveCustomer.SixthNames(V) <> "" Or ActiveCustomer.SixthValues(V) <> "" Then CHECKMAUNAL += 1
+            If ActiveCustomer.Contacts(V) <> "" Or ActiveCustomer.Invoices(V) <> "" Then CHECKMAUNAL += 1
         Next
         If CHECKMAUNAL > 1 Then
             SixthLabel2.BackColor = Color.Gold
@@ -201,7 +201,7 @@ Partial Public Class MainForm
         End If
         CHECKMAUNAL = 0
         For V As Integer = 1 To 3
-            If ActiveCustomer.SeventhNames(V) <> "" Or ActiveCustomer.SeventhValues(V) <> "" Then CHECKMAUNAL += 1
+            If ActiveCustomer.Payments(V) <> "" Or ActiveCustomer.Receipts(V) <> "" Then CHECKMAUNAL += 1
         Next
         If CHECKMAUNAL > 1 Then
             SeventhLabel2.BackColor = Color.Gold
@@ -211,7 +211,7 @@ Partial Public Class MainForm
     End Sub
 
     Public Sub SelectMatchingItem(ByVal PoolIndex As Integer)
-        If CurrentCounters.RecordCount > 0 Then
+        If CurrentCounters.DoseCount15 > 0 Then
             ' Only salt chlorination pools get a setting; for other kinds the controls are left
             ' unchanged.
             If CustomerProfiles(PoolIndex).SanitizerKind = Sanitizer.SaltChlorination_3 Then
@@ -227,7 +227,7 @@ Partial Public Class MainForm
 
                 ElseIf CustomerProfiles(PoolIndex).Rank > 0 Then
 
-                    For RecordNumber As Integer = 1 To CurrentCounters.RecordCount
+                    For RecordNumber As Integer = 1 To CurrentCounters.DoseCount15
                         ' File number 12 must already be open for random access, with records in
                         ' SettingEntry's layout.
                         FileGet(12, SettingEntry, RecordNumber)
@@ -271,7 +271,7 @@ Partial Public Class MainForm
                 ' shows as the logo.
                 CustomerProfiles(SecondNumericUpDown2.Value).Rank = 0
             Else
-                For RecordNumber As Integer = 1 To CurrentCounters.RecordCount
+                For RecordNumber As Integer = 1 To CurrentCounters.DoseCount15
                     FileGet(12, SettingEntry, RecordNumber)
                     ' If no record matches, the pool's Rank keeps its previous value.
                     If SettingEntry.Key & SpaceText & "/" & SpaceText & SettingEntry.Label = PageComboBox.Items(PageComboBox.SelectedIndex) Then

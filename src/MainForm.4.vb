@@ -61,20 +61,20 @@ Partial Public Class MainForm
 
         ' A Nothing default compares equal to "" in Visual Basic, so the Else branch stores ""
         ' rather than Nothing.
-        If PoolSettings.SecondaryProfile.DefaultCompany <> "" Then
-            PoolSettings.SelectedCustomer.Company2 = PoolSettings.SecondaryProfile.DefaultCompany
+        If PoolSettings.SecondaryProfile.Material <> "" Then
+            PoolSettings.SelectedCustomer.Company2 = PoolSettings.SecondaryProfile.Material
         Else
             PoolSettings.SelectedCustomer.Company2 = ""
         End If
 
-        If PoolSettings.SecondaryProfile.DefaultContact <> "" Then
-            PoolSettings.SelectedCustomer.Contact = PoolSettings.SecondaryProfile.DefaultContact
+        If PoolSettings.SecondaryProfile.Finish <> "" Then
+            PoolSettings.SelectedCustomer.Contact = PoolSettings.SecondaryProfile.Finish
         Else
             PoolSettings.SelectedCustomer.Contact = ""
         End If
 
-        If PoolSettings.SecondaryProfile.DefaultNotes <> "" Then
-            PoolSettings.SelectedCustomer.Notes = PoolSettings.SecondaryProfile.DefaultNotes
+        If PoolSettings.SecondaryProfile.SurfaceNote <> "" Then
+            PoolSettings.SelectedCustomer.Notes = PoolSettings.SecondaryProfile.SurfaceNote
         Else
             PoolSettings.SelectedCustomer.Notes = ""
         End If
@@ -127,14 +127,14 @@ Partial Public Class MainForm
 
         ' Because of Trim, a default made only of spaces is not shown, although it is still copied
         ' into SelectedCustomer above.
-        If Trim(PoolSettings.SecondaryProfile.DefaultCompany) <> "" Then
-            TenthTextBox.Text = PoolSettings.SecondaryProfile.DefaultCompany
+        If Trim(PoolSettings.SecondaryProfile.Material) <> "" Then
+            TenthTextBox.Text = PoolSettings.SecondaryProfile.Material
         End If
-        If Trim(PoolSettings.SecondaryProfile.DefaultContact) <> "" Then
-            EleventhTextBox.Text = PoolSettings.SecondaryProfile.DefaultContact
+        If Trim(PoolSettings.SecondaryProfile.Finish) <> "" Then
+            EleventhTextBox.Text = PoolSettings.SecondaryProfile.Finish
         End If
-        If Trim(PoolSettings.SecondaryProfile.DefaultNotes) <> "" Then
-            TwelfthTextBox.Text = PoolSettings.SecondaryProfile.DefaultNotes
+        If Trim(PoolSettings.SecondaryProfile.SurfaceNote) <> "" Then
+            TwelfthTextBox.Text = PoolSettings.SecondaryProfile.SurfaceNote
         End If
 
         UpdateHighlightColors()
@@ -192,11 +192,11 @@ Partial Public Class MainForm
     Private Function GetNextCustomerId()
         ' Sized RecordCount so that slots 1 to RecordCount line up with record numbers; slot 0
         ' stays 0.
-        Dim usedIds(PoolSettings.CurrentCounters.RecordCount) As Integer
+        Dim usedIds(PoolSettings.CurrentCounters.DoseCount01) As Integer
         Dim id, index As Integer
 
         Dim record As New PoolSettings.CustomerRecord
-        For id = 1 To PoolSettings.CurrentCounters.RecordCount
+        For id = 1 To PoolSettings.CurrentCounters.DoseCount01
             FileGet(7, record, id)
 
             If record.IsActive = False Then
@@ -209,7 +209,7 @@ Partial Public Class MainForm
         Next
 
         For id = 1 To 9999
-            For index = 1 To PoolSettings.CurrentCounters.RecordCount
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount01
                 If id = usedIds(index) Then
                     Exit For
                 End If
@@ -218,7 +218,7 @@ Partial Public Class MainForm
             ' The For loop leaves index at RecordCount + 1 only when it ran to the end without a
             ' match, so that value means id is free. With no records the inner loop never runs,
             ' index is 1 and the result is 1.
-            If index = PoolSettings.CurrentCounters.RecordCount + 1 Then
+            If index = PoolSettings.CurrentCounters.DoseCount01 + 1 Then
                 Exit For
             End If
         Next
@@ -252,23 +252,23 @@ Partial Public Class MainForm
     End Function
 
     Public Sub SetupVolumeUnits()
-        TwentySecondLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
-        TwentyThirdLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second)
+        TwentySecondLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+        TwentyThirdLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second)
 
         ' A second unit of 0 means none, so its labels are hidden.
-        If PoolSettings.SecondaryProfile.Units.Volume_Second = 0 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 0 Then
             NineteenthLabel2.Visible = False
         Else
             NineteenthLabel2.Visible = True
         End If
 
-        TwentyFifthLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
+        TwentyFifthLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
 
-        If PoolSettings.SecondaryProfile.Units.Volume_Second = 0 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 0 Then
             TwentySixthLabel.Text = ""
             TwentiethLabel.Visible = False
         Else
-            TwentySixthLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & " / h"
+            TwentySixthLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & " / h"
             TwentiethLabel.Visible = True
         End If
 
@@ -279,7 +279,7 @@ Partial Public Class MainForm
         ReDim RateMaximums(2)
         ReDim RateMinimums(2)
 
-        If PoolSettings.SecondaryProfile.Units.Volume_Main = 1 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 1 Then
             TotalCap = 10000000
             LowerPercentLimit = 4000
             Minimums(1) = 5000
@@ -304,8 +304,8 @@ Partial Public Class MainForm
 
             FirstRadioButton.Checked = True
             FourthTextBox.Text = ""
-            FirstRadioButton.Text = Format(Minimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
-            SecondRadioButton.Text = Format(Minimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+            FirstRadioButton.Text = Format(Minimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+            SecondRadioButton.Text = Format(Minimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
             RateCap = 2000000
             RateStep = 500
@@ -330,10 +330,10 @@ Partial Public Class MainForm
             SecondOptionButton.Checked = True
             FifthTextBox.Text = ""
             SecondOptionButton.Text = Format(RateMinimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(1), "#,##0") & " " &
-                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
+                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
             FirstOptionButton.Text = Format(RateMinimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(2), "#,##0") & " " &
-                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
-        ElseIf PoolSettings.SecondaryProfile.Units.Volume_Main = 2 Then
+                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 Then
             TotalCap = 1000000
             LowerPercentLimit = 400
 
@@ -359,9 +359,9 @@ Partial Public Class MainForm
             ' Unit 2 values are kept in hundredths and divided by 100 only for display, so 500 to
             ' 15,000 shows as 5 to 150.
             FirstRadioButton.Text = Format(Minimums(1) / 100, "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1) / 100, "#,##0") & " " &
-                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
             SecondRadioButton.Text = Format(Minimums(2) / 100, "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2) / 100, "#,##0") & " " &
-                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
             RateCap = 200000
             RateStep = 50
@@ -388,16 +388,16 @@ Partial Public Class MainForm
             ' The lower bound 50 / 100 is 0.5, so it takes one decimal place; the whole-number
             ' format would not show it.
             SecondOptionButton.Text = Format(RateMinimums(1) / 100, "#,##0.0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(1) / 100, "#,##0") & " " &
-                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
+                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
             FirstOptionButton.Text = Format(RateMinimums(2) / 100, "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(2) / 100, "#,##0") & " " &
-                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
+                      PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
 
-        ElseIf PoolSettings.SecondaryProfile.Units.Volume_Main = 4 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             ' TotalCap and LowerPercentLimit are Integers, so the quotient is rounded on
             ' assignment. A VolumeFactor below about 4.66, or zero, puts 1e10 / VolumeFactor past
             ' Integer.MaxValue, and the assignment throws OverflowException.
-            TotalCap = 10000000000.0# / PoolSettings.CurrentReadings.VolumeFactor
-            LowerPercentLimit = 4000000 / PoolSettings.CurrentReadings.VolumeFactor
+            TotalCap = 10000000000.0# / PoolSettings.CurrentReadings.Chlorine
+            LowerPercentLimit = 4000000 / PoolSettings.CurrentReadings.Chlorine
 
             Minimums(1) = 1300
             Maximums(1) = 40000
@@ -418,13 +418,13 @@ Partial Public Class MainForm
 
             FirstRadioButton.Checked = True
             FourthTextBox.Text = ""
-            FirstRadioButton.Text = Format(Minimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
-            SecondRadioButton.Text = Format(Minimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+            FirstRadioButton.Text = Format(Minimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+            SecondRadioButton.Text = Format(Minimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
             ' RateCap and RateStep are Singles, so these quotients keep their fraction instead of
             ' being rounded.
-            RateCap = 2000000000.0# / PoolSettings.CurrentReadings.VolumeFactor
-            RateStep = 500000.0# / PoolSettings.CurrentReadings.VolumeFactor
+            RateCap = 2000000000.0# / PoolSettings.CurrentReadings.Chlorine
+            RateStep = 500000.0# / PoolSettings.CurrentReadings.Chlorine
 
             RateMinimums(1) = 250
             RateMaximums(1) = 10000
@@ -445,10 +445,10 @@ Partial Public Class MainForm
 
             SecondOptionButton.Checked = True
             FifthTextBox.Text = ""
-            SecondOptionButton.Text = Format(RateMinimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
-            FirstOptionButton.Text = Format(RateMinimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
+            SecondOptionButton.Text = Format(RateMinimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
+            FirstOptionButton.Text = Format(RateMinimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
 
-        ElseIf PoolSettings.SecondaryProfile.Units.Volume_Main = 3 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 3 Then
             ' CInt rounds to the nearest integer, halves to even. With DensityFactor 3, 4000 / 3 =
             ' 1333.33 gives 1333.
             TotalCap = CInt(10000000.0 / PoolSettings.DensityFactor)
@@ -473,8 +473,8 @@ Partial Public Class MainForm
 
             FirstRadioButton.Checked = True
             FourthTextBox.Text = ""
-            FirstRadioButton.Text = Format(Minimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
-            SecondRadioButton.Text = Format(Minimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+            FirstRadioButton.Text = Format(Minimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+            SecondRadioButton.Text = Format(Minimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(Maximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
             RateCap = 2000000.0# / PoolSettings.DensityFactor
             RateStep = 500 / PoolSettings.DensityFactor
@@ -498,8 +498,8 @@ Partial Public Class MainForm
 
             SecondOptionButton.Checked = True
             FifthTextBox.Text = ""
-            SecondOptionButton.Text = Format(RateMinimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
-            FirstOptionButton.Text = Format(RateMinimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main) & " / h"
+            SecondOptionButton.Text = Format(RateMinimums(1), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(1), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
+            FirstOptionButton.Text = Format(RateMinimums(2), "#,##0") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0604", New Object() {}) & PoolSettings.SpaceText & Format(RateMaximums(2), "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
 
         End If
     End Sub

@@ -31,113 +31,113 @@ Partial Public Class MainForm
         Dim i As Integer
         i = PlIndex
 
-        NoteTextBox.Text = CStr(PoolSettings.CustomerProfiles(i).PoolId)
-        ValueTextBox.Text = CStr(PoolSettings.CustomerProfiles(i).PoolValue)
-        ThirdTextBox2.Text = PoolSettings.CustomerProfiles(i).Description
+        NoteTextBox.Text = CStr(PoolSettings.CustomerProfiles(i).Number)
+        ValueTextBox.Text = CStr(PoolSettings.CustomerProfiles(i).Created)
+        ThirdTextBox2.Text = PoolSettings.CustomerProfiles(i).Name
         If PoolSettings.IsExporting Then
-            App.Forms.ChemicalListForm.nudPoolDescription.Value = CDec(SecondNumericUpDown2.Value)
-            App.Forms.ChemicalListForm.txtPoolDescription.Text = PoolSettings.CustomerProfiles(i).Description
+            App.Forms.PoolChemistryForm.nudPoolDescription.Value = CDec(SecondNumericUpDown2.Value)
+            App.Forms.PoolChemistryForm.txtPoolDescription.Text = PoolSettings.CustomerProfiles(i).Name
             ' An id of zero or below is shown as blank rather than as a number.
-            If Not PoolSettings.CustomerProfiles(i).PoolId <= 0 Then
-                App.Forms.ChemicalListForm.LblPoolIDValue.Text = CStr(PoolSettings.CustomerProfiles(i).PoolId)
+            If Not PoolSettings.CustomerProfiles(i).Number <= 0 Then
+                App.Forms.PoolChemistryForm.LblPoolIDValue.Text = CStr(PoolSettings.CustomerProfiles(i).Number)
             Else
-                App.Forms.ChemicalListForm.LblPoolIDValue.Text = ""
+                App.Forms.PoolChemistryForm.LblPoolIDValue.Text = ""
             End If
             ' This shows as position/total, for example "3/12".
-            App.Forms.ChemicalListForm.lblPoolCounter.Text = CStr(SecondNumericUpDown2.Value) & "/" & CStr(PoolSettings.ActiveCustomer.PoolCount)
+            App.Forms.PoolChemistryForm.lblPoolCounter.Text = CStr(SecondNumericUpDown2.Value) & "/" & CStr(PoolSettings.ActiveCustomer.ZipCode)
         End If
 
-        If PoolSettings.CustomerProfiles(i).Volume > 0 Then
+        If PoolSettings.CustomerProfiles(i).Balance > 0 Then
 
             ' Two decimals are used only for main unit code 2 below 25: 12.5 shows "12.50", while
             ' 1234.6 shows "1,235".
-            If PoolSettings.SecondaryProfile.Volumes.Volume_Main = 2 And PoolSettings.CustomerProfiles(i).Volume < CDec(25) Then
-                FourthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).Volume, "#,##0.00")
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(i).Balance < CDec(25) Then
+                FourthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).Balance, "#,##0.00")
                 If PoolSettings.IsExporting Then
-                    App.Forms.ChemicalListForm.lblPvolumeMain.Text = Format(PoolSettings.CustomerProfiles(i).Volume, "#,##0.00")
+                    App.Forms.PoolChemistryForm.lblPvolumeMain.Text = Format(PoolSettings.CustomerProfiles(i).Balance, "#,##0.00")
                 End If
             Else
-                FourthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).Volume, "#,##0")
+                FourthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).Balance, "#,##0")
                 If PoolSettings.IsExporting Then
-                    App.Forms.ChemicalListForm.lblPvolumeMain.Text = Format(PoolSettings.CustomerProfiles(i).Volume, "#,##0")
+                    App.Forms.PoolChemistryForm.lblPvolumeMain.Text = Format(PoolSettings.CustomerProfiles(i).Balance, "#,##0")
                 End If
             End If
         Else
             FourthTextBox.Text = ""
             If PoolSettings.IsExporting Then
-                App.Forms.ChemicalListForm.lblPvolumeMain.Text = ""
+                App.Forms.PoolChemistryForm.lblPvolumeMain.Text = ""
             End If
         End If
 
         If PoolSettings.IsExporting Then
-            If PoolSettings.CustomerProfiles(i).Volume > 0 Then
+            If PoolSettings.CustomerProfiles(i).Balance > 0 Then
                 ' A converted second value appears only when a second unit is set and differs from
                 ' the main one. Otherwise the main text is copied.
-                If (PoolSettings.SecondaryProfile.Volumes.Volume_Second <> 0 And PoolSettings.SecondaryProfile.Volumes.Volume_Main <> PoolSettings.SecondaryProfile.Volumes.Volume_Second) Then
+                If (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <> 0 And PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> PoolSettings.SecondaryProfile.MainParameters.Volume_Second) Then
 
 
-                    If PoolSettings.SecondaryProfile.Volumes.Volume_Second = 2 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 2 Then
 
 
                         ' The 25 threshold applies to the converted value, not the stored one.
-                        If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Volume, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second) < CDec(25) Then
-                            App.Forms.ChemicalListForm.lblPvolumeSecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Volume, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second), "#,##0.00")
+                        If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second) < CDec(25) Then
+                            App.Forms.PoolChemistryForm.lblPvolumeSecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0.00")
                         Else
-                            App.Forms.ChemicalListForm.lblPvolumeSecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Volume, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second), "#,##0")
+                            App.Forms.PoolChemistryForm.lblPvolumeSecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0")
                         End If
                     Else
-                        App.Forms.ChemicalListForm.lblPvolumeSecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Volume, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second), "#,##0")
+                        App.Forms.PoolChemistryForm.lblPvolumeSecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0")
                     End If
                 Else
                     ' This relies on lblPvolumeMain having been filled above, so that block must
                     ' stay first.
-                    App.Forms.ChemicalListForm.lblPvolumeSecond.Text = App.Forms.ChemicalListForm.lblPvolumeMain.Text
+                    App.Forms.PoolChemistryForm.lblPvolumeSecond.Text = App.Forms.PoolChemistryForm.lblPvolumeMain.Text
                 End If
             Else
-                App.Forms.ChemicalListForm.lblPvolumeSecond.Text = ""
+                App.Forms.PoolChemistryForm.lblPvolumeSecond.Text = ""
             End If
         End If
 
 
         If PoolSettings.IsExporting Then
-            App.Forms.ChemicalListForm.lblVolumeUnitMain.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Volumes.Volume_Main)
-            App.Forms.ChemicalListForm.lblCapacityUnitMain.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Volumes.Volume_Main) & " / h"
+            App.Forms.PoolChemistryForm.lblVolumeUnitMain.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+            App.Forms.PoolChemistryForm.lblCapacityUnitMain.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main) & " / h"
             ' Second unit code 0 means no second unit, and the whole second column of the report
             ' is hidden.
-            If PoolSettings.SecondaryProfile.Volumes.Volume_Second = 0 Then
-                App.Forms.ChemicalListForm.lblPvolumeSecond.Visible = False
-                App.Forms.ChemicalListForm.lblVolumeUnitSecond.Visible = False
-                App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Visible = False
-                App.Forms.ChemicalListForm.lblCapacityUnitSecond.Visible = False
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 0 Then
+                App.Forms.PoolChemistryForm.lblPvolumeSecond.Visible = False
+                App.Forms.PoolChemistryForm.lblVolumeUnitSecond.Visible = False
+                App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Visible = False
+                App.Forms.PoolChemistryForm.lblCapacityUnitSecond.Visible = False
             Else
-                App.Forms.ChemicalListForm.lblVolumeUnitSecond.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Volumes.Volume_Second)
-                App.Forms.ChemicalListForm.lblCapacityUnitSecond.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Volumes.Volume_Second) & " / h"
-                App.Forms.ChemicalListForm.lblPvolumeSecond.Visible = True
-                App.Forms.ChemicalListForm.lblVolumeUnitSecond.Visible = True
-                App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Visible = True
-                App.Forms.ChemicalListForm.lblCapacityUnitSecond.Visible = True
+                App.Forms.PoolChemistryForm.lblVolumeUnitSecond.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second)
+                App.Forms.PoolChemistryForm.lblCapacityUnitSecond.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & " / h"
+                App.Forms.PoolChemistryForm.lblPvolumeSecond.Visible = True
+                App.Forms.PoolChemistryForm.lblVolumeUnitSecond.Visible = True
+                App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Visible = True
+                App.Forms.PoolChemistryForm.lblCapacityUnitSecond.Visible = True
             End If
 
-        If PoolSettings.CustomerProfiles(i).PumpCapacity > 0 Then
+        If PoolSettings.CustomerProfiles(i).Rate > 0 Then
 
-            If (PoolSettings.SecondaryProfile.Volumes.Volume_Second <> 0 And PoolSettings.SecondaryProfile.Volumes.Volume_Main <> PoolSettings.SecondaryProfile.Volumes.Volume_Second) Then
+            If (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <> 0 And PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> PoolSettings.SecondaryProfile.MainParameters.Volume_Second) Then
 
 
-                If PoolSettings.SecondaryProfile.Volumes.Volume_Second = 2 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 2 Then
 
-                    If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).PumpCapacity, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second) < CDec(25) Then
-                        App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).PumpCapacity, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second), "#,##0.00")
+                    If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second) < CDec(25) Then
+                        App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0.00")
                     Else
-                        App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).PumpCapacity, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second), "#,##0")
+                        App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0")
                     End If
                 Else
-                    App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).PumpCapacity, PoolSettings.SecondaryProfile.Volumes.Volume_Main, PoolSettings.SecondaryProfile.Volumes.Volume_Second), "#,##0")
+                    App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0")
                 End If
             Else
-                App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Text = FifthTextBox.Text
+                App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = FifthTextBox.Text
             End If
         Else
-            App.Forms.ChemicalListForm.lblPpumpcapacitySecond.Text = ""
+            App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = ""
         End If
 
         End If
@@ -145,50 +145,50 @@ Partial Public Class MainForm
 
         ' Stored codes are 1-based. A code of 0 gives -1, which clears the selection. A code past
         ' the item count throws.
-        FirstComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Category - 1
-        SecondComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Coating - 1
+        FirstComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Usage - 1
+        SecondComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Surface - 1
         ThirdComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Location - 1
-        FourthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Frequency - 1
-        FifthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Sunshine - 1
-        SixthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Pollution - 1
-        SeventhComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Treatment - 1
+        FourthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Level - 1
+        FifthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Circulation - 1
+        SixthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Sun - 1
+        SeventhComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).SanitizerKind - 1
         Call SelectMatchingItem(i)
-        EighthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Freshwater - 1
-        NinthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Filtration - 1
+        EighthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Frequency - 1
+        NinthComboBox.SelectedIndex = PoolSettings.CustomerProfiles(i).Filter - 1
 
-        If PoolSettings.CustomerProfiles(i).PumpCapacity > 0 Then
+        If PoolSettings.CustomerProfiles(i).Rate > 0 Then
 
-            If PoolSettings.SecondaryProfile.Volumes.Volume_Main = 2 And PoolSettings.CustomerProfiles(i).PumpCapacity < CDec(25) Then
-                FifthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).PumpCapacity, "#,##0.00")
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(i).Rate < CDec(25) Then
+                FifthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).Rate, "#,##0.00")
                 If PoolSettings.IsExporting Then
-                    App.Forms.ChemicalListForm.lblPpumpcapacityMain.Text = Format(PoolSettings.CustomerProfiles(i).PumpCapacity, "#,##0.00")
+                    App.Forms.PoolChemistryForm.lblPpumpcapacityMain.Text = Format(PoolSettings.CustomerProfiles(i).Rate, "#,##0.00")
                 End If
             Else
-                FifthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).PumpCapacity, "#,##0")
+                FifthTextBox.Text = Format(PoolSettings.CustomerProfiles(i).Rate, "#,##0")
                 If PoolSettings.IsExporting Then
-                    App.Forms.ChemicalListForm.lblPpumpcapacityMain.Text = Format(PoolSettings.CustomerProfiles(i).PumpCapacity, "#,##0")
+                    App.Forms.PoolChemistryForm.lblPpumpcapacityMain.Text = Format(PoolSettings.CustomerProfiles(i).Rate, "#,##0")
                 End If
             End If
 
         Else
             FifthTextBox.Text = ""
             If PoolSettings.IsExporting Then
-                App.Forms.ChemicalListForm.lblPpumpcapacityMain.Text = ""
+                App.Forms.PoolChemistryForm.lblPpumpcapacityMain.Text = ""
             End If
         End If
 
         If PoolSettings.IsExporting Then
             ' These lookups use the stored 1-based code directly as the index, unlike the combo
             ' boxes above.
-            App.Forms.ChemicalListForm.lblPcategory.Text = PoolSettings.PoolTypeNames(PoolSettings.CustomerProfiles(i).Category)
-            App.Forms.ChemicalListForm.lblPcoating.Text = PoolSettings.PoolTypeCodes(PoolSettings.CustomerProfiles(i).Coating)
-            App.Forms.ChemicalListForm.lblPlocation.Text = PoolSettings.ReadingNames(PoolSettings.CustomerProfiles(i).Location)
-            App.Forms.ChemicalListForm.lblPfrequency.Text = PoolSettings.UnitNames(PoolSettings.CustomerProfiles(i).Frequency)
-            App.Forms.ChemicalListForm.lblPsunshine.Text = PoolSettings.StatusNames(PoolSettings.CustomerProfiles(i).Sunshine)
-            App.Forms.ChemicalListForm.lblPpollution.Text = PoolSettings.ExposureNames(PoolSettings.CustomerProfiles(i).Pollution)
-            App.Forms.ChemicalListForm.lblPtreatment.Text = PoolSettings.FilterNames(PoolSettings.CustomerProfiles(i).Treatment)
-            App.Forms.ChemicalListForm.lblPfreshwater.Text = PoolSettings.ActionNames(PoolSettings.CustomerProfiles(i).Freshwater)
-            App.Forms.ChemicalListForm.lblPfiltration.Text = PoolSettings.ReminderNames(PoolSettings.CustomerProfiles(i).Filtration)
+            App.Forms.PoolChemistryForm.lblPcategory.Text = PoolSettings.PoolTypeNames(PoolSettings.CustomerProfiles(i).Usage)
+            App.Forms.PoolChemistryForm.lblPcoating.Text = PoolSettings.PoolTypeCodes(PoolSettings.CustomerProfiles(i).Surface)
+            App.Forms.PoolChemistryForm.lblPlocation.Text = PoolSettings.ReadingNames(PoolSettings.CustomerProfiles(i).Location)
+            App.Forms.PoolChemistryForm.lblPfrequency.Text = PoolSettings.UnitNames(PoolSettings.CustomerProfiles(i).Level)
+            App.Forms.PoolChemistryForm.lblPsunshine.Text = PoolSettings.StatusNames(PoolSettings.CustomerProfiles(i).Circulation)
+            App.Forms.PoolChemistryForm.lblPpollution.Text = PoolSettings.ExposureNames(PoolSettings.CustomerProfiles(i).Sun)
+            App.Forms.PoolChemistryForm.lblPtreatment.Text = PoolSettings.FilterNames(PoolSettings.CustomerProfiles(i).SanitizerKind)
+            App.Forms.PoolChemistryForm.lblPfreshwater.Text = PoolSettings.ActionNames(PoolSettings.CustomerProfiles(i).Frequency)
+            App.Forms.PoolChemistryForm.lblPfiltration.Text = PoolSettings.ReminderNames(PoolSettings.CustomerProfiles(i).Filter)
 
         End If
 
@@ -199,7 +199,7 @@ Partial Public Class MainForm
 
         ' / is floating division, so a limit of 250 requires a volume of at least 2.5. An empty
         ' description always fails. And evaluates both sides.
-        If PoolSettings.CustomerProfiles(PoolIndex).Description <> "" And PoolSettings.CustomerProfiles(PoolIndex).Volume >= LowerPercentLimit / 100 Then
+        If PoolSettings.CustomerProfiles(PoolIndex).Name <> "" And PoolSettings.CustomerProfiles(PoolIndex).Balance >= LowerPercentLimit / 100 Then
             IsPoolAboveThreshold = True
         Else
             IsPoolAboveThreshold = False
@@ -219,7 +219,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        PoolSettings.CurrentFlags.IsMainFormOpen = False
+        PoolSettings.CurrentFlags.HasChlorine = False
     End Sub
 
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -58,28 +58,28 @@ Partial Public Class MainForm
         SecondInputBox.Text = CStr(Date.Now.Date)
 
         OptionCheckBox.Text = Utilities.GetLocalizedString("T0640")
-        If PoolSettings.CurrentOptions.TimeStampEnabled = True Then
+        If PoolSettings.CurrentOptions.ShowColumns = True Then
             ' Setting Checked raises CheckedChanged when the value actually changes, and that
             ' handler also writes the options file.
             OptionCheckBox.Checked = True
-            FirstInputBox.Text = GetTimeStamp()
+            FirstInputBox.Text = GetNextCustomerId()
         Else
             OptionCheckBox.Checked = False
         End If
 
         ' A default is copied only when it holds more than blanks. It goes into both the text box
         ' and the selected customer.
-        If Trim(PoolSettings.SecondaryProfile.DefaultRegion) <> "" Then
-            TenthTextBox.Text = PoolSettings.SecondaryProfile.DefaultRegion
-            PoolSettings.SelectedCustomer.Region = PoolSettings.SecondaryProfile.DefaultRegion
+        If Trim(PoolSettings.SecondaryProfile.Material) <> "" Then
+            TenthTextBox.Text = PoolSettings.SecondaryProfile.Material
+            PoolSettings.SelectedCustomer.Company2 = PoolSettings.SecondaryProfile.Material
         End If
-        If Trim(PoolSettings.SecondaryProfile.DefaultCountry) <> "" Then
-            EleventhTextBox.Text = PoolSettings.SecondaryProfile.DefaultCountry
-            PoolSettings.SelectedCustomer.Country = PoolSettings.SecondaryProfile.DefaultCountry
+        If Trim(PoolSettings.SecondaryProfile.Finish) <> "" Then
+            EleventhTextBox.Text = PoolSettings.SecondaryProfile.Finish
+            PoolSettings.SelectedCustomer.Contact = PoolSettings.SecondaryProfile.Finish
         End If
-        If Trim(PoolSettings.SecondaryProfile.DefaultAreaCode) <> "" Then
-            TwelfthTextBox.Text = PoolSettings.SecondaryProfile.DefaultAreaCode
-            PoolSettings.SelectedCustomer.AreaCode = PoolSettings.SecondaryProfile.DefaultAreaCode
+        If Trim(PoolSettings.SecondaryProfile.SurfaceNote) <> "" Then
+            TwelfthTextBox.Text = PoolSettings.SecondaryProfile.SurfaceNote
+            PoolSettings.SelectedCustomer.Notes = PoolSettings.SecondaryProfile.SurfaceNote
         End If
 
 
@@ -147,37 +147,37 @@ Partial Public Class MainForm
 
         ' When RecordId is 0, both customer copies get fresh arrays: six sample slots (0 to 5) and
         ' four reminder slots (0 to 3).
-        If PoolSettings.ActiveCustomer.RecordId = 0 Then
+        If PoolSettings.ActiveCustomer.AccountNumber = 0 Then
 
-            ReDim PoolSettings.ActiveCustomer.SampleIds(5), PoolSettings.ActiveCustomer.SampleDates(5), PoolSettings.ActiveCustomer.SampleTimes(5), PoolSettings.ActiveCustomer.SampleDepths(5), PoolSettings.ActiveCustomer.SampleValues(5), PoolSettings.ActiveCustomer.SampleUnits(5), PoolSettings.ActiveCustomer.SampleMethods(5), PoolSettings.ActiveCustomer.SampleComments(5), PoolSettings.ActiveCustomer.ReminderDates(3), PoolSettings.ActiveCustomer.ReminderNotes(3)
-            ReDim PoolSettings.SelectedCustomer.SampleIds(5), PoolSettings.SelectedCustomer.SampleDates(5), PoolSettings.SelectedCustomer.SampleTimes(5), PoolSettings.SelectedCustomer.SampleDepths(5), PoolSettings.SelectedCustomer.SampleValues(5), PoolSettings.SelectedCustomer.SampleUnits(5), PoolSettings.SelectedCustomer.SampleMethods(5), PoolSettings.SelectedCustomer.SampleComments(5), PoolSettings.SelectedCustomer.ReminderDates(3), PoolSettings.SelectedCustomer.ReminderNotes(3)
+            ReDim PoolSettings.ActiveCustomer.Tags(5), PoolSettings.ActiveCustomer.Emails(5), PoolSettings.ActiveCustomer.Addresses(5), PoolSettings.ActiveCustomer.Phones(5), PoolSettings.ActiveCustomer.Pools(5), PoolSettings.ActiveCustomer.Services(5), PoolSettings.ActiveCustomer.Contacts(5), PoolSettings.ActiveCustomer.Invoices(5), PoolSettings.ActiveCustomer.Payments(3), PoolSettings.ActiveCustomer.Receipts(3)
+            ReDim PoolSettings.SelectedCustomer.Tags(5), PoolSettings.SelectedCustomer.Emails(5), PoolSettings.SelectedCustomer.Addresses(5), PoolSettings.SelectedCustomer.Phones(5), PoolSettings.SelectedCustomer.Pools(5), PoolSettings.SelectedCustomer.Services(5), PoolSettings.SelectedCustomer.Contacts(5), PoolSettings.SelectedCustomer.Invoices(5), PoolSettings.SelectedCustomer.Payments(3), PoolSettings.SelectedCustomer.Receipts(3)
 
             ' ReDim leaves string elements as Nothing. Filling them makes every slot an empty
             ' string instead.
             For index = 0 To 5
-                PoolSettings.ActiveCustomer.SampleIds(index) = ""
-                PoolSettings.ActiveCustomer.SampleDates(index) = ""
-                PoolSettings.ActiveCustomer.SampleTimes(index) = ""
-                PoolSettings.ActiveCustomer.SampleDepths(index) = ""
-                PoolSettings.ActiveCustomer.SampleValues(index) = ""
-                PoolSettings.ActiveCustomer.SampleUnits(index) = ""
-                PoolSettings.ActiveCustomer.SampleMethods(index) = ""
-                PoolSettings.ActiveCustomer.SampleComments(index) = ""
+                PoolSettings.ActiveCustomer.Tags(index) = ""
+                PoolSettings.ActiveCustomer.Emails(index) = ""
+                PoolSettings.ActiveCustomer.Addresses(index) = ""
+                PoolSettings.ActiveCustomer.Phones(index) = ""
+                PoolSettings.ActiveCustomer.Pools(index) = ""
+                PoolSettings.ActiveCustomer.Services(index) = ""
+                PoolSettings.ActiveCustomer.Contacts(index) = ""
+                PoolSettings.ActiveCustomer.Invoices(index) = ""
 
-                PoolSettings.SelectedCustomer.SampleIds(index) = ""
-                PoolSettings.SelectedCustomer.SampleDates(index) = ""
-                PoolSettings.SelectedCustomer.SampleTimes(index) = ""
-                PoolSettings.SelectedCustomer.SampleDepths(index) = ""
-                PoolSettings.SelectedCustomer.SampleValues(index) = ""
-                PoolSettings.SelectedCustomer.SampleUnits(index) = ""
-                PoolSettings.SelectedCustomer.SampleMethods(index) = ""
-                PoolSettings.SelectedCustomer.SampleComments(index) = ""
+                PoolSettings.SelectedCustomer.Tags(index) = ""
+                PoolSettings.SelectedCustomer.Emails(index) = ""
+                PoolSettings.SelectedCustomer.Addresses(index) = ""
+                PoolSettings.SelectedCustomer.Phones(index) = ""
+                PoolSettings.SelectedCustomer.Pools(index) = ""
+                PoolSettings.SelectedCustomer.Services(index) = ""
+                PoolSettings.SelectedCustomer.Contacts(index) = ""
+                PoolSettings.SelectedCustomer.Invoices(index) = ""
             Next
             For index = 0 To 3
-                PoolSettings.ActiveCustomer.ReminderDates(index) = ""
-                PoolSettings.ActiveCustomer.ReminderNotes(index) = ""
-                PoolSettings.SelectedCustomer.ReminderDates(index) = ""
-                PoolSettings.SelectedCustomer.ReminderNotes(index) = ""
+                PoolSettings.ActiveCustomer.Payments(index) = ""
+                PoolSettings.ActiveCustomer.Receipts(index) = ""
+                PoolSettings.SelectedCustomer.Payments(index) = ""
+                PoolSettings.SelectedCustomer.Receipts(index) = ""
             Next
         End If
 
@@ -247,7 +247,7 @@ Partial Public Class MainForm
         ' This fixed first entry shifts the list, so settings record n sits at list index n.
         PageComboBox.Items.Add(Utilities.GetLocalizedString("X057"))
 
-        For itemIndex = 1 To PoolSettings.CurrentCounters.EntryCount
+        For itemIndex = 1 To PoolSettings.CurrentCounters.DoseCount15
             ' FileGet needs file number 12 already open for random access, and its record numbers
             ' start at 1.
             FileGet(12, PoolSettings.SettingEntry, itemIndex)
@@ -261,9 +261,9 @@ Partial Public Class MainForm
 
         TwentyFourthLabel.Text = SecondNumericUpDown2.Value
 
-        PoolSettings.ActiveCustomer.CurrentPage = 1
-        PoolSettings.SelectedCustomer.CurrentPage = 1
-        PoolSettings.SelectedCustomer.ChemicalBrand = SelectionComboBox.Items(0)
+        PoolSettings.ActiveCustomer.ZipCode = 1
+        PoolSettings.SelectedCustomer.ZipCode = 1
+        PoolSettings.SelectedCustomer.State2 = SelectionComboBox.Items(0)
 
         ' CStr of a Date with a midnight time gives only the date, in the current culture's short
         ' form. The profile stores that text.
@@ -272,7 +272,7 @@ Partial Public Class MainForm
         NoteTextBox.Text = "1"
         PoolSettings.CustomerProfiles(1).Number = NoteTextBox.Text
 
-        ResetGrid()
+        SetupVolumeUnits()
 
         PoolSettings.CustomerProfiles(1).Balance = 0
         PoolSettings.CustomerProfiles(1).Rate = 0
@@ -280,14 +280,14 @@ Partial Public Class MainForm
         ReDim SelectedRows(0)
 
         IsDirty = True
-        PoolSettings.CurrentFlags.IsInitialized = True
+        PoolSettings.CurrentFlags.HasChlorine = True
 
         MainToolTip.SetToolTip(LogoPictureBox, Utilities.GetLocalizedString("T0651"))
         MainToolTip.ShowAlways = True
 
         If PoolSettings.IsExporting Then
-            App.Forms.ChemicalListForm.tsbSearchCustomer.Enabled = True
-            App.Forms.ChemicalListForm.tsbSearchCustomer.ToolTipText = Utilities.GetLocalizedString("T0611")
+            App.Forms.PoolChemistryForm.tsbSearchCustomer.Enabled = True
+            App.Forms.PoolChemistryForm.tsbSearchCustomer.ToolTipText = Utilities.GetLocalizedString("T0611")
         End If
 
         MainTextBox.Focus()
@@ -321,9 +321,9 @@ Partial Public Class MainForm
 
         ' An edit form that is already open is left untouched, with no prompt and no
         ' repositioning.
-        If App.Forms.EditRecordForm.Visible Then Exit Sub
+        If App.Forms.CustomerSearchForm.Visible Then Exit Sub
 
-        If PoolSettings.ActiveCustomer.RecordNumber > 0 Then
+        If PoolSettings.ActiveCustomer.AccountNumber > 0 Then
 
             'Before setting up for editing, check if the current record has already been modified, and if so, prompt for save
             SaveCustomerDetails()
@@ -373,11 +373,11 @@ Partial Public Class MainForm
         ' MainForm5's Left and Top are added to this form's. The edit form is then centred on this
         ' form and placed 87 pixels below its top. With MainForm5.Left 100, Left 50, Width 600 and
         ' an edit form width of 200, this gives 100 + 50 + 300 - 100 = 350.
-        App.Forms.EditRecordForm.Left = App.Forms.MainForm5.Left + Me.Left + Me.Width / 2 - App.Forms.EditRecordForm.Width / 2
-        App.Forms.EditRecordForm.Top = App.Forms.MainForm5.Top + Me.Top + 87
-        App.Forms.EditRecordForm.TopMost = True
-        App.Forms.EditRecordForm.Show()
-        App.Forms.EditRecordForm.EditTextBox.Focus()
+        App.Forms.CustomerSearchForm.Left = App.Forms.MainForm3.Left + Me.Left + Me.Width / 2 - App.Forms.CustomerSearchForm.Width / 2
+        App.Forms.CustomerSearchForm.Top = App.Forms.MainForm3.Top + Me.Top + 87
+        App.Forms.CustomerSearchForm.TopMost = True
+        App.Forms.CustomerSearchForm.Show()
+        App.Forms.CustomerSearchForm.CustomerComboBox.Focus()
 
     End Sub
 
@@ -386,9 +386,9 @@ Partial Public Class MainForm
         'First close any existing form
         If Not PoolSettings.IsEditing Then
             ' Other forms are closed only when no edit is in progress.
-            If App.Forms.DetailsForm.Created Then App.Forms.DetailsForm.Close()
-            If App.Forms.ReportForm.Created Then App.Forms.ReportForm.Close()
-            If App.Forms.MainForm.Created Then App.Forms.MainForm.ConfirmClose = False : App.Forms.MainForm.Close()
+            If App.Forms.MemoForm.Created Then App.Forms.MemoForm.Close()
+            If App.Forms.PoolMemoForm.Created Then App.Forms.PoolMemoForm.Close()
+            If App.Forms.AnalysesTableForm.Created Then App.Forms.AnalysesTableForm.HasUnsavedChanges = False : App.Forms.AnalysesTableForm.Close()
         End If
 
         'Save changes, if any
@@ -426,30 +426,30 @@ Partial Public Class MainForm
 
         PoolSettings.IsEditing = False
 
-        ClearForm()
+        ResetForm()
 
-        If PoolSettings.IsChanged Then App.Forms.AcidDemandForm.ClearValues()
-        If PoolSettings.IsSelected Then App.Forms.ChlorineDosageForm.RefreshData()
-        If PoolSettings.IsHidden Then App.Forms.PrintForm.RefreshData()
-        If PoolSettings.IsReadOnly Then App.Forms.ExportForm.ResetExport() : App.Forms.ExportForm.RefreshData()
+        If PoolSettings.IsChanged Then App.Forms.AcidDemandForm.ApplyLocalizedText()
+        If PoolSettings.IsSelected Then App.Forms.ChlorineDosageForm.UpdateSummaryLabels()
+        If PoolSettings.IsHidden Then App.Forms.SaltChlorinationForm.DisplayData()
+        If PoolSettings.IsReadOnly Then App.Forms.MainForm4.ResetExport() : App.Forms.MainForm4.RefreshData()
 
         CurrentIndex = 0
         ReDim SelectedRows(0)
 
         ' With the option on, the new blank record gets a fresh time stamp, as it does on load.
-        If PoolSettings.CurrentOptions.TimeStampEnabled = True Then FirstInputBox.Text = GetTimeStamp()
+        If PoolSettings.CurrentOptions.ShowColumns = True Then FirstInputBox.Text = GetNextCustomerId()
 
         FirstToolButton.ToolTipText = Utilities.GetLocalizedString("M097")
         TwentySecondLabel2.Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0645") & PoolSettings.SpaceText
         TwentySecondLabel2.Visible = True
 
         If PoolSettings.IsExporting Then
-            App.Forms.ChemicalListForm.RefreshCustomerTree()
-            App.Forms.ChemicalListForm.lblCustomer.Text = PoolSettings.ActiveCustomer.Name & vbCr & PoolSettings.ActiveCustomer.Street & " " & PoolSettings.ActiveCustomer.Town & vbCr & PoolSettings.ActiveCustomer.PostCode & " " & PoolSettings.ActiveCustomer.Region
-            App.Forms.ChemicalListForm.RefreshResults()
-            App.Forms.ChemicalListForm.UpdateSummary()
+            App.Forms.PoolChemistryForm.InitPoolDescription()
+            App.Forms.PoolChemistryForm.lblCustomer.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
+            App.Forms.PoolChemistryForm.LoadPoolRecords()
+            App.Forms.PoolChemistryForm.UpdateSummary()
             LoadPoolDetails(Convert.ToInt32(SecondNumericUpDown2.Value))
-            App.Forms.ChemicalListForm.SelectCurrentRow()
+            App.Forms.PoolChemistryForm.SelectCurrentRow()
         End If
 
         RefreshTimer2.Enabled = True
@@ -462,13 +462,13 @@ Partial Public Class MainForm
     Private Sub HandleCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionCheckBox.CheckedChanged
 
         If OptionCheckBox.Checked Then
-            PoolSettings.CurrentOptions.TimeStampEnabled = True
+            PoolSettings.CurrentOptions.ShowColumns = True
 
             ' Only a record whose RecordId is 0 gets a new stamp, so an existing record keeps its
             ' own.
-            If PoolSettings.ActiveCustomer.RecordId = 0 Then FirstInputBox.Text = GetTimeStamp()
+            If PoolSettings.ActiveCustomer.AccountNumber = 0 Then FirstInputBox.Text = GetNextCustomerId()
         Else
-            PoolSettings.CurrentOptions.TimeStampEnabled = False
+            PoolSettings.CurrentOptions.ShowColumns = False
         End If
 
         ' Record 1 of file number 6 holds the options. That file must already be open for random

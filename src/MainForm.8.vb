@@ -32,7 +32,7 @@ Partial Public Class MainForm
         Dim ex As Exception
 
         ' A RecordIndex of 0 means no stored customer record is loaded, so nothing may be closed.
-        If ActiveCustomer.RecordIndex > 0 Then
+        If ActiveCustomer.AccountNumber > 0 Then
             Call CloseOpenForms()
             ' The default button is No, so pressing Enter on the question closes nothing.
             result = MessageBox.Show(GetLocalizedString("M098"), GetLocalizedString("M099"), MessageBoxButtons.YesNo, _
@@ -40,24 +40,24 @@ Partial Public Class MainForm
             If result = Windows.Forms.DialogResult.Yes Then
 
                 'close PM for this start
-                For i = 1 To CurrentCounters.ProfileCount
+                For i = 1 To CurrentCounters.DoseCount02
                     ' Files 8, 3, 1 and 7 are read and written by record number. With a count of 0
                     ' the loop does not run.
                     FileGet(8, profile, i)
-                    If profile.Id = ActiveCustomer.Id Then
+                    If profile.Id = ActiveCustomer.CustomerId Then
 
                         ' A missing or locked sync file must not stop the profile from being
                         ' closed, so any failure to delete it is ignored.
                         Try
                             'delete synch file of PM
-                            pmFile = "PM" & BuildCustomerPoolCode(ActiveCustomer.Id, profile.Number) & ".txt"
+                            pmFile = "PM" & BuildCustomerPoolCode(ActiveCustomer.CustomerId, profile.Number) & ".txt"
                             Kill(Application.StartupPath & ResourceName31 & "\" & pmFile)
                         Catch ex
                         End Try
 
                         profile.IsActive = True ' Close PMEngs
 
-                        CurrentCounters.ClosedProfiles += 1
+                        CurrentCounters.DoseCount06 += 1
                         FilePut(1, CurrentCounters, 1)
                         FilePut(8, profile, i)
 
@@ -65,38 +65,38 @@ Partial Public Class MainForm
                 Next i
 
                 'close CM for this start
-                For i = 1 To CurrentCounters.ResultCount
+                For i = 1 To CurrentCounters.DoseCount04
                     ' Results are matched by the customer number taken from the sample text, not
                     ' by a stored id.
                     FileGet(3, testResult, i)
-                    If ExtractCustomerNumber(testResult.Sample) = ActiveCustomer.Id Then
+                    If ExtractCustomerNumber(testResult.Sample) = ActiveCustomer.CustomerId Then
                         testResult.IsValid = True ' Close CMEngs
-                        CurrentCounters.ClosedResults += 1
+                        CurrentCounters.DoseCount07 += 1
                         FilePut(1, CurrentCounters, 1)
                         FilePut(3, testResult, i)
                     End If
                 Next i
 
                 'close LoT
-                lotFile = "CM" & ActiveCustomer.Id & ".txt"
+                lotFile = "CM" & ActiveCustomer.CustomerId & ".txt"
                 ' The customer is closed even if this file cannot be deleted.
                 Try
                     Kill(Application.StartupPath & ResourceName31 & "\" & lotFile)
                 Catch
                 End Try
 
-                ActiveCustomer.IsClosed = True ' close it
-                CurrentCounters.ClosedCustomers += 1
+                ActiveCustomer.IsActive = True ' close it
+                CurrentCounters.DoseCount05 += 1
                 FilePut(1, CurrentCounters, 1)
                 ' The customer is written back at its own record number, after all of its profiles
                 ' and results.
-                FilePut(7, ActiveCustomer, ActiveCustomer.RecordIndex)
+                FilePut(7, ActiveCustomer, ActiveCustomer.AccountNumber)
 
                 'Reset IDLE_Timer
-                Call ResetIdleTimer()
+                Call ResetForm()
 
                 'to refresch if nedded!
-                If CurrentOptions.AutoRefresh Then FirstInputBox.Text = ComputeInputValue()
+                If CurrentOptions.ShowColumns Then FirstInputBox.Text = GetNextCustomerId()
 
 
                 'show informations
@@ -104,31 +104,31 @@ Partial Public Class MainForm
                 TwentySecondLabel2.Visible = True
 
                 'Reload all Tabs
-                If IsChanged Then App.Forms.AcidDemandForm.ReloadData()
-                If IsSelected Then App.Forms.ChlorineDosageForm.RefreshView()
-                If IsHidden Then App.Forms.PrintForm.RefreshView()
+                If IsChanged Then App.Forms.AcidDemandForm.ApplyLocalizedText()
+                If IsSelected Then App.Forms.ChlorineDosageForm.UpdateSummaryLabels()
+                If IsHidden Then App.Forms.SaltChlorinationForm.DisplayData()
                 If IsReadOnly Then
-                    App.Forms.ExportForm.ReloadEntries()
-                    App.Forms.ExportForm.RefreshView()
+                    App.Forms.MainForm4.ReloadEntries()
+                    App.Forms.MainForm4.RefreshView()
                 End If
 
                 If IsExporting Then
                     'customer details
-                    App.Forms.ChemicalListForm.ClearDetails()
-                    App.Forms.ChemicalListForm.lblCustomer.Text = ActiveCustomer.CustomerName & vbCr & ActiveCustomer.Street & " " _
-                                               & ActiveCustomer.StreetNumber & vbCr & ActiveCustomer.PostalCode & " " & ActiveCustomer.City
+                    App.Forms.PoolChemistryForm.ClearDetails()
+                    App.Forms.PoolChemistryForm.lblCustomer.Text = ActiveCustomer.Street2 & vbCr & ActiveCustomer.Mobile & " " _
+                                               & ActiveCustomer.Phone2 & vbCr & ActiveCustomer.Website & " " & ActiveCustomer.Company2
 
                     'Change Jobs/Start Tab
-                    App.Forms.ChemicalListForm.PopulateResultsGrid()
+                    App.Forms.PoolChemistryForm.LoadPoolRecords()
 
                     'seclect Start
-                    App.Forms.ChemicalListForm.SelectStart()
+                    App.Forms.PoolChemistryForm.SelectStart()
 
                     'show affected volume
                     LoadPoolDetails(Convert.ToInt32(SecondNumericUpDown2.Value))
 
                     'Enable Buttons
-                    App.Forms.ChemicalListForm.EnableButtons()
+                    App.Forms.PoolChemistryForm.EnableButtons()
                 End If
 
                 ' install timer to Close Information
@@ -177,8 +177,8 @@ Partial Public Class MainForm
 
         ' The lists are read from index 1 up to the spinner's Maximum, so each array needs at
         ' least Maximum + 1 elements.
-        SixteenthTextBox.Text = ActiveCustomer.FirstGroupNames(Convert.ToInt32(FirstNumericUpDown.Value))
-        SixthTextBox.Text = ActiveCustomer.FirstGroupCodes(Convert.ToInt32(FirstNumericUpDown.Value))
+        SixteenthTextBox.Text = ActiveCustomer.Addresses(Convert.ToInt32(FirstNumericUpDown.Value))
+        SixthTextBox.Text = ActiveCustomer.Phones(Convert.ToInt32(FirstNumericUpDown.Value))
         FourthLabel.Text = FirstNumericUpDown.Value
 
         Call UpdateHighlightColors()
@@ -207,7 +207,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub SaveFirstGroupName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SixteenthTextBox.TextChanged
 
-        ActiveCustomer.FirstGroupNames(Convert.ToInt32(FirstNumericUpDown.Value)) = SixteenthTextBox.Text
+        ActiveCustomer.Addresses(Convert.ToInt32(FirstNumericUpDown.Value)) = SixteenthTextBox.Text
 
     End Sub
 
@@ -228,7 +228,7 @@ Partial Public Class MainForm
 
     Private Sub SaveSecondGroupName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeventeenthTextBox.TextChanged
 
-        ActiveCustomer.SecondGroupNames(Convert.ToInt32(SecondNumericUpDown.Value)) = SeventeenthTextBox.Text
+        ActiveCustomer.Pools(Convert.ToInt32(SecondNumericUpDown.Value)) = SeventeenthTextBox.Text
 
     End Sub
 
@@ -240,8 +240,8 @@ Partial Public Class MainForm
 
     Private Sub LoadSecondGroupEntry(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondNumericUpDown.ValueChanged
 
-        SeventeenthTextBox.Text = ActiveCustomer.SecondGroupNames(Convert.ToInt32(SecondNumericUpDown.Value))
-        SeventhTextBox.Text = ActiveCustomer.SecondGroupCodes(Convert.ToInt32(SecondNumericUpDown.Value))
+        SeventeenthTextBox.Text = ActiveCustomer.Pools(Convert.ToInt32(SecondNumericUpDown.Value))
+        SeventhTextBox.Text = ActiveCustomer.Services(Convert.ToInt32(SecondNumericUpDown.Value))
         FifthLabel2.Text = SecondNumericUpDown.Value
 
         Call UpdateHighlightColors()
@@ -270,7 +270,7 @@ Partial Public Class MainForm
 
         ' Volume_Main = 2 is the mode with decimals. Values under 25 keep two places, and larger
         ' ones are rounded to a whole number.
-        If SecondaryProfile.VolumeKind.Volume_Main = 2 Then
+        If SecondaryProfile.MainParameters.Volume_Main = 2 Then
             If FourthTextBox.Text <> "" Then
                 Try
                     If CDec(FourthTextBox.Text) < 25 Then
@@ -300,7 +300,7 @@ Partial Public Class MainForm
     Private Sub ValidateAmountKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles FourthTextBox.KeyPress
 
         'all volumes with two decimal separators
-        If SecondaryProfile.VolumeKind.Volume_Main = 2 Then
+        If SecondaryProfile.MainParameters.Volume_Main = 2 Then
             If ((Asc(e.KeyChar) < 48) Or (Asc(e.KeyChar) > 57)) And Not (Asc(e.KeyChar) = 8) Then
                 If Not (e.KeyChar = ReportTitle) And Not (e.KeyChar = ReportFooter) Then
                     e.Handled = True
@@ -331,7 +331,7 @@ Partial Public Class MainForm
 
     Private Sub ApplyAmountToGroups(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthTextBox.LostFocus
 
-        If SecondaryProfile.VolumeKind.Volume_Main = 2 Then
+        If SecondaryProfile.MainParameters.Volume_Main = 2 Then
             If FourthTextBox.Text <> "" Then
                 ' Every ReportFooter character becomes ReportTitle, so the conversions below see a
                 ' single separator form.
@@ -414,7 +414,7 @@ Partial Public Class MainForm
 
     Private Sub SaveThirdGroupName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EighteenthTextBox.TextChanged
 
-        ActiveCustomer.ThirdGroupNames(Convert.ToInt32(ThirdNumericUpDown.Value)) = EighteenthTextBox.Text
+        ActiveCustomer.Contacts(Convert.ToInt32(ThirdNumericUpDown.Value)) = EighteenthTextBox.Text
 
     End Sub
 
@@ -426,8 +426,8 @@ Partial Public Class MainForm
 
     Private Sub LoadThirdGroupEntry(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThirdNumericUpDown.ValueChanged
 
-        EighteenthTextBox.Text = ActiveCustomer.ThirdGroupNames(Convert.ToInt32(ThirdNumericUpDown.Value))
-        FourteenthTextBox.Text = ActiveCustomer.ThirdGroupCodes(Convert.ToInt32(ThirdNumericUpDown.Value))
+        EighteenthTextBox.Text = ActiveCustomer.Contacts(Convert.ToInt32(ThirdNumericUpDown.Value))
+        FourteenthTextBox.Text = ActiveCustomer.Invoices(Convert.ToInt32(ThirdNumericUpDown.Value))
         SixthLabel2.Text = ThirdNumericUpDown.Value
 
         Call UpdateHighlightColors()
@@ -455,7 +455,7 @@ Partial Public Class MainForm
 
     Private Sub SaveFourthGroupName(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NineteenthTextBox.TextChanged
 
-        ActiveCustomer.FourthGroupNames(Convert.ToInt32(FourthNumericUpDown.Value)) = NineteenthTextBox.Text
+        ActiveCustomer.Payments(Convert.ToInt32(FourthNumericUpDown.Value)) = NineteenthTextBox.Text
 
     End Sub
 
@@ -468,8 +468,8 @@ Partial Public Class MainForm
 
     Private Sub LoadFourthGroupEntry(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthNumericUpDown.ValueChanged
 
-        NineteenthTextBox.Text = ActiveCustomer.FourthGroupNames(Convert.ToInt32(FourthNumericUpDown.Value))
-        FifteenthTextBox.Text = ActiveCustomer.FourthGroupCodes(Convert.ToInt32(FourthNumericUpDown.Value))
+        NineteenthTextBox.Text = ActiveCustomer.Payments(Convert.ToInt32(FourthNumericUpDown.Value))
+        FifteenthTextBox.Text = ActiveCustomer.Receipts(Convert.ToInt32(FourthNumericUpDown.Value))
         SeventhLabel2.Text = FourthNumericUpDown.Value
 
         Call UpdateHighlightColors()
@@ -494,21 +494,21 @@ Partial Public Class MainForm
         If App.Forms.MemoForm.Visible Then Exit Sub
 
         ' An Id below 1 means no customer is selected.
-        If ActiveCustomer.Id < 1 Then
+        If ActiveCustomer.CustomerId < 1 Then
             Call CloseOpenForms()
             MessageBox.Show(GetLocalizedString("M102"), GetLocalizedString("M101"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        ElseIf ActiveCustomer.Id > 0 Then
+        ElseIf ActiveCustomer.CustomerId > 0 Then
 
             App.Forms.MemoForm.TopMost = True
 
             'info
-            App.Forms.MemoForm.Text = GetLocalizedString("T0647", "|1", ActiveCustomer.Id)
+            App.Forms.MemoForm.Text = GetLocalizedString("T0647", "|1", ActiveCustomer.CustomerId)
 
             ' place there window
-            App.Forms.MemoForm.Left = App.Forms.MainForm5.Left + Me.Left + 505 * ZoomFactor
+            App.Forms.MemoForm.Left = App.Forms.MainForm3.Left + Me.Left + 505 * ZoomFactor
             ' The editor is placed relative to both windows, with its offsets scaled by ZoomFactor
             ' and ScaleFactor.
-            App.Forms.MemoForm.Top = App.Forms.MainForm5.Top + Me.Top + 190 * ScaleFactor
+            App.Forms.MemoForm.Top = App.Forms.MainForm3.Top + Me.Top + 190 * ScaleFactor
 
             'show information window
             App.Forms.MemoForm.Show()
@@ -547,7 +547,7 @@ Partial Public Class MainForm
 
     Private Sub SaveFifthGroupNote(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstTextBox.TextChanged
 
-        ActiveCustomer.FifthGroupNotes(Convert.ToInt32(FirstNumericUpDown2.Value)) = FirstTextBox.Text
+        ActiveCustomer.Tags(Convert.ToInt32(FirstNumericUpDown2.Value)) = FirstTextBox.Text
 
     End Sub
 
@@ -572,7 +572,7 @@ Partial Public Class MainForm
 
     Private Sub SaveFifthGroupValue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondTextBox.TextChanged
 
-        ActiveCustomer.FifthGroupValues(Convert.ToInt32(FirstNumericUpDown2.Value)) = SecondTextBox.Text
+        ActiveCustomer.Emails(Convert.ToInt32(FirstNumericUpDown2.Value)) = SecondTextBox.Text
 
     End Sub
 
@@ -584,8 +584,8 @@ Partial Public Class MainForm
 
     Private Sub LoadFifthGroupEntry(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstNumericUpDown2.ValueChanged
 
-        FirstTextBox.Text = ActiveCustomer.FifthGroupNotes(Convert.ToInt32(FirstNumericUpDown2.Value))
-        SecondTextBox.Text = ActiveCustomer.FifthGroupValues(Convert.ToInt32(FirstNumericUpDown2.Value))
+        FirstTextBox.Text = ActiveCustomer.Tags(Convert.ToInt32(FirstNumericUpDown2.Value))
+        SecondTextBox.Text = ActiveCustomer.Emails(Convert.ToInt32(FirstNumericUpDown2.Value))
         ThirdLabel.Text = FirstNumericUpDown2.Value
 
         Call UpdateHighlightColors()
@@ -618,7 +618,7 @@ Partial Public Class MainForm
 
     Private Sub SaveFirstGroupCode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SixthTextBox.TextChanged
 
-        ActiveCustomer.FirstGroupCodes(Convert.ToInt32(FirstNumericUpDown.Value)) = SixthTextBox.Text
+        ActiveCustomer.Phones(Convert.ToInt32(FirstNumericUpDown.Value)) = SixthTextBox.Text
 
     End Sub
 
@@ -643,7 +643,7 @@ Partial Public Class MainForm
 
     Private Sub SaveSecondGroupCode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeventhTextBox.TextChanged
 
-        ActiveCustomer.SecondGroupCodes(Convert.ToInt32(SecondNumericUpDown.Value)) = SeventhTextBox.Text
+        ActiveCustomer.Services(Convert.ToInt32(SecondNumericUpDown.Value)) = SeventhTextBox.Text
 
     End Sub
 
@@ -668,7 +668,7 @@ Partial Public Class MainForm
 
     Private Sub SaveThirdGroupCode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourteenthTextBox.TextChanged
 
-        ActiveCustomer.ThirdGroupCodes(Convert.ToInt32(ThirdNumericUpDown.Value)) = FourteenthTextBox.Text
+        ActiveCustomer.Invoices(Convert.ToInt32(ThirdNumericUpDown.Value)) = FourteenthTextBox.Text
 
     End Sub
 
@@ -690,7 +690,7 @@ Partial Public Class MainForm
 
     Private Sub SaveFourthGroupCode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FifteenthTextBox.TextChanged
 
-        ActiveCustomer.FourthGroupCodes(Convert.ToInt32(FourthNumericUpDown.Value)) = FifteenthTextBox.Text
+        ActiveCustomer.Receipts(Convert.ToInt32(FourthNumericUpDown.Value)) = FifteenthTextBox.Text
 
     End Sub
 

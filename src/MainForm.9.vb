@@ -12,7 +12,7 @@ Partial Public Class MainForm
         ' removed before the new pool's note is loaded.
         If PoolMemoForm.Created Then
 
-            Dim str_ID As String = "PM" + Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerNumber, PoolMemoForm.PoolIndex) + ".txt"
+            Dim str_ID As String = "PM" + Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, PoolMemoForm.PoolIndex) + ".txt"
             ' The file is overwritten, not appended. Text of only spaces matches neither branch,
             ' so that file is left as it is.
             If Not PoolMemoForm.PoolMemoText.Text.Trim = "" And PoolSettings.IsSaltPool Then
@@ -41,13 +41,13 @@ Partial Public Class MainForm
             ' PoolIndex is updated here so the next switch saves under this pool.
             PoolMemoForm.PoolIndex = frmID
 
-            Dim str_IDG As String = "PM" + Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerNumber, frmID) + ".txt"
+            Dim str_IDG As String = "PM" + Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, frmID) + ".txt"
 
             Try
 
                 PoolMemoForm.Text = Utilities.GetLocalizedString( _
                     "T0648", _
-                    "|1", PoolSettings.ActiveCustomer.CustomerNumber, _
+                    "|1", PoolSettings.ActiveCustomer.CustomerId, _
                     "|2", PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Number)
 
                 ' A missing or unreadable note file gives an empty memo.
@@ -73,13 +73,13 @@ Partial Public Class MainForm
         LoadPoolDetails(SecondNumericUpDown2.Value)
 
         ' This shows position over count, for example "3 / 7".
-        TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
+        TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
 
         ' Each dependent window refreshes in its own Try, so one failure does not stop the others.
         Try
-            If My.Forms.MainForm.Created Then
+            If My.Forms.AnalysesTableForm.Created Then
                 ' The grid is emptied first so refilling starts from no rows.
-                My.Forms.MainForm.ResultsGrid.Rows.Clear()
+                My.Forms.AnalysesTableForm.DataGrid.Rows.Clear()
                 PopulateResultsGrid()
             End If
         Catch
@@ -88,7 +88,7 @@ Partial Public Class MainForm
 
         Try
             If PoolSettings.IsExporting Then
-                ChemicalListForm.PopulateList()
+                PoolChemistryForm.LoadPoolRecords()
             End If
         Catch ex As Exception
 
@@ -96,7 +96,7 @@ Partial Public Class MainForm
 
         Try
             If PoolSettings.IsChanged Then
-                AcidDemandForm.UpdateValues()
+                AcidDemandForm.ApplyLocalizedText()
             End If
         Catch ex As Exception
 
@@ -104,7 +104,7 @@ Partial Public Class MainForm
 
         Try
             If PoolSettings.IsSelected Then
-                ChlorineDosageForm.RefreshData()
+                ChlorineDosageForm.UpdateSummaryLabels()
             End If
         Catch ex As Exception
 
@@ -112,7 +112,7 @@ Partial Public Class MainForm
 
         Try
             If PoolSettings.IsHidden Then
-                PrintForm.RefreshData()
+                SaltChlorinationForm.DisplayData()
             End If
         Catch ex As Exception
 
@@ -120,8 +120,8 @@ Partial Public Class MainForm
 
         Try
             If PoolSettings.IsReadOnly Then
-                ExportForm.ResetFields()
-                ExportForm.RefreshData()
+                MainForm4.ResetFields()
+                MainForm4.RefreshData()
             End If
         Catch ex As Exception
 
@@ -218,11 +218,11 @@ Partial Public Class MainForm
 
     Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
 
-        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
 
             ' Only pools with a positive Token are recorded in SelectedRows. The list is 1-based
             ' and slot 0 stays unused.
-            If SecondNumericUpDown2.Value <= PoolSettings.ActiveCustomer.PoolCount _
+            If SecondNumericUpDown2.Value <= PoolSettings.ActiveCustomer.ZipCode _
                 AndAlso PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Token > 0 Then
 
                 CurrentIndex = CurrentIndex + 1
@@ -230,7 +230,7 @@ Partial Public Class MainForm
                 SelectedRows(CurrentIndex) = PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Token
 
                 Dim frID As Object = PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Number
-                Dim str_ID As String = "PM" + Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerNumber, frID) + ".txt"
+                Dim str_ID As String = "PM" + Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, frID) + ".txt"
 
                 ' The note file is renamed with a Del prefix, not deleted. If the rename fails,
                 ' for example when there is no note, the path is not recorded and the count is not
@@ -253,59 +253,59 @@ Partial Public Class MainForm
 
             ' Deleting a middle pool shifts the later profiles down one slot. Deleting 2 of 4
             ' copies 3 to 2 and 4 to 3, then the count becomes 3.
-            If SecondNumericUpDown2.Value < PoolSettings.ActiveCustomer.PoolCount Then
+            If SecondNumericUpDown2.Value < PoolSettings.ActiveCustomer.ZipCode Then
 
-                For i As Integer = CInt(SecondNumericUpDown2.Value) To PoolSettings.ActiveCustomer.PoolCount - 1
+                For i As Integer = CInt(SecondNumericUpDown2.Value) To PoolSettings.ActiveCustomer.ZipCode - 1
                     PoolSettings.CustomerProfiles(i) = PoolSettings.CustomerProfiles(i + 1)
                 Next
-                PoolSettings.ActiveCustomer.PoolCount = PoolSettings.ActiveCustomer.PoolCount - 1
+                PoolSettings.ActiveCustomer.ZipCode = PoolSettings.ActiveCustomer.ZipCode - 1
 
                 ' ReDim Preserve keeps slots 0 to PoolCount, which drops the now duplicated last
                 ' slot.
-                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
+                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
 
                 ' Value moves to 1 before Maximum shrinks, so it stays inside the range. If Value
                 ' was already 1 no ValueChanged fires, which is why LoadPoolDetails(1) is also
                 ' called directly below.
                 SecondNumericUpDown2.Value = 1
-                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
+                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
 
-                If PoolSettings.IsExporting Then ChemicalListForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
+                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
 
                 ThirdTextBox2.Text = ""
                 FourthTextBox.Text = ""
                 FifthTextBox.Text = ""
                 LoadPoolDetails(1)
-                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
+                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
 
-            ElseIf SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.PoolCount And PoolSettings.ActiveCustomer.PoolCount > 1 Then
+            ElseIf SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.ZipCode And PoolSettings.ActiveCustomer.ZipCode > 1 Then
 
-                PoolSettings.ActiveCustomer.PoolCount = PoolSettings.ActiveCustomer.PoolCount - 1
+                PoolSettings.ActiveCustomer.ZipCode = PoolSettings.ActiveCustomer.ZipCode - 1
 
-                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
+                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
 
                 SecondNumericUpDown2.Value = 1
-                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
+                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
 
-                If PoolSettings.IsExporting Then ChemicalListForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
+                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
 
                 ThirdTextBox2.Text = ""
                 FourthTextBox.Text = ""
                 FifthTextBox.Text = ""
                 LoadPoolDetails(1)
-                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
+                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
 
             ElseIf SecondNumericUpDown2.Value = 1 Then
 
-                PoolSettings.ActiveCustomer.PoolCount = 1
+                PoolSettings.ActiveCustomer.ZipCode = 1
 
                 ' ReDim without Preserve discards every profile.
-                ReDim PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
+                ReDim PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
 
                 SecondNumericUpDown2.Value = 1
-                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
+                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
 
-                If PoolSettings.IsExporting Then ChemicalListForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
+                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
 
                 ThirdTextBox2.Text = ""
                 FourthTextBox.Text = ""
@@ -314,7 +314,7 @@ Partial Public Class MainForm
 
                 ReDim PoolSettings.CustomerProfiles(1)
 
-                PoolSettings.ActiveCustomer.PoolCount = 1
+                PoolSettings.ActiveCustomer.ZipCode = 1
 
                 ' Created is parsed back from the box text, so it holds today's date as the box
                 ' shows it.
@@ -324,7 +324,7 @@ Partial Public Class MainForm
                 NoteTextBox.Text = "1"
                 PoolSettings.CustomerProfiles(1).Number = 1
 
-                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
+                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
 
             End If
 
@@ -354,7 +354,7 @@ Partial Public Class MainForm
     Private Sub ResultsButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         ' With no customer chosen, open forms are closed and a warning is shown instead.
-        If PoolSettings.ActiveCustomer.CustomerNumber < 1 Then
+        If PoolSettings.ActiveCustomer.CustomerId < 1 Then
 
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M113"), Utilities.GetLocalizedString("M101"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -363,11 +363,11 @@ Partial Public Class MainForm
 
         End If
 
-        My.Forms.MainForm.Left = CInt(MainForm5.Left + Me.Left + Me.Width / 2 - My.Forms.MainForm.Width / 2)
-        My.Forms.MainForm.Top = CInt(MainForm5.Top + Me.Top + 87 + Me.Height / 2 - My.Forms.MainForm.Height / 2)
+        My.Forms.AnalysesTableForm.Left = CInt(MainForm3.Left + Me.Left + Me.Width / 2 - My.Forms.AnalysesTableForm.Width / 2)
+        My.Forms.AnalysesTableForm.Top = CInt(MainForm3.Top + Me.Top + 87 + Me.Height / 2 - My.Forms.AnalysesTableForm.Height / 2)
 
-        My.Forms.MainForm.TopMost = True
-        My.Forms.MainForm.Show()
+        My.Forms.AnalysesTableForm.TopMost = True
+        My.Forms.AnalysesTableForm.Show()
 
         PopulateResultsGrid()
 
@@ -378,7 +378,7 @@ Partial Public Class MainForm
         ' A second click while the memo is shown does nothing.
         If PoolMemoForm.Visible Then Exit Sub
 
-        If PoolSettings.ActiveCustomer.CustomerNumber < 1 Then
+        If PoolSettings.ActiveCustomer.CustomerId < 1 Then
 
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M114"), Utilities.GetLocalizedString("M101"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -389,19 +389,19 @@ Partial Public Class MainForm
 
         ' The memo opens only when a customer, pool Number, name and a positive Balance are all
         ' present.
-        If PoolSettings.ActiveCustomer.CustomerNumber > 0 And PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Number > 0 _
+        If PoolSettings.ActiveCustomer.CustomerId > 0 And PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Number > 0 _
             And Not PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Name = "" And PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Balance > 0 Then
 
             PoolMemoForm.TopMost = True
 
             PoolMemoForm.Text = Utilities.GetLocalizedString( _
                 "T0648", _
-                "|1", PoolSettings.ActiveCustomer.CustomerNumber, _
+                "|1", PoolSettings.ActiveCustomer.CustomerId, _
                 "|2", PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Number)
 
             ' The offset is scaled by ZoomFactor and ScaleFactor.
-            PoolMemoForm.Left = MainForm5.Left + Me.Left + 390 * PoolSettings.ZoomFactor
-            PoolMemoForm.Top = MainForm5.Top + Me.Top + 470 * PoolSettings.ScaleFactor
+            PoolMemoForm.Left = MainForm3.Left + Me.Left + 390 * PoolSettings.ZoomFactor
+            PoolMemoForm.Top = MainForm3.Top + Me.Top + 470 * PoolSettings.ScaleFactor
 
             PoolMemoForm.Show()
 
@@ -423,11 +423,11 @@ Partial Public Class MainForm
     Private Sub LogoPictureBox_Click(sender As Object, e As EventArgs) Handles LogoPictureBox.Click
 
         ' A negative Total matches neither branch and changes nothing.
-        If PoolSettings.CurrentCounters.Total >= 1 Then
+        If PoolSettings.CurrentCounters.DoseCount15 >= 1 Then
             LogoPictureBox.Visible = False
             PageLabel.Visible = True
             PageComboBox.Visible = True
-        ElseIf PoolSettings.CurrentCounters.Total = 0 Then
+        ElseIf PoolSettings.CurrentCounters.DoseCount15 = 0 Then
             PageLabel.Visible = False
             PageComboBox.Visible = False
             Dim pt As New Point(686, 529)
@@ -490,8 +490,8 @@ Partial Public Class MainForm
 
         If Me.Visible Then
             ' The description is restored only when the customer has records.
-            If PoolSettings.ActiveCustomer.RecordCount > 0 Then
-                SelectionComboBox.Text = PoolSettings.ActiveCustomer.Description
+            If PoolSettings.ActiveCustomer.AccountNumber > 0 Then
+                SelectionComboBox.Text = PoolSettings.ActiveCustomer.State2
             End If
         End If
 

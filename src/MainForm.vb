@@ -11,18 +11,18 @@ Partial Public Class MainForm
     ''' </summary>
     Public Sub ShowCustomerDetails()
         FirstInputBox.Text = CStr(PoolSettings.ActiveCustomer.CustomerId)
-        SecondInputBox.Text = CStr(PoolSettings.ActiveCustomer.VisitDate)
-        MainTextBox.Text = PoolSettings.ActiveCustomer.CustomerName
-        FifthTextBox2.Text = PoolSettings.ActiveCustomer.ContactPerson
-        SelectionComboBox.Text = PoolSettings.ActiveCustomer.Salutation
-        FourthTextBox2.Text = PoolSettings.ActiveCustomer.HouseNumber
-        ThirdTextBox.Text = PoolSettings.ActiveCustomer.Street
-        ThirteenthTextBox.Text = PoolSettings.ActiveCustomer.Phone
-        EighthTextBox.Text = PoolSettings.ActiveCustomer.Mobile
-        NinthTextBox.Text = PoolSettings.ActiveCustomer.PostalCode
-        TenthTextBox.Text = PoolSettings.ActiveCustomer.City
-        EleventhTextBox.Text = PoolSettings.ActiveCustomer.Email
-        TwelfthTextBox.Text = PoolSettings.ActiveCustomer.Remarks
+        SecondInputBox.Text = CStr(PoolSettings.ActiveCustomer.CreatedOn)
+        MainTextBox.Text = PoolSettings.ActiveCustomer.Street2
+        FifthTextBox2.Text = PoolSettings.ActiveCustomer.City2
+        SelectionComboBox.Text = PoolSettings.ActiveCustomer.State2
+        FourthTextBox2.Text = PoolSettings.ActiveCustomer.Phone2
+        ThirdTextBox.Text = PoolSettings.ActiveCustomer.Mobile
+        ThirteenthTextBox.Text = PoolSettings.ActiveCustomer.Fax2
+        EighthTextBox.Text = PoolSettings.ActiveCustomer.Email
+        NinthTextBox.Text = PoolSettings.ActiveCustomer.Website
+        TenthTextBox.Text = PoolSettings.ActiveCustomer.Company2
+        EleventhTextBox.Text = PoolSettings.ActiveCustomer.Contact
+        TwelfthTextBox.Text = PoolSettings.ActiveCustomer.Notes
         ' Setting Maximum below the current Value lowers Value to the new maximum, so the labels
         ' below never show a number above 5, or above 3 for the fourth spinner.
         FirstNumericUpDown.Maximum = 5
@@ -37,16 +37,16 @@ Partial Public Class MainForm
         SeventhLabel2.Text = CStr(FourthNumericUpDown.Value)
         ' Only slot 1 of each value array is shown; the backup copies those arrays from slot 1 for
         ' the first eight, so slot 1 is the first one in use.
-        FirstTextBox.Text = PoolSettings.ActiveCustomer.FirstValues(1)
-        SecondTextBox.Text = PoolSettings.ActiveCustomer.SecondValues(1)
-        SixteenthTextBox.Text = PoolSettings.ActiveCustomer.ThirdValues(1)
-        SixthTextBox.Text = PoolSettings.ActiveCustomer.FourthValues(1)
-        SeventeenthTextBox.Text = PoolSettings.ActiveCustomer.FifthValues(1)
-        SeventhTextBox.Text = PoolSettings.ActiveCustomer.SixthValues(1)
-        EighteenthTextBox.Text = PoolSettings.ActiveCustomer.SeventhValues(1)
-        FourteenthTextBox.Text = PoolSettings.ActiveCustomer.EighthValues(1)
-        NineteenthTextBox.Text = PoolSettings.ActiveCustomer.NinthValues(1)
-        FifteenthTextBox.Text = PoolSettings.ActiveCustomer.TenthValues(1)
+        FirstTextBox.Text = PoolSettings.ActiveCustomer.Tags(1)
+        SecondTextBox.Text = PoolSettings.ActiveCustomer.Emails(1)
+        SixteenthTextBox.Text = PoolSettings.ActiveCustomer.Addresses(1)
+        SixthTextBox.Text = PoolSettings.ActiveCustomer.Phones(1)
+        SeventeenthTextBox.Text = PoolSettings.ActiveCustomer.Pools(1)
+        SeventhTextBox.Text = PoolSettings.ActiveCustomer.Services(1)
+        EighteenthTextBox.Text = PoolSettings.ActiveCustomer.Contacts(1)
+        FourteenthTextBox.Text = PoolSettings.ActiveCustomer.Invoices(1)
+        NineteenthTextBox.Text = PoolSettings.ActiveCustomer.Payments(1)
+        FifteenthTextBox.Text = PoolSettings.ActiveCustomer.Receipts(1)
         UpdateHighlightColors()
         ' A new customer starts at index 0 with a one-element selection array, so nothing from the
         ' previous customer carries over.
@@ -57,7 +57,7 @@ Partial Public Class MainForm
         ' joined by carriage returns: name, then street and house number, then postal code and
         ' city.
         If PoolSettings.IsExporting Then
-            App.Forms.ChemicalListForm.lblCustomer.Text = PoolSettings.ActiveCustomer.CustomerName & vbCr & PoolSettings.ActiveCustomer.Street & " " & PoolSettings.ActiveCustomer.HouseNumber & vbCr & PoolSettings.ActiveCustomer.PostalCode & " " & PoolSettings.ActiveCustomer.City
+            App.Forms.PoolChemistryForm.lblCustomer.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
         End If
     End Sub
 
@@ -68,20 +68,20 @@ Partial Public Class MainForm
     Private Sub SaveCustomerDetails()
         ' CDate throws if the text is not a date in the current culture, and nothing after it is
         ' saved in that case.
-        PoolSettings.ActiveCustomer.VisitDate = CDate(SecondInputBox.Text)
-        PoolSettings.ActiveCustomer.CustomerName = MainTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.ContactPerson = FifthTextBox2.Text.Trim()
+        PoolSettings.ActiveCustomer.CreatedOn = CDate(SecondInputBox.Text)
+        PoolSettings.ActiveCustomer.Street2 = MainTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.City2 = FifthTextBox2.Text.Trim()
         ' The salutation is taken as typed; every other text field is trimmed of leading and
         ' trailing spaces.
-        PoolSettings.ActiveCustomer.Salutation = SelectionComboBox.Text
-        PoolSettings.ActiveCustomer.HouseNumber = FourthTextBox2.Text.Trim()
-        PoolSettings.ActiveCustomer.Street = ThirdTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.Phone = ThirteenthTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.Mobile = EighthTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.PostalCode = NinthTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.City = TenthTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.Email = EleventhTextBox.Text.Trim()
-        PoolSettings.ActiveCustomer.Remarks = TwelfthTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.State2 = SelectionComboBox.Text
+        PoolSettings.ActiveCustomer.Phone2 = FourthTextBox2.Text.Trim()
+        PoolSettings.ActiveCustomer.Mobile = ThirdTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.Fax2 = ThirteenthTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.Email = EighthTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.Website = NinthTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.Company2 = TenthTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.Contact = EleventhTextBox.Text.Trim()
+        PoolSettings.ActiveCustomer.Notes = TwelfthTextBox.Text.Trim()
     End Sub
 
     ''' <summary>
@@ -90,35 +90,35 @@ Partial Public Class MainForm
     ''' </summary>
     Public Sub BackupCustomerData()
         PoolSettings.SelectedCustomer = PoolSettings.ActiveCustomer
-        PoolSettings.SelectedCustomer.SecondValues = New String(5) {}
-        PoolSettings.SelectedCustomer.FirstValues = New String(5) {}
-        PoolSettings.SelectedCustomer.FourthValues = New String(5) {}
-        PoolSettings.SelectedCustomer.ThirdValues = New String(5) {}
-        PoolSettings.SelectedCustomer.SixthValues = New String(5) {}
-        PoolSettings.SelectedCustomer.FifthValues = New String(5) {}
-        PoolSettings.SelectedCustomer.EighthValues = New String(5) {}
-        PoolSettings.SelectedCustomer.SeventhValues = New String(5) {}
-        PoolSettings.SelectedCustomer.TenthValues = New String(3) {}
-        PoolSettings.SelectedCustomer.NinthValues = New String(3) {}
+        PoolSettings.SelectedCustomer.Emails = New String(5) {}
+        PoolSettings.SelectedCustomer.Tags = New String(5) {}
+        PoolSettings.SelectedCustomer.Phones = New String(5) {}
+        PoolSettings.SelectedCustomer.Addresses = New String(5) {}
+        PoolSettings.SelectedCustomer.Services = New String(5) {}
+        PoolSettings.SelectedCustomer.Pools = New String(5) {}
+        PoolSettings.SelectedCustomer.Invoices = New String(5) {}
+        PoolSettings.SelectedCustomer.Contacts = New String(5) {}
+        PoolSettings.SelectedCustomer.Receipts = New String(3) {}
+        PoolSettings.SelectedCustomer.Payments = New String(3) {}
         Dim i As Integer
         For i = 1 To 5
-            PoolSettings.SelectedCustomer.SecondValues(i) = PoolSettings.ActiveCustomer.SecondValues(i)
-            PoolSettings.SelectedCustomer.FirstValues(i) = PoolSettings.ActiveCustomer.FirstValues(i)
-            PoolSettings.SelectedCustomer.FourthValues(i) = PoolSettings.ActiveCustomer.FourthValues(i)
-            PoolSettings.SelectedCustomer.ThirdValues(i) = PoolSettings.ActiveCustomer.ThirdValues(i)
-            PoolSettings.SelectedCustomer.SixthValues(i) = PoolSettings.ActiveCustomer.SixthValues(i)
-            PoolSettings.SelectedCustomer.FifthValues(i) = PoolSettings.ActiveCustomer.FifthValues(i)
-            PoolSettings.SelectedCustomer.EighthValues(i) = PoolSettings.ActiveCustomer.EighthValues(i)
-            PoolSettings.SelectedCustomer.SeventhValues(i) = PoolSettings.ActiveCustomer.SeventhValues(i)
+            PoolSettings.SelectedCustomer.Emails(i) = PoolSettings.ActiveCustomer.Emails(i)
+            PoolSettings.SelectedCustomer.Tags(i) = PoolSettings.ActiveCustomer.Tags(i)
+            PoolSettings.SelectedCustomer.Phones(i) = PoolSettings.ActiveCustomer.Phones(i)
+            PoolSettings.SelectedCustomer.Addresses(i) = PoolSettings.ActiveCustomer.Addresses(i)
+            PoolSettings.SelectedCustomer.Services(i) = PoolSettings.ActiveCustomer.Services(i)
+            PoolSettings.SelectedCustomer.Pools(i) = PoolSettings.ActiveCustomer.Pools(i)
+            PoolSettings.SelectedCustomer.Invoices(i) = PoolSettings.ActiveCustomer.Invoices(i)
+            PoolSettings.SelectedCustomer.Contacts(i) = PoolSettings.ActiveCustomer.Contacts(i)
         Next
         For i = 0 To 3
-            PoolSettings.SelectedCustomer.TenthValues(i) = PoolSettings.ActiveCustomer.TenthValues(i)
-            PoolSettings.SelectedCustomer.NinthValues(i) = PoolSettings.ActiveCustomer.NinthValues(i)
+            PoolSettings.SelectedCustomer.Receipts(i) = PoolSettings.ActiveCustomer.Receipts(i)
+            PoolSettings.SelectedCustomer.Payments(i) = PoolSettings.ActiveCustomer.Payments(i)
         Next
         ' The array has ProfileCount + 1 slots, and slot 0 is never filled. With a ProfileCount of
         ' 0 the loop does not run, and a single empty slot remains.
-        PoolSettings.BackupProfiles = New PoolSettings.CustomerProfile(PoolSettings.ActiveCustomer.ProfileCount) {}
-        For i = 1 To PoolSettings.ActiveCustomer.ProfileCount
+        PoolSettings.BackupProfiles = New PoolSettings.CustomerProfile(PoolSettings.ActiveCustomer.ZipCode) {}
+        For i = 1 To PoolSettings.ActiveCustomer.ZipCode
             PoolSettings.BackupProfiles(i).Balance = PoolSettings.CustomerProfiles(i).Balance
             PoolSettings.BackupProfiles(i).Rate = PoolSettings.CustomerProfiles(i).Rate
             PoolSettings.BackupProfiles(i).Usage = PoolSettings.CustomerProfiles(i).Usage

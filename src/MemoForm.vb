@@ -5,7 +5,7 @@ Public Class MemoForm
     ''' and whitespace-only text leaves it as it was.
     ''' </summary>
     Private Sub MemoForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim msFileName As String = "CM" & PoolSettings.ActiveCustomer.CustomerNumber & ".txt"
+        Dim msFileName As String = "CM" & PoolSettings.ActiveCustomer.CustomerId & ".txt"
 
         If MemoText.Text.Trim <> "" And PoolSettings.MemoChanged Then
             My.Computer.FileSystem.WriteAllText(Application.StartupPath & PoolSettings.ResourceName31 & "\" & msFileName, MemoText.Text, False)
@@ -42,7 +42,7 @@ Public Class MemoForm
 
         Me.Size = New System.Drawing.Size(nRight, nBottom)
         '-----------------------------------------------------------------------------------------------------
-        msFileName = "CM" & PoolSettings.ActiveCustomer.CustomerNumber & ".txt"
+        msFileName = "CM" & PoolSettings.ActiveCustomer.CustomerId & ".txt"
         Try
             MemoText.Text = My.Computer.FileSystem.ReadAllText(Application.StartupPath & PoolSettings.ResourceName31 & "\" & msFileName)
         Catch

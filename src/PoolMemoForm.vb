@@ -10,7 +10,7 @@ Public Class PoolMemoForm
     Public PoolIndex As Integer
 
     Private Sub PoolMemoForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim msFileName As String = "PM" & Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerNumber, PoolIndex) & ".txt"
+        Dim msFileName As String = "PM" & Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, PoolIndex) & ".txt"
 
         ' Whitespace-only text neither saves nor deletes, so the previous file stays.
         If PoolMemoText.Text.Trim <> "" And PoolSettings.IsSaltPool Then
@@ -46,8 +46,8 @@ Public Class PoolMemoForm
 
         Me.Size = New System.Drawing.Size(nRight, nBottom)
         '-----------------------------------------------------------------------------------------------------
-        PoolIndex = PoolSettings.CustomerProfiles(MainForm3.ProfileSelector.Value).PoolIndex
-        msFileName = "PM" & Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerNumber, PoolIndex) & ".txt"
+        PoolIndex = PoolSettings.CustomerProfiles(MainForm.SecondNumericUpDown2.Value).Number
+        msFileName = "PM" & Utilities.BuildCustomerPoolCode(PoolSettings.ActiveCustomer.CustomerId, PoolIndex) & ".txt"
         Try
             PoolMemoText.Text = My.Computer.FileSystem.ReadAllText(Application.StartupPath & PoolSettings.ResourceName31 & "\" & msFileName)
         Catch

@@ -264,28 +264,29 @@ Partial Public Class MainForm
     ''' Removes the display formatting applied on leaving the box, so the user edits a plain number.
     ''' Text that cannot be converted is left unchanged.
     ''' </summary>
-    Private Sub NormalizeAmountInput(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthTextBox.GotFocus
+    Private Sub NormalizeAmountInput(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthTextBox.GotFocus, FifthTextBox.GotFocus
 
         AmountEditing = True
+        Dim box As TextBox = CType(sender, TextBox)
 
         ' Volume_Main = 2 is the mode with decimals. Values under 25 keep two places, and larger
         ' ones are rounded to a whole number.
         If SecondaryProfile.MainParameters.Volume_Main = 2 Then
-            If FourthTextBox.Text <> "" Then
+            If box.Text <> "" Then
                 Try
-                    If CDec(FourthTextBox.Text) < 25 Then
-                        FourthTextBox.Text = Format(CDbl(FourthTextBox.Text), "0.00")
+                    If CDec(box.Text) < 25 Then
+                        box.Text = Format(CDbl(box.Text), "0.00")
                     Else
-                        FourthTextBox.Text = CInt(FourthTextBox.Text)
+                        box.Text = CInt(box.Text)
                     End If
                 Catch
                 End Try
             End If
 
         Else
-            If FourthTextBox.Text <> "" Then
+            If box.Text <> "" Then
                 Try
-                    FourthTextBox.Text = CInt(FourthTextBox.Text)
+                    box.Text = CInt(box.Text)
                 Catch
                 End Try
             End If
@@ -297,7 +298,7 @@ Partial Public Class MainForm
     ''' Lets through only digits and backspace (8), plus the two separator characters in decimal
     ''' mode. It then rejects the key if the text with the key added cannot be converted.
     ''' </summary>
-    Private Sub ValidateAmountKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles FourthTextBox.KeyPress
+    Private Sub ValidateAmountKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles FourthTextBox.KeyPress, FifthTextBox.KeyPress
 
         'all volumes with two decimal separators
         If SecondaryProfile.MainParameters.Volume_Main = 2 Then
@@ -321,7 +322,7 @@ Partial Public Class MainForm
                 Dim DoubleValue As Double
                 ' The key is tried at the end of the text, wherever the caret is. Only the
                 ' exception matters here, and the value itself is discarded.
-                DoubleValue = ReplaceConfiguredSeparator(FourthTextBox.Text & e.KeyChar)
+                DoubleValue = ReplaceConfiguredSeparator(CType(sender, TextBox).Text & e.KeyChar)
             End If
         Catch
             e.Handled = True
@@ -388,9 +389,70 @@ Partial Public Class MainForm
             End If
         End If
 
+        ' The volume shown is the pool's volume; an emptied box stores 0.
+        CustomerProfiles(SecondNumericUpDown2.Value).Balance = If(FourthTextBox.Text = "", 0, CDec(FourthTextBox.Text))
+
         ' Cleared on every exit path, including when the box was empty.
         AmountEditing = False
 
+    End Sub
+
+    ''' <summary>
+    ''' The filter-capacity twin of ApplyAmountToGroups: the rate is checked against the rate
+    ''' ranges, RateStep and RateCap (in hundredths for Volume_Main = 2), moves its slider and is
+    ''' stored as the pool's Rate.
+    ''' </summary>
+    Private Sub ApplyRateToGroups(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FifthTextBox.LostFocus
+
+        Dim scale As Single = If(SecondaryProfile.MainParameters.Volume_Main = 2, 100, 1)
+        If FifthTextBox.Text <> "" Then
+            FifthTextBox.Text = Replace(FifthTextBox.Text, ReportFooter, ReportTitle, 1, -1, CompareMethod.Binary)
+            Dim rate As Single = CSng(FifthTextBox.Text) * scale
+            If (rate > RateMaximums(1)) And (rate <= RateMaximums(2)) Then
+                FirstOptionButton.Checked = True
+                DetailScrollBar.Value = CInt(rate)
+            ElseIf (rate <= RateMinimums(2)) And (rate >= RateMinimums(1)) Then
+                SecondOptionButton.Checked = True
+                ValueScrollBar.Value = CInt(rate)
+            End If
+            If rate >= RateStep And rate <= RateCap Then
+                FifthTextBox.Text = Format(rate / scale, If(scale = 100 And rate < 2500, "#,##0.00", "#,##0"))
+            Else
+                FifthTextBox.Text = ""
+            End If
+        End If
+        CustomerProfiles(SecondNumericUpDown2.Value).Rate = If(FifthTextBox.Text = "", 0, CDec(FifthTextBox.Text))
+        AmountEditing = False
+
+    End Sub
+
+    ''' <summary>
+    ''' The sliders write their value into the volume or filter-capacity box, scaled and formatted
+    ''' as the boxes show it, and store it in the pool.
+    ''' </summary>
+    Private Sub VolumeSlider_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles ValueScrollBar2.Scroll, PageScrollBar.Scroll
+        Dim scale As Single = If(SecondaryProfile.MainParameters.Volume_Main = 2, 100, 1)
+        FourthTextBox.Text = Format(e.NewValue / scale, If(scale = 100 And e.NewValue < 2500, "#,##0.00", "#,##0"))
+        CustomerProfiles(SecondNumericUpDown2.Value).Balance = CDec(e.NewValue / scale)
+    End Sub
+
+    Private Sub RateSlider_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles ValueScrollBar.Scroll, DetailScrollBar.Scroll
+        Dim scale As Single = If(SecondaryProfile.MainParameters.Volume_Main = 2, 100, 1)
+        FifthTextBox.Text = Format(e.NewValue / scale, If(scale = 100 And e.NewValue < 2500, "#,##0.00", "#,##0"))
+        CustomerProfiles(SecondNumericUpDown2.Value).Rate = CDec(e.NewValue / scale)
+    End Sub
+
+    ''' <summary>
+    ''' Each pair of range radios shows the slider of its range and hides the other.
+    ''' </summary>
+    Private Sub VolumeRange_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstRadioButton.CheckedChanged
+        ValueScrollBar2.Visible = FirstRadioButton.Checked
+        PageScrollBar.Visible = Not FirstRadioButton.Checked
+    End Sub
+
+    Private Sub RateRange_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondOptionButton.CheckedChanged
+        ValueScrollBar.Visible = SecondOptionButton.Checked
+        DetailScrollBar.Visible = Not SecondOptionButton.Checked
     End Sub
 
 #End Region

@@ -333,6 +333,26 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
+    ''' Adds an empty pool after the last one, once the shown pool has a description and a volume,
+    ''' with the next free pool number and today's date, and moves the spinner onto it.
+    ''' </summary>
+    Private Sub AddPoolButton_Click(sender As Object, e As EventArgs) Handles NextButton.Click
+
+        If FourthTextBox.Focused = True Or FifthTextBox.Focused Then FirstComboBox.Focus()
+        If Not ValidatePoolEntry() Then Exit Sub
+
+        PoolSettings.ActiveCustomer.ZipCode = PoolSettings.ActiveCustomer.ZipCode + 1
+        ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
+        PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode).Number = CInt(GetNextProfileNumber())
+        PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode).Created = DateTime.Now.Date
+
+        SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+        If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+        SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.ZipCode
+
+    End Sub
+
+    ''' <summary>
     ''' NoteTextBox and ValueTextBox refuse all typing. They are set only from code.
     ''' </summary>
     Private Sub NoteTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles NoteTextBox.KeyDown

@@ -436,14 +436,14 @@ MessageBoxDefaultButton.Button1)
         myPath.CloseFigure()
         Me.WarningLabel.Region = New Region(myPath)
         Me.WarningLabel.Text = Utilities.GetLocalizedString("T0302")
-        If PoolSettings.CurrentOptions.ShowDates Then
+        If PoolSettings.CurrentOptions.ShowTotals Then
             Me.WarningLabel.Text += (vbCr + Utilities.GetLocalizedString("T0303"))
         End If
-        If PoolSettings.CurrentOptions.ShowTotals Then
+        If PoolSettings.CurrentOptions.ShowNotes Then
             Me.WarningLabel.Text += (vbCr + Utilities.GetLocalizedString("T0304", New String() {"|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)}))
         End If
 
-        If PoolSettings.CurrentOptions.ShowDates = True Or PoolSettings.CurrentOptions.ShowTotals = True Then
+        If PoolSettings.CurrentOptions.ShowTotals = True Or PoolSettings.CurrentOptions.ShowNotes = True Then
             Me.WarningLabel.Visible = True
         End If
 
@@ -538,7 +538,7 @@ MessageBoxDefaultButton.Button1)
                 End If
                 If Me.DataGrid.Item(9, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
                     PoolSettings.DefaultGeometry.Capacity = CType(Me.DataGrid.Item(9, Me.DataGrid.CurrentCell.RowIndex).Value, Single)
-                ElseIf PoolSettings.CurrentOptions.ShowDates Then
+                ElseIf PoolSettings.CurrentOptions.ShowTotals Then
                     PoolSettings.DefaultGeometry.Capacity = -1
                 End If
                 If Me.DataGrid.Item(10, Me.DataGrid.CurrentCell.RowIndex).Value <> "" Then
@@ -560,10 +560,10 @@ MessageBoxDefaultButton.Button1)
                 Dim stCalcDataBy As String
                 ' 1000 is passed as TDS only when UseDefaultTds is on and the cell is empty;
                 ' otherwise the -1 goes through.
-                If PoolSettings.CurrentOptions.ShowTotals = True And PoolSettings.DefaultGeometry.Corners = -1 Then
-                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowDates, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
+                If PoolSettings.CurrentOptions.ShowNotes = True And PoolSettings.DefaultGeometry.Corners = -1 Then
+                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
                 Else
-                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowDates, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
+                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
                 End If
 
                 ' The comparison converts the formatted text to a number, so a result of -1000
@@ -918,12 +918,12 @@ MessageBoxDefaultButton.Button1)
         Me.PrintTitle += Utilities.GetLocalizedString("T0263", New String() {"|1", PoolSettings.CustomerProfiles(My.Forms.MainForm.SecondNumericUpDown2.Value).Number.ToString})
         PrintTitle += PoolSettings.SpaceText + "(" & PoolSettings.CustomerProfiles(My.Forms.MainForm.SecondNumericUpDown2.Value).Name & ")"
 
-        If PoolSettings.CurrentOptions.ShowDates = True Or PoolSettings.CurrentOptions.ShowTotals = True Then
+        If PoolSettings.CurrentOptions.ShowTotals = True Or PoolSettings.CurrentOptions.ShowNotes = True Then
             PrintTitle += vbCrLf + Utilities.GetLocalizedString("T0302")
-            If PoolSettings.CurrentOptions.ShowDates = True Then
+            If PoolSettings.CurrentOptions.ShowTotals = True Then
                 PrintTitle += (vbCrLf + Utilities.GetLocalizedString("T0303"))
             End If
-            If PoolSettings.CurrentOptions.ShowTotals = True Then
+            If PoolSettings.CurrentOptions.ShowNotes = True Then
                 PrintTitle += (vbCrLf + Utilities.GetLocalizedString("T0304", New String() {"|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)}))
             End If
         End If

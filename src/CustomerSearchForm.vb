@@ -212,8 +212,8 @@ Partial Public Class CustomerSearchForm
             End Try
             Try
                 If PoolSettings.IsReadOnly Then
-                    MainForm4.ClearDisplay()
-                    MainForm4.RefreshDisplay()
+                    MainForm4.ClearResult()
+                    MainForm4.RefreshSummary()
                 End If
             Catch ex As Exception
             End Try

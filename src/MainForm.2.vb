@@ -289,8 +289,8 @@ Partial Public Class MainForm
             End If
             If PoolSettings.IsReadOnly Then
                 ' ClearData runs before RefreshData.
-                Call My.Forms.MainForm4.ClearData()
-                Call My.Forms.MainForm4.RefreshData()
+                Call My.Forms.MainForm4.ClearResult()
+                Call My.Forms.MainForm4.RefreshSummary()
             End If
 
             ' The backup runs after all record writes and counter writes.

@@ -165,7 +165,7 @@ Partial Public Class MainForm
                     End If
                     If My.Forms.AnalysesTableForm.DataGrid.Item(9, RecordCount - 1).Value <> "" Then
                         PoolSettings.DefaultGeometry.Capacity = CInt(CSng(My.Forms.AnalysesTableForm.DataGrid.Item(9, RecordCount - 1).Value))
-                    Else : If PoolSettings.CurrentOptions.ShowDates = True Then
+                    Else : If PoolSettings.CurrentOptions.ShowTotals = True Then
                             PoolSettings.DefaultGeometry.Capacity = -1
                         End If
                     End If
@@ -191,9 +191,9 @@ Partial Public Class MainForm
                     Dim l_TotalCO3 As String
                     ' With UseDefaultTds on and no TDS reading, a TDS of 1000 is passed in its
                     ' place.
-                    If PoolSettings.CurrentOptions.ShowTotals = True And PoolSettings.DefaultGeometry.Corners = -1 Then
-                        l_TotalCO3 = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowDates, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
-                    Else : l_TotalCO3 = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowDates, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
+                    If PoolSettings.CurrentOptions.ShowNotes = True And PoolSettings.DefaultGeometry.Corners = -1 Then
+                        l_TotalCO3 = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
+                    Else : l_TotalCO3 = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
                     End If
                     ' The string result is compared numerically here, so "-1000.00" matches; a
                     ' -1000 result from the calculation shows as an empty cell.

@@ -58,7 +58,7 @@ Partial Public Class MainForm
         SecondInputBox.Text = CStr(Date.Now.Date)
 
         OptionCheckBox.Text = Utilities.GetLocalizedString("T0640")
-        If PoolSettings.CurrentOptions.ShowColumns = True Then
+        If PoolSettings.CurrentOptions.ShowBorders = True Then
             ' Setting Checked raises CheckedChanged when the value actually changes, and that
             ' handler also writes the options file.
             OptionCheckBox.Checked = True
@@ -431,13 +431,13 @@ Partial Public Class MainForm
         If PoolSettings.IsChanged Then App.Forms.AcidDemandForm.ApplyLocalizedText()
         If PoolSettings.IsSelected Then App.Forms.ChlorineDosageForm.UpdateSummaryLabels()
         If PoolSettings.IsHidden Then App.Forms.SaltChlorinationForm.DisplayData()
-        If PoolSettings.IsReadOnly Then App.Forms.MainForm4.ResetExport() : App.Forms.MainForm4.RefreshData()
+        If PoolSettings.IsReadOnly Then App.Forms.MainForm4.ClearResult() : App.Forms.MainForm4.RefreshSummary()
 
         CurrentIndex = 0
         ReDim SelectedRows(0)
 
         ' With the option on, the new blank record gets a fresh time stamp, as it does on load.
-        If PoolSettings.CurrentOptions.ShowColumns = True Then FirstInputBox.Text = GetNextCustomerId()
+        If PoolSettings.CurrentOptions.ShowBorders = True Then FirstInputBox.Text = GetNextCustomerId()
 
         FirstToolButton.ToolTipText = Utilities.GetLocalizedString("M097")
         TwentySecondLabel2.Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0645") & PoolSettings.SpaceText
@@ -447,9 +447,9 @@ Partial Public Class MainForm
             App.Forms.PoolChemistryForm.InitPoolDescription()
             App.Forms.PoolChemistryForm.lblCustomer.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
             App.Forms.PoolChemistryForm.LoadPoolRecords()
-            App.Forms.PoolChemistryForm.UpdateSummary()
+            App.Forms.PoolChemistryForm.GenerateInterpretation()
             LoadPoolDetails(Convert.ToInt32(SecondNumericUpDown2.Value))
-            App.Forms.PoolChemistryForm.SelectCurrentRow()
+            App.Forms.PoolChemistryForm.EnableButtons()
         End If
 
         RefreshTimer2.Enabled = True
@@ -462,13 +462,13 @@ Partial Public Class MainForm
     Private Sub HandleCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionCheckBox.CheckedChanged
 
         If OptionCheckBox.Checked Then
-            PoolSettings.CurrentOptions.ShowColumns = True
+            PoolSettings.CurrentOptions.ShowBorders = True
 
             ' Only a record whose RecordId is 0 gets a new stamp, so an existing record keeps its
             ' own.
             If PoolSettings.ActiveCustomer.AccountNumber = 0 Then FirstInputBox.Text = GetNextCustomerId()
         Else
-            PoolSettings.CurrentOptions.ShowColumns = False
+            PoolSettings.CurrentOptions.ShowBorders = False
         End If
 
         ' Record 1 of file number 6 holds the options. That file must already be open for random

@@ -96,7 +96,7 @@ Partial Public Class MainForm
                 Call ResetForm()
 
                 'to refresch if nedded!
-                If CurrentOptions.ShowColumns Then FirstInputBox.Text = GetNextCustomerId()
+                If CurrentOptions.ShowBorders Then FirstInputBox.Text = GetNextCustomerId()
 
 
                 'show informations
@@ -108,13 +108,13 @@ Partial Public Class MainForm
                 If IsSelected Then App.Forms.ChlorineDosageForm.UpdateSummaryLabels()
                 If IsHidden Then App.Forms.SaltChlorinationForm.DisplayData()
                 If IsReadOnly Then
-                    App.Forms.MainForm4.ReloadEntries()
-                    App.Forms.MainForm4.RefreshView()
+                    App.Forms.MainForm4.ClearResult()
+                    App.Forms.MainForm4.RefreshSummary()
                 End If
 
                 If IsExporting Then
                     'customer details
-                    App.Forms.PoolChemistryForm.ClearDetails()
+                    App.Forms.PoolChemistryForm.HideParameterGroups()
                     App.Forms.PoolChemistryForm.lblCustomer.Text = ActiveCustomer.Street2 & vbCr & ActiveCustomer.Mobile & " " _
                                                & ActiveCustomer.Phone2 & vbCr & ActiveCustomer.Website & " " & ActiveCustomer.Company2
 
@@ -122,7 +122,7 @@ Partial Public Class MainForm
                     App.Forms.PoolChemistryForm.LoadPoolRecords()
 
                     'seclect Start
-                    App.Forms.PoolChemistryForm.SelectStart()
+                    App.Forms.PoolChemistryForm.GenerateInterpretation()
 
                     'show affected volume
                     LoadPoolDetails(Convert.ToInt32(SecondNumericUpDown2.Value))

@@ -120,8 +120,8 @@ Partial Public Class MainForm
 
         Try
             If PoolSettings.IsReadOnly Then
-                MainForm4.ResetFields()
-                MainForm4.RefreshData()
+                MainForm4.ClearResult()
+                MainForm4.RefreshSummary()
             End If
         Catch ex As Exception
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Typed collection of ComboBoxes created at run time for the channel panel of MainForm4. Each Add
+''' Typed collection of ComboBoxes created at run time for the section panels of MainForm2. Each Add
 ''' method attaches a different TextChanged handler, and every box shares ComboBox_KeyPress.
 ''' </summary>
 Public Class ComboBoxList
@@ -39,13 +39,13 @@ Public Class ComboBoxList
 
         ' Setting Parent moves the box out of HostForm.Controls and into ChannelPanel, so Top and
         ' Left below are relative to the panel.
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
         ' Count is read after List.Add, so Tag is this box's 1-based position in the list (the
         ' first box gets 1). The TextChanged handlers subtract 1 from Tag and use the result to
-        ' index MainForm4's per-channel arrays, so boxes must be added in the same order as those
+        ' index MainForm2's per-section collections, so boxes must be added in the same order as those
         ' arrays.
         ChannelComboBox.Tag = Count
 
@@ -61,7 +61,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -79,7 +79,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -97,7 +97,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -115,7 +115,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -133,7 +133,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -155,7 +155,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -173,7 +173,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -191,7 +191,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -209,7 +209,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -227,7 +227,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -245,7 +245,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ChannelComboBox.Parent = App.Forms.MainForm4.ChannelPanel
+        ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt
         ChannelComboBox.Left = LeftInt
         ChannelComboBox.Width = WidthInt
@@ -276,14 +276,14 @@ Public Class ComboBoxList
     ''' ProductPictures1 and ReadingBoxes1 at the same channel index.
     ''' </summary>
     Public Sub ProductBox1_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        ' Tag is 1-based; the channel index into MainForm4's arrays is 0-based.
+        ' Tag is 1-based; the channel index into MainForm2's collections is 0-based.
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
         ' ChemicalProducts is searched from index 1 up to SelectedProductIndex. When no name
         ' matches, the For counter ends one past the upper bound, which the next line tests.
         For w = 1 To PoolSettings.SelectedProductIndex
-            If App.Forms.MainForm4.ProductBoxes1(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Name Then
+            If App.Forms.MainForm2.KnobOne(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
@@ -293,64 +293,64 @@ Public Class ComboBoxList
         ' handler always returns here.
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
         ' Clearing first keeps the previous product's concentrations out of the list.
-        App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.MeterOne(ChannelBoxInt).Text = ""
 
         ' A zero at either end means the product has no concentration range; both must be non-zero
         ' to fill the list.
-        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
-            App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Enabled = True
+        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+            App.Forms.MainForm2.MeterOne(ChannelBoxInt).Enabled = True
 
             ' The loop counter is PoolSettings.SelectedRowIndex itself, so after the loop it holds
             ' MinConcentration - 1 and its earlier value is gone. Items run from the maximum down:
             ' Max 12 and Min 10 give "12%", "11%", "10%".
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
-                App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+                App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
             ' The last item is the minimum concentration, so that is the default pick (index 2 in
             ' the 12 to 10 example). If MaxConcentration is below MinConcentration the list is
             ' empty, this sets -1, and nothing is selected.
-            App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).SelectedIndex = App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.MeterOne(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Count - 1
         Else
             ' Instead of a list, the box shows a localized text and is disabled; its Items stay
             ' empty.
-            App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm4.ConcentrationBoxes1(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.MeterOne(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.MeterOne(ChannelBoxInt).Enabled = False
         End If
 
         ' The picture is replaced on every accepted change, even when the same product is picked
         ' again.
-        App.Forms.MainForm4.ProductPictures1(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
+        App.Forms.MainForm2.Row1Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
         ' Without clearing, the reading labels of each newly chosen product would pile up behind
         ' the old ones.
-        App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Clear()
 
         ' A non-measurable product offers only ReadingLabels(1); a measurable one offers labels 2
         ' through GridRow.
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.GridRow
-                App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
             ' Items are filled before an index is picked. If this reading box was made by
             ' AddReadingBox1, its TextChanged handler therefore sees the new item count and sets
             ' ReadingOptions1 to match.
-            App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+            App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex = 0
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             ' Label v sits at index v - 2, so a DefaultReading of 2 selects the first entry and 5
             ' selects the fourth. DefaultReading must not exceed GridRow, or setting SelectedIndex
             ' throws; a value of 1 leaves nothing selected.
-            App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
+            App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         ' Set on every accepted product change, including changes made from code, not only by the
         ' user.
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -362,46 +362,46 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.SelectedProductIndex
-            If App.Forms.MainForm4.ProductBoxes2(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Name Then
+            If App.Forms.MainForm2.KnobTwo(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
-            App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Enabled = True
+        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
-                App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+                App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).SelectedIndex = App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm4.ConcentrationBoxes2(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm4.ProductPictures2(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
-        App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.Row2Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.GridRow
-                App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
-            App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex = 0
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+            App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -413,46 +413,46 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.SelectedProductIndex
-            If App.Forms.MainForm4.ProductBoxes3(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Name Then
+            If App.Forms.MainForm2.KnobThree(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.MeterThree(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
-            App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Enabled = True
+        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+            App.Forms.MainForm2.MeterThree(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
-                App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+                App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).SelectedIndex = App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.MeterThree(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm4.ConcentrationBoxes3(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.MeterThree(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.MeterThree(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm4.ProductPictures3(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
-        App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.Row3Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.GridRow
-                App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
-            App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex = 0
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+            App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -464,46 +464,46 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.SelectedProductIndex
-            If App.Forms.MainForm4.ProductBoxes4(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Name Then
+            If App.Forms.MainForm2.KnobFour(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.MeterFour(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
-            App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Enabled = True
+        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+            App.Forms.MainForm2.MeterFour(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
-                App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+                App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).SelectedIndex = App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.MeterFour(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm4.ConcentrationBoxes4(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.MeterFour(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.MeterFour(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm4.ProductPictures4(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
-        App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.Row4Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.GridRow
-                App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
-            App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex = 0
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+            App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -515,46 +515,46 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.SelectedProductIndex
-            If App.Forms.MainForm4.ProductBoxes5(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Name Then
+            If App.Forms.MainForm2.KnobFive(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.MeterFive(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
-            App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Enabled = True
+        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+            App.Forms.MainForm2.MeterFive(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
-                App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+                App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).SelectedIndex = App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.MeterFive(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm4.ConcentrationBoxes5(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.MeterFive(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.MeterFive(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm4.ProductPictures5(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
-        App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.Row5Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.GridRow
-                App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
-            App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex = 0
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+            App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -566,46 +566,46 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.SelectedProductIndex
-            If App.Forms.MainForm4.ProductBoxes6(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Name Then
+            If App.Forms.MainForm2.KnobSix(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.MeterSix(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
-            App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Enabled = True
+        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+            App.Forms.MainForm2.MeterSix(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
-                App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+                App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).SelectedIndex = App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.MeterSix(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm4.ConcentrationBoxes6(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.MeterSix(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.MeterSix(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm4.ProductPictures6(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
-        App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.Section6Flag(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.GridRow
-                App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).Measurable = False Then
-            App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).Measurable = True Then
-            App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
+        If PoolSettings.ChemicalProducts(w).InStock = False Then
+            App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex = 0
+        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+            App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -617,21 +617,21 @@ Public Class ComboBoxList
 
         ' A single item means a non-measurable product offering only ReadingLabels(1). Its options
         ' are always hidden, whatever is selected.
-        If App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).Items.Count > 1 Then
+        If App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Count > 1 Then
             ' The measurable list starts at label 2, so index 4 is ReadingLabels(6). That reading
             ' and every later one show the extra settings.
-            If App.Forms.MainForm4.ReadingBoxes1(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm4.ReadingOptions1(ChannelBoxInt).Visible = True
+            If App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.PHMinusBoxes(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm4.ReadingOptions1(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.PHMinusBoxes(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm4.ReadingOptions1(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.PHMinusBoxes(ChannelBoxInt).Visible = False
         End If
 
         ' Set even when visibility did not change, for example when the product handler refills
         ' the reading list.
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -640,17 +640,17 @@ Public Class ComboBoxList
     Public Sub ReadingBox2_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm4.ReadingBoxes2(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm4.ReadingOptions2(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm4.ReadingOptions2(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm4.ReadingOptions2(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -659,17 +659,17 @@ Public Class ComboBoxList
     Public Sub ReadingBox3_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm4.ReadingBoxes3(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm4.ReadingOptions3(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm4.ReadingOptions3(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm4.ReadingOptions3(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -678,17 +678,17 @@ Public Class ComboBoxList
     Public Sub ReadingBox4_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm4.ReadingBoxes4(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm4.ReadingOptions4(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm4.ReadingOptions4(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm4.ReadingOptions4(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -697,17 +697,17 @@ Public Class ComboBoxList
     Public Sub ReadingBox5_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm4.ReadingBoxes5(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm4.ReadingOptions5(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm4.ReadingOptions5(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm4.ReadingOptions5(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
     ''' <summary>
@@ -716,17 +716,17 @@ Public Class ComboBoxList
     Public Sub ReadingBox6_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm4.ReadingBoxes6(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm4.ReadingOptions6(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm4.ReadingOptions6(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm4.ReadingOptions6(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm4.SettingsChanged = True
+        App.Forms.MainForm2.Initialized = True
     End Sub
 
 End Class

@@ -23,7 +23,7 @@ Public Class PictureBoxCollection
         _form.Controls.Add(p)
         ' Setting Parent after the Add moves the box into TableHealthForm's controls, so that form
         ' shows it.
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
 
         p.Top = TopInt
         p.Left = LeftInt
@@ -48,7 +48,7 @@ Public Class PictureBoxCollection
 
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
         p.Image = PoolSettings.LogoImage
         ' Stretches the logo to whatever width and height the caller passes.
         p.SizeMode = PictureBoxSizeMode.StretchImage
@@ -74,7 +74,7 @@ Public Class PictureBoxCollection
 
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
         p.Image = PoolSettings.LogoImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
@@ -95,7 +95,7 @@ Public Class PictureBoxCollection
 
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
         p.Image = PoolSettings.LogoImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
@@ -116,7 +116,7 @@ Public Class PictureBoxCollection
 
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
         p.Image = PoolSettings.LogoImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
@@ -138,7 +138,7 @@ Public Class PictureBoxCollection
 
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
         p.Image = PoolSettings.LogoImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
@@ -160,7 +160,7 @@ Public Class PictureBoxCollection
 
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
         p.Image = PoolSettings.LogoImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
@@ -201,8 +201,8 @@ Public Class PictureBoxCollection
         Index = CInt(CType(sender, PictureBox).Tag) - 1
         ' This lookup and the WhichButtonLocal call sit outside the Try, so a failure in them does
         ' not become the notice.
-        Dim MyText As String = App.Forms.MainForm4.ObjectType(Index, 1)
-        App.Forms.MainForm4.WhichButtonLocal(1)
+        Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 1)
+        App.Forms.MainForm2.PlaceRowPanel(1)
         Dim MyBlank As Integer
 
         Dim FirstInt As Integer
@@ -231,15 +231,15 @@ Public Class PictureBoxCollection
                 FirstInt = MyBlank + 1
                 MyTemp(3) = Mid(MyText, FirstInt, MyText.Length - (FirstInt - 1))
             End If
-            App.Forms.MainForm4.TextBox_ItemName.Text = MyTemp(1)
-            App.Forms.MainForm4.TextBox_Hint.Text = MyTemp(2)
-            App.Forms.MainForm4.TextBox_Unit.Text = MyTemp(3)
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.Label5.Text = MyTemp(1)
+            App.Forms.MainForm2.InputTextBox.Text = MyTemp(2)
+            App.Forms.MainForm2.OutputTextBox.Text = MyTemp(3)
+            App.Forms.MainForm2.RowPanel7.Visible = True
 
         Catch
-            App.Forms.MainForm4.TextBox_Hint.Text = Utilities.GetLocalizedString("T0900")
+            App.Forms.MainForm2.InputTextBox.Text = Utilities.GetLocalizedString("T0900")
             ' Shown on both paths, so it does not indicate a successful split.
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.RowPanel7.Visible = True
         End Try
     End Sub
 
@@ -249,8 +249,8 @@ Public Class PictureBoxCollection
     Public Sub OnPictureTwoClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
         Index = CInt(CType(sender, PictureBox).Tag) - 1
-        Dim MyText As String = App.Forms.MainForm4.ObjectType(Index, 2)
-        App.Forms.MainForm4.WhichButtonLocal(2)
+        Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 2)
+        App.Forms.MainForm2.PlaceRowPanel(2)
         Dim MyBlank As Integer
 
         Dim FirstInt As Integer
@@ -270,14 +270,14 @@ Public Class PictureBoxCollection
                 FirstInt = MyBlank + 1
                 MyTemp(3) = Mid(MyText, FirstInt, MyText.Length - (FirstInt - 1))
             End If
-            App.Forms.MainForm4.TextBox_ItemName.Text = MyTemp(1)
-            App.Forms.MainForm4.TextBox_Hint.Text = MyTemp(2)
-            App.Forms.MainForm4.TextBox_Unit.Text = MyTemp(3)
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.Label5.Text = MyTemp(1)
+            App.Forms.MainForm2.InputTextBox.Text = MyTemp(2)
+            App.Forms.MainForm2.OutputTextBox.Text = MyTemp(3)
+            App.Forms.MainForm2.RowPanel7.Visible = True
 
         Catch
-            App.Forms.MainForm4.TextBox_Hint.Text = Utilities.GetLocalizedString("T0900")
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.InputTextBox.Text = Utilities.GetLocalizedString("T0900")
+            App.Forms.MainForm2.RowPanel7.Visible = True
         End Try
 
     End Sub
@@ -288,8 +288,8 @@ Public Class PictureBoxCollection
     Public Sub OnPictureThreeClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
         Index = CInt(CType(sender, PictureBox).Tag) - 1
-        Dim MyText As String = App.Forms.MainForm4.ObjectType(Index, 3)
-        App.Forms.MainForm4.WhichButtonLocal(3)
+        Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 3)
+        App.Forms.MainForm2.PlaceRowPanel(3)
         Dim MyBlank As Integer
 
         Dim FirstInt As Integer
@@ -309,14 +309,14 @@ Public Class PictureBoxCollection
                 FirstInt = MyBlank + 1
                 MyTemp(3) = Mid(MyText, FirstInt, MyText.Length - (FirstInt - 1))
             End If
-            App.Forms.MainForm4.TextBox_ItemName.Text = MyTemp(1)
-            App.Forms.MainForm4.TextBox_Hint.Text = MyTemp(2)
-            App.Forms.MainForm4.TextBox_Unit.Text = MyTemp(3)
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.Label5.Text = MyTemp(1)
+            App.Forms.MainForm2.InputTextBox.Text = MyTemp(2)
+            App.Forms.MainForm2.OutputTextBox.Text = MyTemp(3)
+            App.Forms.MainForm2.RowPanel7.Visible = True
 
         Catch
-            App.Forms.MainForm4.TextBox_Hint.Text = Utilities.GetLocalizedString("T0900")
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.InputTextBox.Text = Utilities.GetLocalizedString("T0900")
+            App.Forms.MainForm2.RowPanel7.Visible = True
         End Try
     End Sub
 
@@ -326,8 +326,8 @@ Public Class PictureBoxCollection
     Public Sub OnPictureFourClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
         Index = CInt(CType(sender, PictureBox).Tag) - 1
-        Dim MyText As String = App.Forms.MainForm4.ObjectType(Index, 4)
-        App.Forms.MainForm4.WhichButtonLocal(4)
+        Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 4)
+        App.Forms.MainForm2.PlaceRowPanel(4)
         Dim MyBlank As Integer
 
         Dim FirstInt As Integer
@@ -347,14 +347,14 @@ Public Class PictureBoxCollection
                 FirstInt = MyBlank + 1
                 MyTemp(3) = Mid(MyText, FirstInt, MyText.Length - (FirstInt - 1))
             End If
-            App.Forms.MainForm4.TextBox_ItemName.Text = MyTemp(1)
-            App.Forms.MainForm4.TextBox_Hint.Text = MyTemp(2)
-            App.Forms.MainForm4.TextBox_Unit.Text = MyTemp(3)
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.Label5.Text = MyTemp(1)
+            App.Forms.MainForm2.InputTextBox.Text = MyTemp(2)
+            App.Forms.MainForm2.OutputTextBox.Text = MyTemp(3)
+            App.Forms.MainForm2.RowPanel7.Visible = True
 
         Catch
-            App.Forms.MainForm4.TextBox_Hint.Text = Utilities.GetLocalizedString("T0900")
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.InputTextBox.Text = Utilities.GetLocalizedString("T0900")
+            App.Forms.MainForm2.RowPanel7.Visible = True
         End Try
     End Sub
 
@@ -364,8 +364,8 @@ Public Class PictureBoxCollection
     Public Sub OnPictureFiveClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
         Index = CInt(CType(sender, PictureBox).Tag) - 1
-        Dim MyText As String = App.Forms.MainForm4.ObjectType(Index, 5)
-        App.Forms.MainForm4.WhichButtonLocal(5)
+        Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 5)
+        App.Forms.MainForm2.PlaceRowPanel(5)
         Dim MyBlank As Integer
 
         Dim FirstInt As Integer
@@ -385,14 +385,14 @@ Public Class PictureBoxCollection
                 FirstInt = MyBlank + 1
                 MyTemp(3) = Mid(MyText, FirstInt, MyText.Length - (FirstInt - 1))
             End If
-            App.Forms.MainForm4.TextBox_ItemName.Text = MyTemp(1)
-            App.Forms.MainForm4.TextBox_Hint.Text = MyTemp(2)
-            App.Forms.MainForm4.TextBox_Unit.Text = MyTemp(3)
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.Label5.Text = MyTemp(1)
+            App.Forms.MainForm2.InputTextBox.Text = MyTemp(2)
+            App.Forms.MainForm2.OutputTextBox.Text = MyTemp(3)
+            App.Forms.MainForm2.RowPanel7.Visible = True
 
         Catch
-            App.Forms.MainForm4.TextBox_Hint.Text = Utilities.GetLocalizedString("T0900")
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.InputTextBox.Text = Utilities.GetLocalizedString("T0900")
+            App.Forms.MainForm2.RowPanel7.Visible = True
         End Try
     End Sub
 
@@ -402,8 +402,8 @@ Public Class PictureBoxCollection
     Public Sub OnPictureSixClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
         Index = CInt(CType(sender, PictureBox).Tag) - 1
-        Dim MyText As String = App.Forms.MainForm4.ObjectType(Index, 6)
-        App.Forms.MainForm4.WhichButtonLocal(6)
+        Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 6)
+        App.Forms.MainForm2.PlaceRowPanel(6)
         Dim MyBlank As Integer
 
         Dim FirstInt As Integer
@@ -423,14 +423,14 @@ Public Class PictureBoxCollection
                 FirstInt = MyBlank + 1
                 MyTemp(3) = Mid(MyText, FirstInt, MyText.Length - (FirstInt - 1))
             End If
-            App.Forms.MainForm4.TextBox_ItemName.Text = MyTemp(1)
-            App.Forms.MainForm4.TextBox_Hint.Text = MyTemp(2)
-            App.Forms.MainForm4.TextBox_Unit.Text = MyTemp(3)
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.Label5.Text = MyTemp(1)
+            App.Forms.MainForm2.InputTextBox.Text = MyTemp(2)
+            App.Forms.MainForm2.OutputTextBox.Text = MyTemp(3)
+            App.Forms.MainForm2.RowPanel7.Visible = True
 
         Catch
-            App.Forms.MainForm4.TextBox_Hint.Text = Utilities.GetLocalizedString("T0900")
-            App.Forms.MainForm4.AuditPicture.Visible = True
+            App.Forms.MainForm2.InputTextBox.Text = Utilities.GetLocalizedString("T0900")
+            App.Forms.MainForm2.RowPanel7.Visible = True
         End Try
     End Sub
 
@@ -461,7 +461,7 @@ Public Class DomainUpDownCollection
         List.Add(p) ' Add the new DomainUpDown to our Form.
         _form.Controls.Add(p)
         ' As with the picture boxes, TableHealthForm becomes the displayed parent.
-        p.Parent = App.Forms.MainForm4.TableHealthForm
+        p.Parent = App.Forms.MainForm2.ActivePanel
 
         p.Top = TopInt
         p.Left = LeftInt
@@ -494,7 +494,7 @@ Public Class DomainUpDownCollection
     ''' </summary>
     Public Sub OnDomainTextChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-        App.Forms.MainForm4.Change_Flag = True
+        App.Forms.MainForm2.Initialized = True
 
     End Sub
 

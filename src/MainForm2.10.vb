@@ -50,8 +50,8 @@ Partial Class MainForm2
         ControlHeight = TitleTextBox.Size.Height
         ' columnIndex is the horizontal gap added after every column, not an index.
         columnIndex = 10
-        padding = 5
-        rowHeight = ControlHeight + padding
+        cellPadding = 5
+        rowHeight = ControlHeight + cellPadding
 
         ' Bounds 0 to 9; columns are numbered 1 to 9 and index 0 is unused.
         columnX = New Integer(9) {}
@@ -177,17 +177,17 @@ Partial Class MainForm2
         ChoiceOne.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
         FirstBoxes.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
         LampSeven.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobOne.AddChemComboOne(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        KnobOne.AddProductBox1(pendingCount * rowHeight, columnX(4), columnWidths(4))
         MeterOne.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
         Row1Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobSeven.AddUnitComboOne(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        KnobSeven.AddReadingBox1(pendingCount * rowHeight, columnX(7), columnWidths(7))
         PHMinusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row1Helps.AddStepPictureOne(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         ' Only the first row's chemical combo gets items here. It lists every product from 1 to
         ' SelectedProductIndex whose Parameter is "pHm", so ChemicalProducts(0) is never read. The
         ' other blocks do the same with "pHp", "TAm", "TAp", "CHp" and "ICA".
         For NNN = 1 To PoolSettings.SelectedProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Parameter = "pHm" Then KnobOne(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Tank_Name)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHm" Then KnobOne(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row1Helps(0), Utilities.GetLocalizedString("T0879"))
 
@@ -205,14 +205,14 @@ Partial Class MainForm2
         ChoiceTwo.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
         LampTwo.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
         LampEight.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobTwo.AddChemComboTwo(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        KnobTwo.AddProductBox2(pendingCount * rowHeight, columnX(4), columnWidths(4))
         MeterTwo.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
         Row2Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobEight.AddUnitComboTwo(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        KnobEight.AddReadingBox2(pendingCount * rowHeight, columnX(7), columnWidths(7))
         PHPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row2Helps.AddStepPictureTwo(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.SelectedProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Parameter = "pHp" Then KnobTwo(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Tank_Name)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHp" Then KnobTwo(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row2Helps(0), Utilities.GetLocalizedString("T0879"))
 
@@ -230,14 +230,14 @@ Partial Class MainForm2
         ChoiceThree.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
         LampThree.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
         LampNine.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobThree.AddChemComboThree(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        KnobThree.AddProductBox3(pendingCount * rowHeight, columnX(4), columnWidths(4))
         MeterThree.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
         Row3Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobNine.AddUnitComboThree(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        KnobNine.AddReadingBox3(pendingCount * rowHeight, columnX(7), columnWidths(7))
         Row3Values.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row3Helps.AddStepPictureThree(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.SelectedProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Parameter = "TAm" Then KnobThree(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Tank_Name)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAm" Then KnobThree(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row3Helps(0), Utilities.GetLocalizedString("T0879"))
 
@@ -255,14 +255,14 @@ Partial Class MainForm2
         ChoiceFour.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
         FourthBoxes.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
         LampTen.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobFour.AddChemComboFour(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        KnobFour.AddProductBox4(pendingCount * rowHeight, columnX(4), columnWidths(4))
         MeterFour.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
         Row4Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobTen.AddUnitComboFour(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        KnobTen.AddReadingBox4(pendingCount * rowHeight, columnX(7), columnWidths(7))
         QuaternaryBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row4Helps.AddStepPictureFour(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.SelectedProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Parameter = "TAp" Then KnobFour(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Tank_Name)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAp" Then KnobFour(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row4Helps(0), Utilities.GetLocalizedString("T0879"))
 
@@ -280,14 +280,14 @@ Partial Class MainForm2
         ChoiceFive.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
         LampFive.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
         LampEleven.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobFive.AddChemComboFive(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        KnobFive.AddProductBox5(pendingCount * rowHeight, columnX(4), columnWidths(4))
         MeterFive.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
         Row5Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobEleven.AddUnitComboFive(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        KnobEleven.AddReadingBox5(pendingCount * rowHeight, columnX(7), columnWidths(7))
         CHPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row5Helps.AddStepPictureFive(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.SelectedProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Parameter = "CHp" Then KnobFive(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Tank_Name)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "CHp" Then KnobFive(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row5Helps(0), Utilities.GetLocalizedString("T0879"))
 
@@ -305,14 +305,14 @@ Partial Class MainForm2
         ChoiceSix.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
         LampSix.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
         LampTwelve.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobSix.AddChemComboSix(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        KnobSix.AddProductBox6(pendingCount * rowHeight, columnX(4), columnWidths(4))
         MeterSix.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
         Section6Flag.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobTwelve.AddUnitComboSix(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        KnobTwelve.AddReadingBox6(pendingCount * rowHeight, columnX(7), columnWidths(7))
         ICAPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Section6Marker.AddStepPictureSix(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.SelectedProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Parameter = "ICA" Then KnobSix(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Tank_Name)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "ICA" Then KnobSix(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Section6Marker(0), Utilities.GetLocalizedString("T0879"))
 
@@ -328,19 +328,19 @@ Partial Class MainForm2
         ' English with Volume_Main equal to 4, which gets ounces. isRunning is True for grams and
         ' False for ounces. If WeightSystem holds any other value, neither option is set here and
         ' isRunning keeps its previous value.
-        If PoolSettings.CurrentOptions.WeightSystem = 0 Then
+        If PoolSettings.CurrentOptions.WeightUnits = 0 Then
             FirstOption.Checked = True
-            If PoolSettings.SecondaryProfile.MainLanguage = PoolSettings.Language.English_US And PoolSettings.SecondaryProfile.Volume.Volume_Main = 4 Then
+            If PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_US And PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                 isRunning = False
                 SecondOption.Checked = True
             Else
                 isRunning = True
                 FirstOption.Checked = True
             End If
-        ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 Then
+        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
             isRunning = True
             FirstOption.Checked = True
-        ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 Then
+        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
             isRunning = False
             SecondOption.Checked = True
         End If
@@ -351,171 +351,171 @@ Partial Class MainForm2
         ' it, adds row 2, fills it and stops. A count of 0 skips the loop and leaves the one empty
         ' row. The five loops below follow the same pattern.
         For NNN = 1 To PoolSettings.CurrentCounters.DoseCount08
-            FirstBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhMinusItems(NNN).BrandName
-            LampSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhMinusItems(NNN).Description
-            KnobOne(NNN - 1).Text = PoolSettings.CatalogStore.PhMinusItems(NNN).ChemName
-            KnobSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhMinusItems(NNN).UnitShape
+            FirstBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).BrandName
+            LampSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Description
+            KnobOne(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).ChemName
+            KnobSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).UnitShape
             ' The default text stays when ConcentrPcent is 0 or below, or when no list item
             ' matches.
             MeterOne(NNN - 1).Text = Utilities.GetLocalizedString("X050")
-            If PoolSettings.CatalogStore.PhMinusItems(NNN).ConcentrPcent > 0 Then
+            If PoolSettings.CatalogStore.PhReducers(NNN).ConcentrPcent > 0 Then
                 For lp = 0 To MeterOne(NNN - 1).Items.Count - 1
                     ' The match is on text, so a ConcentrPcent of 15 must appear in the list as
                     ' "15%". A fractional value is formatted with the current culture's decimal
                     ' separator before it is compared.
-                    If MeterOne(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhMinusItems(NNN).ConcentrPcent & "%" Then MeterOne(NNN - 1).SelectedIndex = lp : Exit For
+                    If MeterOne(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhReducers(NNN).ConcentrPcent & "%" Then MeterOne(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
             If PHMinusBoxes(NNN - 1).Visible Then
                 ' Weights are converted only between grams and ounces. When WeightSystem is still
                 ' 0, or the item's unit is neither value, no branch matches and the box keeps its
                 ' text.
-                If PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHMinusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhMinusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    PHMinusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                     ' Ounces are multiplied by OunceToGram and rounded to 2 places for grams. The
                     ' other direction divides and keeps 6 places, so converting back and forth can
                     ' change the last digits.
-                    PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhMinusItems(NNN).Weight * PoolSettings.ConversionFactors.OunceToGram, 2)
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    PHMinusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhMinusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhMinusItems(NNN).Weight / PoolSettings.ConversionFactors.OunceToGram, 6)
+                    PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    PHMinusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.DoseCount08 Then Exit For
             ' The new row must exist before the next pass writes to index NNN.
-            AddPhMinusRow()
+            AddStep1Row()
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.DoseCount09
-            LampTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhPlusItems(NNN).BrandName
-            LampEight(NNN - 1).Text = PoolSettings.CatalogStore.PhPlusItems(NNN).Description
-            KnobTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhPlusItems(NNN).ChemName
-            KnobEight(NNN - 1).Text = PoolSettings.CatalogStore.PhPlusItems(NNN).UnitShape
+            LampTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).BrandName
+            LampEight(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Description
+            KnobTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).ChemName
+            KnobEight(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).UnitShape
             MeterTwo(NNN - 1).Text = Utilities.GetLocalizedString("X050")
-            If PoolSettings.CatalogStore.PhPlusItems(NNN).ConcentrPcent > 0 Then
+            If PoolSettings.CatalogStore.PhIncreasers(NNN).ConcentrPcent > 0 Then
                 For lp = 0 To MeterTwo(NNN - 1).Items.Count - 1
-                    If MeterTwo(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhPlusItems(NNN).ConcentrPcent & "%" Then MeterTwo(NNN - 1).SelectedIndex = lp : Exit For
+                    If MeterTwo(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhIncreasers(NNN).ConcentrPcent & "%" Then MeterTwo(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
             If PHPlusBoxes(NNN - 1).Visible Then
-                If PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhPlusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhPlusItems(NNN).Weight * PoolSettings.ConversionFactors.OunceToGram, 2)
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    PHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhPlusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhPlusItems(NNN).Weight / PoolSettings.ConversionFactors.OunceToGram, 6)
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    PHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    PHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.DoseCount09 Then Exit For
-            AddPhPlusRow()
+            AddStep2Row()
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.DoseCount10
-            LampThree(NNN - 1).Text = PoolSettings.CatalogStore.TaMinusItems(NNN).BrandName
-            LampNine(NNN - 1).Text = PoolSettings.CatalogStore.TaMinusItems(NNN).Description
-            KnobThree(NNN - 1).Text = PoolSettings.CatalogStore.TaMinusItems(NNN).ChemName
-            KnobNine(NNN - 1).Text = PoolSettings.CatalogStore.TaMinusItems(NNN).UnitShape
+            LampThree(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).BrandName
+            LampNine(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Description
+            KnobThree(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ChemName
+            KnobNine(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).UnitShape
             MeterThree(NNN - 1).Text = Utilities.GetLocalizedString("X050")
-            If PoolSettings.CatalogStore.TaMinusItems(NNN).ConcentrPcent > 0 Then
+            If PoolSettings.CatalogStore.AlkalinityReducers(NNN).ConcentrPcent > 0 Then
                 For lp = 0 To MeterThree(NNN - 1).Items.Count - 1
-                    If MeterThree(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.TaMinusItems(NNN).ConcentrPcent & "%" Then MeterThree(NNN - 1).SelectedIndex = lp : Exit For
+                    If MeterThree(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ConcentrPcent & "%" Then MeterThree(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
             If Row3Values(NNN - 1).Visible Then
-                If PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.TaMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    Row3Values(NNN - 1).Text = PoolSettings.CatalogStore.TaMinusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.TaMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.TaMinusItems(NNN).Weight * PoolSettings.ConversionFactors.OunceToGram, 2)
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.TaMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    Row3Values(NNN - 1).Text = PoolSettings.CatalogStore.TaMinusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.TaMinusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.TaMinusItems(NNN).Weight / PoolSettings.ConversionFactors.OunceToGram, 6)
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    Row3Values(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    Row3Values(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.DoseCount10 Then Exit For
-            AddTaMinusRow()
+            AddStep3Row()
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.DoseCount11
-            FourthBoxes(NNN - 1).Text = PoolSettings.CatalogStore.TaPlusItems(NNN).BrandName
-            LampTen(NNN - 1).Text = PoolSettings.CatalogStore.TaPlusItems(NNN).Description
-            KnobFour(NNN - 1).Text = PoolSettings.CatalogStore.TaPlusItems(NNN).ChemName
-            KnobTen(NNN - 1).Text = PoolSettings.CatalogStore.TaPlusItems(NNN).UnitShape
+            FourthBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).BrandName
+            LampTen(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Description
+            KnobFour(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ChemName
+            KnobTen(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).UnitShape
             MeterFour(NNN - 1).Text = Utilities.GetLocalizedString("X050")
-            If PoolSettings.CatalogStore.TaPlusItems(NNN).ConcentrPcent > 0 Then
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ConcentrPcent > 0 Then
                 For lp = 0 To MeterFour(NNN - 1).Items.Count - 1
-                    If MeterFour(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.TaPlusItems(NNN).ConcentrPcent & "%" Then MeterFour(NNN - 1).SelectedIndex = lp : Exit For
+                    If MeterFour(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ConcentrPcent & "%" Then MeterFour(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
             If QuaternaryBoxes(NNN - 1).Visible Then
-                If PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.TaPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    QuaternaryBoxes(NNN - 1).Text = PoolSettings.CatalogStore.TaPlusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.TaPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.TaPlusItems(NNN).Weight * PoolSettings.ConversionFactors.OunceToGram, 2)
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.TaPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    QuaternaryBoxes(NNN - 1).Text = PoolSettings.CatalogStore.TaPlusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.TaPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.TaPlusItems(NNN).Weight / PoolSettings.ConversionFactors.OunceToGram, 6)
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    QuaternaryBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    QuaternaryBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.DoseCount11 Then Exit For
-            AddTaPlusRow()
+            AddStep4Row()
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.DoseCount12
-            LampFive(NNN - 1).Text = PoolSettings.CatalogStore.ChPlusItems(NNN).BrandName
-            LampEleven(NNN - 1).Text = PoolSettings.CatalogStore.ChPlusItems(NNN).Description
-            KnobFive(NNN - 1).Text = PoolSettings.CatalogStore.ChPlusItems(NNN).ChemName
-            KnobEleven(NNN - 1).Text = PoolSettings.CatalogStore.ChPlusItems(NNN).UnitShape
+            LampFive(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).BrandName
+            LampEleven(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Description
+            KnobFive(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ChemName
+            KnobEleven(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).UnitShape
             MeterFive(NNN - 1).Text = Utilities.GetLocalizedString("X050")
-            If PoolSettings.CatalogStore.ChPlusItems(NNN).ConcentrPcent > 0 Then
+            If PoolSettings.CatalogStore.CalciumIncreasers(NNN).ConcentrPcent > 0 Then
                 For lp = 0 To MeterFive(NNN - 1).Items.Count - 1
-                    If MeterFive(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.ChPlusItems(NNN).ConcentrPcent & "%" Then MeterFive(NNN - 1).SelectedIndex = lp : Exit For
+                    If MeterFive(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ConcentrPcent & "%" Then MeterFive(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
             If CHPlusBoxes(NNN - 1).Visible Then
-                If PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.ChPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    CHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.ChPlusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.ChPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.ChPlusItems(NNN).Weight * PoolSettings.ConversionFactors.OunceToGram, 2)
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.ChPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    CHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.ChPlusItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.ChPlusItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.ChPlusItems(NNN).Weight / PoolSettings.ConversionFactors.OunceToGram, 6)
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    CHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    CHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.DoseCount12 Then Exit For
-            AddChPlusRow()
+            AddStep5Row()
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.DoseCount13
-            LampSix(NNN - 1).Text = PoolSettings.CatalogStore.IcaItems(NNN).BrandName
-            LampTwelve(NNN - 1).Text = PoolSettings.CatalogStore.IcaItems(NNN).Description
-            KnobSix(NNN - 1).Text = PoolSettings.CatalogStore.IcaItems(NNN).ChemName
-            KnobTwelve(NNN - 1).Text = PoolSettings.CatalogStore.IcaItems(NNN).UnitShape
+            LampSix(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).BrandName
+            LampTwelve(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Description
+            KnobSix(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ChemName
+            KnobTwelve(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).UnitShape
             MeterSix(NNN - 1).Text = Utilities.GetLocalizedString("X050")
-            If PoolSettings.CatalogStore.IcaItems(NNN).ConcentrPcent > 0 Then
+            If PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ConcentrPcent > 0 Then
                 For lp = 0 To MeterSix(NNN - 1).Items.Count - 1
-                    If MeterSix(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.IcaItems(NNN).ConcentrPcent & "%" Then MeterSix(NNN - 1).SelectedIndex = lp : Exit For
+                    If MeterSix(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ConcentrPcent & "%" Then MeterSix(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
             If ICAPlusBoxes(NNN - 1).Visible Then
-                If PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.IcaItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    ICAPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.IcaItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.IcaItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.IcaItems(NNN).Weight * PoolSettings.ConversionFactors.OunceToGram, 2)
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.IcaItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    ICAPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.IcaItems(NNN).Weight
-                ElseIf PoolSettings.CurrentOptions.WeightSystem = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.IcaItems(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.IcaItems(NNN).Weight / PoolSettings.ConversionFactors.OunceToGram, 6)
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    ICAPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
+                    ICAPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
+                    ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.DoseCount13 Then Exit For
-            AddIcaRow()
+            AddStepSixRow()
         Next
 
         ' The refresh timer is enabled only after every row has been filled from the catalog.

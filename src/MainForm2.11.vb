@@ -1,27 +1,21 @@
 Partial Public Class MainForm2
     Inherits Form
 
-    ''' <summary>
-    ''' RowCounts(n) is the number of visible rows in section n, so RowCounts(n) - 1 is the index of
-    ''' the last visible row.
-    ''' </summary>
-    Private RowCounts() As Integer
-    Private SingleTestMode As Boolean
 
 #Region "Row buttons"
     ''' <summary>
     ''' The last visible row must pass validation before another is added. The index is clamped to
-    ''' RowLimits(1), so a full section still validates an existing row rather than one past the
+    ''' rowLimits(1), so a full section still validates an existing row rather than one past the
     ''' end.
     ''' </summary>
-    Private Sub AddRow1Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AddRow1Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton2.Click
         Dim rowIndex As Integer
-        If RowCounts(1) - 1 < RowLimits(1) Then
-            rowIndex = RowCounts(1) - 1
+        If currentCounts(1) - 1 < rowLimits(1) Then
+            rowIndex = currentCounts(1) - 1
         Else
-            rowIndex = RowLimits(1)
+            rowIndex = rowLimits(1)
         End If
-        Dim isValid As Boolean = ValidateRows(rowIndex, 1)
+        Dim isValid As Boolean = ValidateRow(rowIndex, 1)
         If isValid = False Then
             ' Open forms are closed before the message box so the message is not left behind them.
             Utilities.CloseOpenForms()
@@ -30,48 +24,48 @@ Partial Public Class MainForm2
             MessageBox.Show(Utilities.GetLocalizedString("M217", {"|1", CStr(rowIndex + 1)}), Utilities.GetLocalizedString("M218"), MessageBoxButtons.OK)
             Exit Sub
         End If
-        AddRow1()
+        AddStep1Row()
     End Sub
 
     ''' <summary>
     ''' Removing hides and clears the last row. With a single row left, that row stays visible and
     ''' is only cleared. With a count of zero or less, nothing happens.
     ''' </summary>
-    Private Sub RemoveRow1Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveRow1Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton3.Click
 
         ActivePanel = Step1Panel
 
-        If RowCounts(1) > 1 Then
+        If currentCounts(1) > 1 Then
 
-            ' The decrement comes first, so RowCounts(1) now indexes the row being hidden. For
+            ' The decrement comes first, so currentCounts(1) now indexes the row being hidden. For
             ' example, 3 rows become 2, row index 2 is hidden, and focus moves to index 1.
-            RowCounts(1) -= 1
+            currentCounts(1) -= 1
 
-            ChoiceOne(RowCounts(1)).Visible = False
-            FirstBoxes(RowCounts(1)).Visible = False
+            ChoiceOne(currentCounts(1)).Visible = False
+            FirstBoxes(currentCounts(1)).Visible = False
             ' Text is cleared as well as hidden, so a later add that shows this row again starts
             ' empty.
-            FirstBoxes(RowCounts(1)).Text = ""
-            LampSeven(RowCounts(1)).Visible = False
-            LampSeven(RowCounts(1)).Text = ""
-            KnobOne(RowCounts(1)).Visible = False
-            KnobOne(RowCounts(1)).Text = ""
-            MeterOne(RowCounts(1)).Visible = False
-            MeterOne(RowCounts(1)).Text = ""
-            Row1Buttons(RowCounts(1)).Visible = False
-            KnobSeven(RowCounts(1)).Visible = False
-            KnobSeven(RowCounts(1)).Text = ""
-            PHMinusBoxes(RowCounts(1)).Visible = False
-            PHMinusBoxes(RowCounts(1)).Text = ""
+            FirstBoxes(currentCounts(1)).Text = ""
+            LampSeven(currentCounts(1)).Visible = False
+            LampSeven(currentCounts(1)).Text = ""
+            KnobOne(currentCounts(1)).Visible = False
+            KnobOne(currentCounts(1)).Text = ""
+            MeterOne(currentCounts(1)).Visible = False
+            MeterOne(currentCounts(1)).Text = ""
+            Row1Buttons(currentCounts(1)).Visible = False
+            KnobSeven(currentCounts(1)).Visible = False
+            KnobSeven(currentCounts(1)).Text = ""
+            PHMinusBoxes(currentCounts(1)).Visible = False
+            PHMinusBoxes(currentCounts(1)).Text = ""
 
             ' The help icon is hidden but has no text to clear, so it is missing from the
             ' single-row branch.
-            Row1Helps(RowCounts(1)).Visible = False
+            Row1Helps(currentCounts(1)).Visible = False
 
-            ' Safe here because RowCounts(1) is at least 1 after the decrement.
-            FirstBoxes(RowCounts(1) - 1).Focus()
+            ' Safe here because currentCounts(1) is at least 1 after the decrement.
+            FirstBoxes(currentCounts(1) - 1).Focus()
 
-        ElseIf RowCounts(1) = 1 Then
+        ElseIf currentCounts(1) = 1 Then
 
             FirstBoxes(0).Text = ""
             LampSeven(0).Text = ""
@@ -87,56 +81,56 @@ Partial Public Class MainForm2
     End Sub
 
     ''' <summary>
-    ''' Same rule as section 1: validate the last visible row, clamped to RowLimits(2), before
+    ''' Same rule as section 1: validate the last visible row, clamped to rowLimits(2), before
     ''' adding.
     ''' </summary>
-    Private Sub AddRow2Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AddRow2Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton4.Click
         Dim rowIndex As Integer
-        If RowCounts(2) - 1 < RowLimits(2) Then
-            rowIndex = RowCounts(2) - 1
+        If currentCounts(2) - 1 < rowLimits(2) Then
+            rowIndex = currentCounts(2) - 1
         Else
-            rowIndex = RowLimits(2)
+            rowIndex = rowLimits(2)
         End If
-        Dim isValid As Boolean = ValidateRows(rowIndex, 2)
+        Dim isValid As Boolean = ValidateRow(rowIndex, 2)
         If isValid = False Then
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M154", {"|1", CStr(rowIndex + 1)}), Utilities.GetLocalizedString("M155"), MessageBoxButtons.OK)
             Exit Sub
         End If
-        AddRow2()
+        AddStep2Row()
     End Sub
 
     ''' <summary>
     ''' Same pattern as section 1: hide and clear the last row, or only clear row 0 when it is the
     ''' last one.
     ''' </summary>
-    Private Sub RemoveRow2Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveRow2Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton5.Click
 
         ActivePanel = Step2Panel
 
-        If RowCounts(2) > 1 Then
+        If currentCounts(2) > 1 Then
 
-            RowCounts(2) -= 1
+            currentCounts(2) -= 1
 
-            ChoiceTwo(RowCounts(2)).Visible = False
-            LampTwo(RowCounts(2)).Visible = False
-            LampTwo(RowCounts(2)).Text = ""
-            LampEight(RowCounts(2)).Visible = False
-            LampEight(RowCounts(2)).Text = ""
-            KnobTwo(RowCounts(2)).Visible = False
-            KnobTwo(RowCounts(2)).Text = ""
-            MeterTwo(RowCounts(2)).Visible = False
-            MeterTwo(RowCounts(2)).Text = ""
-            Row2Buttons(RowCounts(2)).Visible = False
-            KnobEight(RowCounts(2)).Visible = False
-            KnobEight(RowCounts(2)).Text = ""
-            PHPlusBoxes(RowCounts(2)).Visible = False
-            PHPlusBoxes(RowCounts(2)).Text = ""
-            Row2Helps(RowCounts(2)).Visible = False
+            ChoiceTwo(currentCounts(2)).Visible = False
+            LampTwo(currentCounts(2)).Visible = False
+            LampTwo(currentCounts(2)).Text = ""
+            LampEight(currentCounts(2)).Visible = False
+            LampEight(currentCounts(2)).Text = ""
+            KnobTwo(currentCounts(2)).Visible = False
+            KnobTwo(currentCounts(2)).Text = ""
+            MeterTwo(currentCounts(2)).Visible = False
+            MeterTwo(currentCounts(2)).Text = ""
+            Row2Buttons(currentCounts(2)).Visible = False
+            KnobEight(currentCounts(2)).Visible = False
+            KnobEight(currentCounts(2)).Text = ""
+            PHPlusBoxes(currentCounts(2)).Visible = False
+            PHPlusBoxes(currentCounts(2)).Text = ""
+            Row2Helps(currentCounts(2)).Visible = False
 
-            LampTwo(RowCounts(2) - 1).Focus()
+            LampTwo(currentCounts(2) - 1).Focus()
 
-        ElseIf RowCounts(2) = 1 Then
+        ElseIf currentCounts(2) = 1 Then
 
             LampTwo(0).Text = ""
             LampEight(0).Text = ""
@@ -151,46 +145,46 @@ Partial Public Class MainForm2
 
     End Sub
 
-    Private Sub AddRow3Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AddRow3Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton6.Click
         Dim rowIndex As Integer
-        If RowCounts(3) - 1 < RowLimits(3) Then
-            rowIndex = RowCounts(3) - 1
+        If currentCounts(3) - 1 < rowLimits(3) Then
+            rowIndex = currentCounts(3) - 1
         Else
-            rowIndex = RowLimits(3)
+            rowIndex = rowLimits(3)
         End If
-        Dim isValid As Boolean = ValidateRows(rowIndex, 3)
+        Dim isValid As Boolean = ValidateRow(rowIndex, 3)
         If isValid = False Then
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M154", {"|1", CStr(rowIndex + 1)}), Utilities.GetLocalizedString("M155"), MessageBoxButtons.OK)
             Exit Sub
         End If
-        AddRow3()
+        AddStep3Row()
     End Sub
 
-    Private Sub RemoveRow3Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveRow3Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton7.Click
         ActivePanel = Step3Panel
-        If RowCounts(3) > 1 Then
-            RowCounts(3) -= 1
-            ChoiceThree(RowCounts(3)).Visible = False
-            LampThree(RowCounts(3)).Visible = False
-            LampThree(RowCounts(3)).Text = ""
-            LampNine(RowCounts(3)).Visible = False
-            LampNine(RowCounts(3)).Text = ""
-            KnobThree(RowCounts(3)).Visible = False
-            KnobThree(RowCounts(3)).Text = ""
-            MeterThree(RowCounts(3)).Visible = False
-            MeterThree(RowCounts(3)).Text = ""
-            Row3Buttons(RowCounts(3)).Visible = False
-            KnobNine(RowCounts(3)).Visible = False
-            KnobNine(RowCounts(3)).Text = ""
-            Row3Values(RowCounts(3)).Visible = False
-            Row3Values(RowCounts(3)).Text = ""
+        If currentCounts(3) > 1 Then
+            currentCounts(3) -= 1
+            ChoiceThree(currentCounts(3)).Visible = False
+            LampThree(currentCounts(3)).Visible = False
+            LampThree(currentCounts(3)).Text = ""
+            LampNine(currentCounts(3)).Visible = False
+            LampNine(currentCounts(3)).Text = ""
+            KnobThree(currentCounts(3)).Visible = False
+            KnobThree(currentCounts(3)).Text = ""
+            MeterThree(currentCounts(3)).Visible = False
+            MeterThree(currentCounts(3)).Text = ""
+            Row3Buttons(currentCounts(3)).Visible = False
+            KnobNine(currentCounts(3)).Visible = False
+            KnobNine(currentCounts(3)).Text = ""
+            Row3Values(currentCounts(3)).Visible = False
+            Row3Values(currentCounts(3)).Text = ""
 
-            Row3Helps(RowCounts(3)).Visible = False
+            Row3Helps(currentCounts(3)).Visible = False
 
-            LampThree(RowCounts(3) - 1).Focus()
+            LampThree(currentCounts(3) - 1).Focus()
 
-        ElseIf RowCounts(3) = 1 Then
+        ElseIf currentCounts(3) = 1 Then
 
             LampThree(0).Text = ""
             LampNine(0).Text = ""
@@ -204,46 +198,46 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub AddRow4Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AddRow4Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton8.Click
         Dim rowIndex As Integer
-        If RowCounts(4) - 1 < RowLimits(4) Then
-            rowIndex = RowCounts(4) - 1
+        If currentCounts(4) - 1 < rowLimits(4) Then
+            rowIndex = currentCounts(4) - 1
         Else
-            rowIndex = RowLimits(4)
+            rowIndex = rowLimits(4)
         End If
-        Dim isValid As Boolean = ValidateRows(rowIndex, 4)
+        Dim isValid As Boolean = ValidateRow(rowIndex, 4)
         If isValid = False Then
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M154", {"|1", CStr(rowIndex + 1)}), Utilities.GetLocalizedString("M155"), MessageBoxButtons.OK)
             Exit Sub
         End If
-        AddRow4()
+        AddStep4Row()
     End Sub
 
-    Private Sub RemoveRow4Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveRow4Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton9.Click
         ActivePanel = Step4Panel
-        If RowCounts(4) > 1 Then
-            RowCounts(4) -= 1
-            ChoiceFour(RowCounts(4)).Visible = False
-            FourthBoxes(RowCounts(4)).Visible = False
-            FourthBoxes(RowCounts(4)).Text = ""
-            LampTen(RowCounts(4)).Visible = False
-            LampTen(RowCounts(4)).Text = ""
-            KnobFour(RowCounts(4)).Visible = False
-            KnobFour(RowCounts(4)).Text = ""
-            MeterFour(RowCounts(4)).Visible = False
-            MeterFour(RowCounts(4)).Text = ""
-            Row4Buttons(RowCounts(4)).Visible = False
-            KnobTen(RowCounts(4)).Visible = False
-            KnobTen(RowCounts(4)).Text = ""
-            QuaternaryBoxes(RowCounts(4)).Visible = False
-            QuaternaryBoxes(RowCounts(4)).Text = ""
+        If currentCounts(4) > 1 Then
+            currentCounts(4) -= 1
+            ChoiceFour(currentCounts(4)).Visible = False
+            FourthBoxes(currentCounts(4)).Visible = False
+            FourthBoxes(currentCounts(4)).Text = ""
+            LampTen(currentCounts(4)).Visible = False
+            LampTen(currentCounts(4)).Text = ""
+            KnobFour(currentCounts(4)).Visible = False
+            KnobFour(currentCounts(4)).Text = ""
+            MeterFour(currentCounts(4)).Visible = False
+            MeterFour(currentCounts(4)).Text = ""
+            Row4Buttons(currentCounts(4)).Visible = False
+            KnobTen(currentCounts(4)).Visible = False
+            KnobTen(currentCounts(4)).Text = ""
+            QuaternaryBoxes(currentCounts(4)).Visible = False
+            QuaternaryBoxes(currentCounts(4)).Text = ""
 
-            Row4Helps(RowCounts(4)).Visible = False
+            Row4Helps(currentCounts(4)).Visible = False
 
-            FourthBoxes(RowCounts(4) - 1).Focus()
+            FourthBoxes(currentCounts(4) - 1).Focus()
 
-        ElseIf RowCounts(4) = 1 Then
+        ElseIf currentCounts(4) = 1 Then
 
             FourthBoxes(0).Text = ""
             LampTen(0).Text = ""
@@ -257,46 +251,46 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub AddRow5Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AddRow5Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton10.Click
         Dim rowIndex As Integer
-        If RowCounts(5) - 1 < RowLimits(5) Then
-            rowIndex = RowCounts(5) - 1
+        If currentCounts(5) - 1 < rowLimits(5) Then
+            rowIndex = currentCounts(5) - 1
         Else
-            rowIndex = RowLimits(5)
+            rowIndex = rowLimits(5)
         End If
-        Dim isValid As Boolean = ValidateRows(rowIndex, 5)
+        Dim isValid As Boolean = ValidateRow(rowIndex, 5)
         If isValid = False Then
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M154", {"|1", CStr(rowIndex + 1)}), Utilities.GetLocalizedString("M155"), MessageBoxButtons.OK)
             Exit Sub
         End If
-        AddRow5()
+        AddStep5Row()
     End Sub
 
-    Private Sub RemoveRow5Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveRow5Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton11.Click
         ActivePanel = Step5Panel
-        If RowCounts(5) > 1 Then
-            RowCounts(5) -= 1
-            ChoiceFive(RowCounts(5)).Visible = False
-            LampFive(RowCounts(5)).Visible = False
-            LampFive(RowCounts(5)).Text = ""
-            LampEleven(RowCounts(5)).Visible = False
-            LampEleven(RowCounts(5)).Text = ""
-            KnobFive(RowCounts(5)).Visible = False
-            KnobFive(RowCounts(5)).Text = ""
-            MeterFive(RowCounts(5)).Visible = False
-            MeterFive(RowCounts(5)).Text = ""
-            Row5Buttons(RowCounts(5)).Visible = False
-            KnobEleven(RowCounts(5)).Visible = False
-            KnobEleven(RowCounts(5)).Text = ""
-            CHPlusBoxes(RowCounts(5)).Visible = False
-            CHPlusBoxes(RowCounts(5)).Text = ""
+        If currentCounts(5) > 1 Then
+            currentCounts(5) -= 1
+            ChoiceFive(currentCounts(5)).Visible = False
+            LampFive(currentCounts(5)).Visible = False
+            LampFive(currentCounts(5)).Text = ""
+            LampEleven(currentCounts(5)).Visible = False
+            LampEleven(currentCounts(5)).Text = ""
+            KnobFive(currentCounts(5)).Visible = False
+            KnobFive(currentCounts(5)).Text = ""
+            MeterFive(currentCounts(5)).Visible = False
+            MeterFive(currentCounts(5)).Text = ""
+            Row5Buttons(currentCounts(5)).Visible = False
+            KnobEleven(currentCounts(5)).Visible = False
+            KnobEleven(currentCounts(5)).Text = ""
+            CHPlusBoxes(currentCounts(5)).Visible = False
+            CHPlusBoxes(currentCounts(5)).Text = ""
 
-            Row5Helps(RowCounts(5)).Visible = False
+            Row5Helps(currentCounts(5)).Visible = False
 
-            LampFive(RowCounts(5) - 1).Focus()
+            LampFive(currentCounts(5) - 1).Focus()
 
-        ElseIf RowCounts(5) = 1 Then
+        ElseIf currentCounts(5) = 1 Then
 
             LampFive(0).Text = ""
             LampEleven(0).Text = ""
@@ -310,46 +304,46 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub AddRow6Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AddRow6Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton12.Click
         Dim rowIndex As Integer
-        If RowCounts(6) - 1 < RowLimits(6) Then
-            rowIndex = RowCounts(6) - 1
+        If currentCounts(6) - 1 < rowLimits(6) Then
+            rowIndex = currentCounts(6) - 1
         Else
-            rowIndex = RowLimits(6)
+            rowIndex = rowLimits(6)
         End If
-        Dim isValid As Boolean = ValidateRows(rowIndex, 6)
+        Dim isValid As Boolean = ValidateRow(rowIndex, 6)
         If isValid = False Then
             Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M154", {"|1", CStr(rowIndex + 1)}), Utilities.GetLocalizedString("M155"), MessageBoxButtons.OK)
             Exit Sub
         End If
-        AddRow6()
+        AddStepSixRow()
     End Sub
 
-    Private Sub RemoveRow6Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveRow6Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton13.Click
         ActivePanel = Step6Panel
-        If RowCounts(6) > 1 Then
-            RowCounts(6) -= 1
-            ChoiceSix(RowCounts(6)).Visible = False
-            LampSix(RowCounts(6)).Visible = False
-            LampSix(RowCounts(6)).Text = ""
-            LampTwelve(RowCounts(6)).Visible = False
-            LampTwelve(RowCounts(6)).Text = ""
-            KnobSix(RowCounts(6)).Visible = False
-            KnobSix(RowCounts(6)).Text = ""
-            MeterSix(RowCounts(6)).Visible = False
-            MeterSix(RowCounts(6)).Text = ""
-            Section6Flag(RowCounts(6)).Visible = False
-            KnobTwelve(RowCounts(6)).Visible = False
-            KnobTwelve(RowCounts(6)).Text = ""
-            ICAPlusBoxes(RowCounts(6)).Visible = False
-            ICAPlusBoxes(RowCounts(6)).Text = ""
+        If currentCounts(6) > 1 Then
+            currentCounts(6) -= 1
+            ChoiceSix(currentCounts(6)).Visible = False
+            LampSix(currentCounts(6)).Visible = False
+            LampSix(currentCounts(6)).Text = ""
+            LampTwelve(currentCounts(6)).Visible = False
+            LampTwelve(currentCounts(6)).Text = ""
+            KnobSix(currentCounts(6)).Visible = False
+            KnobSix(currentCounts(6)).Text = ""
+            MeterSix(currentCounts(6)).Visible = False
+            MeterSix(currentCounts(6)).Text = ""
+            Section6Flag(currentCounts(6)).Visible = False
+            KnobTwelve(currentCounts(6)).Visible = False
+            KnobTwelve(currentCounts(6)).Text = ""
+            ICAPlusBoxes(currentCounts(6)).Visible = False
+            ICAPlusBoxes(currentCounts(6)).Text = ""
 
-            Section6Marker(RowCounts(6)).Visible = False
+            Section6Marker(currentCounts(6)).Visible = False
 
-            LampSix(RowCounts(6) - 1).Focus()
+            LampSix(currentCounts(6) - 1).Focus()
 
-        ElseIf RowCounts(6) = 1 Then
+        ElseIf currentCounts(6) = 1 Then
 
             LampSix(0).Text = ""
             LampTwelve(0).Text = ""
@@ -364,23 +358,23 @@ Partial Public Class MainForm2
     End Sub
 
     ''' <summary>
-    ''' ConvertUnits runs while SingleTestMode still holds the previous mode.
+    ''' ConvertUnits runs while isRunning still holds the previous mode.
     ''' </summary>
-    Private Sub FirstOption_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FirstOption_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FirstOption.CheckedChanged
         If FirstOption.Checked = True Then
             ConvertUnits()
-            SingleTestMode = True
-            UpdateTestMode(True)
+            isRunning = True
+            SetChoiceSevenText(True)
         Else
-            SingleTestMode = False
-            UpdateTestMode(False)
+            isRunning = False
+            SetChoiceSevenText(False)
         End If
         ' Set on any change of this option, checked or not. Until then InputTextBox_LostFocus does
         ' not save.
         Initialized = True
     End Sub
 
-    Private Sub InputTextBox_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InputTextBox_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton1.Click
         If Initialized = False Then Exit Sub
         ' Nothing is saved while duplicate text is present, so a duplicate entry never reaches
         ' SaveDosageData.
@@ -389,21 +383,21 @@ Partial Public Class MainForm2
         SaveDosageData()
     End Sub
 
-    Private Sub SecondOption_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
-        ' Only the transition to checked is handled, and SingleTestMode is not changed here. The
+    Private Sub SecondOption_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SecondOption.CheckedChanged
+        ' Only the transition to checked is handled, and isRunning is not changed here. The
         ' flag is set only in FirstOption_CheckedChanged.
         If SecondOption.Checked = True Then
             LoadAndConvertEntries()
-            UpdateTestMode(False)
+            SetChoiceSevenText(False)
         End If
     End Sub
 
-    Private Sub ClearInput_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClearInput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImageBox.Click
         InputTextBox.Text = ""
         RowPanel7.Visible = False
     End Sub
 
-    Private Sub RefreshTimer_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshTimer.Tick
         ' Disabled first so the layout scaling runs once per enable, not on every tick.
         RefreshTimer.Enabled = False
         Dim messageFont As Font = SystemFonts.MessageBoxFont
@@ -423,71 +417,71 @@ Partial Public Class MainForm2
 
             ' Row counts come from PoolSettings.CurrentCounters, not RowCounts. A zero count skips
             ' the loop, and index - 1 maps the 1-based loop to 0-based rows.
-            For index = 1 To PoolSettings.CurrentCounters.Row1Count
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount08
                 KnobOne(index - 1).Focus()
                 KnobSeven(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.Row2Count
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount09
                 KnobTwo(index - 1).Focus()
                 KnobEight(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.Row3Count
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount10
                 KnobThree(index - 1).Focus()
                 KnobNine(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.Row4Count
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount11
                 KnobFour(index - 1).Focus()
                 KnobTen(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.Row5Count
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount12
                 KnobFive(index - 1).Focus()
                 KnobEleven(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.Row6Count
+            For index = 1 To PoolSettings.CurrentCounters.DoseCount13
                 KnobSix(index - 1).Focus()
                 KnobTwelve(index - 1).Focus()
             Next
 
             ' Each section's first box is focused in turn, sections 2 to 6. Only the last Focus
             ' call decides where focus ends.
-            If PoolSettings.CurrentCounters.Row2Count > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount09 > 0 Then
                 LampTwo(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.Row3Count > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount10 > 0 Then
                 LampThree(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.Row4Count > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount11 > 0 Then
                 FourthBoxes(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.Row5Count > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount12 > 0 Then
                 LampFive(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.Row6Count > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount13 > 0 Then
                 LampSix(0).Focus()
             End If
 
             ' Focus ends on the first box of the lowest-numbered section that has rows. Section 1
             ' is handled last so it takes priority over the section 2 to 6 calls above.
-            If PoolSettings.CurrentCounters.Row1Count > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount08 > 0 Then
                 FirstBoxes(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.Row2Count > 0 Then
+            ElseIf PoolSettings.CurrentCounters.DoseCount09 > 0 Then
                 LampTwo(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.Row3Count > 0 Then
+            ElseIf PoolSettings.CurrentCounters.DoseCount10 > 0 Then
                 LampThree(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.Row4Count > 0 Then
+            ElseIf PoolSettings.CurrentCounters.DoseCount11 > 0 Then
                 FourthBoxes(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.Row5Count > 0 Then
+            ElseIf PoolSettings.CurrentCounters.DoseCount12 > 0 Then
                 LampFive(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.Row6Count > 0 Then
+            ElseIf PoolSettings.CurrentCounters.DoseCount13 > 0 Then
                 LampSix(0).Focus()
             End If
 

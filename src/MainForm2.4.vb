@@ -28,40 +28,40 @@ Partial Public Class MainForm2
         currentPage = 0
 
         If isRunning = True Then
-            PoolSettings.CurrentOptions.opt_metric_v1 = PoolSettings.WeightUnit.gram_1
+            PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1
         Else
-            PoolSettings.CurrentOptions.opt_metric_v1 = PoolSettings.WeightUnit.ounce_2
+            PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2
         End If
         ' The unit choice is written to record 1 of file 6 straight away, before any row is read.
         ' It stays written even if the user answers No below or a conversion throws.
         FilePut(6, PoolSettings.CurrentOptions, 1)
 
         'Store existing availability state of chems
-        ReDim PhReducersAvailable(PoolSettings.CurrentCounters.PhReducerCount)
+        ReDim PhReducersAvailable(PoolSettings.CurrentCounters.DoseCount08)
         ' Availability flags are not shown in the rows, so they are copied out before the arrays
         ' are cut down and put back after the rebuild. Each copy is sized to the old count and
         ' filled from index 1. Index 0 is unused.
-        For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
             PhReducersAvailable(i) = PoolSettings.CatalogStore.PhReducers(i).IsAvailable
         Next
-        ReDim PhIncreasersAvailable(PoolSettings.CurrentCounters.PhIncreaserCount)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
+        ReDim PhIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount09)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
             PhIncreasersAvailable(i) = PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable
         Next
-        ReDim AlkalinityReducersAvailable(PoolSettings.CurrentCounters.AlkalinityReducerCount)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
+        ReDim AlkalinityReducersAvailable(PoolSettings.CurrentCounters.DoseCount10)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
             AlkalinityReducersAvailable(i) = PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable
         Next
-        ReDim AlkalinityIncreasersAvailable(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
+        ReDim AlkalinityIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount11)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
             AlkalinityIncreasersAvailable(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable
         Next
-        ReDim CalciumIncreasersAvailable(PoolSettings.CurrentCounters.CalciumIncreaserCount)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
+        ReDim CalciumIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount12)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
             CalciumIncreasersAvailable(i) = PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable
         Next
-        ReDim CyanuricIncreasersAvailable(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
+        ReDim CyanuricIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount13)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
             CyanuricIncreasersAvailable(i) = PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable
         Next
 
@@ -80,12 +80,12 @@ Partial Public Class MainForm2
 
         ' sChems only receives the old records read back from file 5. Each array is sized to the
         ' old count, so slot c + 1 exists for every row that has a stored record.
-        sChems.PhReducers = New PoolSettings.ProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.PhReducerCount) {}
-        sChems.PhIncreasers = New PoolSettings.ProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.PhIncreaserCount) {}
-        sChems.AlkalinityReducers = New PoolSettings.ProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.AlkalinityReducerCount) {}
-        sChems.AlkalinityIncreasers = New PoolSettings.ProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.AlkalinityIncreaserCount) {}
-        sChems.CalciumIncreasers = New PoolSettings.ProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.CalciumIncreaserCount) {}
-        sChems.CyanuricIncreasers = New PoolSettings.ProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.CyanuricIncreaserCount) {}
+        sChems.PhReducers = New PoolSettings.ProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.DoseCount08) {}
+        sChems.PhIncreasers = New PoolSettings.ProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.DoseCount09) {}
+        sChems.AlkalinityReducers = New PoolSettings.ProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.DoseCount10) {}
+        sChems.AlkalinityIncreasers = New PoolSettings.ProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.DoseCount11) {}
+        sChems.CalciumIncreasers = New PoolSettings.ProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.DoseCount12) {}
+        sChems.CyanuricIncreasers = New PoolSettings.ProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.DoseCount13) {}
 
         'reset counters
         Dim ChemsUsed(6) As Integer
@@ -93,7 +93,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(1)
             'iterate through controls until group is complete
-            If ChemVisible(c, 1) And FirstBoxes(c).Visible Then
+            If ValidateRow(c, 1) And FirstBoxes(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(1) += 1
 
@@ -102,7 +102,7 @@ Partial Public Class MainForm2
 
                 'fill record identity content
                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).BrandName = FirstBoxes(c).Text
-                ' Only rows where ChemVisible(c, 1) is set and FirstBoxes(c) is visible reach
+                ' Only rows where ValidateRow(c, 1) is set and FirstBoxes(c) is visible reach
                 ' here. Hidden rows are dropped, so the record's new position ChemsUsed(1) can be
                 ' lower than its old position c + 1. The old position is still the one used to
                 ' read the stored weight.
@@ -132,11 +132,11 @@ Partial Public Class MainForm2
                 ' SelectedProductIndex. If nothing matches, AddChemNames, the image name, IsSolid
                 ' and EquivRatio keep their defaults, so Dosage and MaxDosage below come out 0.
                 For j As Integer = 1 To PoolSettings.SelectedProductIndex
-                    If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = PoolSettings.ChemicalProducts(j).ChemShortName And _
-                    PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
-                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).AddChemNames = PoolSettings.ChemicalProducts(j).ChemAddNames
-                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ChemImageName
-                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
+                    If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
+                    PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
+                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
+                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
 
                         If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -154,12 +154,12 @@ Partial Public Class MainForm2
                             ' A given concentration scales the catalog ratio by 100 / percent.
                             ' Example: ratio 1.5 at 10% gives 1.5 * 10 = 15. CSng narrows the
                             ' result to Single.
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ConcentrPcent))
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ConcentrPcent))
                             Exit For 'break
                         Else
                             ' With no concentration given, ConcentrPcent is 0 and the catalog
                             ' ratio is used unscaled.
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
                         End If
                         ' Either branch ends the search, so only the first product matching both
                         ' name and purpose is used.
@@ -169,8 +169,8 @@ Partial Public Class MainForm2
 
                 ' Dosage is the category's FlowCurveSettings value times the ratio. Example: pHm
                 ' of 2 with ratio 15 gives 30. MaxDosage uses pHmMax the same way.
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Dosage = PoolSettings.FlowCurveSettings.pHm * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).MaxDosage = PoolSettings.FlowCurveSettings.pHmMax * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Dosage = PoolSettings.FlowCurveSettings.FlowAt0 * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt6 * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.GridRow
@@ -203,7 +203,7 @@ Partial Public Class MainForm2
                     ' beyond it were added on this screen and go to the isRunning branches at the
                     ' bottom, which take the typed value as is. This assumes row c still shows the
                     ' product that was stored as record c + 1.
-                    If c <= PoolSettings.CurrentCounters.PhReducerCount - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.DoseCount08 - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Stored record c + 1 is read from file 5, not from CatalogStore, because
                         ' CatalogStore was cut back to slot 0 above. pH reducers are written
                         ' first, so their records start at 1 and need no offset. The read fills
@@ -239,7 +239,7 @@ Partial Public Class MainForm2
                             ' 16, so the record stays 16 in ounces. Typing 500 gives 17.64, so 500
                             ' is saved as grams. Changes under about 0.005 after division count as
                             ' unchanged.
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -267,7 +267,7 @@ Partial Public Class MainForm2
                             ' 2 decimals. Example with GramsPerOunce at 28.35: typing 16 gives
                             ' 453.60, matching a stored 453.6, so the grams are kept. Typing 17
                             ' gives 481.95, so 17 is saved as ounces.
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
@@ -310,7 +310,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(2)
             'iterate through controls until group is complete
-            If ChemVisible(c, 2) And LampTwo(c).Visible Then
+            If ValidateRow(c, 2) And LampTwo(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(2) += 1
 
@@ -337,11 +337,11 @@ Partial Public Class MainForm2
                 End If
 
                 For j As Integer = 1 To PoolSettings.SelectedProductIndex
-                    If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = PoolSettings.ChemicalProducts(j).ChemShortName And _
-                    PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
-                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).AddChemNames = PoolSettings.ChemicalProducts(j).ChemAddNames
-                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ChemImageName
-                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
+                    If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
+                    PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
+                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
+                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
 
                         If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -352,17 +352,17 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Density = PoolSettings.AlkalinityDoseTable(PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent)
                             End If
 
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent))
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
                         End If
                         Exit For 'break
                     End If
                 Next
 
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Dosage = PoolSettings.FlowCurveSettings.pHp * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).MaxDosage = PoolSettings.FlowCurveSettings.pHpMax * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Dosage = PoolSettings.FlowCurveSettings.FlowAt1 * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt7 * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.GridRow
@@ -383,11 +383,11 @@ Partial Public Class MainForm2
                 Next
 
                 If PHPlusBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.DoseCount09 - 1 Then 'handle transition from metric to U.S. on existing file
                         ' pH increasers sit right after the pH reducers in the file, so the old
                         ' PhReducerCount is added to the record number. Example: with 3 reducers
                         ' on file, row 0 here reads record 4.
-                        FileGet(5, sChems.PhIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount)
+                        FileGet(5, sChems.PhIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08)
 
                         'store into chem array
                         StoredWeight = sChems.PhIncreasers(c + 1).Weight
@@ -404,7 +404,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -422,7 +422,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
@@ -458,7 +458,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(3)
             'iterate through controls until group is complete
-            If ChemVisible(c, 3) And LampThree(c).Visible Then
+            If ValidateRow(c, 3) And LampThree(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(3) += 1
 
@@ -484,11 +484,11 @@ Partial Public Class MainForm2
                 End If
 
                 For j As Integer = 1 To PoolSettings.SelectedProductIndex
-                    If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = PoolSettings.ChemicalProducts(j).ChemShortName And _
-                    PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
-                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).AddChemNames = PoolSettings.ChemicalProducts(j).ChemAddNames
-                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ChemImageName
-                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
+                    If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
+                    PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
+                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
+                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
 
                         If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -499,17 +499,17 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Density = PoolSettings.AlkalinityDoseTable(PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent)
                             End If
 
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent))
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
                         End If
                         Exit For 'break
                     End If
                 Next
 
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Dosage = PoolSettings.FlowCurveSettings.TAm * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).MaxDosage = PoolSettings.FlowCurveSettings.TAmMax * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Dosage = PoolSettings.FlowCurveSettings.FlowAt3 * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt8 * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.GridRow
@@ -530,11 +530,11 @@ Partial Public Class MainForm2
                 Next
 
                 If Row3Values(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.DoseCount10 - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Alkalinity reducers follow both pH blocks, so both old counts are added.
                         ' Example: 3 pH reducers and 2 pH increasers put row 0 at record 6 and row
                         ' 2 at record 8.
-                        FileGet(5, sChems.AlkalinityReducers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount)
+                        FileGet(5, sChems.AlkalinityReducers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09)
 
                         'store into chem array
                         StoredWeight = sChems.AlkalinityReducers(c + 1).Weight
@@ -550,7 +550,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -568,7 +568,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))) * PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
@@ -604,7 +604,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(4)
             'iterate through controls until group is complete
-            If ChemVisible(c, 4) And FourthBoxes(c).Visible Then
+            If ValidateRow(c, 4) And FourthBoxes(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(4) += 1
 
@@ -631,11 +631,11 @@ Partial Public Class MainForm2
                 End If
 
                 For j As Integer = 1 To PoolSettings.SelectedProductIndex
-                    If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = PoolSettings.ChemicalProducts(j).ChemShortName And _
-                    PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
-                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).AddChemNames = PoolSettings.ChemicalProducts(j).ChemAddNames
-                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ChemImageName
-                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
+                    If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
+                    PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
+                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
+                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
 
                         If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -646,17 +646,17 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Density = PoolSettings.AlkalinityDoseTable(PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent)
                             End If
 
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent))
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
                         End If
                         Exit For 'break
                     End If
                 Next
 
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Dosage = PoolSettings.FlowCurveSettings.TAp * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).MaxDosage = PoolSettings.FlowCurveSettings.TApMax * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Dosage = PoolSettings.FlowCurveSettings.FlowAt2 * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt9 * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.GridRow
@@ -677,10 +677,10 @@ Partial Public Class MainForm2
                 Next
 
                 If QuaternaryBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.DoseCount11 - 1 Then 'handle transition from metric to U.S. on existing file
                         ' The offset is the sum of the three earlier old counts. Example: counts
                         ' 3, 2 and 1 put row 0 at record 7.
-                        FileGet(5, sChems.AlkalinityIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount)
+                        FileGet(5, sChems.AlkalinityIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10)
 
                         'store into chem array
                         StoredWeight = sChems.AlkalinityIncreasers(c + 1).Weight
@@ -696,7 +696,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -714,7 +714,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
@@ -750,7 +750,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(5)
             'iterate through controls until group is complete
-            If ChemVisible(c, 5) And LampFive(c).Visible Then
+            If ValidateRow(c, 5) And LampFive(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(5) += 1
 
@@ -777,26 +777,26 @@ Partial Public Class MainForm2
                 End If
 
                 For j As Integer = 1 To PoolSettings.SelectedProductIndex
-                    If PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemName = PoolSettings.ChemicalProducts(j).ChemShortName And _
-                    PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
-                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).AddChemNames = PoolSettings.ChemicalProducts(j).ChemAddNames
-                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ChemImageName
-                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
+                    If PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
+                    PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
+                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
+                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
 
                         If PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent > 0 Then
                             ' Concentration still scales the ratio here. Example: 2.0 at 80% gives
                             ' 2.0 * 1.25 = 2.5.
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent))
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
                         End If
                         Exit For 'break
                     End If
                 Next
 
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Dosage = PoolSettings.FlowCurveSettings.CHp * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).MaxDosage = PoolSettings.FlowCurveSettings.CHpMax * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Dosage = PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt10 * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.GridRow
@@ -817,10 +817,10 @@ Partial Public Class MainForm2
                 Next
 
                 If CHPlusBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.DoseCount12 - 1 Then 'handle transition from metric to U.S. on existing file
                         ' The offset is the sum of the four earlier old counts. Example: counts 3,
                         ' 2, 1 and 2 put row 0 at record 9.
-                        FileGet(5, sChems.CalciumIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
+                        FileGet(5, sChems.CalciumIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11)
 
                         'store into chem array
                         StoredWeight = sChems.CalciumIncreasers(c + 1).Weight
@@ -836,7 +836,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -854,7 +854,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'OZ to grams
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'OZ to grams
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
@@ -890,7 +890,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(6)
             'iterate through controls until group is complete
-            If ChemVisible(c, 6) And LampSix(c).Visible Then
+            If ValidateRow(c, 6) And LampSix(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(6) += 1
 
@@ -917,17 +917,17 @@ Partial Public Class MainForm2
                 End If
 
                 For j As Integer = 1 To PoolSettings.SelectedProductIndex
-                    If PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemName = PoolSettings.ChemicalProducts(j).ChemShortName And _
-                    PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
-                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).AddChemNames = PoolSettings.ChemicalProducts(j).ChemAddNames
-                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ChemImageName
-                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
+                    If PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
+                    PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
+                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
+                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
 
                         If PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent > 0 Then
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent))
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
                         End If
                         Exit For 'break
                     End If
@@ -935,7 +935,7 @@ Partial Public Class MainForm2
 
                 ' No MaxDosage is set in this category, so every cyanuric record is saved with its
                 ' default.
-                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Dosage = PoolSettings.FlowCurveSettings.ICA * PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio
+                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Dosage = PoolSettings.FlowCurveSettings.FlowAt5 * PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.GridRow
@@ -956,11 +956,11 @@ Partial Public Class MainForm2
                 Next
 
                 If ICAPlusBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.DoseCount13 - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Cyanuric records come last, after all five earlier blocks. Every old
                         ' count is needed here, so CurrentCounters must not be updated before this
                         ' loop has run.
-                        FileGet(5, sChems.CyanuricIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount)
+                        FileGet(5, sChems.CyanuricIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12)
 
                         'store into chem array
                         StoredWeight = sChems.CyanuricIncreasers(c + 1).Weight
@@ -976,7 +976,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -994,7 +994,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.GramsPerOunce, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
                                 ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
@@ -1071,37 +1071,37 @@ Partial Public Class MainForm2
             ' flag that old entry i had. If fewer rows were kept than before, the first index past
             ' the new array end throws. The empty Catch then ends this category only, after the
             ' earlier entries are restored. A category with no rows kept throws at i = 1.
-            For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
+            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
                 PoolSettings.CatalogStore.PhReducers(i).IsAvailable = PhReducersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
+            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
                 PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable = PhIncreasersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
+            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
                 PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable = AlkalinityReducersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
+            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
                 PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable = AlkalinityIncreasersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
+            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
                 PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable = CalciumIncreasersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
+            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
                 PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable = CyanuricIncreasersAvailable(i)
             Next
         Catch
@@ -1142,16 +1142,16 @@ Partial Public Class MainForm2
         Next
 
         'reset record counect for each chemical type array
-        PoolSettings.CurrentCounters.PhReducerCount = ChemsUsed(1)
+        PoolSettings.CurrentCounters.DoseCount08 = ChemsUsed(1)
         ' Counts are replaced only after the records are written, because the restore loops and
         ' the FileGet offsets above must use the old counts. Each new count is the number of rows
         ' kept. For example, 4 pH reducer rows with one hidden gives 3. The counts are then
         ' written to record 1 of file 1 so the next save's offsets line up with the rebuilt file.
-        PoolSettings.CurrentCounters.PhIncreaserCount = ChemsUsed(2)
-        PoolSettings.CurrentCounters.AlkalinityReducerCount = ChemsUsed(3)
-        PoolSettings.CurrentCounters.AlkalinityIncreaserCount = ChemsUsed(4)
-        PoolSettings.CurrentCounters.CalciumIncreaserCount = ChemsUsed(5)
-        PoolSettings.CurrentCounters.CyanuricIncreaserCount = ChemsUsed(6)
+        PoolSettings.CurrentCounters.DoseCount09 = ChemsUsed(2)
+        PoolSettings.CurrentCounters.DoseCount10 = ChemsUsed(3)
+        PoolSettings.CurrentCounters.DoseCount11 = ChemsUsed(4)
+        PoolSettings.CurrentCounters.DoseCount12 = ChemsUsed(5)
+        PoolSettings.CurrentCounters.DoseCount13 = ChemsUsed(6)
 
         'write record counts to file
         FilePut(1, PoolSettings.CurrentCounters, 1)
@@ -1159,13 +1159,13 @@ Partial Public Class MainForm2
         ' Dependent screens reload only when their PoolSettings flag is set, and only after file 5
         ' and the counters have been written.
         If PoolSettings.IsExporting = True Then
-            My.Forms.ChemicalListForm.FillHWdata()
+            My.Forms.PoolChemistryForm.PopulateBrandCheckLists()
         End If
         If PoolSettings.IsChanged = True Then
-            My.Forms.AcidDemandForm.FillSWdata()
+            My.Forms.AcidDemandForm.ApplyLocalizedText()
         End If
         If PoolSettings.IsSelected = True Then
-            My.Forms.ChlorineDosageForm.FGDataSave()
+            My.Forms.ChlorineDosageForm.LoadProductGrid()
         End If
         ' Reached only when every step above finished without throwing.
         Initialized = False

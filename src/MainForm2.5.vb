@@ -11,12 +11,12 @@ Partial Public Class MainForm2
 
         ' ReDim to a count gives indexes 0 through that count, so each record k can sit at index
         ' k, matching the i + 1 used below. Index 0 is never filled.
-        ReDim catalog.PhReducers(PoolSettings.BrandCounts.pHminus_Factor)
-        ReDim catalog.PhIncreasers(PoolSettings.BrandCounts.pHplus_Factor)
-        ReDim catalog.AlkalinityReducers(PoolSettings.BrandCounts.TAminus_Factor)
-        ReDim catalog.AlkalinityIncreasers(PoolSettings.BrandCounts.TAminus_Factor)
-        ReDim catalog.CalciumIncreasers(PoolSettings.BrandCounts.CHplus_Factor)
-        ReDim catalog.CyanuricIncreasers(PoolSettings.BrandCounts.ICAplus_Factor)
+        ReDim catalog.PhReducers(PoolSettings.CurrentCounters.DoseCount08)
+        ReDim catalog.PhIncreasers(PoolSettings.CurrentCounters.DoseCount09)
+        ReDim catalog.AlkalinityReducers(PoolSettings.CurrentCounters.DoseCount10)
+        ReDim catalog.AlkalinityIncreasers(PoolSettings.CurrentCounters.DoseCount11)
+        ReDim catalog.CalciumIncreasers(PoolSettings.CurrentCounters.DoseCount12)
+        ReDim catalog.CyanuricIncreasers(PoolSettings.CurrentCounters.DoseCount13)
 
         ' If reading the first pH-minus box throws, the method returns before any file read or box
         ' change.
@@ -39,7 +39,7 @@ Partial Public Class MainForm2
             If PHMinusBoxes(i).Visible Then
                 ' Only the first pHminus_Factor boxes have a stored record. Boxes past that are
                 ' converted without one in the Else branch.
-                If i <= PoolSettings.BrandCounts.pHminus_Factor - 1 Then
+                If i <= PoolSettings.CurrentCounters.DoseCount08 - 1 Then
                     ' Record numbers start at 1, so box i reads record i + 1.
                     FileGet(5, catalog.PhReducers(i + 1), (i + 1))
                     ' The unit stored with the product picks the branch. A unit outside these
@@ -54,7 +54,7 @@ Partial Public Class MainForm2
                             ' The amount is divided by gram_UnitTo and rounded to six places. For
                             ' example, with a factor of 2, "5" becomes 2.5. The Double is turned
                             ' back into box text by implicit conversion.
-                            PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             PHMinusBoxes(i).Text = ""
                         End Try
@@ -64,11 +64,11 @@ Partial Public Class MainForm2
                             ' the stored weight, the box shows the stored weight and keeps its
                             ' full precision. For example, a stored 1.234567 against a converted
                             ' 1.2345 both round to 1.23, so the box shows 1.234567.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)) / PoolSettings.ConversionFactors.gram_UnitTo, 2) <> Math.Round(catalog.PhReducers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.PhReducers(i + 1).Weight, 2) Then
                                 ' Here the box amount differs from the stored weight, so it is
                                 ' converted like the other units.
                                 Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
-                                PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                                PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 ' The stored weight takes the place of the converted amount, so a
                                 ' box already holding this amount is left unchanged.
@@ -81,7 +81,7 @@ Partial Public Class MainForm2
                     ElseIf catalog.PhReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
-                            PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             PHMinusBoxes(i).Text = ""
                         End Try
@@ -91,7 +91,7 @@ Partial Public Class MainForm2
                     ' record is read for them.
                     Try
                         Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
-                        PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                        PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
                         PHMinusBoxes(i).Text = ""
                     End Try
@@ -102,14 +102,14 @@ Partial Public Class MainForm2
         For i = Start_no To rowLimits(2)
 
             If PHPlusBoxes(i).Visible Then
-                If i <= PoolSettings.BrandCounts.pHplus_Factor - 1 Then
+                If i <= PoolSettings.CurrentCounters.DoseCount09 - 1 Then
                     ' pH-plus records follow the pH-minus block. For example, with pHminus_Factor
                     ' = 3, box 0 reads record 4.
-                    FileGet(5, catalog.PhIncreasers(i + 1), (i + 1) + PoolSettings.BrandCounts.pHminus_Factor)
+                    FileGet(5, catalog.PhIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08)
                     If catalog.PhIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                            PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             PHPlusBoxes(i).Text = ""
                         End Try
@@ -117,9 +117,9 @@ Partial Public Class MainForm2
                         Try
                             ' This is the same two-place check against the stored weight as for
                             ' pH-minus.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)) / PoolSettings.ConversionFactors.gram_UnitTo, 2) <> Math.Round(catalog.PhIncreasers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.PhIncreasers(i + 1).Weight, 2) Then
                                 Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                                PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                                PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 PHPlusBoxes(i).Text = Math.Round(catalog.PhIncreasers(i + 1).Weight, 6)
                             End If
@@ -129,7 +129,7 @@ Partial Public Class MainForm2
                     ElseIf catalog.PhIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                            PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             PHPlusBoxes(i).Text = ""
                         End Try
@@ -138,7 +138,7 @@ Partial Public Class MainForm2
                     ' pH-plus rows past the stored records are converted without a record.
                     Try
                         Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                        PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                        PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
                         PHPlusBoxes(i).Text = ""
                     End Try
@@ -148,22 +148,22 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(3)
             If Row3Values(i).Visible Then
-                If i <= PoolSettings.BrandCounts.TAminus_Factor - 1 Then
+                If i <= PoolSettings.CurrentCounters.DoseCount10 - 1 Then
                     ' Alkalinity-reducer records follow both pH blocks.
-                    FileGet(5, catalog.AlkalinityReducers(i + 1), (i + 1) + PoolSettings.BrandCounts.pHminus_Factor + PoolSettings.BrandCounts.pHplus_Factor)
+                    FileGet(5, catalog.AlkalinityReducers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09)
                     If catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                            Row3Values(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             Row3Values(i).Text = ""
                         End Try
                     ElseIf catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)) / PoolSettings.ConversionFactors.gram_UnitTo, 2) <> Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 2) Then
                                 Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                                Row3Values(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                                Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 Row3Values(i).Text = Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 6)
                             End If
@@ -173,7 +173,7 @@ Partial Public Class MainForm2
                     ElseIf catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                            Row3Values(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             Row3Values(i).Text = ""
                         End Try
@@ -182,7 +182,7 @@ Partial Public Class MainForm2
                     ' Rows past the stored records are converted without a record.
                     Try
                         Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                        Row3Values(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                        Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
                         Row3Values(i).Text = ""
                     End Try
@@ -193,23 +193,23 @@ Partial Public Class MainForm2
         For i = Start_no To rowLimits(4)
             If QuaternaryBoxes(i).Visible Then
                 ' The row bound here uses TAplus_Factor.
-                If i <= PoolSettings.BrandCounts.TAplus_Factor - 1 Then
+                If i <= PoolSettings.CurrentCounters.DoseCount11 - 1 Then
                     ' Alkalinity-increaser records follow the pH-minus, pH-plus and
                     ' alkalinity-reducer blocks.
-                    FileGet(5, catalog.AlkalinityIncreasers(i + 1), (i + 1) + PoolSettings.BrandCounts.pHminus_Factor + PoolSettings.BrandCounts.pHplus_Factor + PoolSettings.BrandCounts.TAminus_Factor)
+                    FileGet(5, catalog.AlkalinityIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10)
                     If catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                            QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             QuaternaryBoxes(i).Text = ""
                         End Try
                     ElseIf catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)) / PoolSettings.ConversionFactors.gram_UnitTo, 2) <> Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 2) Then
                                 Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                                QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                                QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 QuaternaryBoxes(i).Text = Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 6)
                             End If
@@ -219,7 +219,7 @@ Partial Public Class MainForm2
                     ElseIf catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                            QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             QuaternaryBoxes(i).Text = ""
                         End Try
@@ -227,7 +227,7 @@ Partial Public Class MainForm2
                 Else
                     Try
                         Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                        QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                        QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
                         QuaternaryBoxes(i).Text = ""
                     End Try
@@ -237,23 +237,23 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(5)
             If CHPlusBoxes(i).Visible Then
-                If i <= PoolSettings.BrandCounts.CHplus_Factor - 1 Then
+                If i <= PoolSettings.CurrentCounters.DoseCount12 - 1 Then
                     ' Calcium records follow the four earlier blocks. Their offset is the sum of
                     ' those four counts.
-                    FileGet(5, catalog.CalciumIncreasers(i + 1), (i + 1) + PoolSettings.BrandCounts.pHminus_Factor + PoolSettings.BrandCounts.pHplus_Factor + PoolSettings.BrandCounts.TAminus_Factor + PoolSettings.BrandCounts.TAplus_Factor)
+                    FileGet(5, catalog.CalciumIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11)
                     If catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                            CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             CHPlusBoxes(i).Text = ""
                         End Try
                     ElseIf catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)) / PoolSettings.ConversionFactors.gram_UnitTo, 2) <> Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 2) Then
                                 Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                                CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                                CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 CHPlusBoxes(i).Text = Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 6)
                             End If
@@ -263,7 +263,7 @@ Partial Public Class MainForm2
                     ElseIf catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                            CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             CHPlusBoxes(i).Text = ""
                         End Try
@@ -271,7 +271,7 @@ Partial Public Class MainForm2
                 Else
                     Try
                         Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                        CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                        CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
                         CHPlusBoxes(i).Text = ""
                     End Try
@@ -281,23 +281,23 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(6)
             If ICAPlusBoxes(i).Visible Then
-                If i <= PoolSettings.BrandCounts.ICAplus_Factor - 1 Then
+                If i <= PoolSettings.CurrentCounters.DoseCount13 - 1 Then
                     ' Cyanuric records come last. Their offset is the sum of all five earlier
                     ' counts, so a change to any count moves this block.
-                    FileGet(5, catalog.CyanuricIncreasers(i + 1), (i + 1) + PoolSettings.BrandCounts.pHminus_Factor + PoolSettings.BrandCounts.pHplus_Factor + PoolSettings.BrandCounts.TAminus_Factor + PoolSettings.BrandCounts.TAplus_Factor + PoolSettings.BrandCounts.CHplus_Factor)
+                    FileGet(5, catalog.CyanuricIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12)
                     If catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                            ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             ICAPlusBoxes(i).Text = ""
                         End Try
                     ElseIf catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)) / PoolSettings.ConversionFactors.gram_UnitTo, 2) <> Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 2) Then
                                 Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                                ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                                ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 ICAPlusBoxes(i).Text = Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 6)
                             End If
@@ -307,7 +307,7 @@ Partial Public Class MainForm2
                     ElseIf catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                            ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                            ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
                             ICAPlusBoxes(i).Text = ""
                         End Try
@@ -317,7 +317,7 @@ Partial Public Class MainForm2
                     ' text clears the box.
                     Try
                         Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                        ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.ConversionFactors.gram_UnitTo, 6)
+                        ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
                         ICAPlusBoxes(i).Text = ""
                     End Try

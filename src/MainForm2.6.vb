@@ -6,7 +6,7 @@ Partial Public Class MainForm2
     Inherits Form
 
     ''' <summary>
-    ''' Rescales every visible quantity box by ConversionFactors.MassFactor and rounds it to two
+    ''' Rescales every visible quantity box by CurrentAlkalinity.Target and rounds it to two
     ''' decimals. The boxes are overwritten, so each call applies the factor again, and the factor
     ''' must already match the direction of the switch. Hidden boxes are not touched and keep their
     ''' old unit. Record file number 5 must be open for random access before this runs.
@@ -15,12 +15,12 @@ Partial Public Class MainForm2
         Dim buffer As New PoolSettings.ProductCatalog
         ' Sizing by the product count gives count + 1 slots. Slot 0 is never filled, because
         ' records are read into Element + 1 to match 1-based record numbers.
-        ReDim buffer.PhReducers(PoolSettings.CurrentCounters.NumberOfpH_minus_Elements)
-        ReDim buffer.PhIncreasers(PoolSettings.CurrentCounters.NumberOfpH_plus_Elements)
-        ReDim buffer.AlkalinityReducers(PoolSettings.CurrentCounters.NumberOfTA_minus_Elements)
-        ReDim buffer.AlkalinityIncreasers(PoolSettings.CurrentCounters.NumberOfTA_plus_Elements)
-        ReDim buffer.CalciumIncreasers(PoolSettings.CurrentCounters.NumberOfCH_plus_Elements)
-        ReDim buffer.CyanuricIncreasers(PoolSettings.CurrentCounters.NumberOfICA_plus_Elements)
+        ReDim buffer.PhReducers(PoolSettings.CurrentCounters.DoseCount08)
+        ReDim buffer.PhIncreasers(PoolSettings.CurrentCounters.DoseCount09)
+        ReDim buffer.AlkalinityReducers(PoolSettings.CurrentCounters.DoseCount10)
+        ReDim buffer.AlkalinityIncreasers(PoolSettings.CurrentCounters.DoseCount11)
+        ReDim buffer.CalciumIncreasers(PoolSettings.CurrentCounters.DoseCount12)
+        ReDim buffer.CyanuricIncreasers(PoolSettings.CurrentCounters.DoseCount13)
 
         Try
 
@@ -36,7 +36,7 @@ Partial Public Class MainForm2
             If Me.PHMinusBoxes(Element).Visible Then
                 ' Only boxes that line up with a stored product read a record; later visible boxes
                 ' go to the Else branch.
-                If Element <= PoolSettings.CurrentCounters.NumberOfpH_minus_Elements - 1 Then
+                If Element <= PoolSettings.CurrentCounters.DoseCount08 - 1 Then
                     ' Records are stored back to back by group, so the record number is the
                     ' position in the group plus the counts of all earlier groups. This read is
                     ' outside any Try, so a failed read ends the whole method with earlier boxes
@@ -54,7 +54,7 @@ Partial Public Class MainForm2
                             ' Math.Round rounds half to even by default. With a factor of 10, an
                             ' entry of 1.234 becomes 12.34. The result is turned back into text
                             ' with the current culture's decimal separator.
-                            Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.PHMinusBoxes(Element).Text = ""
@@ -74,11 +74,11 @@ Partial Public Class MainForm2
                             ' The comparison parses the text as Decimal, while the written value
                             ' parses it as Single. If either parse fails, the Catch blanks the
                             ' box.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text)) * PoolSettings.ConversionFactors.MassFactor, 2) <> Math.Round(buffer.PhReducers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.PhReducers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
                                 number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
-                                Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                                Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
                                 Me.PHMinusBoxes(Element).Text = Math.Round(buffer.PhReducers(Element + 1).Weight, 2)
                             End If
@@ -94,7 +94,7 @@ Partial Public Class MainForm2
                         Try
                             Dim number As Single
                             number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
-                            Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.PHMinusBoxes(Element).Text = ""
@@ -110,7 +110,7 @@ Partial Public Class MainForm2
                         ' are always scaled, and blanked if unreadable.
                         Dim number As Single
                         number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
-                        Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                        Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
                         Me.PHMinusBoxes(Element).Text = ""
@@ -125,17 +125,17 @@ Partial Public Class MainForm2
         ' Same steps as the pH-minus row. Record numbers start after all pH-minus records.
         For Element = 0 To rowLimits(2)
             If Me.PHPlusBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.NumberOfpH_plus_Elements - 1 Then
+                If Element <= PoolSettings.CurrentCounters.DoseCount09 - 1 Then
                     ' With 3 pH-minus products, the first pH-plus box (Element 0) reads record 1 +
                     ' 3 = 4.
                     FileGet(5, buffer.PhIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.NumberOfpH_minus_Elements)
+                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08)
 
                     If buffer.PhIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
                             number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                            Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.PHPlusBoxes(Element).Text = ""
@@ -148,11 +148,11 @@ Partial Public Class MainForm2
                     ' Written value and fall-through behave as in the pH-minus gram branch.
                     If buffer.PhIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text)) * PoolSettings.ConversionFactors.MassFactor, 2) <> Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
                                 number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                                Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                                Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
                                 Me.PHPlusBoxes(Element).Text = Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2)
 
@@ -168,7 +168,7 @@ Partial Public Class MainForm2
                         Try
                             Dim number As Single
                             number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                            Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.PHPlusBoxes(Element).Text = ""
@@ -182,7 +182,7 @@ Partial Public Class MainForm2
                     Try
                         Dim number As Single
                         number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                        Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                        Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
                         Me.PHPlusBoxes(Element).Text = ""
@@ -198,17 +198,17 @@ Partial Public Class MainForm2
         ' Third group: its records follow both pH groups.
         For Element = 0 To rowLimits(3)
             If Me.Row3Values(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.NumberOfTA_minus_Elements - 1 Then
+                If Element <= PoolSettings.CurrentCounters.DoseCount10 - 1 Then
                     ' With 3 pH-minus and 2 pH-plus products, Element 0 reads record 1 + 3 + 2 =
                     ' 6.
                     FileGet(5, buffer.AlkalinityReducers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.NumberOfpH_minus_Elements + PoolSettings.CurrentCounters.NumberOfpH_plus_Elements)
+                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09)
 
                     If buffer.AlkalinityReducers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
                             number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                            Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.Row3Values(Element).Text = ""
@@ -220,11 +220,11 @@ Partial Public Class MainForm2
 
                     If buffer.AlkalinityReducers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text)) * PoolSettings.ConversionFactors.MassFactor, 2) <> Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
                                 number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                                Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                                Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
                                 Me.Row3Values(Element).Text = Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2)
 
@@ -240,7 +240,7 @@ Partial Public Class MainForm2
                         Try
                             Dim number As Single
                             number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                            Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.Row3Values(Element).Text = ""
@@ -254,7 +254,7 @@ Partial Public Class MainForm2
                     Try
                         Dim number As Single
                         number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                        Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                        Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
                         Me.Row3Values(Element).Text = ""
@@ -269,16 +269,16 @@ Partial Public Class MainForm2
         ' Fourth group: the offset also adds the TA-minus count.
         For Element = 0 To rowLimits(4)
             If Me.QuaternaryBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.NumberOfTA_plus_Elements - 1 Then
+                If Element <= PoolSettings.CurrentCounters.DoseCount11 - 1 Then
                     ' With counts 3, 2 and 1 before it, Element 0 reads record 1 + 6 = 7.
                     FileGet(5, buffer.AlkalinityIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.NumberOfpH_minus_Elements + PoolSettings.CurrentCounters.NumberOfpH_plus_Elements + PoolSettings.CurrentCounters.NumberOfTA_minus_Elements)
+                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10)
 
                     If buffer.AlkalinityIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
                             number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                            Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.QuaternaryBoxes(Element).Text = ""
@@ -290,11 +290,11 @@ Partial Public Class MainForm2
 
                     If buffer.AlkalinityIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text)) * PoolSettings.ConversionFactors.MassFactor, 2) <> Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
                                 number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                                Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                                Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
                                 Me.QuaternaryBoxes(Element).Text = Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2)
 
@@ -310,7 +310,7 @@ Partial Public Class MainForm2
                         Try
                             Dim number As Single
                             number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                            Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.QuaternaryBoxes(Element).Text = ""
@@ -324,7 +324,7 @@ Partial Public Class MainForm2
                     Try
                         Dim number As Single
                         number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                        Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                        Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
                         Me.QuaternaryBoxes(Element).Text = ""
@@ -339,16 +339,16 @@ Partial Public Class MainForm2
         ' Fifth group: the offset also adds the TA-plus count.
         For Element = 0 To rowLimits(5)
             If Me.CHPlusBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.NumberOfCH_plus_Elements - 1 Then
+                If Element <= PoolSettings.CurrentCounters.DoseCount12 - 1 Then
                     FileGet(5, buffer.CalciumIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.NumberOfpH_minus_Elements + PoolSettings.CurrentCounters.NumberOfpH_plus_Elements + PoolSettings.CurrentCounters.NumberOfTA_minus_Elements _
-                                   + PoolSettings.CurrentCounters.NumberOfTA_plus_Elements)
+                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 _
+                                   + PoolSettings.CurrentCounters.DoseCount11)
 
                     If buffer.CalciumIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
                             number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                            Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.CHPlusBoxes(Element).Text = ""
@@ -360,11 +360,11 @@ Partial Public Class MainForm2
 
                     If buffer.CalciumIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text)) * PoolSettings.ConversionFactors.MassFactor, 2) <> Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
                                 number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                                Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                                Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
                                 Me.CHPlusBoxes(Element).Text = Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2)
 
@@ -380,7 +380,7 @@ Partial Public Class MainForm2
                         Try
                             Dim number As Single
                             number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                            Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.CHPlusBoxes(Element).Text = ""
@@ -394,7 +394,7 @@ Partial Public Class MainForm2
                     Try
                         Dim number As Single
                         number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                        Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                        Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
                         Me.CHPlusBoxes(Element).Text = ""
@@ -409,19 +409,19 @@ Partial Public Class MainForm2
         ' Last group: the offset is the sum of all five earlier counts.
         For Element = 0 To rowLimits(6)
             If Me.ICAPlusBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.NumberOfICA_plus_Elements - 1 Then
+                If Element <= PoolSettings.CurrentCounters.DoseCount13 - 1 Then
                     ' With earlier counts 3, 2, 1, 1 and 2, Element 0 reads record 1 + 9 = 10. The
                     ' record file must hold the groups in exactly this order, or each box reads
                     ' another product's unit.
                     FileGet(5, buffer.CyanuricIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.NumberOfpH_minus_Elements + PoolSettings.CurrentCounters.NumberOfpH_plus_Elements + PoolSettings.CurrentCounters.NumberOfTA_minus_Elements _
-                                   + PoolSettings.CurrentCounters.NumberOfTA_plus_Elements + PoolSettings.CurrentCounters.NumberOfCH_plus_Elements)
+                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 _
+                                   + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12)
 
                     If buffer.CyanuricIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
                             number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                            Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.ICAPlusBoxes(Element).Text = ""
@@ -433,11 +433,11 @@ Partial Public Class MainForm2
 
                     If buffer.CyanuricIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text)) * PoolSettings.ConversionFactors.MassFactor, 2) <> Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
                                 number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                                Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                                Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
                                 Me.ICAPlusBoxes(Element).Text = Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2)
 
@@ -453,7 +453,7 @@ Partial Public Class MainForm2
                         Try
                             Dim number As Single
                             number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                            Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                            Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
                             Me.ICAPlusBoxes(Element).Text = ""
@@ -467,7 +467,7 @@ Partial Public Class MainForm2
                     Try
                         Dim number As Single
                         number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                        Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.ConversionFactors.MassFactor, 2)
+                        Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
                         Me.ICAPlusBoxes(Element).Text = ""

@@ -35,7 +35,7 @@ Partial Public Class MainForm2
                 End If
                 ' An incomplete row returns only its label and the H071/H072 messages. The
                 ' product, dose and volume lines are never built for it.
-                If Not IsRowComplete(row, PanelNumber) Then
+                If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
                 report = report & Utilities.GetLocalizedString("X051") & KnobOne(row).Text
@@ -58,8 +58,8 @@ Partial Public Class MainForm2
                     ' A match needs both the shown name and this panel's category code, so a
                     ' product with the same name in another category is skipped. The first match
                     ' wins because of the Exit For below.
-                    If KnobOne(row).Text = PoolSettings.ChemicalProducts(i).ProductName And category = PoolSettings.ChemicalProducts(i).Category Then
-                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Description) & newLine
+                    If KnobOne(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         If percent > 0 Then
                             ' Only the three names T0036, T0038 and T0028 have a strength table,
                             ' each indexed by percent. Any other product keeps strength 0, so the
@@ -77,10 +77,10 @@ Partial Public Class MainForm2
                             ' The base dose is scaled up for weaker products. In VB, "/" always
                             ' yields a Double, so 100 / 30 is 3.333, not 3. Example: BaseDose 10
                             ' at 25% gives 10 * 4 = 40.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
                         Else
                             ' With no percentage, the product's base dose is taken unchanged.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose
+                            dose = PoolSettings.ChemicalProducts(i).Markup
                         End If
                         Exit For
                     End If
@@ -107,21 +107,21 @@ Partial Public Class MainForm2
                 ' and the liquid volume in ml. Example: factor 2, dose 40, strength 1.6 gives 80 g
                 ' and 50 ml.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhMinusFactor * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt0 * dose, "0.00") & " g"
                     ' This guard also prevents dividing by a zero strength.
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.PhMinusFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt0 * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    ' Ounces are the same grams divided by CurrentAlkalinity.GramsPerOunce. With
+                    ' Ounces are the same grams divided by CurrentAlkalinity.Target. With
                     ' 28.35 there, 56.7 g prints as 2.0000 oz.
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhMinusFactor * dose / PoolSettings.CurrentAlkalinity.GramsPerOunce, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt0 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.PhMinusFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt0 * dose) / strength
                         ' The volume is computed in the same way and then divided by VolumeFactor.
                         ' It is labelled with the CurrentReadings unit instead of ml.
-                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.VolumeFactor, "0.0000") & " " & PoolSettings.CurrentReadings.VolumeUnit & ")"
+                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
 
@@ -140,7 +140,7 @@ Partial Public Class MainForm2
                     report = Utilities.GetLocalizedString("T0873")
                 End If
                 ' An incomplete row stops here with only the H071/H072 messages.
-                If Not IsRowComplete(row, PanelNumber) Then
+                If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
                 report = report & Utilities.GetLocalizedString("X051") & KnobTwo(row).Text
@@ -153,8 +153,8 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.SelectedProductIndex
-                    If KnobTwo(row).Text = PoolSettings.ChemicalProducts(i).ProductName And category = PoolSettings.ChemicalProducts(i).Category Then
-                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Description) & newLine
+                    If KnobTwo(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
@@ -170,9 +170,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 10 at 50% gives 20.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose
+                            dose = PoolSettings.ChemicalProducts(i).Markup
                         End If
                         Exit For
                     End If
@@ -194,16 +194,16 @@ Partial Public Class MainForm2
                 ' Grams and ml here use PhPlusFactor. The ounce branch below divides by the same
                 ' GramsPerOunce.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhPlusFactor * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt1 * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.PhPlusFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt1 * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhPlusFactor * dose / PoolSettings.CurrentAlkalinity.GramsPerOunce, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt1 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.PhPlusFactor * dose) / strength
-                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.VolumeFactor, "0.0000") & " " & PoolSettings.CurrentReadings.VolumeUnit & ")"
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt1 * dose) / strength
+                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
 
@@ -218,7 +218,7 @@ Partial Public Class MainForm2
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
-                If Not IsRowComplete(row, PanelNumber) Then
+                If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
                 report = report & Utilities.GetLocalizedString("X051") & KnobThree(row).Text
@@ -231,8 +231,8 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.SelectedProductIndex
-                    If KnobThree(row).Text = PoolSettings.ChemicalProducts(i).ProductName And category = PoolSettings.ChemicalProducts(i).Category Then
-                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Description) & newLine
+                    If KnobThree(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
@@ -248,9 +248,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 8 at 40% gives 20.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose
+                            dose = PoolSettings.ChemicalProducts(i).Markup
                         End If
                         Exit For
                     End If
@@ -272,16 +272,16 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use AlkalinityMinusFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityMinusFactor * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt3 * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.AlkalinityMinusFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt3 * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityMinusFactor * dose / PoolSettings.CurrentAlkalinity.GramsPerOunce, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt3 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.AlkalinityMinusFactor * dose) / strength
-                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.VolumeFactor, "0.0000") & " " & PoolSettings.CurrentReadings.VolumeUnit & ")"
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt3 * dose) / strength
+                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
 
@@ -297,7 +297,7 @@ Partial Public Class MainForm2
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
-                If Not IsRowComplete(row, PanelNumber) Then
+                If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
                 report = report & Utilities.GetLocalizedString("X051") & KnobFour(row).Text
@@ -310,8 +310,8 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.SelectedProductIndex
-                    If KnobFour(row).Text = PoolSettings.ChemicalProducts(i).ProductName And category = PoolSettings.ChemicalProducts(i).Category Then
-                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Description) & newLine
+                    If KnobFour(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
@@ -327,9 +327,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 12 at 60% gives 20.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose
+                            dose = PoolSettings.ChemicalProducts(i).Markup
                         End If
                         Exit For
                     End If
@@ -350,16 +350,16 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use AlkalinityPlusFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityPlusFactor * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt2 * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.AlkalinityPlusFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt2 * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityPlusFactor * dose / PoolSettings.CurrentAlkalinity.GramsPerOunce, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt2 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.AlkalinityPlusFactor * dose) / strength
-                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.VolumeFactor, "0.0000") & " " & PoolSettings.CurrentReadings.VolumeUnit & ")"
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt2 * dose) / strength
+                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
                 report = report & PoolSettings.SpaceText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0876") & PoolSettings.SpaceText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0877") & " = " & Format(dose, "0.0000")
@@ -373,7 +373,7 @@ Partial Public Class MainForm2
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
-                If Not IsRowComplete(row, PanelNumber) Then
+                If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
                 report = report & Utilities.GetLocalizedString("X051") & KnobFive(row).Text
@@ -386,8 +386,8 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.SelectedProductIndex
-                    If KnobFive(row).Text = PoolSettings.ChemicalProducts(i).ProductName And category = PoolSettings.ChemicalProducts(i).Category Then
-                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Description) & newLine
+                    If KnobFive(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
@@ -403,9 +403,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 5 at 20% gives 25.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose
+                            dose = PoolSettings.ChemicalProducts(i).Markup
                         End If
                         Exit For
                     End If
@@ -426,16 +426,16 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use HardnessPlusFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.HardnessPlusFactor * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt4 * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.HardnessPlusFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt4 * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.HardnessPlusFactor * dose / PoolSettings.CurrentAlkalinity.GramsPerOunce, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt4 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.HardnessPlusFactor * dose) / strength
-                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.VolumeFactor, "0.0000") & " " & PoolSettings.CurrentReadings.VolumeUnit & ")"
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt4 * dose) / strength
+                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
 
@@ -450,7 +450,7 @@ Partial Public Class MainForm2
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
-                If Not IsRowComplete(row, PanelNumber) Then
+                If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
                 report = report & Utilities.GetLocalizedString("X051") & KnobSix(row).Text
@@ -463,8 +463,8 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.SelectedProductIndex
-                    If KnobSix(row).Text = PoolSettings.ChemicalProducts(i).ProductName And category = PoolSettings.ChemicalProducts(i).Category Then
-                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Description) & newLine
+                    If KnobSix(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                        report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
@@ -480,9 +480,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 6 at 75% gives 8.
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).BaseDose
+                            dose = PoolSettings.ChemicalProducts(i).Markup
                         End If
                         Exit For
                     End If
@@ -503,16 +503,16 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use StabilizerFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.StabilizerFactor * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt5 * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.StabilizerFactor * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt5 * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.StabilizerFactor * dose / PoolSettings.CurrentAlkalinity.GramsPerOunce, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt5 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.StabilizerFactor * dose) / strength
-                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.VolumeFactor, "0.0000") & " " & PoolSettings.CurrentReadings.VolumeUnit & ")"
+                        volume = (PoolSettings.FlowCurveSettings.FlowAt5 * dose) / strength
+                        report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
 

@@ -255,19 +255,19 @@ Partial Public Class MainForm2
             ChoiceOne.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
             FirstBoxes.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
             LampSeven.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobOne.AddComboBoxOne(rowTop + rowHeight, columnX(4), columnWidths(4))
+            KnobOne.AddProductBox1(rowTop + rowHeight, columnX(4), columnWidths(4))
             MeterOne.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
             Row1Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobSeven.AddComboBoxSeven(rowTop + rowHeight, columnX(7), columnWidths(7))
+            KnobSeven.AddReadingBox1(rowTop + rowHeight, columnX(7), columnWidths(7))
             PHMinusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row1Helps.AddStepPictureOne(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             ' Only products 1 to SelectedProductIndex of type "pHm" are offered. If
             ' SelectedProductIndex is below 1, the list stays empty.
             For productIndex = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).ProductType = "pHm" Then
+                If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHm" Then
                     ' The new combo box is reached at rowLimits(1) + 1, so each Add call above
                     ' must append exactly one control to its collection.
-                    KnobOne(rowLimits(1) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).ProductName)
+                    KnobOne(rowLimits(1) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
             HintToolTip.SetToolTip(Row1Helps(rowLimits(1) + 1), Utilities.GetLocalizedString("T0879"))
@@ -307,15 +307,15 @@ Partial Public Class MainForm2
             ChoiceTwo.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
             LampTwo.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
             LampEight.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobTwo.AddComboBoxTwo(rowTop + rowHeight, columnX(4), columnWidths(4))
+            KnobTwo.AddProductBox2(rowTop + rowHeight, columnX(4), columnWidths(4))
             MeterTwo.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
             Row2Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobEight.AddComboBoxEight(rowTop + rowHeight, columnX(7), columnWidths(7))
+            KnobEight.AddReadingBox2(rowTop + rowHeight, columnX(7), columnWidths(7))
             PHPlusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row2Helps.AddStepPictureTwo(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).ProductType = "pHp" Then
-                    KnobTwo(rowLimits(2) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).ProductName)
+                If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHp" Then
+                    KnobTwo(rowLimits(2) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
             HintToolTip.SetToolTip(Row2Helps(rowLimits(2) + 1), Utilities.GetLocalizedString("T0879"))
@@ -354,15 +354,15 @@ Partial Public Class MainForm2
             ChoiceThree.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
             LampThree.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
             LampNine.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobThree.AddComboBoxThree(rowTop + rowHeight, columnX(4), columnWidths(4))
+            KnobThree.AddProductBox3(rowTop + rowHeight, columnX(4), columnWidths(4))
             MeterThree.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
             Row3Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobNine.AddComboBoxNine(rowTop + rowHeight, columnX(7), columnWidths(7))
+            KnobNine.AddReadingBox3(rowTop + rowHeight, columnX(7), columnWidths(7))
             Row3Values.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row3Helps.AddStepPictureThree(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).ProductType = "TAm" Then
-                    KnobThree(rowLimits(3) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).ProductName)
+                If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAm" Then
+                    KnobThree(rowLimits(3) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
             HintToolTip.SetToolTip(Row3Helps(rowLimits(3) + 1), Utilities.GetLocalizedString("T0879"))
@@ -401,15 +401,15 @@ Partial Public Class MainForm2
             ChoiceFour.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
             FourthBoxes.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
             LampTen.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobFour.AddComboBoxFour(rowTop + rowHeight, columnX(4), columnWidths(4))
+            KnobFour.AddProductBox4(rowTop + rowHeight, columnX(4), columnWidths(4))
             MeterFour.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
             Row4Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobTen.AddComboBoxTen(rowTop + rowHeight, columnX(7), columnWidths(7))
+            KnobTen.AddReadingBox4(rowTop + rowHeight, columnX(7), columnWidths(7))
             QuaternaryBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row4Helps.AddStepPictureFour(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).ProductType = "TAp" Then
-                    KnobFour(rowLimits(4) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).ProductName)
+                If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAp" Then
+                    KnobFour(rowLimits(4) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
             HintToolTip.SetToolTip(Row4Helps(rowLimits(4) + 1), Utilities.GetLocalizedString("T0879"))
@@ -448,15 +448,15 @@ Partial Public Class MainForm2
             ChoiceFive.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
             LampFive.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
             LampEleven.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobFive.AddComboBoxFive(rowTop + rowHeight, columnX(4), columnWidths(4))
+            KnobFive.AddProductBox5(rowTop + rowHeight, columnX(4), columnWidths(4))
             MeterFive.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
             Row5Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobEleven.AddComboBoxEleven(rowTop + rowHeight, columnX(7), columnWidths(7))
+            KnobEleven.AddReadingBox5(rowTop + rowHeight, columnX(7), columnWidths(7))
             CHPlusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row5Helps.AddStepPictureFive(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).ProductType = "CHp" Then
-                    KnobFive(rowLimits(5) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).ProductName)
+                If PoolSettings.ChemicalProducts(productIndex).Barcode = "CHp" Then
+                    KnobFive(rowLimits(5) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
             HintToolTip.SetToolTip(Row5Helps(rowLimits(5) + 1), Utilities.GetLocalizedString("T0879"))

@@ -41,17 +41,17 @@ Partial Class MainForm2
             ChoiceSix.AddLabel(Upper + rowHeight, columnX(1), columnWidths(1), Me.ControlHeight)
             LampSix.AddTextBox(Upper + rowHeight, columnX(2), columnWidths(2))
             LampTwelve.AddTextEntry(Upper + rowHeight, columnX(3), columnWidths(3))
-            KnobSix.AddComboBox(Upper + rowHeight, columnX(4), columnWidths(4))
+            KnobSix.AddProductBox6(Upper + rowHeight, columnX(4), columnWidths(4))
             MeterSix.AddDomainUpDown(Upper + rowHeight, columnX(5), columnWidths(5))
             Section6Flag.AddPictureBox(Upper + rowHeight, columnX(6), columnWidths(6), Me.ControlHeight)
-            KnobTwelve.AddComboEntry(Upper + rowHeight, columnX(7), columnWidths(7))
+            KnobTwelve.AddReadingBox6(Upper + rowHeight, columnX(7), columnWidths(7))
             ICAPlusBoxes.AddHiddenTextBox(Upper + rowHeight, columnX(8), columnWidths(8))
             Section6Marker.AddStepPictureSix(Upper + rowHeight, columnX(9), columnWidths(9), Me.ControlHeight)
 
             ' Only products of type "ICA" go into the new row's list, scanning indexes 1 through
             ' SelectedProductIndex.
             For X = 1 To PoolSettings.SelectedProductIndex
-                If PoolSettings.ChemicalProducts(X).ProductType = "ICA" Then KnobSix(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).ProductName)
+                If PoolSettings.ChemicalProducts(X).Barcode = "ICA" Then KnobSix(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).Code)
             Next
 
             Me.HintToolTip.SetToolTip(Me.Section6Marker(rowLimits(6) + 1), Utilities.GetLocalizedString("T0879"))

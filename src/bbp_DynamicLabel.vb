@@ -20,7 +20,7 @@ Public Class LabelCollection
 
         ' Assigning Parent moves the label out of ParentForm.Controls and into panel_Body, because
         ' a control has only one parent.
-        Item.Parent = My.Forms.MainForm4.panel_Body
+        Item.Parent = My.Forms.MainForm2.ActivePanel
 
         Item.Top = TopInt
         Item.Left = LeftInt
@@ -45,7 +45,7 @@ Public Class LabelCollection
 
         ParentForm.Controls.Add(Item)
 
-        Item.Parent = My.Forms.MainForm4.GroupBox_Filters
+        Item.Parent = My.Forms.MainForm2.PreviewPanel
 
         Item.Top = TopInt
         Item.Left = LeftInt
@@ -104,7 +104,7 @@ Public Class TextBoxCollection
 
         ParentForm.Controls.Add(Item)
 
-        Item.Parent = My.Forms.MainForm4.panel_Body
+        Item.Parent = My.Forms.MainForm2.ActivePanel
         Item.Top = TopInt
         Item.Left = LeftInt
         Item.Width = WidthInt
@@ -128,7 +128,7 @@ Public Class TextBoxCollection
 
         ParentForm.Controls.Add(Item)
 
-        Item.Parent = My.Forms.MainForm4.panel_Body
+        Item.Parent = My.Forms.MainForm2.ActivePanel
         Item.Top = TopInt
         Item.Left = LeftInt
         Item.Width = WidthInt
@@ -151,7 +151,7 @@ Public Class TextBoxCollection
 
         ParentForm.Controls.Add(Item)
 
-        Item.Parent = My.Forms.MainForm4.panel_Body
+        Item.Parent = My.Forms.MainForm2.ActivePanel
 
         Item.Top = TopInt
         Item.Left = LeftInt
@@ -200,7 +200,7 @@ Public Class TextBoxCollection
     Public Sub MarkChanged(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Any text change sets the flag, including text set from code, not only typing.
-        My.Forms.MainForm4.pEditingCompleted = True
+        My.Forms.MainForm2.Initialized = True
 
     End Sub
 

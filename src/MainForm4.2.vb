@@ -75,7 +75,7 @@ Partial Public Class MainForm4
         NotesTextBox.Text = ""
         ' All three checks below test the same value, and only 4 is treated specially. A new mode
         ' needs matching branches in each check.
-        If PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             ' Needs at least three items. Volume_Main 4 selects the third entry and every other
             ' value selects the first.
             SourceComboBox.SelectedItem = SourceComboBox.Items.Item(2)
@@ -85,15 +85,15 @@ Partial Public Class MainForm4
         ' Picks the entry at Volume_Main - 1, so Volume_Main 4 selects index 3 and 1 selects index
         ' 0. Volume_Main must be at least 1 and no larger than the item count, or Items.Item
         ' throws ArgumentOutOfRangeException.
-        CopiesComboBox.SelectedItem = CopiesComboBox.Items.Item(PoolSettings.PoolConfig.VolumeKind.Volume_Main - 1)
-        If PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+        CopiesComboBox.SelectedItem = CopiesComboBox.Items.Item(PoolSettings.SecondaryProfile.MainParameters.Volume_Main - 1)
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             ' Needs at least two items. This choice and the format choice follow the same rule: 4
             ' selects the first item and anything else the second.
             ModeComboBox.SelectedItem = ModeComboBox.Items.Item(0)
         Else
             ModeComboBox.SelectedItem = ModeComboBox.Items.Item(1)
         End If
-        If PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             FormatComboBox.SelectedItem = FormatComboBox.Items.Item(0)
         Else
             FormatComboBox.SelectedItem = FormatComboBox.Items.Item(1)

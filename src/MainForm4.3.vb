@@ -206,8 +206,8 @@ Partial Public Class MainForm4
                 Return OldMaximum
             Case PoolSettings.ChemicalFormulas(1)
                 Return OldMaximum * 1000
-            Case PoolSettings.CurrentReadings.Chemical_Volume_unit
-                Return OldMaximum * PoolSettings.CurrentReadings.Chemical_Volume
+            Case PoolSettings.CurrentReadings.TemperatureNote
+                Return OldMaximum * PoolSettings.CurrentReadings.Temperature
         End Select
 
     End Function
@@ -225,7 +225,7 @@ Partial Public Class MainForm4
             Case PoolSettings.ChemicalFormulas(3)
                 Return Old_Value * PoolSettings.DensityFactor / 1000
             Case PoolSettings.ChemicalFormulas(4)
-                Return Old_Value * PoolSettings.CurrentReadings.Container_Volume / 1000 / 1000
+                Return Old_Value * PoolSettings.CurrentReadings.Chlorine / 1000 / 1000
         End Select
 
     End Function
@@ -282,9 +282,9 @@ Partial Public Class MainForm4
     Private Sub PersistRecord()
         ' The counter is both the record count and the 1-based record number. It is incremented
         ' before the write so that the new record gets the next free slot.
-        PoolSettings.CurrentCounters.Stock_relation_Management_No = PoolSettings.CurrentCounters.Stock_relation_Management_No + 1
+        PoolSettings.CurrentCounters.DoseCount16 = PoolSettings.CurrentCounters.DoseCount16 + 1
         ' File 13 must be open for random access with a record layout matching TreatmentLog.
-        FilePut(13, PoolSettings.TreatmentLog, PoolSettings.CurrentCounters.Stock_relation_Management_No)
+        FilePut(13, PoolSettings.TreatmentLog, PoolSettings.CurrentCounters.DoseCount16)
         ' Writing the counters to record 1 of file 1 makes the new count visible to ReloadRecords.
         FilePut(1, PoolSettings.CurrentCounters, _
                1)
@@ -294,7 +294,7 @@ Partial Public Class MainForm4
         PagesGrid.Rows.Clear()
 
         ' This reads records 1 to the stored count, and record c fills grid row c - 1.
-        For c As Integer = 1 To CInt(PoolSettings.CurrentCounters.Stock_relation_Management_No)
+        For c As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount16)
             ' The row is added before its cells are written so that index c - 1 exists.
             PagesGrid.Rows.Add()
             FileGet(13, PoolSettings.TreatmentLog, CInt(c))
@@ -452,43 +452,43 @@ Partial Public Class MainForm4
     Public Sub RefreshSummary()
 
         If Utilities.HasAnyRegistrationValue() Then
-            ElapsedLabel.Text = PoolSettings.ActiveCustomer.Name & vbCr & PoolSettings.ActiveCustomer.Street & " " & PoolSettings.ActiveCustomer.HouseNumber & vbCr & PoolSettings.ActiveCustomer.PostalCode & " " & PoolSettings.ActiveCustomer.City
+            ElapsedLabel.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
         Else
             ElapsedLabel.Text = ""
         End If
 
         TotalLabel.Text = ""
 
-        If PoolSettings.ActiveCustomer.ProfileCount > 0 Then
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
             ' The profile is indexed by the spinner value on MainForm3. ProfileCount above zero
             ' guards this lookup.
-            If PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.ProfileNumericUpDown.Value)).PoolVolume > 0 Then
-                TotalLabel.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.ProfileNumericUpDown.Value)).PoolName) & vbCrLf & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.ProfileNumericUpDown.Value)).PoolLocation)
+            If PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
+                TotalLabel.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbCrLf & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Name)
                 ' Small volumes in unit 2 show two decimals. For example, 12.345 shows as 12.35,
                 ' and volumes of 25 and up show as whole numbers.
-                If PoolSettings.SecondaryProfile.Units.Volume_Main = 2 And PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.ProfileNumericUpDown.Value)).PoolVolume < 25 Then
-                    CountTextBox.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.ProfileNumericUpDown.Value)).PoolVolume, "0.00")
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Balance < 25 Then
+                    CountTextBox.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0.00")
                 Else
-                    CountTextBox.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.ProfileNumericUpDown.Value)).PoolVolume, "0")
+                    CountTextBox.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0")
                 End If
                 ' The unit label is set on every branch, even when no volume is shown.
-                CountLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                CountLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
             Else
                 TotalLabel.Text = ""
                 CountTextBox.Text = ""
-                CountLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                CountLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
             End If
         Else
             TotalLabel.Text = ""
             CountTextBox.Text = ""
-            CountLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+            CountLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
         End If
 
     End Sub
 
     Public Sub ApplySelectionDefaults()
 
-        If PoolSettings.SecondaryProfile.Units.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             SourceComboBox.SelectedItem = SourceComboBox.Items(2)
         Else
             SourceComboBox.SelectedItem = SourceComboBox.Items(0)
@@ -496,16 +496,16 @@ Partial Public Class MainForm4
 
         ' Volume_Main is used as a 1-based index here. It must be between 1 and the number of
         ' items in CopiesComboBox.
-        CopiesComboBox.SelectedItem = CopiesComboBox.Items(PoolSettings.SecondaryProfile.Units.Volume_Main - 1)
+        CopiesComboBox.SelectedItem = CopiesComboBox.Items(PoolSettings.SecondaryProfile.MainParameters.Volume_Main - 1)
 
-        If PoolSettings.SecondaryProfile.Units.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             ModeComboBox.SelectedItem = ModeComboBox.Items(0)
         Else
             ModeComboBox.SelectedItem = ModeComboBox.Items(1)
         End If
 
         ' Unit 4 selects the first item in each list, and every other unit selects the second.
-        If PoolSettings.SecondaryProfile.Units.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             FormatComboBox.SelectedItem = FormatComboBox.Items(0)
             OrientationComboBox.SelectedItem = OrientationComboBox.Items(0)
             PreviewLabel.Text = OrientationComboBox.Items(0)

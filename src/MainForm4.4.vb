@@ -29,21 +29,21 @@ Partial Public Class MainForm4
                 ' The entered value is converted from the main volume unit to unit 2 before the
                 ' check, so the bounds 4 and 25000 apply in unit 2. The message converts the limit
                 ' back into the main unit and formats it with thousands separators.
-                If Utilities.ConvertVolumeUnits(enteredVolume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2) > 25000 Then
+                If Utilities.ConvertVolumeUnits(enteredVolume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) > 25000 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(CLng(Utilities.ConvertVolumeUnits(25000, 2, PoolSettings.PoolConfig.VolumeKind.Volume_Main)), "#,###"), "|2", CountLabel.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(CLng(Utilities.ConvertVolumeUnits(25000, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", CountLabel.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
                     CountTextBox.Text = ""
                     HeaderTextBox.Text = ""
                     Exit Sub
-                ElseIf Utilities.ConvertVolumeUnits(enteredVolume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2) < 4 Then
+                ElseIf Utilities.ConvertVolumeUnits(enteredVolume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) < 4 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(CLng(Utilities.ConvertVolumeUnits(4, 2, PoolSettings.PoolConfig.VolumeKind.Volume_Main)), "#,###"), "|2", CountLabel.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(CLng(Utilities.ConvertVolumeUnits(4, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", CountLabel.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
                     CountTextBox.Text = ""
                     HeaderTextBox.Text = ""
                     Exit Sub
                 End If
                 ' From here on the volume is held in unit 2 for all dose formulas.
-                volume = Utilities.ConvertVolumeUnits(enteredVolume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2)
+                volume = Utilities.ConvertVolumeUnits(enteredVolume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
             Catch
                 CountTextBox.Text = ""
                 Utilities.CloseOpenForms()
@@ -181,16 +181,16 @@ Partial Public Class MainForm4
                 End Try
                 ' With main unit 4 the amount is shown in imperial form first. Secondary units 1
                 ' to 3 add millilitres and litres in brackets.
-                If PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                     resultText &= Utilities.FormatImperialVolume(amount.ToString())
-                    If PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0 And PoolSettings.PoolConfig.VolumeKind.Volume_Second < 4 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second < 4 Then
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatMillilitresAndLitres(amount.ToString()) & ")"
                     End If
                 Else
                     ' Other main units show millilitres and litres first, and an imperial
                     ' secondary unit adds the imperial value in brackets.
                     resultText &= Utilities.FormatMillilitresAndLitres(amount.ToString())
-                    If PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                         resultText = resultText & " (" & Utilities.FormatImperialVolume(amount.ToString()) & ")"
                     End If
                 End If
@@ -209,14 +209,14 @@ Partial Public Class MainForm4
                     HeaderTextBox.Text = ""
                     Exit Sub
                 End Try
-                If PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                     resultText &= Utilities.FormatImperialVolume(amount.ToString())
-                    If PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0 And PoolSettings.PoolConfig.VolumeKind.Volume_Second < 4 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second < 4 Then
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatMillilitresAndLitres(amount.ToString()) & ")"
                     End If
                 Else
                     resultText &= Utilities.FormatMillilitresAndLitres(amount.ToString())
-                    If PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatImperialVolume(amount.ToString()) & ")"
                     End If
                 End If
@@ -233,14 +233,14 @@ Partial Public Class MainForm4
                     HeaderTextBox.Text = ""
                     Exit Sub
                 End Try
-                If PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                     resultText &= Utilities.FormatImperialVolume(amount.ToString())
-                    If PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0 And PoolSettings.PoolConfig.VolumeKind.Volume_Second < 4 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second < 4 Then
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatMillilitresAndLitres(amount.ToString()) & ")"
                     End If
                 Else
                     resultText &= Utilities.FormatMillilitresAndLitres(amount.ToString())
-                    If PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatImperialVolume(amount.ToString()) & ")"
                     End If
                 End If
@@ -278,7 +278,7 @@ Partial Public Class MainForm4
         NotesLabel.Text = Utilities.GetLocalizedString("T1266")                                ' max. zugelassene Dosierungen pro Tag
         SourceComboBox.Items.Add("ml")
         SourceComboBox.Items.Add("L")
-        SourceComboBox.Items.Add(PoolSettings.CurrentReadings.VolumeUnit)
+        SourceComboBox.Items.Add(PoolSettings.CurrentReadings.TemperatureNote)
         SourceLabel.Text = Utilities.GetLocalizedString("T1267")                               ' Menge
         AuthorLabel.Text = Utilities.GetLocalizedString("T1268")                               ' Behälter
         PathLabel.Text = Utilities.GetLocalizedString("T1269")                                 ' Aquarium
@@ -348,10 +348,10 @@ Partial Public Class MainForm4
         ' If assigning the margins fails, the document keeps its default margins and loading
         ' continues.
         Try
-            PageDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.MarginTop
-            PageDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.MarginLeft
-            PageDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.MarginRight
-            PageDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.MarginBottom
+            PageDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.AuthorWidth
+            PageDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.AuthorRows
+            PageDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.AuthorIndent
+            PageDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.AuthorSpacing
         Catch
         End Try
 

@@ -58,7 +58,7 @@ Partial Public Class MainForm4
 
         Dim fontSizeIncrease As Integer
         If PoolSettings.LastSaveTicks <= 1 Then
-            If PoolSettings.CurrentOptions.PrintCompanyHeader Then
+            If PoolSettings.CurrentOptions.ShowVersion Then
 
                 ' تنظیمات مربوط به متن و قالب صفحه در این قسمت انجام می شود
                 ' (Font and Page Settings)
@@ -67,10 +67,10 @@ Partial Public Class MainForm4
 
                 ' The company name is printed bold and larger than the other header lines. Size 14
                 ' or less gets +3, up to 18 gets +4, above that +6; so a size of 16 prints at 20.
-                If PoolSettings.CurrentOptions.HeaderFontSize <= 14 Then
+                If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
                     fontSizeIncrease = 3
 
-                ElseIf PoolSettings.CurrentOptions.HeaderFontSize <= 18 Then
+                ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
 
                     fontSizeIncrease = 4
                 Else
@@ -78,7 +78,7 @@ Partial Public Class MainForm4
                     fontSizeIncrease = 6
                 End If
 
-                Dim headerFont As Font = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize + fontSizeIncrease, FontStyle.Bold)
+                Dim headerFont As Font = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize + fontSizeIncrease, FontStyle.Bold)
 
                 lineCount = printHeight / headerFont.Height
                 printArea = New Drawing.RectangleF(leftMargin, topMargin, printWidth, printHeight)
@@ -98,68 +98,68 @@ Partial Public Class MainForm4
                 Next brushIndex
 
                 ' HeaderColor is read as a packed ARGB integer.
-                highlightBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeaderColor))
+                highlightBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
 
-                If PoolSettings.CurrentOptions.UseHeaderColor Then
+                If PoolSettings.CurrentOptions.ShowHeading Then
 
-                    If PoolSettings.CurrentOptions.HighlightFields.Company = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Company = True Then
 
                         lineBrushes(1) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.Slogan = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Slogan = True Then
 
                         lineBrushes(2) = highlightBrush
 
                     End If
 
-                    If PoolSettings.CurrentOptions.HighlightFields.Street = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Street = True Then
 
                         lineBrushes(3) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.City = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.City = True Then
 
                         lineBrushes(4) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.State = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.State = True Then
 
                         lineBrushes(5) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.Country = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Country = True Then
 
                         lineBrushes(6) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.Phone = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Phone = True Then
 
                         lineBrushes(7) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.CellPhone = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.CellPhone = True Then
 
                         lineBrushes(8) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.Fax = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Fax = True Then
 
                         lineBrushes(9) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.eMail = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.eMail = True Then
 
                         lineBrushes(10) = highlightBrush
 
                     End If
-                    If PoolSettings.CurrentOptions.HighlightFields.WebSite = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.WebSite = True Then
 
                         lineBrushes(11) = highlightBrush
 
                     End If
 
-                    If PoolSettings.CurrentOptions.HighlightFields.MessageText = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.MessageText = True Then
 
                         lineBrushes(12) = highlightBrush
 
@@ -169,15 +169,15 @@ Partial Public Class MainForm4
 
                 ' The header's real start is the configured TopMargin, which replaces the 100 set
                 ' above.
-                topPosition = CInt(PoolSettings.CurrentOptions.TopMargin / marginDivisor)
+                topPosition = CInt(PoolSettings.CurrentOptions.AuthorWidth / marginDivisor)
 
                 ' Any exception drops the rest of the letterhead, but the body still prints from
                 ' wherever topPosition had reached.
                 Try
 
-                    If PoolSettings.SecondaryProfile.CompanyName.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.PoolName.Trim <> "" Then
 
-                        lineText = PoolSettings.SecondaryProfile.CompanyName.Trim
+                        lineText = PoolSettings.SecondaryProfile.PoolName.Trim
                         e.Graphics.MeasureString(lineText, headerFont, printWidth)
                         ' The x value is half the full paper width, so lines are centred on the
                         ' paper even when the left and right margins differ. For example, (650 +
@@ -187,18 +187,18 @@ Partial Public Class MainForm4
 
                     End If
 
-                    Dim italicFont As Font = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize, FontStyle.Italic)
+                    Dim italicFont As Font = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Italic)
 
-                    If PoolSettings.SecondaryProfile.Slogan.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.OwnerName.Trim <> "" Then
 
-                        lineText = PoolSettings.SecondaryProfile.Slogan.Trim
+                        lineText = PoolSettings.SecondaryProfile.OwnerName.Trim
 
                         e.Graphics.MeasureString(lineText, italicFont, printWidth)
                         ' The slogan drops one italic line below the company name, measured by the
                         ' italic font and not the larger bold one.
                         topPosition = topPosition + italicFont.Height
 
-                        If PoolSettings.CurrentOptions.UseHeaderColor = True Then
+                        If PoolSettings.CurrentOptions.ShowHeading = True Then
 
                             e.Graphics.DrawString(lineText, italicFont, lineBrushes(2), (printWidth + leftMargin + rightMargin) / 2, topPosition, centerFormat)
                         Else
@@ -209,16 +209,16 @@ Partial Public Class MainForm4
 
                     End If
 
-                    Dim regularFont As Font = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize)
+                    Dim regularFont As Font = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize)
 
-                    If PoolSettings.SecondaryProfile.Street.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Location.Trim <> "" Then
 
-                        lineText = PoolSettings.SecondaryProfile.Street.Trim
+                        lineText = PoolSettings.SecondaryProfile.Location.Trim
 
                         ' A street spanning two lines is centred on its y position, so it spreads
                         ' upward and needs a wider gap: 1.8 lines instead of 1.4. The same spacing
                         ' is used again before the city line.
-                        If InStr(PoolSettings.SecondaryProfile.Street, vbCrLf) > 0 Then
+                        If InStr(PoolSettings.SecondaryProfile.Location, vbCrLf) > 0 Then
                             lineSpacing = 1.8
                         Else
                             lineSpacing = 1.4
@@ -231,9 +231,9 @@ Partial Public Class MainForm4
 
                     End If
 
-                    If PoolSettings.SecondaryProfile.City.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.[Operator].Trim <> "" Then
 
-                        lineText = PoolSettings.SecondaryProfile.City.Trim
+                        lineText = PoolSettings.SecondaryProfile.[Operator].Trim
 
                         e.Graphics.MeasureString(lineText, regularFont, printWidth)
                         topPosition = topPosition + (regularFont.Height * lineSpacing)
@@ -246,21 +246,21 @@ Partial Public Class MainForm4
 
                     End If
 
-                    If PoolSettings.SecondaryProfile.State.Trim <> "" Or PoolSettings.SecondaryProfile.Country.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Technician.Trim <> "" Or PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
 
-                        If PoolSettings.SecondaryProfile.State.Trim <> "" And PoolSettings.SecondaryProfile.Country.Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Technician.Trim <> "" And PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
 
                             ' When both State and Country are present they share one line,
                             ' separated by "  -  ".
-                            lineText = PoolSettings.SecondaryProfile.State.Trim & "  " & "-" & "  " & PoolSettings.SecondaryProfile.Country.Trim
+                            lineText = PoolSettings.SecondaryProfile.Technician.Trim & "  " & "-" & "  " & PoolSettings.SecondaryProfile.Notes.Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.State.Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Technician.Trim <> "" Then
 
-                            lineText = PoolSettings.SecondaryProfile.State.Trim
+                            lineText = PoolSettings.SecondaryProfile.Technician.Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.Country.Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
 
-                            lineText = PoolSettings.SecondaryProfile.Country.Trim
+                            lineText = PoolSettings.SecondaryProfile.Notes.Trim
 
                         End If
 
@@ -275,19 +275,19 @@ Partial Public Class MainForm4
                     ' Phones, CellPhones and Faxes are read at indexes 0 and 1 directly. A shorter
                     ' array throws and ends the letterhead. When both entries are filled they are
                     ' joined with " / ".
-                    If PoolSettings.SecondaryProfile.Phones(0).Trim <> "" Or PoolSettings.SecondaryProfile.Phones(1).Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
 
-                        If PoolSettings.SecondaryProfile.Phones(0).Trim <> "" And PoolSettings.SecondaryProfile.Phones(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(0).Trim & " / " & PoolSettings.SecondaryProfile.Phones(1).Trim
+                            lineText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.Phones(0).Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(0).Trim
+                            lineText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.Phones(1).Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(1).Trim
+                            lineText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim
 
                         End If
 
@@ -299,19 +299,19 @@ Partial Public Class MainForm4
 
                     End If
 
-                    If PoolSettings.SecondaryProfile.CellPhones(0).Trim <> "" Or PoolSettings.SecondaryProfile.CellPhones(1).Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Models(0).Trim <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
 
-                        If PoolSettings.SecondaryProfile.CellPhones(0).Trim <> "" And PoolSettings.SecondaryProfile.CellPhones(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Models(0).Trim <> "" And PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(0).Trim & " / " & PoolSettings.SecondaryProfile.CellPhones(1).Trim
+                            lineText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim & " / " & PoolSettings.SecondaryProfile.Models(1).Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.CellPhones(0).Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Models(0).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(0).Trim
+                            lineText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.CellPhones(1).Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(1).Trim
+                            lineText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim
 
                         End If
 
@@ -323,19 +323,19 @@ Partial Public Class MainForm4
 
                     End If
 
-                    If PoolSettings.SecondaryProfile.Faxes(0).Trim <> "" Or PoolSettings.SecondaryProfile.Faxes(1).Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
 
-                        If PoolSettings.SecondaryProfile.Faxes(0).Trim <> "" And PoolSettings.SecondaryProfile.Faxes(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(0).Trim & " / " & PoolSettings.SecondaryProfile.Faxes(1).Trim
+                            lineText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.Faxes(0).Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(0).Trim
+                            lineText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim
 
-                        ElseIf PoolSettings.SecondaryProfile.Faxes(1).Trim <> "" Then
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
 
-                            lineText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(1).Trim
+                            lineText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim
 
                         End If
 
@@ -347,9 +347,9 @@ Partial Public Class MainForm4
 
                     End If
 
-                    If PoolSettings.SecondaryProfile.Email.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Manufacturer.Trim <> "" Then
 
-                        lineText = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Email.Trim
+                        lineText = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim
                         e.Graphics.MeasureString(lineText, regularFont, printWidth)
                         topPosition = topPosition + (regularFont.Height * lineSpacing)
 
@@ -358,9 +358,9 @@ Partial Public Class MainForm4
 
                     End If
 
-                    If PoolSettings.SecondaryProfile.WebSite.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Serial.Trim <> "" Then
 
-                        lineText = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WebSite.Trim
+                        lineText = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim
 
                         e.Graphics.MeasureString(lineText, regularFont, printWidth)
                         topPosition = topPosition + (regularFont.Height * lineSpacing)
@@ -370,9 +370,9 @@ Partial Public Class MainForm4
 
                     End If
 
-                    Dim boldFont As Font = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize, FontStyle.Bold)
+                    Dim boldFont As Font = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Bold)
 
-                    If PoolSettings.SecondaryProfile.MessageText.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Installer.Trim <> "" Then
 
                         Dim breakPosition As Integer
 
@@ -380,14 +380,14 @@ Partial Public Class MainForm4
                         ' block extends above its y position. No CR gives 1.3, one CR gives 1.9,
                         ' two or more give 2.6. InStr is 1-based, so +1 starts the second search
                         ' just after the first CR.
-                        breakPosition = InStr(PoolSettings.SecondaryProfile.MessageText.Trim, vbCr)
+                        breakPosition = InStr(PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
 
                         If breakPosition > 0 Then
 
                             lineSpacing = 1.9
                             breakPosition = breakPosition + 1
 
-                            breakPosition = InStr(breakPosition, PoolSettings.SecondaryProfile.MessageText.Trim, vbCr)
+                            breakPosition = InStr(breakPosition, PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
 
                             If breakPosition > 0 Then
 
@@ -400,7 +400,7 @@ Partial Public Class MainForm4
                             lineSpacing = 1.3
                         End If
 
-                        lineText = PoolSettings.SecondaryProfile.MessageText.Trim
+                        lineText = PoolSettings.SecondaryProfile.Installer.Trim
                         e.Graphics.MeasureString(lineText, boldFont, printWidth)
                         topPosition = topPosition + (boldFont.Height * lineSpacing)
                         e.Graphics.DrawString(lineText, boldFont, lineBrushes(12), (printWidth + leftMargin + rightMargin) / 2, topPosition, centerFormat)
@@ -420,38 +420,38 @@ Partial Public Class MainForm4
         End If
 
         ' Later pages, and a first page with no letterhead, start at the configured TopMargin.
-        If PoolSettings.LastSaveTicks > 1 Or (PoolSettings.LastSaveTicks = 1 And PoolSettings.CurrentOptions.PrintCompanyHeader = False) Then topPosition = CInt(PoolSettings.CurrentOptions.TopMargin / marginDivisor)
+        If PoolSettings.LastSaveTicks > 1 Or (PoolSettings.LastSaveTicks = 1 And PoolSettings.CurrentOptions.ShowVersion = False) Then topPosition = CInt(PoolSettings.CurrentOptions.AuthorWidth / marginDivisor)
 
         ' This prefix is rebuilt on every page. printOffset indexes into the prefix plus
         ' HeaderTextBox text, so the customer and volume data must not change during the job.
         lineText = ""
-        If PoolSettings.CurrentOptions.PrintCustomerInfo Then
+        If PoolSettings.CurrentOptions.ShowAuthor Then
 
             ' Customer lines are added only when a customer is selected, meaning an Id above 0.
             If PoolSettings.ActiveCustomer.CustomerId > 0 Then
 
-                If PoolSettings.ActiveCustomer.Company.Trim <> "" Then
+                If PoolSettings.ActiveCustomer.Street2.Trim <> "" Then
 
-                    lineText = lineText & PoolSettings.ActiveCustomer.Company & vbCrLf
+                    lineText = lineText & PoolSettings.ActiveCustomer.Street2 & vbCrLf
 
                 End If
 
-                If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Or PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
+                If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Or PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
 
                     ' A title equal to the bracketed X013 string is left out.
-                    If PoolSettings.ActiveCustomer.Title.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.Title.Trim <> "" Then
+                    If PoolSettings.ActiveCustomer.State2.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.State2.Trim <> "" Then
 
-                        lineText = lineText & PoolSettings.ActiveCustomer.Title & " "
-
-                    End If
-                    If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Then
-
-                        lineText = lineText & PoolSettings.ActiveCustomer.FirstName & " "
+                        lineText = lineText & PoolSettings.ActiveCustomer.State2 & " "
 
                     End If
-                    If PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
+                    If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Then
 
-                        lineText = lineText & PoolSettings.ActiveCustomer.LastName
+                        lineText = lineText & PoolSettings.ActiveCustomer.Mobile & " "
+
+                    End If
+                    If PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
+
+                        lineText = lineText & PoolSettings.ActiveCustomer.Phone2
 
                     End If
 
@@ -459,9 +459,9 @@ Partial Public Class MainForm4
 
                 End If
 
-                If PoolSettings.ActiveCustomer.Address.Trim <> "" Then
+                If PoolSettings.ActiveCustomer.Email.Trim <> "" Then
 
-                    lineText = lineText & PoolSettings.ActiveCustomer.Address & vbCrLf & vbCrLf
+                    lineText = lineText & PoolSettings.ActiveCustomer.Email & vbCrLf & vbCrLf
 
                 End If
 
@@ -469,9 +469,9 @@ Partial Public Class MainForm4
 
         End If
 
-        If PoolSettings.CurrentOptions.PrintVolume Then
+        If PoolSettings.CurrentOptions.ShowDate Then
 
-            If PoolSettings.ActiveCustomer.PoolId > 0 Then
+            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
 
                 Try
 
@@ -482,19 +482,19 @@ Partial Public Class MainForm4
 
                     If volumeAmount > 0 Then
 
-                        lineText = lineText & Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.CustomerSelector.Value)).CustomerName & vbCrLf _
-                        & Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm3.CustomerSelector.Value)).InvoiceNumber & vbCrLf
+                        lineText = lineText & Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Number & vbCrLf _
+                        & Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Name & vbCrLf
 
                         ' Unit 2 with less than 25 shows two decimals, so 12.5 prints as "12.50".
                         ' Everything else is rounded to whole numbers with grouping, so 1234.6
                         ' prints as "1,235".
-                        If PoolSettings.SecondaryProfile.VolumeUnits.Volume_Main = 2 And volumeAmount < 25 Then
+                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And volumeAmount < 25 Then
 
-                            lineText = lineText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(volumeAmount, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeUnits.Volume_Main)
+                            lineText = lineText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(volumeAmount, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
                         Else
 
-                            lineText = lineText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(volumeAmount, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeUnits.Volume_Main)
+                            lineText = lineText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(volumeAmount, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
 
                         End If
 
@@ -512,7 +512,7 @@ Partial Public Class MainForm4
 
                     ' Without a pool, the unit text comes from CountLabel and there is no check
                     ' for a positive count. Text that is not a number leaves the volume line out.
-                    If PoolSettings.SecondaryProfile.VolumeUnits.Volume_Main = 2 And CSng(CountTextBox.Text) < 25 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And CSng(CountTextBox.Text) < 25 Then
 
                         lineText = lineText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(CountTextBox.Text), "#,##0.00") & " " & CountLabel.Text
 
@@ -535,19 +535,19 @@ Partial Public Class MainForm4
         ' Three more line breaks separate the prefix from the report text.
         lineText = lineText & vbCrLf & vbCrLf & vbCrLf
 
-        If PoolSettings.LastSaveTicks > 1 Then topPosition = PoolSettings.CurrentOptions.TopMargin
+        If PoolSettings.LastSaveTicks > 1 Then topPosition = PoolSettings.CurrentOptions.AuthorWidth
 
         lineFormat = New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.LineLimit)
 
         Dim bodyFont As Font
 
-        If PoolSettings.CurrentOptions.BoldBodyText = False Then
+        If PoolSettings.CurrentOptions.ShowReference = False Then
 
-            bodyFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Regular)
+            bodyFont = New Font(PoolSettings.CurrentOptions.Reference, PoolSettings.CurrentOptions.ReferenceSize, FontStyle.Regular)
 
         Else
 
-            bodyFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Bold)
+            bodyFont = New Font(PoolSettings.CurrentOptions.Reference, PoolSettings.CurrentOptions.ReferenceSize, FontStyle.Bold)
 
         End If
 

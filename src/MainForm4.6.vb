@@ -36,6 +36,13 @@ Partial Public Class MainForm4
         Next
     End Sub
 
+    ''' <summary>
+    ''' Clears the dose result, which belongs to the pool it was calculated for.
+    ''' </summary>
+    Public Sub ClearResult()
+        HeaderTextBox.Text = ""
+    End Sub
+
     Private Sub CalculateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         CalculateResult()
     End Sub

@@ -46,9 +46,9 @@ Public Class PrintOptionsDialog
         Me.Text = Utilities.GetLocalizedString("T1171")
         SelectLabel.Text = Utilities.GetLocalizedString("T0812")
         FontButton.ToolTipText = Utilities.GetLocalizedString("X041")
-        FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.FontName & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FontSize & Utilities.GetLocalizedString("X042")
+        FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Footer & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FooterSize & Utilities.GetLocalizedString("X042")
         PageSetupLabel.Text = Utilities.GetLocalizedString("X043")
-        If PoolSettings.CurrentOptions.FontBold = True Then
+        If PoolSettings.CurrentOptions.ShowFooter = True Then
             FontLabel.Text &= PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
         Else
             FontLabel.Text &= ")"
@@ -61,9 +61,9 @@ Public Class PrintOptionsDialog
         PoolCheckBox.Text = Utilities.GetLocalizedString("T0814")
 
         ' These values are the baseline that Apply_Options compares against.
-        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.lblExpHead
-        CustomerCheckBox.Checked = PoolSettings.CurrentOptions.lblCustHead
-        PoolCheckBox.Checked = PoolSettings.CurrentOptions.lblPoolHead
+        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.ShowSummary
+        CustomerCheckBox.Checked = PoolSettings.CurrentOptions.ShowCharts
+        PoolCheckBox.Checked = PoolSettings.CurrentOptions.ShowGrid
 
     End Sub
 
@@ -79,16 +79,16 @@ Public Class PrintOptionsDialog
         Dim bPool As Boolean
 
         PoolSettings.LastSaveTicks = 0
-        bHead = PoolSettings.CurrentOptions.lblExpHead
-        bCustomer = PoolSettings.CurrentOptions.lblCustHead
-        bPool = PoolSettings.CurrentOptions.lblPoolHead
+        bHead = PoolSettings.CurrentOptions.ShowSummary
+        bCustomer = PoolSettings.CurrentOptions.ShowCharts
+        bPool = PoolSettings.CurrentOptions.ShowGrid
 
         ' Each test reads as (stored = checked) = False, so the options are written only when at
         ' least one box differs from its stored value.
         If bHead = HeaderCheckBox.Checked = False Or bCustomer = CustomerCheckBox.Checked = False Or bPool = PoolCheckBox.Checked = False Then
-            PoolSettings.CurrentOptions.lblExpHead = HeaderCheckBox.Checked
-            PoolSettings.CurrentOptions.lblCustHead = CustomerCheckBox.Checked
-            PoolSettings.CurrentOptions.lblPoolHead = PoolCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowSummary = HeaderCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowCharts = CustomerCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowGrid = PoolCheckBox.Checked
 
             ' File number 6 must already be open for record access. Record 1 holds the whole
             ' options structure.
@@ -96,7 +96,7 @@ Public Class PrintOptionsDialog
         End If
 
         ' The report is printed again even when nothing changed.
-        App.Forms.PrintForm.PrintWCFilter()
+        App.Forms.SaltChlorinationForm.PrintWCFilter()
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -118,7 +118,7 @@ Public Class PrintOptionsDialog
             .AllowPrinter = True
             .ShowHelp = True
             .ShowNetwork = True
-            .Document = App.Forms.PrintForm.PrintDocument1
+            .Document = App.Forms.SaltChlorinationForm.PrintDocument1
         End With
         Dim UnitPage As Single = 1
 
@@ -129,14 +129,14 @@ Public Class PrintOptionsDialog
                 If Utilities.GetCultureLcid() <> 1033 Then
                     UnitPage = 25.4 / 10
                 End If
-                .Margins.Top = UnitPage * PoolSettings.CurrentOptions.Top
-                .Margins.Left = UnitPage * PoolSettings.CurrentOptions.Left
-                .Margins.Right = UnitPage * PoolSettings.CurrentOptions.Right
-                .Margins.Bottom = UnitPage * PoolSettings.CurrentOptions.Bottom
+                .Margins.Top = UnitPage * PoolSettings.CurrentOptions.CaptionIndent
+                .Margins.Left = UnitPage * PoolSettings.CurrentOptions.RowHeight
+                .Margins.Right = UnitPage * PoolSettings.CurrentOptions.RowSpacing
+                .Margins.Bottom = UnitPage * PoolSettings.CurrentOptions.ColumnSpacing
                 .Landscape = False
                 ' An empty printer name leaves the document's current printer in place.
-                If PoolSettings.CurrentOptions.Printer <> "" Then
-                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Printer
+                If PoolSettings.CurrentOptions.Caption <> "" Then
+                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Caption
                 End If
             End With
         Catch ex As Exception
@@ -148,19 +148,19 @@ Public Class PrintOptionsDialog
             ' The document and the saved options change only when the user confirms.
             If dlg.ShowDialog = DialogResult.OK Then
                 With dlg.PageSettings
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.Color = .Color
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.Margins.Top = .Margins.Top
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.Margins.Left = .Margins.Left
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.Margins.Right = .Margins.Right
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.Landscape = .Landscape
-                    App.Forms.PrintForm.PrintDocument1.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Color = .Color
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Margins.Top = .Margins.Top
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Margins.Left = .Margins.Left
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Margins.Right = .Margins.Right
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Landscape = .Landscape
+                    App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
 
-                    PoolSettings.CurrentOptions.Printer = .PrinterSettings.PrinterName
-                    PoolSettings.CurrentOptions.Top = .Margins.Top
-                    PoolSettings.CurrentOptions.Left = .Margins.Left
-                    PoolSettings.CurrentOptions.Right = .Margins.Right
-                    PoolSettings.CurrentOptions.Bottom = .Margins.Bottom
+                    PoolSettings.CurrentOptions.Caption = .PrinterSettings.PrinterName
+                    PoolSettings.CurrentOptions.CaptionIndent = .Margins.Top
+                    PoolSettings.CurrentOptions.RowHeight = .Margins.Left
+                    PoolSettings.CurrentOptions.RowSpacing = .Margins.Right
+                    PoolSettings.CurrentOptions.ColumnSpacing = .Margins.Bottom
 
                     FilePut(6, PoolSettings.CurrentOptions, 1)
                 End With
@@ -176,9 +176,9 @@ Public Class PrintOptionsDialog
 
         ' The dialog opens with the stored bold state. Only the style differs between the two
         ' branches.
-        If Not PoolSettings.CurrentOptions.FontBold Then
-            Dim myFont As New Font(PoolSettings.CurrentOptions.FontName, PoolSettings.CurrentOptions.FontSize, FontStyle.Regular)
-            With App.Forms.PrintForm.FontDialog1
+        If Not PoolSettings.CurrentOptions.ShowFooter Then
+            Dim myFont As New Font(PoolSettings.CurrentOptions.Footer, PoolSettings.CurrentOptions.FooterSize, FontStyle.Regular)
+            With App.Forms.SaltChlorinationForm.FontDialog1
                 .Font = myFont
                 .ShowEffects = False
                 ' This caps the selectable point size at 20.
@@ -188,8 +188,8 @@ Public Class PrintOptionsDialog
             End With
 
         Else
-            Dim myFont As New Font(PoolSettings.CurrentOptions.FontName, PoolSettings.CurrentOptions.FontSize, FontStyle.Bold)
-            With App.Forms.PrintForm.FontDialog1
+            Dim myFont As New Font(PoolSettings.CurrentOptions.Footer, PoolSettings.CurrentOptions.FooterSize, FontStyle.Bold)
+            With App.Forms.SaltChlorinationForm.FontDialog1
                 .Font = myFont
                 .ShowEffects = False
                 .MaxSize = 20
@@ -199,28 +199,28 @@ Public Class PrintOptionsDialog
         End If
 
         Try
-            If App.Forms.PrintForm.FontDialog1.ShowDialog = DialogResult.OK Then
+            If App.Forms.SaltChlorinationForm.FontDialog1.ShowDialog = DialogResult.OK Then
                 Dim sVariable As String
                 Dim sversion As Single
                 Dim myFontB As Font
                 Dim myFontR As Font
 
-                sVariable = App.Forms.PrintForm.FontDialog1.Font.Name
-                sversion = App.Forms.PrintForm.FontDialog1.Font.Size
+                sVariable = App.Forms.SaltChlorinationForm.FontDialog1.Font.Name
+                sversion = App.Forms.SaltChlorinationForm.FontDialog1.Font.Size
                 myFontB = New Font(sVariable, sversion, FontStyle.Bold)
                 myFontR = New Font(sVariable, sversion, FontStyle.Regular)
 
-                PoolSettings.CurrentOptions.FontName = App.Forms.PrintForm.FontDialog1.Font.Name
-                PoolSettings.CurrentOptions.FontSize = App.Forms.PrintForm.FontDialog1.Font.Size
+                PoolSettings.CurrentOptions.Footer = App.Forms.SaltChlorinationForm.FontDialog1.Font.Name
+                PoolSettings.CurrentOptions.FooterSize = App.Forms.SaltChlorinationForm.FontDialog1.Font.Size
                 ' Only name, size and bold are kept, so any other style picked in the dialog is
                 ' not saved.
-                PoolSettings.CurrentOptions.FontBold = App.Forms.PrintForm.FontDialog1.Font.Bold
+                PoolSettings.CurrentOptions.ShowFooter = App.Forms.SaltChlorinationForm.FontDialog1.Font.Bold
 
                 FilePut(6, PoolSettings.CurrentOptions, 1)
 
                 ' Point out the selected typeface of the charts
-                FontLabel.Text = Utilities.GetLocalizedString("X041") & "(" & PoolSettings.CurrentOptions.FontName & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FontSize & Utilities.GetLocalizedString("X042")
-                If PoolSettings.CurrentOptions.FontBold = True Then
+                FontLabel.Text = Utilities.GetLocalizedString("X041") & "(" & PoolSettings.CurrentOptions.Footer & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FooterSize & Utilities.GetLocalizedString("X042")
+                If PoolSettings.CurrentOptions.ShowFooter = True Then
                     FontLabel.Text &= PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
                 Else
                     FontLabel.Text &= ")"

@@ -42,9 +42,9 @@ Public Class PrintOptionsDialog2
         SelectLabel.Text = Utilities.GetLocalizedString("T0812")
         FontToolButton.ToolTipText = Utilities.GetLocalizedString("X041")
         ' The font label is built the same way in tsbFont_Click; keep both in step.
-        ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.FontName & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FontSize & Utilities.GetLocalizedString("X042")
+        ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Subtitle & PoolSettings.SpaceText & PoolSettings.CurrentOptions.SubtitleSize & Utilities.GetLocalizedString("X042")
         ChangePageSetupLabel.Text = Utilities.GetLocalizedString("X043")
-        If PoolSettings.CurrentOptions.FontBold Then
+        If PoolSettings.CurrentOptions.ShowSubtitle Then
             ChangeFontLabel.Text = ChangeFontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
         Else
             ChangeFontLabel.Text = ChangeFontLabel.Text & ")"
@@ -54,9 +54,9 @@ Public Class PrintOptionsDialog2
         HeaderCheckBox.Text = Utilities.GetLocalizedString("T0813")
         CustomerCheckBox.Text = Utilities.GetLocalizedString("T0607")
         PoolCheckBox.Text = Utilities.GetLocalizedString("T0814")
-        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.PrintHeader
-        CustomerCheckBox.Checked = PoolSettings.CurrentOptions.PrintCustomer
-        PoolCheckBox.Checked = PoolSettings.CurrentOptions.PrintPool
+        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.ShowRegister
+        CustomerCheckBox.Checked = PoolSettings.CurrentOptions.ShowSignature
+        PoolCheckBox.Checked = PoolSettings.CurrentOptions.ShowStamp
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
@@ -73,9 +73,9 @@ Public Class PrintOptionsDialog2
         PoolSettings.LastSaveTicks = 0
 
         'take settings
-        aHeader = PoolSettings.CurrentOptions.PrintHeader
-        aCustomer = PoolSettings.CurrentOptions.PrintCustomer
-        aPool = PoolSettings.CurrentOptions.PrintPool
+        aHeader = PoolSettings.CurrentOptions.ShowRegister
+        aCustomer = PoolSettings.CurrentOptions.ShowSignature
+        aPool = PoolSettings.CurrentOptions.ShowStamp
 
         'save settings?
         If Not (aHeader = HeaderCheckBox.Checked) Or _
@@ -83,9 +83,9 @@ Public Class PrintOptionsDialog2
            Not (aPool = PoolCheckBox.Checked) Then
             ' The record is only written when at least one checkbox differs from the stored
             ' option.
-            PoolSettings.CurrentOptions.PrintHeader = HeaderCheckBox.Checked
-            PoolSettings.CurrentOptions.PrintCustomer = CustomerCheckBox.Checked
-            PoolSettings.CurrentOptions.PrintPool = PoolCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowRegister = HeaderCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowSignature = CustomerCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowStamp = PoolCheckBox.Checked
             'now save record
             FilePut(6, PoolSettings.CurrentOptions, 1)
         End If
@@ -103,8 +103,8 @@ Public Class PrintOptionsDialog2
 
         ' Both branches set the same dialog options and differ only in the style of the starting
         ' font.
-        If Not PoolSettings.CurrentOptions.FontBold Then 'kein Bold
-            fOld = New Font(PoolSettings.CurrentOptions.FontName, CType(PoolSettings.CurrentOptions.FontSize, Single), FontStyle.Regular)
+        If Not PoolSettings.CurrentOptions.ShowSubtitle Then 'kein Bold
+            fOld = New Font(PoolSettings.CurrentOptions.Subtitle, CType(PoolSettings.CurrentOptions.SubtitleSize, Single), FontStyle.Regular)
             ' This dialog belongs to the acid-demand form, so these settings stay on it after this
             ' call.
             With App.Forms.AcidDemandForm.FontDialog1
@@ -115,7 +115,7 @@ Public Class PrintOptionsDialog2
                 .FontMustExist = True
             End With
         Else
-            fOld = New Font(PoolSettings.CurrentOptions.FontName, CType(PoolSettings.CurrentOptions.FontSize, Single), FontStyle.Bold)
+            fOld = New Font(PoolSettings.CurrentOptions.Subtitle, CType(PoolSettings.CurrentOptions.SubtitleSize, Single), FontStyle.Bold)
             With App.Forms.AcidDemandForm.FontDialog1
                 .Font = fOld
                 .ShowEffects = False
@@ -136,13 +136,13 @@ Public Class PrintOptionsDialog2
                 fReg = New Font(fName, fSize, FontStyle.Regular)
                 ' Name, size and bold come from the chosen font and are saved at once, before
                 ' Apply or Cancel.
-                PoolSettings.CurrentOptions.FontName = App.Forms.AcidDemandForm.FontDialog1.Font.Name
-                PoolSettings.CurrentOptions.FontSize = App.Forms.AcidDemandForm.FontDialog1.Font.Size
-                PoolSettings.CurrentOptions.FontBold = App.Forms.AcidDemandForm.FontDialog1.Font.Bold
+                PoolSettings.CurrentOptions.Subtitle = App.Forms.AcidDemandForm.FontDialog1.Font.Name
+                PoolSettings.CurrentOptions.SubtitleSize = App.Forms.AcidDemandForm.FontDialog1.Font.Size
+                PoolSettings.CurrentOptions.ShowSubtitle = App.Forms.AcidDemandForm.FontDialog1.Font.Bold
                 'now save record
                 FilePut(6, PoolSettings.CurrentOptions, 1)
-                ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.FontName & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FontSize & Utilities.GetLocalizedString("X042")
-                If PoolSettings.CurrentOptions.FontBold Then
+                ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Subtitle & PoolSettings.SpaceText & PoolSettings.CurrentOptions.SubtitleSize & Utilities.GetLocalizedString("X042")
+                If PoolSettings.CurrentOptions.ShowSubtitle Then
                     ChangeFontLabel.Text = ChangeFontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
                 Else
                     ChangeFontLabel.Text = ChangeFontLabel.Text & ")"
@@ -179,15 +179,15 @@ Public Class PrintOptionsDialog2
                 If Utilities.GetCultureLcid() <> 1033 Then
                     myFactor = 2.54F
                 End If
-                .Margins.Top = CInt(myFactor * PoolSettings.CurrentOptions.TopMargin)
-                .Margins.Left = CInt(myFactor * PoolSettings.CurrentOptions.LeftMargin)
-                .Margins.Right = CInt(myFactor * PoolSettings.CurrentOptions.RightMargin)
-                .Margins.Bottom = CInt(myFactor * PoolSettings.CurrentOptions.BottomMargin)
+                .Margins.Top = CInt(myFactor * PoolSettings.CurrentOptions.PrefixWidth)
+                .Margins.Left = CInt(myFactor * PoolSettings.CurrentOptions.MaxRows)
+                .Margins.Right = CInt(myFactor * PoolSettings.CurrentOptions.MinRows)
+                .Margins.Bottom = CInt(myFactor * PoolSettings.CurrentOptions.RowLimit)
                 ' Portrait is always the starting orientation, whatever was chosen before.
                 .Landscape = False
                 ' An empty stored name leaves the document's current printer as it is.
-                If PoolSettings.CurrentOptions.PrinterName <> "" Then
-                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.PrinterName
+                If PoolSettings.CurrentOptions.Prefix <> "" Then
+                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Prefix
                 End If
             End With
         Catch ex As Exception
@@ -211,12 +211,12 @@ Public Class PrintOptionsDialog2
                     'Printer
                     App.Forms.AcidDemandForm.PrintDocument1.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
                     'save settings in record
-                    PoolSettings.CurrentOptions.PrinterName = .PrinterSettings.PrinterName
+                    PoolSettings.CurrentOptions.Prefix = .PrinterSettings.PrinterName
                     ' Margins are stored as returned by the dialog, without the 2.54 scaling.
-                    PoolSettings.CurrentOptions.TopMargin = .Margins.Top
-                    PoolSettings.CurrentOptions.LeftMargin = .Margins.Left
-                    PoolSettings.CurrentOptions.RightMargin = .Margins.Right
-                    PoolSettings.CurrentOptions.BottomMargin = .Margins.Bottom
+                    PoolSettings.CurrentOptions.PrefixWidth = .Margins.Top
+                    PoolSettings.CurrentOptions.MaxRows = .Margins.Left
+                    PoolSettings.CurrentOptions.MinRows = .Margins.Right
+                    PoolSettings.CurrentOptions.RowLimit = .Margins.Bottom
                     FilePut(6, PoolSettings.CurrentOptions, 1) 'aktueller Datensatz (Record 1)
                 End With
             End If

@@ -24,17 +24,17 @@ Public Class PrintOptionsDialog3
 
 
         'Are the settings changed?
-        SettingsEqual = CBool((PoolSettings.CurrentOptions.Header = Me.HeaderCheckBox.Checked) And _
-                              (PoolSettings.CurrentOptions.Customer = Me.CustomerCheckBox.Checked) And _
-                              (PoolSettings.CurrentOptions.IndividualPool = Me.PoolCheckBox.Checked))
+        SettingsEqual = CBool((PoolSettings.CurrentOptions.ShowRowNumbers = Me.HeaderCheckBox.Checked) And _
+                              (PoolSettings.CurrentOptions.ShowUnits = Me.CustomerCheckBox.Checked) And _
+                              (PoolSettings.CurrentOptions.ShowRemarks = Me.PoolCheckBox.Checked))
 
         ' The file is written only when a checkbox differs from the stored options. FilePut needs
         ' file number 6 to be open; it overwrites record 1 with the whole options structure.
         If Not SettingsEqual Then
             'Save the settings
-            PoolSettings.CurrentOptions.Header = Me.HeaderCheckBox.Checked
-            PoolSettings.CurrentOptions.Customer = Me.CustomerCheckBox.Checked
-            PoolSettings.CurrentOptions.IndividualPool = Me.PoolCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowRowNumbers = Me.HeaderCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowUnits = Me.CustomerCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowRemarks = Me.PoolCheckBox.Checked
             'Save the setting to file
             FilePut(6, PoolSettings.CurrentOptions, 1)
         End If
@@ -82,11 +82,11 @@ Public Class PrintOptionsDialog3
         'Change font
         Me.FontButton.ToolTipText = Utilities.GetLocalizedString("X041")
         'Current font
-        Me.FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.PageFont & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.PageFontSize) & Utilities.GetLocalizedString("X042")
+        Me.FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Suffix & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.SuffixSize) & Utilities.GetLocalizedString("X042")
         'Change page setup
         Me.ChangePageSetupLabel.Text = Utilities.GetLocalizedString("X043")
         'Bold font
-        If PoolSettings.CurrentOptions.BoldPageFont Then
+        If PoolSettings.CurrentOptions.ShowSuffix Then
             ' The localized bold word goes inside the parenthesis that was opened above.
             Me.FontLabel.Text = Me.FontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
         Else
@@ -103,9 +103,9 @@ Public Class PrintOptionsDialog3
         Me.PoolCheckBox.Text = Utilities.GetLocalizedString("T0814")
 
         'Add settings
-        Me.HeaderCheckBox.Checked = PoolSettings.CurrentOptions.Header
-        Me.CustomerCheckBox.Checked = PoolSettings.CurrentOptions.Customer
-        Me.PoolCheckBox.Checked = PoolSettings.CurrentOptions.IndividualPool
+        Me.HeaderCheckBox.Checked = PoolSettings.CurrentOptions.ShowRowNumbers
+        Me.CustomerCheckBox.Checked = PoolSettings.CurrentOptions.ShowUnits
+        Me.PoolCheckBox.Checked = PoolSettings.CurrentOptions.ShowRemarks
 
 
     End Sub
@@ -123,10 +123,10 @@ Public Class PrintOptionsDialog3
         ' The font dialog is preloaded in the saved style (bold or regular) and capped at size 20.
         ' The dialog belongs to ChlorineDosageForm, so these settings stay on it after this form
         ' closes.
-        If Not PoolSettings.CurrentOptions.BoldPageFont Then
-            StandardFont = New Font(PoolSettings.CurrentOptions.PageFont, PoolSettings.CurrentOptions.PageFontSize, FontStyle.Regular)
+        If Not PoolSettings.CurrentOptions.ShowSuffix Then
+            StandardFont = New Font(PoolSettings.CurrentOptions.Suffix, PoolSettings.CurrentOptions.SuffixSize, FontStyle.Regular)
             'use standard font (not bold)
-            With ChlorineDosageForm.FontDialog1
+            With ChlorineDosageForm.FontChooser
                 .Font = StandardFont
                 .ShowEffects = False
                 .MaxSize = 20
@@ -135,8 +135,8 @@ Public Class PrintOptionsDialog3
             End With
             'use bold font
         Else
-            BoldFont = New Font(PoolSettings.CurrentOptions.PageFont, PoolSettings.CurrentOptions.PageFontSize, FontStyle.Bold)
-            With ChlorineDosageForm.FontDialog1
+            BoldFont = New Font(PoolSettings.CurrentOptions.Suffix, PoolSettings.CurrentOptions.SuffixSize, FontStyle.Bold)
+            With ChlorineDosageForm.FontChooser
                 .Font = BoldFont
                 .ShowEffects = False
                 .MaxSize = 20
@@ -146,23 +146,23 @@ Public Class PrintOptionsDialog3
         End If
         Try
             ' Choosing a font saves it at once; Cancel on this form does not undo it.
-            If ChlorineDosageForm.FontDialog1.ShowDialog() = DialogResult.OK Then
-                FontName = ChlorineDosageForm.FontDialog1.Font.Name
-                FontSize = ChlorineDosageForm.FontDialog1.Font.Size
+            If ChlorineDosageForm.FontChooser.ShowDialog() = DialogResult.OK Then
+                FontName = ChlorineDosageForm.FontChooser.Font.Name
+                FontSize = ChlorineDosageForm.FontChooser.Font.Size
                 myFont1 = New Font(FontName, FontSize, FontStyle.Bold)
                 myFont2 = New Font(FontName, FontSize, FontStyle.Regular)
                 ' If anything below throws, CurrentOptions may already hold the new font in memory
                 ' even though the file was not written.
-                PoolSettings.CurrentOptions.PageFont = ChlorineDosageForm.FontDialog1.Font.Name
-                PoolSettings.CurrentOptions.PageFontSize = ChlorineDosageForm.FontDialog1.Font.Size
+                PoolSettings.CurrentOptions.Suffix = ChlorineDosageForm.FontChooser.Font.Name
+                PoolSettings.CurrentOptions.SuffixSize = ChlorineDosageForm.FontChooser.Font.Size
                 ' Only the bold flag is kept from the chosen style; italic and the other effects
                 ' are not stored.
-                PoolSettings.CurrentOptions.BoldPageFont = ChlorineDosageForm.FontDialog1.Font.Bold
+                PoolSettings.CurrentOptions.ShowSuffix = ChlorineDosageForm.FontChooser.Font.Bold
                 'Store the settings to file
                 FilePut(6, PoolSettings.CurrentOptions, 1)
                 'Add settings
-                Me.FontLabel.Text = Utilities.GetLocalizedString("X041") & "(" & PoolSettings.CurrentOptions.PageFont & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.PageFontSize) & Utilities.GetLocalizedString("X042")
-                If PoolSettings.CurrentOptions.BoldPageFont Then
+                Me.FontLabel.Text = Utilities.GetLocalizedString("X041") & "(" & PoolSettings.CurrentOptions.Suffix & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.SuffixSize) & Utilities.GetLocalizedString("X042")
+                If PoolSettings.CurrentOptions.ShowSuffix Then
                     Me.FontLabel.Text = Me.FontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
                 Else
                     Me.FontLabel.Text = Me.FontLabel.Text & ")"
@@ -195,7 +195,7 @@ Public Class PrintOptionsDialog3
             .ShowHelp = True
             .ShowNetwork = True
             'Add the printer information to the page setup dialog
-            .Document = ChlorineDosageForm.Document
+            .Document = ChlorineDosageForm.ReportDocument
         End With
 
         'Initialisation
@@ -211,15 +211,15 @@ Public Class PrintOptionsDialog3
                     USFactor = 2.54F
                 End If
                 'Display the page setup in mm or inch
-                .Margins.Top = CInt(USFactor * PoolSettings.CurrentOptions.PageMarginTop)
-                .Margins.Left = CInt(USFactor * PoolSettings.CurrentOptions.PageMarginLeft)
-                .Margins.Right = CInt(USFactor * PoolSettings.CurrentOptions.PageMarginRight)
-                .Margins.Bottom = CInt(USFactor * PoolSettings.CurrentOptions.PageMarginBottom)
+                .Margins.Top = CInt(USFactor * PoolSettings.CurrentOptions.RemarksWidth)
+                .Margins.Left = CInt(USFactor * PoolSettings.CurrentOptions.RemarksRows)
+                .Margins.Right = CInt(USFactor * PoolSettings.CurrentOptions.RemarksIndent)
+                .Margins.Bottom = CInt(USFactor * PoolSettings.CurrentOptions.RemarksSpacing)
                 ' Portrait is always forced before the dialog opens. A landscape choice reaches
                 ' only the Document's page settings and is never written to CurrentOptions.
                 .Landscape = False
                 'Load the printer name
-                If PoolSettings.CurrentOptions.PrinterName <> "" Then .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.PrinterName
+                If PoolSettings.CurrentOptions.Remarks <> "" Then .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Remarks
             End With
 
         Catch ex1
@@ -238,19 +238,19 @@ Public Class PrintOptionsDialog3
                 ' Values are copied exactly as the dialog returns them, without dividing by
                 ' USFactor.
                 With PageSetupDlg.PageSettings
-                    ChlorineDosageForm.Document.DefaultPageSettings.Color = .Color
-                    ChlorineDosageForm.Document.DefaultPageSettings.Margins.Top = .Margins.Top
-                    ChlorineDosageForm.Document.DefaultPageSettings.Margins.Left = .Margins.Left
-                    ChlorineDosageForm.Document.DefaultPageSettings.Margins.Right = .Margins.Right
-                    ChlorineDosageForm.Document.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
-                    ChlorineDosageForm.Document.DefaultPageSettings.Landscape = .Landscape
-                    ChlorineDosageForm.Document.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.Color = .Color
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.Margins.Top = .Margins.Top
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.Margins.Left = .Margins.Left
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.Margins.Right = .Margins.Right
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.Landscape = .Landscape
+                    ChlorineDosageForm.ReportDocument.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
                     'Store the printer name
-                    PoolSettings.CurrentOptions.PrinterName = .PrinterSettings.PrinterName
-                    PoolSettings.CurrentOptions.PageMarginTop = .Margins.Top
-                    PoolSettings.CurrentOptions.PageMarginLeft = .Margins.Left
-                    PoolSettings.CurrentOptions.PageMarginRight = .Margins.Right
-                    PoolSettings.CurrentOptions.PageMarginBottom = .Margins.Bottom
+                    PoolSettings.CurrentOptions.Remarks = .PrinterSettings.PrinterName
+                    PoolSettings.CurrentOptions.RemarksWidth = .Margins.Top
+                    PoolSettings.CurrentOptions.RemarksRows = .Margins.Left
+                    PoolSettings.CurrentOptions.RemarksIndent = .Margins.Right
+                    PoolSettings.CurrentOptions.RemarksSpacing = .Margins.Bottom
 
                     'Save the settings to file
                     FilePut(6, PoolSettings.CurrentOptions, 1)

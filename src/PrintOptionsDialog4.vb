@@ -41,12 +41,12 @@ Partial Public Class PrintOptionsDialog4
         FontButton.ToolTipText = Utilities.GetLocalizedString("X041")
 
         ' The closing parenthesis is added below, after the optional bold text.
-        FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.strFontName & PoolSettings.SpaceText & PoolSettings.CurrentOptions.intFontSize _
+        FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Reference & PoolSettings.SpaceText & PoolSettings.CurrentOptions.ReferenceSize _
         & Utilities.GetLocalizedString("X042")
 
         PageSetupLabel.Text = Utilities.GetLocalizedString("X043")
 
-        If PoolSettings.CurrentOptions.blnFontBold Then
+        If PoolSettings.CurrentOptions.ShowReference Then
             FontLabel.Text = FontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
         Else
             FontLabel.Text = FontLabel.Text & ")"
@@ -59,9 +59,9 @@ Partial Public Class PrintOptionsDialog4
         CustomerCheckBox.Text = Utilities.GetLocalizedString("T0607")
         PoolCheckBox.Text = Utilities.GetLocalizedString("T0814")
 
-        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.blnPrintHeader
-        CustomerCheckBox.Checked = PoolSettings.CurrentOptions.blnPrintCustomerId
-        PoolCheckBox.Checked = PoolSettings.CurrentOptions.blnPrintPoolId
+        HeaderCheckBox.Checked = PoolSettings.CurrentOptions.ShowVersion
+        CustomerCheckBox.Checked = PoolSettings.CurrentOptions.ShowAuthor
+        PoolCheckBox.Checked = PoolSettings.CurrentOptions.ShowDate
 
     End Sub
 
@@ -84,28 +84,27 @@ Partial Public Class PrintOptionsDialog4
 
         PoolSettings.LastSaveTicks = 0 ' In allen Fällen am Anfang überschreiben
 
-        blnPrintHeader = PoolSettings.CurrentOptions.blnPrintHeader
-        blnPrintCustomerId = PoolSettings.CurrentOptions.blnPrintCustomerId
-        blnPrintPoolId = PoolSettings.CurrentOptions.blnPrintPoolId
+        blnPrintHeader = PoolSettings.CurrentOptions.ShowVersion
+        blnPrintCustomerId = PoolSettings.CurrentOptions.ShowAuthor
+        blnPrintPoolId = PoolSettings.CurrentOptions.ShowDate
 
         ' Record 1 of file number 6 is rewritten only when at least one flag differs. That file
         ' must already be open under that number.
         If blnPrintHeader <> HeaderCheckBox.Checked Or blnPrintCustomerId <> CustomerCheckBox.Checked _
         Or blnPrintPoolId <> PoolCheckBox.Checked Then
 
-            PoolSettings.CurrentOptions.blnPrintHeader = HeaderCheckBox.Checked
-            PoolSettings.CurrentOptions.blnPrintCustomerId = CustomerCheckBox.Checked
-            PoolSettings.CurrentOptions.blnPrintPoolId = PoolCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowVersion = HeaderCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowAuthor = CustomerCheckBox.Checked
+            PoolSettings.CurrentOptions.ShowDate = PoolCheckBox.Checked
 
             FilePut(6, PoolSettings.CurrentOptions, 1)
 
         End If
 
-        Call My.Forms.ExportForm.Get_MDIActiveForm()
 
         ' The flags are already saved at this point. Closing a modal dialog without setting
         ' DialogResult returns Cancel, not OK.
-        If My.Forms.ExportForm.ActiveGrid.Text = "" Then
+        If My.Forms.MainForm4.HeaderTextBox.Text = "" Then
             Call Utilities.CloseOpenForms()
             MessageBox.Show(Utilities.GetLocalizedString("M323"), Utilities.GetLocalizedString("M324"))
             Me.Close()
@@ -132,7 +131,7 @@ Partial Public Class PrintOptionsDialog4
             .AllowPrinter = True
             .ShowHelp = True
             .ShowNetwork = True
-            .Document = My.Forms.ExportForm.PrintDocument1
+            .Document = My.Forms.MainForm4.PageDocument
         End With
 
         Dim sngToCM As Single = 1
@@ -146,17 +145,17 @@ Partial Public Class PrintOptionsDialog4
                     sngToCM = 2.54
                 End If
 
-                .Margins.Top = sngToCM * PoolSettings.CurrentOptions.sngMarginTop
-                .Margins.Left = (sngToCM * PoolSettings.CurrentOptions.sngMarginLeft)
+                .Margins.Top = sngToCM * PoolSettings.CurrentOptions.AuthorWidth
+                .Margins.Left = (sngToCM * PoolSettings.CurrentOptions.AuthorRows)
 
-                .Margins.Right = (sngToCM * PoolSettings.CurrentOptions.sngMarginRight)
-                .Margins.Bottom = (sngToCM * PoolSettings.CurrentOptions.sngMarginBottom)
+                .Margins.Right = (sngToCM * PoolSettings.CurrentOptions.AuthorIndent)
+                .Margins.Bottom = (sngToCM * PoolSettings.CurrentOptions.AuthorSpacing)
                 ' Portrait is always preset, whatever orientation was last chosen.
                 .Landscape = False
 
                 ' An empty stored name leaves the document's current printer in place.
-                If PoolSettings.CurrentOptions.strPrinterName <> "" Then
-                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.strPrinterName
+                If PoolSettings.CurrentOptions.Author <> "" Then
+                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Author
                 End If
 
             End With
@@ -172,21 +171,21 @@ Partial Public Class PrintOptionsDialog4
             If PageSetupDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 With PageSetupDialog1.PageSettings
 
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.Color = .Color
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.Margins.Top = .Margins.Top
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.Margins.Left = .Margins.Left
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.Margins.Right = .Margins.Right
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.Landscape = .Landscape
-                    My.Forms.ExportForm.PrintDocument1.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.Color = .Color
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.Margins.Top = .Margins.Top
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.Margins.Left = .Margins.Left
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.Margins.Right = .Margins.Right
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.Landscape = .Landscape
+                    My.Forms.MainForm4.PageDocument.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
 
                     ' Only the printer and margins are saved; Color and Landscape apply only to
                     ' the document.
-                    PoolSettings.CurrentOptions.strPrinterName = .PrinterSettings.PrinterName
-                    PoolSettings.CurrentOptions.sngMarginTop = .Margins.Top
-                    PoolSettings.CurrentOptions.sngMarginLeft = .Margins.Left
-                    PoolSettings.CurrentOptions.sngMarginRight = .Margins.Right
-                    PoolSettings.CurrentOptions.sngMarginBottom = .Margins.Bottom
+                    PoolSettings.CurrentOptions.Author = .PrinterSettings.PrinterName
+                    PoolSettings.CurrentOptions.AuthorWidth = .Margins.Top
+                    PoolSettings.CurrentOptions.AuthorRows = .Margins.Left
+                    PoolSettings.CurrentOptions.AuthorIndent = .Margins.Right
+                    PoolSettings.CurrentOptions.AuthorSpacing = .Margins.Bottom
 
                     FilePut(6, PoolSettings.CurrentOptions, 1)
 
@@ -211,11 +210,11 @@ Partial Public Class PrintOptionsDialog4
 
         ' The dialog starts in the stored style so Bold is preselected when set. These
         ' constructors sit outside the Try, so a stored size of zero or less throws here.
-        If Not PoolSettings.CurrentOptions.blnFontBold Then
-            fntFontXXXTableHeader = New Font(PoolSettings.CurrentOptions.strFontName, _
-                                        PoolSettings.CurrentOptions.intFontSize, _
+        If Not PoolSettings.CurrentOptions.ShowReference Then
+            fntFontXXXTableHeader = New Font(PoolSettings.CurrentOptions.Reference, _
+                                        PoolSettings.CurrentOptions.ReferenceSize, _
                                         FontStyle.Regular)
-            With My.Forms.ExportForm.FontDialog1
+            With My.Forms.MainForm4.FontChooser
                 .Font = fntFontXXXTableHeader
                 .ShowEffects = False
                 .MaxSize = 20
@@ -224,10 +223,10 @@ Partial Public Class PrintOptionsDialog4
             End With
 
         Else
-            fntFontXXXTableHeaderBold = New Font(PoolSettings.CurrentOptions.strFontName, _
-                                        PoolSettings.CurrentOptions.intFontSize, _
+            fntFontXXXTableHeaderBold = New Font(PoolSettings.CurrentOptions.Reference, _
+                                        PoolSettings.CurrentOptions.ReferenceSize, _
                                         FontStyle.Bold)
-            With My.Forms.ExportForm.FontDialog1
+            With My.Forms.MainForm4.FontChooser
                 .Font = fntFontXXXTableHeaderBold
                 .ShowEffects = False
                 .MaxSize = 20
@@ -238,10 +237,10 @@ Partial Public Class PrintOptionsDialog4
 
         Try
 
-            If My.Forms.ExportForm.FontDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            If My.Forms.MainForm4.FontChooser.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
-                Dim strFontName As String = My.Forms.ExportForm.FontDialog1.Font.Name
-                Dim sngFontSize As Single = My.Forms.ExportForm.FontDialog1.Font.Size
+                Dim strFontName As String = My.Forms.MainForm4.FontChooser.Font.Name
+                Dim sngFontSize As Single = My.Forms.MainForm4.FontChooser.Font.Size
 
                 fntFontXXXTableHeaderBold = New Font(strFontName, _
                 sngFontSize, _
@@ -251,18 +250,18 @@ Partial Public Class PrintOptionsDialog4
                 sngFontSize, _
                 FontStyle.Regular)
 
-                PoolSettings.CurrentOptions.strFontName = My.Forms.ExportForm.FontDialog1.Font.Name
+                PoolSettings.CurrentOptions.Reference = My.Forms.MainForm4.FontChooser.Font.Name
                 ' The Single size is rounded to an Integer. For example, 10.5 becomes 10.
-                PoolSettings.CurrentOptions.intFontSize = My.Forms.ExportForm.FontDialog1.Font.Size
-                PoolSettings.CurrentOptions.blnFontBold = My.Forms.ExportForm.FontDialog1.Font.Bold
+                PoolSettings.CurrentOptions.ReferenceSize = My.Forms.MainForm4.FontChooser.Font.Size
+                PoolSettings.CurrentOptions.ShowReference = My.Forms.MainForm4.FontChooser.Font.Bold
 
                 FilePut(6, PoolSettings.CurrentOptions, 1)
 
-                FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.strFontName _
-                & PoolSettings.SpaceText & PoolSettings.CurrentOptions.intFontSize _
+                FontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Reference _
+                & PoolSettings.SpaceText & PoolSettings.CurrentOptions.ReferenceSize _
                 & Utilities.GetLocalizedString("X042")
 
-                If PoolSettings.CurrentOptions.blnFontBold Then
+                If PoolSettings.CurrentOptions.ShowReference Then
                     FontLabel.Text = FontLabel.Text & PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
                 Else
                     FontLabel.Text = FontLabel.Text & ")"

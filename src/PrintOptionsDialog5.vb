@@ -97,19 +97,19 @@ Partial Public Class PrintOptionsDialog5
     ''' FilePut. The fields must match LoadOptions and the change test in ApplyButton_Click.
     ''' </summary>
     Private Sub SaveOptions()
-        PoolSettings.CurrentOptions.PrintHeader = HeaderCheck.Checked
-        PoolSettings.CurrentOptions.PrintPhPlus = PhPlusCheck.Checked
-        PoolSettings.CurrentOptions.PrintPhMin = PhMinCheck.Checked
-        PoolSettings.CurrentOptions.PrintTaPlus = TaPlusCheck.Checked
-        PoolSettings.CurrentOptions.PrintTaMin = TaMinCheck.Checked
-        PoolSettings.CurrentOptions.PrintChPlus = ChPlusCheck.Checked
-        PoolSettings.CurrentOptions.PrintCaPlus = CaPlusCheck.Checked
-        PoolSettings.CurrentOptions.PrintBrand = BrandCheck.Checked
-        PoolSettings.CurrentOptions.PrintDescription = DescriptionCheck.Checked
-        PoolSettings.CurrentOptions.PrintChemicalName = ChemicalNameCheck.Checked
-        PoolSettings.CurrentOptions.PrintConcentration = ConcentrationCheck.Checked
-        PoolSettings.CurrentOptions.PrintAppearance = AppearanceCheck.Checked
-        PoolSettings.CurrentOptions.PrintInfoPlus = InfoPlusCheck.Checked
+        PoolSettings.CurrentOptions.ShowLegend = HeaderCheck.Checked
+        PoolSettings.CurrentOptions.ShowHeaders = PhPlusCheck.Checked
+        PoolSettings.CurrentOptions.ShowFooters = PhMinCheck.Checked
+        PoolSettings.CurrentOptions.ShowMarks = TaPlusCheck.Checked
+        PoolSettings.CurrentOptions.ShowLabels = TaMinCheck.Checked
+        PoolSettings.CurrentOptions.ShowBars = ChPlusCheck.Checked
+        PoolSettings.CurrentOptions.ShowLines = CaPlusCheck.Checked
+        PoolSettings.CurrentOptions.ShowPoints = BrandCheck.Checked
+        PoolSettings.CurrentOptions.ShowBoxes = DescriptionCheck.Checked
+        PoolSettings.CurrentOptions.ShowShading = ChemicalNameCheck.Checked
+        PoolSettings.CurrentOptions.ShowHighlights = ConcentrationCheck.Checked
+        PoolSettings.CurrentOptions.ShowMargins = AppearanceCheck.Checked
+        PoolSettings.CurrentOptions.ShowWatermark = InfoPlusCheck.Checked
 
     End Sub
 
@@ -119,19 +119,19 @@ Partial Public Class PrintOptionsDialog5
     ''' stored unticked.
     ''' </summary>
     Private Sub LoadOptions()
-        HeaderCheck.Checked = PoolSettings.CurrentOptions.PrintHeader
-        PhPlusCheck.Checked = PoolSettings.CurrentOptions.PrintPhPlus
-        PhMinCheck.Checked = PoolSettings.CurrentOptions.PrintPhMin
-        TaPlusCheck.Checked = PoolSettings.CurrentOptions.PrintTaPlus
-        TaMinCheck.Checked = PoolSettings.CurrentOptions.PrintTaMin
-        ChPlusCheck.Checked = PoolSettings.CurrentOptions.PrintChPlus
-        CaPlusCheck.Checked = PoolSettings.CurrentOptions.PrintCaPlus
-        BrandCheck.Checked = PoolSettings.CurrentOptions.PrintBrand
-        DescriptionCheck.Checked = PoolSettings.CurrentOptions.PrintDescription
-        ChemicalNameCheck.Checked = PoolSettings.CurrentOptions.PrintChemicalName
-        ConcentrationCheck.Checked = PoolSettings.CurrentOptions.PrintConcentration
-        AppearanceCheck.Checked = PoolSettings.CurrentOptions.PrintAppearance
-        InfoPlusCheck.Checked = PoolSettings.CurrentOptions.PrintInfoPlus
+        HeaderCheck.Checked = PoolSettings.CurrentOptions.ShowLegend
+        PhPlusCheck.Checked = PoolSettings.CurrentOptions.ShowHeaders
+        PhMinCheck.Checked = PoolSettings.CurrentOptions.ShowFooters
+        TaPlusCheck.Checked = PoolSettings.CurrentOptions.ShowMarks
+        TaMinCheck.Checked = PoolSettings.CurrentOptions.ShowLabels
+        ChPlusCheck.Checked = PoolSettings.CurrentOptions.ShowBars
+        CaPlusCheck.Checked = PoolSettings.CurrentOptions.ShowLines
+        BrandCheck.Checked = PoolSettings.CurrentOptions.ShowPoints
+        DescriptionCheck.Checked = PoolSettings.CurrentOptions.ShowBoxes
+        ChemicalNameCheck.Checked = PoolSettings.CurrentOptions.ShowShading
+        ConcentrationCheck.Checked = PoolSettings.CurrentOptions.ShowHighlights
+        AppearanceCheck.Checked = PoolSettings.CurrentOptions.ShowMargins
+        InfoPlusCheck.Checked = PoolSettings.CurrentOptions.ShowWatermark
     End Sub
 
     Private Function AllProductsChecked() As Boolean
@@ -219,10 +219,10 @@ Partial Public Class PrintOptionsDialog5
         FontButton.ToolTipText = Utilities.GetLocalizedString("X041")
         ' The label shows the font name and size in brackets, plus the X044 text when the font is
         ' bold.
-        ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.TableFontName & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.TableFontSize) & _
+        ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Note & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.NoteSize) & _
                   Utilities.GetLocalizedString("X042")
         ChangePageSetupLabel.Text = Utilities.GetLocalizedString("X043")
-        If PoolSettings.CurrentOptions.TableFontBold = True Then
+        If PoolSettings.CurrentOptions.ShowNote = True Then
             ChangeFontLabel.Text &= PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
         Else
             ChangeFontLabel.Text &= ")"
@@ -268,10 +268,10 @@ Partial Public Class PrintOptionsDialog5
         'Setup page and printer defaults
         Try
             ' The stored margins are applied unscaled. Any failure leaves the document's defaults.
-            Document.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.MarginTop
-            Document.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.MarginLeft
-            Document.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.MarginRight
-            Document.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.MarginBottom
+            Document.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.LegendWidth
+            Document.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.LegendRows
+            Document.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.LegendIndent
+            Document.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.LegendSpacing
         Catch
         End Try
 
@@ -321,19 +321,19 @@ Partial Public Class PrintOptionsDialog5
         Dim changed As Boolean
 
         'Save data for subsequent sessions
-        If HeaderCheck.Checked <> PoolSettings.CurrentOptions.PrintHeader Or _
-           PhPlusCheck.Checked <> PoolSettings.CurrentOptions.PrintPhPlus Or _
-           PhMinCheck.Checked <> PoolSettings.CurrentOptions.PrintPhMin Or _
-           TaPlusCheck.Checked <> PoolSettings.CurrentOptions.PrintTaPlus Or _
-           TaMinCheck.Checked <> PoolSettings.CurrentOptions.PrintTaMin Or _
-           ChPlusCheck.Checked <> PoolSettings.CurrentOptions.PrintChPlus Or _
-           CaPlusCheck.Checked <> PoolSettings.CurrentOptions.PrintCaPlus Or _
-           BrandCheck.Checked <> PoolSettings.CurrentOptions.PrintBrand Or _
-           DescriptionCheck.Checked <> PoolSettings.CurrentOptions.PrintDescription Or _
-           ChemicalNameCheck.Checked <> PoolSettings.CurrentOptions.PrintChemicalName Or _
-           ConcentrationCheck.Checked <> PoolSettings.CurrentOptions.PrintConcentration Or _
-           AppearanceCheck.Checked <> PoolSettings.CurrentOptions.PrintAppearance Or _
-           InfoPlusCheck.Checked <> PoolSettings.CurrentOptions.PrintInfoPlus Then changed = True
+        If HeaderCheck.Checked <> PoolSettings.CurrentOptions.ShowLegend Or _
+           PhPlusCheck.Checked <> PoolSettings.CurrentOptions.ShowHeaders Or _
+           PhMinCheck.Checked <> PoolSettings.CurrentOptions.ShowFooters Or _
+           TaPlusCheck.Checked <> PoolSettings.CurrentOptions.ShowMarks Or _
+           TaMinCheck.Checked <> PoolSettings.CurrentOptions.ShowLabels Or _
+           ChPlusCheck.Checked <> PoolSettings.CurrentOptions.ShowBars Or _
+           CaPlusCheck.Checked <> PoolSettings.CurrentOptions.ShowLines Or _
+           BrandCheck.Checked <> PoolSettings.CurrentOptions.ShowPoints Or _
+           DescriptionCheck.Checked <> PoolSettings.CurrentOptions.ShowBoxes Or _
+           ChemicalNameCheck.Checked <> PoolSettings.CurrentOptions.ShowShading Or _
+           ConcentrationCheck.Checked <> PoolSettings.CurrentOptions.ShowHighlights Or _
+           AppearanceCheck.Checked <> PoolSettings.CurrentOptions.ShowMargins Or _
+           InfoPlusCheck.Checked <> PoolSettings.CurrentOptions.ShowWatermark Then changed = True
 
         ' The options record is written only when a box differs from the stored value. It is
         ' written before the printer dialog, so the choices are kept even if that dialog is
@@ -349,9 +349,9 @@ Partial Public Class PrintOptionsDialog5
 
         ' This preselects the last used printer. A failure is ignored, and the dialog keeps its
         ' own default.
-        If PoolSettings.CurrentOptions.PrinterName <> "" Then
+        If PoolSettings.CurrentOptions.Legend <> "" Then
             Try
-                PrinterDialogBox.PrinterSettings.PrinterName = PoolSettings.CurrentOptions.PrinterName
+                PrinterDialogBox.PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Legend
             Catch ex As Exception
             End Try
         End If
@@ -372,15 +372,15 @@ Partial Public Class PrintOptionsDialog5
                 If PrinterDialogBox.PrinterSettings.PrinterName <> "" Then
                     ' The record is rewritten only if the printer name differs from the one stored
                     ' before this print.
-                    Dim previousPrinter As Object = PoolSettings.CurrentOptions.PrinterName
-                    PoolSettings.CurrentOptions.PrinterName = PrinterDialogBox.PrinterSettings.PrinterName
-                    If previousPrinter <> PoolSettings.CurrentOptions.PrinterName Then FilePut(6, PoolSettings.CurrentOptions, 1)
+                    Dim previousPrinter As Object = PoolSettings.CurrentOptions.Legend
+                    PoolSettings.CurrentOptions.Legend = PrinterDialogBox.PrinterSettings.PrinterName
+                    If previousPrinter <> PoolSettings.CurrentOptions.Legend Then FilePut(6, PoolSettings.CurrentOptions, 1)
                 End If
 
             End If
 
         Catch ex As Exception
-            My.Forms.MainForm4.Cursor = Cursors.Default
+            My.Forms.MainForm2.Cursor = Cursors.Default
             Utilities.CloseOpenForms()
             Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message)
@@ -424,13 +424,13 @@ Partial Public Class PrintOptionsDialog5
                     factor = 2.54
                 End If
 
-                .Margins.Top = factor * PoolSettings.CurrentOptions.MarginTop
-                .Margins.Left = factor * PoolSettings.CurrentOptions.MarginLeft
-                .Margins.Right = factor * PoolSettings.CurrentOptions.MarginRight
-                .Margins.Bottom = factor * PoolSettings.CurrentOptions.MarginBottom
+                .Margins.Top = factor * PoolSettings.CurrentOptions.LegendWidth
+                .Margins.Left = factor * PoolSettings.CurrentOptions.LegendRows
+                .Margins.Right = factor * PoolSettings.CurrentOptions.LegendIndent
+                .Margins.Bottom = factor * PoolSettings.CurrentOptions.LegendSpacing
                 ' The dialog always opens in portrait.
                 .Landscape = False
-                If PoolSettings.CurrentOptions.PrinterName <> "" Then .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.PrinterName
+                If PoolSettings.CurrentOptions.Legend <> "" Then .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Legend
             End With
         Catch ex As Exception
             ' A failure here still lets the dialog open with whatever values were set before it.
@@ -451,13 +451,13 @@ Partial Public Class PrintOptionsDialog5
                     Document.DefaultPageSettings.PrinterSettings.PrinterName = .PrinterSettings.PrinterName
 
                     ' Save data for subsequent sessions
-                    PoolSettings.CurrentOptions.PrinterName = .PrinterSettings.PrinterName
+                    PoolSettings.CurrentOptions.Legend = .PrinterSettings.PrinterName
                     ' Margins are stored as the dialog returns them, and the record is written on
                     ' every OK, whether anything changed or not.
-                    PoolSettings.CurrentOptions.MarginTop = .Margins.Top
-                    PoolSettings.CurrentOptions.MarginLeft = .Margins.Left
-                    PoolSettings.CurrentOptions.MarginRight = .Margins.Right
-                    PoolSettings.CurrentOptions.MarginBottom = .Margins.Bottom
+                    PoolSettings.CurrentOptions.LegendWidth = .Margins.Top
+                    PoolSettings.CurrentOptions.LegendRows = .Margins.Left
+                    PoolSettings.CurrentOptions.LegendIndent = .Margins.Right
+                    PoolSettings.CurrentOptions.LegendSpacing = .Margins.Bottom
 
                     FilePut(6, PoolSettings.CurrentOptions, 1)
 
@@ -480,9 +480,9 @@ Partial Public Class PrintOptionsDialog5
 
         ' The dialog opens on the current table font, regular or bold as stored. Sizes above 16
         ' points cannot be chosen.
-        If PoolSettings.CurrentOptions.TableFontBold = False Then
-            regularFont = New Font(PoolSettings.CurrentOptions.TableFontName, _
-                                 PoolSettings.CurrentOptions.TableFontSize, _
+        If PoolSettings.CurrentOptions.ShowNote = False Then
+            regularFont = New Font(PoolSettings.CurrentOptions.Note, _
+                                 PoolSettings.CurrentOptions.NoteSize, _
                                  FontStyle.Regular)
 
 
@@ -495,8 +495,8 @@ Partial Public Class PrintOptionsDialog5
             End With
 
         Else
-            boldFont = New Font(PoolSettings.CurrentOptions.TableFontName, _
-                                 PoolSettings.CurrentOptions.TableFontSize, _
+            boldFont = New Font(PoolSettings.CurrentOptions.Note, _
+                                 PoolSettings.CurrentOptions.NoteSize, _
                                  FontStyle.Bold)
 
 
@@ -527,19 +527,19 @@ Partial Public Class PrintOptionsDialog5
                                      FontStyle.Regular)
 
                 ' Save data for subsequent sessions
-                PoolSettings.CurrentOptions.TableFontName = FontDialogBox.Font.Name
-                PoolSettings.CurrentOptions.TableFontSize = FontDialogBox.Font.Size
+                PoolSettings.CurrentOptions.Note = FontDialogBox.Font.Name
+                PoolSettings.CurrentOptions.NoteSize = FontDialogBox.Font.Size
                 ' Boldness is taken from the chosen font, so this dialog alone decides
                 ' TableFontBold.
-                PoolSettings.CurrentOptions.TableFontBold = FontDialogBox.Font.Bold
+                PoolSettings.CurrentOptions.ShowNote = FontDialogBox.Font.Bold
 
                 FilePut(6, PoolSettings.CurrentOptions, 1)
 
                 ' This builds the same label text as PrintOptionsDialog5_Load, so the two must
                 ' change together.
-                ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.TableFontName & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.TableFontSize) & _
+                ChangeFontLabel.Text = Utilities.GetLocalizedString("X041") & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Note & PoolSettings.SpaceText & CStr(PoolSettings.CurrentOptions.NoteSize) & _
                           Utilities.GetLocalizedString("X042")
-                If PoolSettings.CurrentOptions.TableFontBold = True Then
+                If PoolSettings.CurrentOptions.ShowNote = True Then
                     ChangeFontLabel.Text &= PoolSettings.SpaceText & Utilities.GetLocalizedString("X044") & ")"
                 Else
                     ChangeFontLabel.Text &= ")"
@@ -682,24 +682,24 @@ Partial Public Class PrintOptionsDialog5
             If _pageNumber <= 1 Then
 
                 'Print page header only on first print page
-                If PoolSettings.CurrentOptions.PrintHeader = True Then
+                If PoolSettings.CurrentOptions.ShowLegend = True Then
 
                     ' The company line is printed larger than the other letterhead lines: +3
                     ' points up to size 14, +4 up to 18, and +6 above that. Example:
                     ' HeaderFontSize 12 gives a 15-point bold company name.
                     Dim sizeIncrease As Integer
 
-                    If PoolSettings.CurrentOptions.HeaderFontSize <= 14 Then
+                    If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
                         sizeIncrease = 3
-                    ElseIf PoolSettings.CurrentOptions.HeaderFontSize <= 18 Then
+                    ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
                         sizeIncrease = 4
                     Else
                         sizeIncrease = 6
                     End If
 
                     companyFont = _
-                        New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                 PoolSettings.CurrentOptions.HeaderFontSize + sizeIncrease, _
+                        New Font(PoolSettings.CurrentOptions.Heading, _
+                                 PoolSettings.CurrentOptions.HeadingSize + sizeIncrease, _
                                  FontStyle.Bold)
 
                     linesPerPage = printHeight / companyFont.Height
@@ -742,14 +742,14 @@ Partial Public Class PrintOptionsDialog5
                     'Set default text color to user defined color for header
                     headerBrush = _
                         New SolidBrush( _
-                            Color.FromArgb(PoolSettings.CurrentOptions.HeaderColor))
+                            Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
 
                     'Set user defined color for printout options
-                    If PoolSettings.CurrentOptions.UseHeaderColor Then
+                    If PoolSettings.CurrentOptions.ShowHeading Then
 
                         ' The user colour goes only to parts whose flag is set, and only while
                         ' UseHeaderColor is on.
-                        With PoolSettings.CurrentOptions.HeaderColorParts
+                        With PoolSettings.CurrentOptions.ColorFlags
 
                             If .Company Then lineBrushes(1) = headerBrush
 
@@ -780,14 +780,14 @@ Partial Public Class PrintOptionsDialog5
 
                     'Header text
                     yHeader = _
-                            (PoolSettings.CurrentOptions.MarginTop / firstPage)
+                            (PoolSettings.CurrentOptions.LegendWidth / firstPage)
 
                     ' The letterhead starts at the stored top margin, since firstPage is 1. Any
                     ' exception ends the letterhead at the line that raised it; yHeader keeps the
                     ' height reached, and the table still prints below that point.
                     Try
-                        If PoolSettings.SecondaryProfile.CompanyName.Trim() <> "" Then
-                            headerText = PoolSettings.SecondaryProfile.CompanyName.Trim()
+                        If PoolSettings.SecondaryProfile.PoolName.Trim() <> "" Then
+                            headerText = PoolSettings.SecondaryProfile.PoolName.Trim()
                             e.Graphics.MeasureString(headerText, companyFont, printWidth)
                             ' x is the middle of the page. In portrait, printWidth 650 with
                             ' margins of 100 and 100 gives (650 + 100 + 100) / 2 = 425.
@@ -796,12 +796,12 @@ Partial Public Class PrintOptionsDialog5
                         End If
 
                         sloganFont = _
-                            New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                     PoolSettings.CurrentOptions.HeaderFontSize, _
+                            New Font(PoolSettings.CurrentOptions.Heading, _
+                                     PoolSettings.CurrentOptions.HeadingSize, _
                                      FontStyle.Italic)
 
-                        If PoolSettings.SecondaryProfile.Slogan.Trim() <> "" Then
-                            headerText = PoolSettings.SecondaryProfile.Slogan.Trim()
+                        If PoolSettings.SecondaryProfile.OwnerName.Trim() <> "" Then
+                            headerText = PoolSettings.SecondaryProfile.OwnerName.Trim()
                             e.Graphics.MeasureString(headerText,
                                                                sloganFont,
                                                                printWidth)
@@ -810,7 +810,7 @@ Partial Public Class PrintOptionsDialog5
                             ' measured from the centre of the previous line.
                             yHeader += sloganFont.Height
 
-                            If PoolSettings.CurrentOptions.UseHeaderColor Then
+                            If PoolSettings.CurrentOptions.ShowHeading Then
                                 e.Graphics.DrawString(headerText,
                                              sloganFont, lineBrushes(2), (printWidth + _
                                              leftMargin + rightMargin) / 2, yHeader, centerFormat)
@@ -825,17 +825,17 @@ Partial Public Class PrintOptionsDialog5
                         End If
 
                         addressFont = _
-                            New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                     PoolSettings.CurrentOptions.HeaderFontSize)
+                            New Font(PoolSettings.CurrentOptions.Heading, _
+                                     PoolSettings.CurrentOptions.HeadingSize)
 
-                        If PoolSettings.SecondaryProfile.Street.Trim() <> "" Then
-                            headerText = PoolSettings.SecondaryProfile.Street.Trim()
+                        If PoolSettings.SecondaryProfile.Location.Trim() <> "" Then
+                            headerText = PoolSettings.SecondaryProfile.Location.Trim()
 
                             ' A street containing a CR LF pair spans two lines. Because text is
                             ' centred on yHeader, the larger spacing (1.8 instead of 1.4) leaves
                             ' room above it. The same value stays in force for the city line,
                             ' which leaves room below it.
-                            If InStr(PoolSettings.SecondaryProfile.Street, ChrW(13) & ChrW(10)) > 0 Then
+                            If InStr(PoolSettings.SecondaryProfile.Location, ChrW(13) & ChrW(10)) > 0 Then
                                 lineSpacing = 1.8
                             Else
                                 lineSpacing = 1.4
@@ -854,8 +854,8 @@ Partial Public Class PrintOptionsDialog5
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.City.Trim() <> "" Then
-                            headerText = PoolSettings.SecondaryProfile.City.Trim()
+                        If PoolSettings.SecondaryProfile.[Operator].Trim() <> "" Then
+                            headerText = PoolSettings.SecondaryProfile.[Operator].Trim()
 
                             e.Graphics.MeasureString(headerText, addressFont, printWidth)
 
@@ -869,18 +869,18 @@ Partial Public Class PrintOptionsDialog5
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.State.Trim() <> "" Or PoolSettings.SecondaryProfile.Country.Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Technician.Trim() <> "" Or PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
 
                             ' State and country share one line, joined by a spaced dash when both
                             ' are present.
-                            If PoolSettings.SecondaryProfile.State.Trim() <> "" And PoolSettings.SecondaryProfile.Country.Trim() <> "" Then
-                                headerText = PoolSettings.SecondaryProfile.State.Trim() & _
+                            If PoolSettings.SecondaryProfile.Technician.Trim() <> "" And PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                                headerText = PoolSettings.SecondaryProfile.Technician.Trim() & _
                                             "  -  " & _
-                                            PoolSettings.SecondaryProfile.Country.Trim()
-                            ElseIf PoolSettings.SecondaryProfile.State.Trim() <> "" Then
-                                headerText = PoolSettings.SecondaryProfile.State.Trim()
-                            ElseIf PoolSettings.SecondaryProfile.Country.Trim() <> "" Then
-                                headerText = PoolSettings.SecondaryProfile.Country.Trim()
+                                            PoolSettings.SecondaryProfile.Notes.Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Technician.Trim() <> "" Then
+                                headerText = PoolSettings.SecondaryProfile.Technician.Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                                headerText = PoolSettings.SecondaryProfile.Notes.Trim()
                             End If
 
                             e.Graphics.MeasureString(headerText, addressFont, printWidth)
@@ -895,15 +895,15 @@ Partial Public Class PrintOptionsDialog5
 
                         ' Phone(1) is read as well as Phone(0), so an array with fewer than two
                         ' entries throws and ends the letterhead through the Catch below.
-                        If PoolSettings.SecondaryProfile.Phone(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Phone(1).Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
 
                             ' Two numbers share one line, separated by " / ".
-                            If PoolSettings.SecondaryProfile.Phone(0).Trim() <> "" And PoolSettings.SecondaryProfile.Phone(1).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(0).Trim() & " / " & PoolSettings.SecondaryProfile.Phone(1).Trim()
-                            ElseIf PoolSettings.SecondaryProfile.Phone(0).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(0).Trim()
-                            ElseIf PoolSettings.SecondaryProfile.Phone(1).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(1).Trim()
+                            If PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim() & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim()
                             End If
 
                             e.Graphics.MeasureString(headerText, addressFont, printWidth)
@@ -916,14 +916,14 @@ Partial Public Class PrintOptionsDialog5
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.CellPhone(0).Trim() <> "" Or PoolSettings.SecondaryProfile.CellPhone(1).Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Models(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
 
-                            If PoolSettings.SecondaryProfile.CellPhone(0).Trim() <> "" And PoolSettings.SecondaryProfile.CellPhone(1).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(0).Trim() & " / " & PoolSettings.SecondaryProfile.CellPhone(1).Trim()
-                            ElseIf PoolSettings.SecondaryProfile.CellPhone(0).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(0).Trim()
-                            ElseIf PoolSettings.SecondaryProfile.CellPhone(1).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(1).Trim()
+                            If PoolSettings.SecondaryProfile.Models(0).Trim() <> "" And PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim() & " / " & PoolSettings.SecondaryProfile.Models(1).Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Models(0).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim()
                             End If
 
                             e.Graphics.MeasureString(headerText, addressFont, printWidth)
@@ -936,14 +936,14 @@ Partial Public Class PrintOptionsDialog5
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.Fax(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Fax(1).Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
 
-                            If PoolSettings.SecondaryProfile.Fax(0).Trim() <> "" And PoolSettings.SecondaryProfile.Fax(1).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(0).Trim() & " / " & PoolSettings.SecondaryProfile.Fax(1).Trim()
-                            ElseIf PoolSettings.SecondaryProfile.Fax(0).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(0).Trim()
-                            ElseIf PoolSettings.SecondaryProfile.Fax(1).Trim() <> "" Then
-                                headerText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(1).Trim()
+                            If PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim() & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim()
+                            ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                                headerText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim()
                             End If
 
                             e.Graphics.MeasureString(headerText, addressFont, printWidth)
@@ -956,10 +956,10 @@ Partial Public Class PrintOptionsDialog5
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.EMail.Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Manufacturer.Trim() <> "" Then
                             headerText = Utilities.GetLocalizedString("T0291") & _
                                         PoolSettings.SpaceText & _
-                                        PoolSettings.SecondaryProfile.EMail.Trim()
+                                        PoolSettings.SecondaryProfile.Manufacturer.Trim()
 
                             e.Graphics.MeasureString(headerText, _
                                                                addressFont, _
@@ -976,10 +976,10 @@ Partial Public Class PrintOptionsDialog5
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.WebSite.Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Serial.Trim() <> "" Then
                             headerText = Utilities.GetLocalizedString("T0292") & _
                                         PoolSettings.SpaceText & _
-                                        PoolSettings.SecondaryProfile.WebSite.Trim()
+                                        PoolSettings.SecondaryProfile.Serial.Trim()
 
                             e.Graphics.MeasureString(headerText, _
                                                                addressFont, _
@@ -998,16 +998,16 @@ Partial Public Class PrintOptionsDialog5
 
                         'Header message
                         messageFont = _
-                           New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                     PoolSettings.CurrentOptions.HeaderFontSize, _
+                           New Font(PoolSettings.CurrentOptions.Heading, _
+                                     PoolSettings.CurrentOptions.HeadingSize, _
                                      FontStyle.Bold)
 
-                        If PoolSettings.SecondaryProfile.MessageText.Trim() <> "" Then
+                        If PoolSettings.SecondaryProfile.Installer.Trim() <> "" Then
 
                             ' Line breaks are counted by CR. No CR gives spacing 1.3, one gives
                             ' 1.9, and two or more give 2.6, so a centred multi-line message
                             ' clears the lines above it.
-                            pos = InStr(PoolSettings.SecondaryProfile.MessageText.Trim(), ChrW(13))
+                            pos = InStr(PoolSettings.SecondaryProfile.Installer.Trim(), ChrW(13))
 
                             If pos > 0 Then
 
@@ -1015,7 +1015,7 @@ Partial Public Class PrintOptionsDialog5
 
                                 pos = pos + 1
 
-                                pos = InStr(pos, PoolSettings.SecondaryProfile.MessageText.Trim(), ChrW(13))
+                                pos = InStr(pos, PoolSettings.SecondaryProfile.Installer.Trim(), ChrW(13))
 
                                 If pos > 0 Then
                                     lineSpacing = 2.6
@@ -1024,7 +1024,7 @@ Partial Public Class PrintOptionsDialog5
                                 lineSpacing = 1.3
                             End If
 
-                            headerText = PoolSettings.SecondaryProfile.MessageText.Trim()
+                            headerText = PoolSettings.SecondaryProfile.Installer.Trim()
 
                             e.Graphics.MeasureString(headerText, _
                                                                messageFont, _
@@ -1059,26 +1059,26 @@ Partial Public Class PrintOptionsDialog5
 
             'Table properties
             headerCellFont = _
-               New Font(PoolSettings.CurrentOptions.TableFontName, _
-                                 PoolSettings.CurrentOptions.TableFontSize, _
+               New Font(PoolSettings.CurrentOptions.Note, _
+                                 PoolSettings.CurrentOptions.NoteSize, _
                                  FontStyle.Bold)
 
             ' Cell text follows the stored bold setting. The header row font is always bold.
-            If PoolSettings.CurrentOptions.TableFontBold = False Then
+            If PoolSettings.CurrentOptions.ShowNote = False Then
                 cellStyle = FontStyle.Regular
-            ElseIf PoolSettings.CurrentOptions.TableFontBold = True Then
+            ElseIf PoolSettings.CurrentOptions.ShowNote = True Then
                 cellStyle = FontStyle.Bold
             End If
 
             cellFont = _
-               New Font(PoolSettings.CurrentOptions.TableFontName, _
-                                 PoolSettings.CurrentOptions.TableFontSize, _
+               New Font(PoolSettings.CurrentOptions.Note, _
+                                 PoolSettings.CurrentOptions.NoteSize, _
                                  cellStyle)
 
             i = 0
 
             'Table left margin
-            If PoolSettings.CurrentOptions.PrintHeader = False Or _
+            If PoolSettings.CurrentOptions.ShowLegend = False Or _
                _pageNumber > 1 Then
                 ' With no letterhead, and on every later page, the table starts at
                 ' MarginBounds.Top. On page 1 with a letterhead, yPos was set to the end of the
@@ -1098,11 +1098,11 @@ Partial Public Class PrintOptionsDialog5
             ReDim showColumn(4)
 
             ' The Concentration option has no entry here. It only changes the text of column 2.
-            If PoolSettings.CurrentOptions.PrintBrand = True Then showColumn(0) = True
-            If PoolSettings.CurrentOptions.PrintDescription = True Then showColumn(1) = True
-            If PoolSettings.CurrentOptions.PrintChemicalName = True Then showColumn(2) = True
-            If PoolSettings.CurrentOptions.PrintAppearance = True Then showColumn(3) = True
-            If PoolSettings.CurrentOptions.PrintInfoPlus = True Then showColumn(4) = True
+            If PoolSettings.CurrentOptions.ShowPoints = True Then showColumn(0) = True
+            If PoolSettings.CurrentOptions.ShowBoxes = True Then showColumn(1) = True
+            If PoolSettings.CurrentOptions.ShowShading = True Then showColumn(2) = True
+            If PoolSettings.CurrentOptions.ShowMargins = True Then showColumn(3) = True
+            If PoolSettings.CurrentOptions.ShowWatermark = True Then showColumn(4) = True
 
             ' columnCount is a local, so it starts at 0 on every call. The Do loop body runs only
             ' once per call, so the count is taken only once.
@@ -1166,14 +1166,14 @@ Partial Public Class PrintOptionsDialog5
 
             End If
 
-            If PoolSettings.CurrentOptions.PrintPhMin Then
+            If PoolSettings.CurrentOptions.ShowFooters Then
 
                 ' The loop variable is the class field itself, so the position survives between
                 ' PrintPage calls. A Return below leaves it on the product that did not fit, and
                 ' the next page starts with that same product. After a full run it stays at
                 ' PhMinCount + 1, so on later pages this group's body never runs again. With a
                 ' count of 0 the body never runs at all.
-                For _phMinIndex = _phMinIndex To PoolSettings.CurrentCounters.PhMinCount
+                For _phMinIndex = _phMinIndex To PoolSettings.CurrentCounters.DoseCount08
 
                     ' yPos is the top of the last thing drawn (letterhead end, header row or data
                     ' row) and _rowHeight is that thing's height, so their sum is where the next
@@ -1303,7 +1303,7 @@ Partial Public Class PrintOptionsDialog5
 
                             If i = 0 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).BrandName
+                                rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).BrandName
 
                                 ' Every cell is measured at columnWidth, which holds the width of
                                 ' the last visible column computed. All visible columns get the
@@ -1315,7 +1315,7 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 1 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).Description
+                                rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).Description
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -1323,14 +1323,14 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 2 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).ChemName
+                                rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).ChemName
 
                                 ' Concentration has no column of its own. It is appended to the
                                 ' chemical name, and only for products that are not solid.
                                 ' Example: ConcentrPcent 15 adds SpaceText and "(15%)" after the
                                 ' name.
-                                If Not PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).IsSolid And PoolSettings.CurrentOptions.PrintConcentration Then
-                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).ConcentrPcent & "%)"
+                                If Not PoolSettings.CatalogStore.PhReducers(_phMinIndex).IsSolid And PoolSettings.CurrentOptions.ShowHighlights Then
+                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.PhReducers(_phMinIndex).ConcentrPcent & "%)"
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -1342,23 +1342,23 @@ Partial Public Class PrintOptionsDialog5
                                 ' A solid with a non-zero weight shows its unit and that weight in
                                 ' the chosen mass unit. A weight of 0, or any liquid, shows
                                 ' UnitShape instead.
-                                If PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).IsSolid Then
-                                    If PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).Weight <> 0 Then
-                                        If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                                            rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).UnitSingle & " " & PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).Weight & " g"
-                                        ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
+                                If PoolSettings.CatalogStore.PhReducers(_phMinIndex).IsSolid Then
+                                    If PoolSettings.CatalogStore.PhReducers(_phMinIndex).Weight <> 0 Then
+                                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                                            rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).UnitSingle & " " & PoolSettings.CatalogStore.PhReducers(_phMinIndex).Weight & " g"
+                                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                                             ' Weight is held in grams and divided by
                                             ' GramsPerOunce, then rounded to 6 decimals. Example:
                                             ' 500 with GramsPerOunce 28.35 gives 17.636684 oz.
                                             Dim ounces As String = _
-                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).Weight) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 6)
-                                            rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).UnitSingle & " " & ounces & " oz"
+                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(_phMinIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
+                                            rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).UnitSingle & " " & ounces & " oz"
                                         End If
                                     Else
-                                        rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).UnitShape
+                                        rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).UnitShape
                                     End If
                                 Else
-                                    rowText(i) = PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).UnitShape
+                                    rowText(i) = PoolSettings.CatalogStore.PhReducers(_phMinIndex).UnitShape
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -1370,32 +1370,32 @@ Partial Public Class PrintOptionsDialog5
                                 ' Liquids get three CR LF separated lines: the H073 text, Density
                                 ' to 3 decimals and EquivRatio to 4 decimals. Solids skip the
                                 ' density line. Each added line raises the height measured below.
-                                If Not PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).IsSolid Then
+                                If Not PoolSettings.CatalogStore.PhReducers(_phMinIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.PhReducers(_phMinIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0874") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).Density, "0.000")
+                                               Format(PoolSettings.CatalogStore.PhReducers(_phMinIndex).Density, "0.000")
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.PhReducers(_phMinIndex).EquivRatio, "0.0000")
 
-                                ElseIf PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).IsSolid Then
+                                ElseIf PoolSettings.CatalogStore.PhReducers(_phMinIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.PhReducers(_phMinIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.PhMinBrands(_phMinIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.PhReducers(_phMinIndex).EquivRatio, "0.0000")
 
                                 End If
 
@@ -1471,11 +1471,11 @@ Partial Public Class PrintOptionsDialog5
 
             End If
 
-            If PoolSettings.CurrentOptions.PrintPhPlus Then
+            If PoolSettings.CurrentOptions.ShowHeaders Then
 
                 ' This is the same resumable loop as the pH-minus group. It uses its own index
                 ' field, so it resumes on the page where pH-minus finished.
-                For _phPlusIndex = _phPlusIndex To PoolSettings.CurrentCounters.PhPlusCount
+                For _phPlusIndex = _phPlusIndex To PoolSettings.CurrentCounters.DoseCount09
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -1576,7 +1576,7 @@ Partial Public Class PrintOptionsDialog5
 
                             If i = 0 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).BrandName
+                                rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).BrandName
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -1584,7 +1584,7 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 1 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).Description
+                                rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).Description
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -1592,10 +1592,10 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 2 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).ChemName
+                                rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).ChemName
 
-                                If Not PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).IsSolid And PoolSettings.CurrentOptions.PrintConcentration Then
-                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).ConcentrPcent & "%)"
+                                If Not PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).IsSolid And PoolSettings.CurrentOptions.ShowHighlights Then
+                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).ConcentrPcent & "%)"
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -1604,24 +1604,24 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 3 Then
 
-                                If PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).IsSolid Then
-                                    If PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).Weight <> 0 Then
-                                        If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                                            rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).Weight & " g"
-                                        ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
+                                If PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).IsSolid Then
+                                    If PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).Weight <> 0 Then
+                                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                                            rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).Weight & " g"
+                                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                                             ' Here a mass unit that is neither grams nor ounces
                                             ' shows UnitShape.
                                             Dim ounces As String = _
-                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 6)
-                                            rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).UnitSingle & " " & ounces & " oz"
+                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
+                                            rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).UnitSingle & " " & ounces & " oz"
                                         Else
-                                            rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).UnitShape
+                                            rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).UnitShape
                                         End If
                                     Else
-                                        rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).UnitShape
+                                        rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).UnitShape
                                     End If
                                 Else
-                                    rowText(i) = PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).UnitShape
+                                    rowText(i) = PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).UnitShape
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -1630,32 +1630,32 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 4 Then
 
-                                If Not PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).IsSolid Then
+                                If Not PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0874") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).Density, "0.000")
+                                               Format(PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).Density, "0.000")
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).EquivRatio, "0.0000")
 
-                                ElseIf PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).IsSolid Then
+                                ElseIf PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.PhPlusBrands(_phPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.PhIncreasers(_phPlusIndex).EquivRatio, "0.0000")
 
                                 End If
 
@@ -1724,11 +1724,11 @@ Partial Public Class PrintOptionsDialog5
 
             End If
 
-            If PoolSettings.CurrentOptions.PrintTaMin Then
+            If PoolSettings.CurrentOptions.ShowLabels Then
 
                 ' This is the same resumable loop. Its index only moves once the groups before it
                 ' have finished or are switched off.
-                For _taMinIndex = _taMinIndex To PoolSettings.CurrentCounters.TaMinCount
+                For _taMinIndex = _taMinIndex To PoolSettings.CurrentCounters.DoseCount10
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -1829,7 +1829,7 @@ Partial Public Class PrintOptionsDialog5
 
                             If i = 0 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).BrandName
+                                rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).BrandName
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -1837,7 +1837,7 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 1 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).Description
+                                rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).Description
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -1845,10 +1845,10 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 2 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).ChemName
+                                rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).ChemName
 
-                                If Not PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).IsSolid And PoolSettings.CurrentOptions.PrintConcentration Then
-                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).ConcentrPcent & "%)"
+                                If Not PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).IsSolid And PoolSettings.CurrentOptions.ShowHighlights Then
+                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).ConcentrPcent & "%)"
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -1857,20 +1857,20 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 3 Then
 
-                                If PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).IsSolid Then
-                                    If PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).Weight <> 0 Then
-                                        If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                                            rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).UnitSingle & " " & PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).Weight & " g"
-                                        ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
+                                If PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).IsSolid Then
+                                    If PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).Weight <> 0 Then
+                                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                                            rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).UnitSingle & " " & PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).Weight & " g"
+                                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                                             Dim ounces As String = _
-                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).Weight) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 6)
-                                            rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).UnitSingle & " " & ounces & " oz"
+                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
+                                            rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).UnitSingle & " " & ounces & " oz"
                                         End If
                                     Else
-                                        rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).UnitShape
+                                        rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).UnitShape
                                     End If
                                 Else
-                                    rowText(i) = PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).UnitShape
+                                    rowText(i) = PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).UnitShape
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -1879,32 +1879,32 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 4 Then
 
-                                If Not PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).IsSolid Then
+                                If Not PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0874") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).Density, "0.000")
+                                               Format(PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).Density, "0.000")
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).EquivRatio, "0.0000")
 
-                                ElseIf PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).IsSolid Then
+                                ElseIf PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.TaMinBrands(_taMinIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.AlkalinityReducers(_taMinIndex).EquivRatio, "0.0000")
 
                                 End If
 
@@ -1973,11 +1973,11 @@ Partial Public Class PrintOptionsDialog5
 
             End If
 
-            If PoolSettings.CurrentOptions.PrintTaPlus Then
+            If PoolSettings.CurrentOptions.ShowMarks Then
 
                 ' This is the same resumable loop. It starts printing on whatever page the
                 ' previous group ended on, under that page's existing header.
-                For _taPlusIndex = _taPlusIndex To PoolSettings.CurrentCounters.TaPlusCount
+                For _taPlusIndex = _taPlusIndex To PoolSettings.CurrentCounters.DoseCount11
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -2078,7 +2078,7 @@ Partial Public Class PrintOptionsDialog5
 
                             If i = 0 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).BrandName
+                                rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).BrandName
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -2086,7 +2086,7 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 1 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).Description
+                                rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).Description
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -2094,10 +2094,10 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 2 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).ChemName
+                                rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).ChemName
 
-                                If Not PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).IsSolid And PoolSettings.CurrentOptions.PrintConcentration Then
-                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).ConcentrPcent & "%)"
+                                If Not PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).IsSolid And PoolSettings.CurrentOptions.ShowHighlights Then
+                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).ConcentrPcent & "%)"
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -2106,20 +2106,20 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 3 Then
 
-                                If PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).IsSolid Then
-                                    If PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).Weight <> 0 Then
-                                        If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                                            rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).Weight & " g"
-                                        ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
+                                If PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).IsSolid Then
+                                    If PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).Weight <> 0 Then
+                                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                                            rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).Weight & " g"
+                                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                                             Dim ounces As String = _
-                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 6)
-                                            rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).UnitSingle & " " & ounces & " oz"
+                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
+                                            rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).UnitSingle & " " & ounces & " oz"
                                         End If
                                     Else
-                                        rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).UnitShape
+                                        rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).UnitShape
                                     End If
                                 Else
-                                    rowText(i) = PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).UnitShape
+                                    rowText(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).UnitShape
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -2128,32 +2128,32 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 4 Then
 
-                                If Not PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).IsSolid Then
+                                If Not PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0874") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).Density, "0.000")
+                                               Format(PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).Density, "0.000")
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).EquivRatio, "0.0000")
 
-                                ElseIf PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).IsSolid Then
+                                ElseIf PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.TaPlusBrands(_taPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.AlkalinityIncreasers(_taPlusIndex).EquivRatio, "0.0000")
 
                                 End If
 
@@ -2222,11 +2222,11 @@ Partial Public Class PrintOptionsDialog5
 
             End If
 
-            If PoolSettings.CurrentOptions.PrintChPlus Then
+            If PoolSettings.CurrentOptions.ShowBars Then
 
                 ' This is the same resumable loop. Its index persists between pages in its own
                 ' class field.
-                For _chPlusIndex = _chPlusIndex To PoolSettings.CurrentCounters.ChPlusCount
+                For _chPlusIndex = _chPlusIndex To PoolSettings.CurrentCounters.DoseCount12
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -2327,7 +2327,7 @@ Partial Public Class PrintOptionsDialog5
 
                             If i = 0 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).BrandName
+                                rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).BrandName
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -2335,7 +2335,7 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 1 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).Description
+                                rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).Description
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -2343,10 +2343,10 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 2 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).ChemName
+                                rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).ChemName
 
-                                If Not PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).IsSolid And PoolSettings.CurrentOptions.PrintConcentration Then
-                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).ConcentrPcent & "%)"
+                                If Not PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).IsSolid And PoolSettings.CurrentOptions.ShowHighlights Then
+                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).ConcentrPcent & "%)"
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -2355,20 +2355,20 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 3 Then
 
-                                If PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).IsSolid Then
-                                    If PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).Weight <> 0 Then
-                                        If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                                            rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).Weight & " g"
-                                        ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
+                                If PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).IsSolid Then
+                                    If PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).Weight <> 0 Then
+                                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                                            rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).Weight & " g"
+                                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                                             Dim ounces As String = _
-                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 6)
-                                            rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).UnitSingle & " " & ounces & " oz"
+                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
+                                            rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).UnitSingle & " " & ounces & " oz"
                                         End If
                                     Else
-                                        rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).UnitShape
+                                        rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).UnitShape
                                     End If
                                 Else
-                                    rowText(i) = PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).UnitShape
+                                    rowText(i) = PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).UnitShape
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -2377,32 +2377,32 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 4 Then
 
-                                If Not PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).IsSolid Then
+                                If Not PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0874") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).Density, "0.000")
+                                               Format(PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).Density, "0.000")
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).EquivRatio, "0.0000")
 
-                                ElseIf PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).IsSolid Then
+                                ElseIf PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.ChPlusBrands(_chPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.CalciumIncreasers(_chPlusIndex).EquivRatio, "0.0000")
 
                                 End If
 
@@ -2471,11 +2471,11 @@ Partial Public Class PrintOptionsDialog5
 
             End If
 
-            If PoolSettings.CurrentOptions.PrintCaPlus Then
+            If PoolSettings.CurrentOptions.ShowLines Then
 
                 ' This is the last group, so when it completes the job ends at the HasMorePages =
                 ' False below.
-                For _caPlusIndex = _caPlusIndex To PoolSettings.CurrentCounters.CaPlusCount
+                For _caPlusIndex = _caPlusIndex To PoolSettings.CurrentCounters.DoseCount13
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -2576,7 +2576,7 @@ Partial Public Class PrintOptionsDialog5
 
                             If i = 0 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).BrandName
+                                rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).BrandName
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -2584,7 +2584,7 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 1 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).Description
+                                rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).Description
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
                                                        cellFont, _
@@ -2592,10 +2592,10 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 2 Then
 
-                                rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).ChemName
+                                rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).ChemName
 
-                                If Not PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).IsSolid And PoolSettings.CurrentOptions.PrintConcentration Then
-                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).ConcentrPcent & "%)"
+                                If Not PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).IsSolid And PoolSettings.CurrentOptions.ShowHighlights Then
+                                    rowText(i) &= PoolSettings.SpaceText & "(" & PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).ConcentrPcent & "%)"
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -2604,20 +2604,20 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 3 Then
 
-                                If PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).IsSolid Then
-                                    If PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).Weight <> 0 Then
-                                        If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                                            rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).Weight & " g"
-                                        ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
+                                If PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).IsSolid Then
+                                    If PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).Weight <> 0 Then
+                                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                                            rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).UnitSingle & " " & PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).Weight & " g"
+                                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                                             Dim ounces As String = _
-                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.GramsPerOunce, 6)
-                                            rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).UnitSingle & " " & ounces & " oz"
+                                               Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
+                                            rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).UnitSingle & " " & ounces & " oz"
                                         End If
                                     Else
-                                        rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).UnitShape
+                                        rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).UnitShape
                                     End If
                                 Else
-                                    rowText(i) = PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).UnitShape
+                                    rowText(i) = PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).UnitShape
                                 End If
 
                                 rowHeight(i) = e.Graphics.MeasureString(rowText(i), _
@@ -2626,32 +2626,32 @@ Partial Public Class PrintOptionsDialog5
 
                             ElseIf i = 4 Then
 
-                                If Not PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).IsSolid Then
+                                If Not PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0874") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).Density, "0.000")
+                                               Format(PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).Density, "0.000")
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).EquivRatio, "0.0000")
 
-                                ElseIf PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).IsSolid Then
+                                ElseIf PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).IsSolid Then
 
                                     rowText(i) = Utilities.GetLocalizedString("H073", _
                                                           "|1",
-                                                          PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).AddChemNames)
+                                                          PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).AddChemNames)
 
                                     rowText(i) &= ChrW(13) & ChrW(10) & _
                                                Utilities.GetLocalizedString("T0877") & ":" & _
                                                PoolSettings.SpaceText & _
-                                               Format(PoolSettings.CatalogStore.CaPlusBrands(_caPlusIndex).EquivRatio, "0.0000")
+                                               Format(PoolSettings.CatalogStore.CyanuricIncreasers(_caPlusIndex).EquivRatio, "0.0000")
 
                                 End If
 

@@ -12,22 +12,22 @@ Public Class PrintOptionsDialog6
 
     Private Sub btnApply_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         PoolSettings.LastSaveTicks = 0
-        Dim OLDchkHeader As Boolean = PoolSettings.CurrentOptions.chkHeader
-        Dim OLDchkCustAndPool As Boolean = PoolSettings.CurrentOptions.chkCustAndPool
-        Dim OLDchkPoolParam As Boolean = PoolSettings.CurrentOptions.chkPoolParam
+        Dim OLDchkHeader As Boolean = PoolSettings.CurrentOptions.ShowIndex
+        Dim OLDchkCustAndPool As Boolean = PoolSettings.CurrentOptions.ShowRanking
+        Dim OLDchkPoolParam As Boolean = PoolSettings.CurrentOptions.ShowComparison
         If OLDchkHeader <> HeaderCheck.Checked Or OLDchkCustAndPool <> CustAndPoolCheck.Checked _
                 Or OLDchkPoolParam <> PoolParamCheck.Checked Then
-            PoolSettings.CurrentOptions.chkHeader = HeaderCheck.Checked
-            PoolSettings.CurrentOptions.chkCustAndPool = CustAndPoolCheck.Checked
-            PoolSettings.CurrentOptions.chkPoolParam = PoolParamCheck.Checked
+            PoolSettings.CurrentOptions.ShowIndex = HeaderCheck.Checked
+            PoolSettings.CurrentOptions.ShowRanking = CustAndPoolCheck.Checked
+            PoolSettings.CurrentOptions.ShowComparison = PoolParamCheck.Checked
             ' File number 6 must already be open for record access. Record 1 holds the whole
             ' options structure.
             FilePut(6, PoolSettings.CurrentOptions, 1)
             ICCHANGED = True
         End If
         ' These are set before the question, so they stay 1 even when the user chooses to go back.
-        App.Forms.CenteredForm.PrintLev = 1
-        App.Forms.CenteredForm.PrintMode = 1
+        App.Forms.DosingForm.CurrentPage = 1
+        App.Forms.DosingForm.FirstPage = 1
         If ICCHANGED Then
             ' No is the default button, so pressing Enter goes on to print.
             Dim Answer As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M184", New Object() {}), _
@@ -39,13 +39,13 @@ Public Class PrintOptionsDialog6
             ' printed from here.
             If Answer = DialogResult.Yes Then
                 Me.Hide()
-                App.Forms.CenteredForm.lblStatus.Visible = False
-                App.Forms.CenteredForm.btnRefresh.Enabled = True
+                App.Forms.DosingForm.WaitLabel.Visible = False
+                App.Forms.DosingForm.btnRefresh.Enabled = True
                 Call Dispose()
                 Exit Sub
             End If
         End If
-        App.Forms.CenteredForm.Hide()
+        App.Forms.DosingForm.Hide()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Call Me.Close()
     End Sub
@@ -68,22 +68,22 @@ Public Class PrintOptionsDialog6
             .MinMargins.Bottom = 60 * ScaleFac
             .ShowHelp = True
             .ShowNetwork = True
-            .Document = App.Forms.CenteredForm.pdPrintDocument
+            .Document = App.Forms.DosingForm.PreviewPrintDocument
         End With
 
         ' An error while loading the saved settings only shows its message. The dialog still
         ' opens.
         Try
             With DlgPageSetup.Document.DefaultPageSettings
-                .Margins.Top = CSng(PoolSettings.CurrentOptions.PMarginTop * ScaleFac)
-                .Margins.Left = CSng(PoolSettings.CurrentOptions.PMarginLeft * ScaleFac)
-                .Margins.Right = CSng(PoolSettings.CurrentOptions.PMarginRight * ScaleFac)
-                .Margins.Bottom = CSng(PoolSettings.CurrentOptions.PMarginBottom * ScaleFac)
+                .Margins.Top = CSng(PoolSettings.CurrentOptions.ComparisonWidth * ScaleFac)
+                .Margins.Left = CSng(PoolSettings.CurrentOptions.ComparisonRows * ScaleFac)
+                .Margins.Right = CSng(PoolSettings.CurrentOptions.ComparisonIndent * ScaleFac)
+                .Margins.Bottom = CSng(PoolSettings.CurrentOptions.ComparisonSpacing * ScaleFac)
                 ' The dialog always opens in portrait, whatever was chosen last time.
                 .Landscape = False
                 ' An empty saved name keeps the document's current printer.
-                If PoolSettings.CurrentOptions.PrinterSettings <> "" Then
-                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.PrinterSettings
+                If PoolSettings.CurrentOptions.Comparison <> "" Then
+                    .PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Comparison
                 End If
             End With
         Catch ex As Exception
@@ -92,36 +92,36 @@ Public Class PrintOptionsDialog6
         Try
             If DlgPageSetup.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 With DlgPageSetup.PageSettings
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.Color = .Color
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.Margins.Top = .Margins.Top
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.Margins.Left = .Margins.Left
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.Margins.Right = .Margins.Right
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.Landscape = .Landscape
-                    App.Forms.CenteredForm.pdPrintDocument.DefaultPageSettings.PrinterSettings.PrinterName = _
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Color = .Color
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Margins.Top = .Margins.Top
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Margins.Left = .Margins.Left
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Margins.Right = .Margins.Right
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Margins.Bottom = .Margins.Bottom
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Landscape = .Landscape
+                    App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.PrinterSettings.PrinterName = _
                                 .PrinterSettings.PrinterName
                     ' Color and orientation changes are applied to the document but neither mark a
                     ' change nor get saved.
-                    If PoolSettings.CurrentOptions.PrinterSettings <> .PrinterSettings.PrinterName Or _
-                            PoolSettings.CurrentOptions.PMarginTop <> .Margins.Top Or _
-                            PoolSettings.CurrentOptions.PMarginLeft <> .Margins.Left Or _
-                            PoolSettings.CurrentOptions.PMarginRight <> .Margins.Right Or _
-                            PoolSettings.CurrentOptions.PMarginBottom <> .Margins.Bottom Then
+                    If PoolSettings.CurrentOptions.Comparison <> .PrinterSettings.PrinterName Or _
+                            PoolSettings.CurrentOptions.ComparisonWidth <> .Margins.Top Or _
+                            PoolSettings.CurrentOptions.ComparisonRows <> .Margins.Left Or _
+                            PoolSettings.CurrentOptions.ComparisonIndent <> .Margins.Right Or _
+                            PoolSettings.CurrentOptions.ComparisonSpacing <> .Margins.Bottom Then
                         ICCHANGED = True
                     End If
                     ' Paper size is compared with and copied to AquaMATEPrintDoc, not
                     ' pdPrintDocument, and is not kept in the options record.
-                    If .PaperSize.PaperName <> App.Forms.CenteredForm.AquaMATEPrintDoc.DefaultPageSettings.PaperSize.PaperName Then
-                        App.Forms.CenteredForm.AquaMATEPrintDoc.DefaultPageSettings.PaperSize = .PaperSize
+                    If .PaperSize.PaperName <> App.Forms.DosingForm.MainPrintDocument.DefaultPageSettings.PaperSize.PaperName Then
+                        App.Forms.DosingForm.MainPrintDocument.DefaultPageSettings.PaperSize = .PaperSize
                         ICCHANGED = True
                     End If
                     ' The options are overwritten and written out on every OK, even when nothing
                     ' differs.
-                    PoolSettings.CurrentOptions.PrinterSettings = .PrinterSettings.PrinterName
-                    PoolSettings.CurrentOptions.PMarginTop = .Margins.Top
-                    PoolSettings.CurrentOptions.PMarginLeft = .Margins.Left
-                    PoolSettings.CurrentOptions.PMarginRight = .Margins.Right
-                    PoolSettings.CurrentOptions.PMarginBottom = .Margins.Bottom
+                    PoolSettings.CurrentOptions.Comparison = .PrinterSettings.PrinterName
+                    PoolSettings.CurrentOptions.ComparisonWidth = .Margins.Top
+                    PoolSettings.CurrentOptions.ComparisonRows = .Margins.Left
+                    PoolSettings.CurrentOptions.ComparisonIndent = .Margins.Right
+                    PoolSettings.CurrentOptions.ComparisonSpacing = .Margins.Bottom
                     FilePut(6, PoolSettings.CurrentOptions, 1)
                 End With
 
@@ -168,9 +168,9 @@ Public Class PrintOptionsDialog6
         FontButton.ToolTipText = Utilities.GetLocalizedString("X041", New Object() {})
         ' The same text is rebuilt after a font change, so keep both versions in step. Each branch
         ' below closes the parenthesis.
-        FontLabel.Text = Utilities.GetLocalizedString("X041", New Object() {}) & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.FoNam & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FoSiz & Utilities.GetLocalizedString("X042", New Object() {})
+        FontLabel.Text = Utilities.GetLocalizedString("X041", New Object() {}) & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Category & PoolSettings.SpaceText & PoolSettings.CurrentOptions.CategorySize & Utilities.GetLocalizedString("X042", New Object() {})
         PageSetupLabel.Text = Utilities.GetLocalizedString("X043", New Object() {})
-        If PoolSettings.CurrentOptions.FoBol Then
+        If PoolSettings.CurrentOptions.ShowCategory Then
             FontLabel.Text &= PoolSettings.SpaceText & Utilities.GetLocalizedString("X044", New Object() {}) & ")"
         Else
             FontLabel.Text &= ")"
@@ -180,9 +180,9 @@ Public Class PrintOptionsDialog6
         Me.HeaderCheck.Text = Utilities.GetLocalizedString("T0813", New Object() {})
         Me.CustAndPoolCheck.Text = Utilities.GetLocalizedString("T0862", New Object() {})
         Me.PoolParamCheck.Text = Utilities.GetLocalizedString("T0863", New Object() {})
-        Me.HeaderCheck.Checked = PoolSettings.CurrentOptions.chkHeader
-        Me.CustAndPoolCheck.Checked = PoolSettings.CurrentOptions.chkCustAndPool
-        Me.PoolParamCheck.Checked = PoolSettings.CurrentOptions.chkPoolParam
+        Me.HeaderCheck.Checked = PoolSettings.CurrentOptions.ShowIndex
+        Me.CustAndPoolCheck.Checked = PoolSettings.CurrentOptions.ShowRanking
+        Me.PoolParamCheck.Checked = PoolSettings.CurrentOptions.ShowComparison
 
     End Sub
 
@@ -190,9 +190,9 @@ Public Class PrintOptionsDialog6
         Dim fh As Font
         ' Only the style differs between the branches. The dialog belongs to the main form, so
         ' these settings carry over between uses.
-        If Not PoolSettings.CurrentOptions.FoBol Then
-            fh = New Font(PoolSettings.CurrentOptions.FoNam, PoolSettings.CurrentOptions.FoSiz, FontStyle.Regular)
-            With App.Forms.CenteredForm.FontDialog1
+        If Not PoolSettings.CurrentOptions.ShowCategory Then
+            fh = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
+            With App.Forms.DosingForm.FontSettingsDialog
                 .Font = fh
                 .ShowEffects = False
                 .MaxSize = 20
@@ -200,8 +200,8 @@ Public Class PrintOptionsDialog6
                 .FontMustExist = True
             End With
         Else
-            fh = New Font(PoolSettings.CurrentOptions.FoNam, PoolSettings.CurrentOptions.FoSiz, FontStyle.Bold)
-            With App.Forms.CenteredForm.FontDialog1
+            fh = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Bold)
+            With App.Forms.DosingForm.FontSettingsDialog
                 .Font = fh
                 .ShowEffects = False
                 .MaxSize = 20
@@ -211,22 +211,22 @@ Public Class PrintOptionsDialog6
         End If
 
         Try
-            If App.Forms.CenteredForm.FontDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If App.Forms.DosingForm.FontSettingsDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' A bold-only change is saved but does not set ICCHANGED.
-                If PoolSettings.CurrentOptions.FoNam <> App.Forms.CenteredForm.FontDialog1.Font.Name Or PoolSettings.CurrentOptions.FoSiz <> App.Forms.CenteredForm.FontDialog1.Font.Size Then
+                If PoolSettings.CurrentOptions.Category <> App.Forms.DosingForm.FontSettingsDialog.Font.Name Or PoolSettings.CurrentOptions.CategorySize <> App.Forms.DosingForm.FontSettingsDialog.Font.Size Then
                     ICCHANGED = True
                 End If
-                Dim FontNam As String = App.Forms.CenteredForm.FontDialog1.Font.Name
-                Dim FontSiz As Single = App.Forms.CenteredForm.FontDialog1.Font.Size
+                Dim FontNam As String = App.Forms.DosingForm.FontSettingsDialog.Font.Name
+                Dim FontSiz As Single = App.Forms.DosingForm.FontSettingsDialog.Font.Size
                 Dim fhd As New Font(FontNam, FontSiz, FontStyle.Bold)
                 Dim fri As New Font(FontNam, FontSiz, FontStyle.Regular)
 
-                PoolSettings.CurrentOptions.FoNam = App.Forms.CenteredForm.FontDialog1.Font.Name
-                PoolSettings.CurrentOptions.FoSiz = App.Forms.CenteredForm.FontDialog1.Font.Size
-                PoolSettings.CurrentOptions.FoBol = App.Forms.CenteredForm.FontDialog1.Font.Bold
+                PoolSettings.CurrentOptions.Category = App.Forms.DosingForm.FontSettingsDialog.Font.Name
+                PoolSettings.CurrentOptions.CategorySize = App.Forms.DosingForm.FontSettingsDialog.Font.Size
+                PoolSettings.CurrentOptions.ShowCategory = App.Forms.DosingForm.FontSettingsDialog.Font.Bold
                 FilePut(6, PoolSettings.CurrentOptions, 1)
-                FontLabel.Text = Utilities.GetLocalizedString("X041", New Object() {}) & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.FoNam & PoolSettings.SpaceText & PoolSettings.CurrentOptions.FoSiz & Utilities.GetLocalizedString("X042", New Object() {})
-                If PoolSettings.CurrentOptions.FoBol Then
+                FontLabel.Text = Utilities.GetLocalizedString("X041", New Object() {}) & PoolSettings.SpaceText & "(" & PoolSettings.CurrentOptions.Category & PoolSettings.SpaceText & PoolSettings.CurrentOptions.CategorySize & Utilities.GetLocalizedString("X042", New Object() {})
+                If PoolSettings.CurrentOptions.ShowCategory Then
                     FontLabel.Text &= PoolSettings.SpaceText & Utilities.GetLocalizedString("X044", New Object() {}) & ")"
                 Else
                     FontLabel.Text &= ")"

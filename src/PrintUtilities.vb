@@ -94,6 +94,10 @@ Module PrintUtilities
 
             e.Graphics.ReleaseHdc(fmtRange.Hdc)
 
+            ' A page that takes no character would be asked for again and again (the caller loops
+            ' while the returned index is below the text length), so the job ends here instead.
+            If res.ToInt32() <= charFrom Then Return charTo
+
             Return res.ToInt32()
 
         End Function

@@ -12,33 +12,33 @@ Partial Public Class PoolChemistryForm
         Dim FirstPoint As Integer = 0
         Dim PhMinusAvailable, PhPlusAvailable, TaMinusAvailable, TaPlusAvailable As Long
 
-        For i = 1 To PoolSettings.CurrentCounters.PhPlusCount
-            If PoolSettings.CatalogStore.PhPlus(i).IsAvailable Then PhPlusAvailable += 1
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+            If PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable Then PhPlusAvailable += 1
         Next
         If (PhPlusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.PhMinusCount
-            If PoolSettings.CatalogStore.PhMinus(i).IsAvailable Then PhMinusAvailable += 1
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+            If PoolSettings.CatalogStore.PhReducers(i).IsAvailable Then PhMinusAvailable += 1
         Next
         If (PhMinusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.TaPlusCount
-            If PoolSettings.CatalogStore.TaPlus(i).IsAvailable Then TaPlusAvailable += 1
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable Then TaPlusAvailable += 1
         Next
         If (TaPlusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.TaMinusCount
-            If PoolSettings.CatalogStore.TaMinus(i).IsAvailable Then TaMinusAvailable += 1
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+            If PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable Then TaMinusAvailable += 1
         Next
         If (TaMinusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.CaHardPlusCount
-            If PoolSettings.CatalogStore.CaHardPlus(i).IsAvailable Then CaHardPlusAvailable += 1
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+            If PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable Then CaHardPlusAvailable += 1
         Next
         If (CaHardPlusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.IcaPlusCount
-            If PoolSettings.CatalogStore.IcaPlus(i).IsAvailable Then IcaPlusAvailable += 1
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+            If PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable Then IcaPlusAvailable += 1
         Next
         If (IcaPlusAvailable > 1) Then FirstPoint += 1
 
@@ -77,16 +77,16 @@ Partial Public Class PoolChemistryForm
         Dim Temp As String = ""
 
         ' Customer number 0 exits with the grid already cleared and the counters already reset.
-        If (PoolSettings.ActiveCustomer.CustomerNumber = 0) Then
+        If (PoolSettings.ActiveCustomer.CustomerId = 0) Then
             Cursor = Cursors.Default
             Exit Sub
         End If
 
-        lblPoolIDandDescription.Text = Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & CStr(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolSelector.Value)).PoolNumber) & " - " & PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolSelector.Value)).Description
+        lblPoolIDandDescription.Text = Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & CStr(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & " - " & PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name
 
         ' The shared PoolSettings.SelectedRowIndex is itself the loop variable, so after the loop
         ' it holds RecordCount + 1, not a selected row.
-        For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.RecordCount
+        For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.DoseCount04
             pH = -1.0
             pTemp = -1.0
             Ca_Hard = -1
@@ -105,7 +105,7 @@ Partial Public Class PoolChemistryForm
                 ats = Utilities.ExtractCustomerNumber(Record.Sample)
                 age = Utilities.ExtractPoolNumber(Record.Sample)
 
-                If ((ats = PoolSettings.ActiveCustomer.CustomerNumber) And (age = PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolSelector.Value)).PoolNumber)) Then
+                If ((ats = PoolSettings.ActiveCustomer.CustomerId) And (age = PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number)) Then
                     DGV1.Rows.Add()
                     nent += 1
 
@@ -205,7 +205,7 @@ Partial Public Class PoolChemistryForm
                     ' shows whole Fahrenheit degrees; any other mode shows Celsius to one decimal.
                     ' A failed parse shows a blank cell. pTemp stays -1 only if the parse itself
                     ' failed.
-                    If (PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1) Then
+                    If (PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1) Then
                         Try
                             Temp = Utilities.ReplaceConfiguredSeparator(Record.Values.Temp_C)
                             pTemp = CSng(Temp)
@@ -293,9 +293,9 @@ Partial Public Class PoolChemistryForm
             ' Fahrenheit cells hold whole degrees, so converting back can give a slightly
             ' different temperature, and index, than the one computed at load. A temperature mode
             ' other than 1 or 2 leaves pTemp at -1.
-            If (PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1) Then
+            If (PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1) Then
                 If (DGV1(11, i).Value <> "") Then pTemp = Utilities.FahrenheitToCelsius(CSng(DGV1(11, i).Value))
-            ElseIf (PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2) Then
+            ElseIf (PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2) Then
                 If (DGV1(11, i).Value <> "") Then pTemp = CSng(DGV1(11, i).Value)
             End If
 
@@ -352,27 +352,27 @@ Partial Public Class PoolChemistryForm
         ChkListCaHPlus.Items.Clear()
         ChkListICAplus.Items.Clear()
 
-        _brandCount = (PoolSettings.CurrentCounters.PhMinusCount + PoolSettings.CurrentCounters.PhPlusCount + PoolSettings.CurrentCounters.TaMinusCount + PoolSettings.CurrentCounters.TaPlusCount + PoolSettings.CurrentCounters.CaHardPlusCount + PoolSettings.CurrentCounters.IcaPlusCount)
+        _brandCount = (PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + PoolSettings.CurrentCounters.DoseCount13)
         ' The flags array has _brandCount + 1 slots, all False after each ReDim.
         ReDim _availableFlags(0 To _brandCount)
 
-        For i As Integer = 1 To PoolSettings.CurrentCounters.PhMinusCount
-            ChkListpHMin.Items.Add(PoolSettings.CatalogStore.PhMinus(i).BrandName, PoolSettings.CatalogStore.PhMinus(i).IsAvailable)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
+            ChkListpHMin.Items.Add(PoolSettings.CatalogStore.PhReducers(i).BrandName, PoolSettings.CatalogStore.PhReducers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.PhPlusCount
-            ChkListpHPlus.Items.Add(PoolSettings.CatalogStore.PhPlus(i).BrandName, PoolSettings.CatalogStore.PhPlus(i).IsAvailable)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
+            ChkListpHPlus.Items.Add(PoolSettings.CatalogStore.PhIncreasers(i).BrandName, PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.TaMinusCount
-            ChkListTAMin.Items.Add(PoolSettings.CatalogStore.TaMinus(i).BrandName, PoolSettings.CatalogStore.TaMinus(i).IsAvailable)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
+            ChkListTAMin.Items.Add(PoolSettings.CatalogStore.AlkalinityReducers(i).BrandName, PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.TaPlusCount
-            ChkListTAPlus.Items.Add(PoolSettings.CatalogStore.TaPlus(i).BrandName, PoolSettings.CatalogStore.TaPlus(i).IsAvailable)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
+            ChkListTAPlus.Items.Add(PoolSettings.CatalogStore.AlkalinityIncreasers(i).BrandName, PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.CaHardPlusCount
-            ChkListCaHPlus.Items.Add(PoolSettings.CatalogStore.CaHardPlus(i).BrandName, PoolSettings.CatalogStore.CaHardPlus(i).IsAvailable)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
+            ChkListCaHPlus.Items.Add(PoolSettings.CatalogStore.CalciumIncreasers(i).BrandName, PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.IcaPlusCount
-            ChkListICAplus.Items.Add(PoolSettings.CatalogStore.IcaPlus(i).BrandName, PoolSettings.CatalogStore.IcaPlus(i).IsAvailable)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
+            ChkListICAplus.Items.Add(PoolSettings.CatalogStore.CyanuricIncreasers(i).BrandName, PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable)
         Next
 
         ReDim _availableFlags(0 To _brandCount)

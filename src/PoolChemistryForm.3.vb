@@ -23,8 +23,8 @@ Partial Public Class PoolChemistryForm
 
         ' Catalog arrays are read from index 1 up to the counter inclusive, so index 0 is never
         ' read. A counter of 0 skips the loop.
-        For i = 1 To PoolSettings.CurrentCounters.ProductCount1
-            If PoolSettings.CatalogStore.Products1(i).IsAvailable = True Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+            If PoolSettings.CatalogStore.PhReducers(i).IsAvailable = True Then
                 hasProduct1 = True
 
                 count1 += 1
@@ -33,8 +33,8 @@ Partial Public Class PoolChemistryForm
 
         Next i
 
-        For i = 1 To PoolSettings.CurrentCounters.ProductCount2
-            If PoolSettings.CatalogStore.Products2(i).IsAvailable = True Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+            If PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable = True Then
                 hasProduct2 = True
 
                 count2 += 1
@@ -44,8 +44,8 @@ Partial Public Class PoolChemistryForm
         Next i
 
 
-        For i = 1 To PoolSettings.CurrentCounters.ProductCount3
-            If PoolSettings.CatalogStore.Products3(i).IsAvailable = True Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+            If PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable = True Then
                 hasProduct3 = True
 
                 count3 += 1
@@ -54,8 +54,8 @@ Partial Public Class PoolChemistryForm
 
         Next i
 
-        For i = 1 To PoolSettings.CurrentCounters.ProductCount4
-            If PoolSettings.CatalogStore.Products4(i).IsAvailable = True Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable = True Then
                 hasProduct4 = True
 
                 count4 += 1
@@ -66,8 +66,8 @@ Partial Public Class PoolChemistryForm
 
         ' An available hardness product decides whether calcium hardness is raised to the minimum
         ' below.
-        For i = 1 To PoolSettings.CurrentCounters.HardnessProductCount
-            If PoolSettings.CatalogStore.HardnessProducts(i).IsAvailable = True Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+            If PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable = True Then
                 hasHardnessProduct = True
 
                 hardnessCount += 1
@@ -77,8 +77,8 @@ Partial Public Class PoolChemistryForm
         Next i
 
         ' An available stabilizer product is the precondition for every ICA prompt below.
-        For i = 1 To PoolSettings.CurrentCounters.StabilizerProductCount
-            If PoolSettings.CatalogStore.StabilizerProducts(i).IsAvailable = True Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+            If PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable = True Then
 
                 hasStabilizer = True
                 stabilizerCount += 1
@@ -89,17 +89,17 @@ Partial Public Class PoolChemistryForm
         ' The saturation value is computed from the measured PoolShape readings before any ICA or
         ' hardness adjustment below. The bands further down therefore judge the water as measured,
         ' while the pH limits follow the adjusted ICA.
-        saturationValue = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.SortEnabled, PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds)
-        phValue = PoolSettings.PoolShape.Ph
-        alkalinity = PoolSettings.PoolShape.TotalAlkalinity
-        calciumHardness = PoolSettings.PoolShape.CalciumHardness
-        icaValue = PoolSettings.PoolShape.Ica
+        saturationValue = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.SortEnabled, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+        phValue = PoolSettings.PoolShape.Length
+        alkalinity = PoolSettings.PoolShape.Shape
+        calciumHardness = PoolSettings.PoolShape.Depth
+        icaValue = PoolSettings.PoolShape.Capacity
         ' This pool number indexes CustomerProfiles, so it must lie within that array's bounds.
-        poolIndex = Convert.ToInt32(My.Forms.MainForm3.nudPoolNumber.Value)
+        poolIndex = Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)
 
         ' The question defaults to No, so pressing Enter cancels the equilibration when the
         ' temperature exceeds the limit.
-        If PoolSettings.PoolShape.Temperature > PoolSettings.Limits.MaxTemperature Then
+        If PoolSettings.PoolShape.Width > PoolSettings.Limits.MaxTemperature Then
 
             result = MsgBox(Utilities.GetLocalizedString("M181"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "")
 
@@ -114,17 +114,17 @@ Partial Public Class PoolChemistryForm
         ' is chlorine or salt chlorination. The inner checks keep result from holding a stale
         ' answer, because one of the two prompts always runs here.
         If hasStabilizer = True Then
-            If PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Chlorine_1 Or PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.SaltChlorination_3 Then
+            If PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Chlorine_1 Or PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
 
                 Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
                     Case PoolSettings.PoolUsage.Family_1 ' Maximun Differential Concentrations of ICA Parameters
-                        poolMaxIca = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxICA
+                        poolMaxIca = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxICA
                     Case PoolSettings.PoolUsage.Residential_2
-                        poolMaxIca = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxICA
+                        poolMaxIca = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxICA
                     Case PoolSettings.PoolUsage.Hotel_etc_3
-                        poolMaxIca = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxICA
+                        poolMaxIca = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxICA
                     Case PoolSettings.PoolUsage.Public_4
-                        poolMaxIca = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxICA
+                        poolMaxIca = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxICA
                 End Select
 
                 If PoolSettings.CurrentOptions.IcaStabilization = True Then
@@ -133,10 +133,10 @@ Partial Public Class PoolChemistryForm
                     If icaValue = 0 Then
                         If poolMaxIca > 0 Then
                             '-----Set Maximum ICA Concentration
-                            If PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Chlorine_1 Then
+                            If PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Chlorine_1 Then
                                 result = MsgBox(Utilities.GetLocalizedString("M182"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "")
 
-                            ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.SaltChlorination_3 Then
+                            ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
                                 ' Salt chlorination adds two further message parts after the
                                 ' shared ICA text.
                                 result = MsgBox(Utilities.GetLocalizedString("M182") & vbCrLf & vbCrLf & Utilities.GetLocalizedString("M185") & PoolSettings.SpaceText & Utilities.GetLocalizedString("M186"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "")
@@ -144,11 +144,11 @@ Partial Public Class PoolChemistryForm
                             End If
 
                             If result = Windows.Forms.DialogResult.Yes Then
-                                If poolMaxIca > PoolSettings.Limits.MaxIcaConcentration Then
+                                If poolMaxIca > PoolSettings.Limits.MaxCyanuric Then
                                     ' The accepted value is capped at the global limit. For
                                     ' example, a usage maximum of 75 with a global limit of 50
                                     ' gives 50.
-                                    icaValue = PoolSettings.Limits.MaxIcaConcentration
+                                    icaValue = PoolSettings.Limits.MaxCyanuric
 
                                 Else
                                     icaValue = poolMaxIca
@@ -164,17 +164,17 @@ Partial Public Class PoolChemistryForm
                         ' For example, ICA 5 with a maximum of 30 prompts, and with a maximum of
                         ' 12 it does not.
                         If poolMaxIca > 15 Then
-                            If PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Chlorine_1 Then
+                            If PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Chlorine_1 Then
                                 result = MsgBox(Utilities.GetLocalizedString("M183"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "")
 
-                            ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.SaltChlorination_3 Then
+                            ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
                                 result = MsgBox(Utilities.GetLocalizedString("M183") & vbCrLf & vbCrLf & Utilities.GetLocalizedString("M185") & PoolSettings.SpaceText & Utilities.GetLocalizedString("M186"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "")
 
                             End If
 
                             If result = Windows.Forms.DialogResult.Yes Then
-                                If poolMaxIca > PoolSettings.Limits.MaxIcaConcentration Then
-                                    icaValue = PoolSettings.Limits.MaxIcaConcentration
+                                If poolMaxIca > PoolSettings.Limits.MaxCyanuric Then
+                                    icaValue = PoolSettings.Limits.MaxCyanuric
 
                                 Else
                                     icaValue = poolMaxIca
@@ -194,148 +194,148 @@ Partial Public Class PoolChemistryForm
         End If
 
         ' The minimum is applied to the local copy only, and only when a hardness product is
-        ' available. PoolShape.CalciumHardness keeps the measured value.
-        If calciumHardness < PoolSettings.Limits.MinCalciumHardness Then
+        ' available. PoolShape.Depth keeps the measured value.
+        If calciumHardness < PoolSettings.Limits.MinHardness Then
             If hasHardnessProduct = True Then
-                calciumHardness = PoolSettings.Limits.MinCalciumHardness
+                calciumHardness = PoolSettings.Limits.MinHardness
 
             End If
         End If
         ' 'New Lines For pH Max and Min Calc in GLOBAL Module
-        If icaValue > 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Chlorine_1 Then
+        If icaValue > 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Chlorine_1 Then
 
             Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
 
                 Case PoolSettings.PoolUsage.Family_1
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxpH_ICA
 
                 Case PoolSettings.PoolUsage.Residential_2
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxpH_ICA
 
                 Case PoolSettings.PoolUsage.Hotel_etc_3
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxpH_ICA
 
                 Case PoolSettings.PoolUsage.Public_4
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxpH_ICA
 
             End Select
 
-        ElseIf icaValue = 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Chlorine_1 Then
+        ElseIf icaValue = 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Chlorine_1 Then
 
             Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
                 Case PoolSettings.PoolUsage.Family_1
 
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxpH
 
                 Case PoolSettings.PoolUsage.Residential_2
 
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxpH
 
                 Case PoolSettings.PoolUsage.Hotel_etc_3
 
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxpH
 
                 Case PoolSettings.PoolUsage.Public_4
 
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxpH
 
             End Select
 
-        ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Bromine_2 Then
+        ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Bromine_2 Then
 
             Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
 
                 Case PoolSettings.PoolUsage.Family_1
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MinpH_Br
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxpH_Br
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MinpH_Br
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxpH_Br
 
                 Case PoolSettings.PoolUsage.Residential_2
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MinpH_Br
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxpH_Br
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MinpH_Br
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxpH_Br
 
                 Case PoolSettings.PoolUsage.Hotel_etc_3
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MinpH_Br
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxpH_Br
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MinpH_Br
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxpH_Br
 
                 Case PoolSettings.PoolUsage.Public_4
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MinpH_Br
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxpH_Br
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MinpH_Br
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxpH_Br
 
             End Select
 
-        ElseIf icaValue > 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.SaltChlorination_3 Then
+        ElseIf icaValue > 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
 
             Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
 
                 Case PoolSettings.PoolUsage.Family_1
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxpH_ICA
 
                 Case PoolSettings.PoolUsage.Residential_2
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxpH_ICA
 
                 Case PoolSettings.PoolUsage.Hotel_etc_3
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxpH_ICA
 
                 Case PoolSettings.PoolUsage.Public_4
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MinpH_ICA
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxpH_ICA
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MinpH_ICA
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxpH_ICA
 
             End Select
 
-        ElseIf icaValue = 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.SaltChlorination_3 Then
+        ElseIf icaValue = 0 And PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
 
             Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
                 Case PoolSettings.PoolUsage.Family_1
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxpH
 
                 Case PoolSettings.PoolUsage.Residential_2
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxpH
 
                 Case PoolSettings.PoolUsage.Hotel_etc_3
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxpH
 
                 Case PoolSettings.PoolUsage.Public_4
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxpH
 
             End Select
 
-        ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.Other_4 Then
+        ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.Other_4 Then
 
             Select Case PoolSettings.CustomerProfiles(poolIndex).Usage
                 Case PoolSettings.PoolUsage.Family_1
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PrivatePool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PrivatePool.MaxpH
 
                 Case PoolSettings.PoolUsage.Residential_2
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.ResidentialPool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.ResidentialPool.MaxpH
 
                 Case PoolSettings.PoolUsage.Hotel_etc_3
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.Hotel_School_Camping_Resort_Pool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.Hotel_School_Camping_Resort_Pool.MaxpH
 
                 Case PoolSettings.PoolUsage.Public_4
-                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MinpH
-                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolTypes.PublicPool.MaxpH
+                    PoolSettings.Limits.MinPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MinpH
+                    PoolSettings.Limits.MaxPh = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxpH
 
             End Select
 
-        ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerType = PoolSettings.Sanitizer.None_5 Then
+        ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.None_5 Then
 
             ' A pool with no sanitizer gets fixed bounds rather than usage-specific ones.
             PoolSettings.Limits.MinPh = CDec(6.5)
@@ -351,29 +351,29 @@ Partial Public Class PoolChemistryForm
             Case PoolSettings.PoolSurface.PCVliner_1, PoolSettings.PoolSurface.PolyestMonobloc_2, PoolSettings.PoolSurface.StainlessSteel_4, _
                  PoolSettings.PoolSurface.Fibreglass_6, PoolSettings.PoolSurface.Painted_7
 
-                PoolSettings.Limits.MinAlkalinityLimit = PoolSettings.ConcreteLimit.MinNotConcrete
-                PoolSettings.Limits.MinAlkalinity = CInt(PoolSettings.Limits.MinAlkalinityLimit)
-                PoolSettings.Limits.MaxAlkalinityLimit = PoolSettings.ConcreteLimit.MaxNotConcrete
-                PoolSettings.Limits.MaxAlkalinity = CInt(PoolSettings.Limits.MaxAlkalinityLimit)
+                PoolSettings.Limits.ConcreteMin = PoolSettings.ConcreteLimit.MinNotConcrete
+                PoolSettings.Limits.MinAlkalinity = CInt(PoolSettings.Limits.ConcreteMin)
+                PoolSettings.Limits.ConcreteMax = PoolSettings.ConcreteLimit.MaxNotConcrete
+                PoolSettings.Limits.MaxAlkalinity = CInt(PoolSettings.Limits.ConcreteMax)
 
             Case PoolSettings.PoolSurface.Tiled_3, PoolSettings.PoolSurface.PolymerCement_5, PoolSettings.PoolSurface.Unsurfaced_8, PoolSettings.PoolSurface.Marble_9
 
-                PoolSettings.Limits.MinAlkalinityLimit = PoolSettings.ConcreteLimit.MinConcrete
-                PoolSettings.Limits.MinAlkalinity = CInt(PoolSettings.Limits.MinAlkalinityLimit)
-                PoolSettings.Limits.MaxAlkalinityLimit = PoolSettings.ConcreteLimit.MaxConcrete
-                PoolSettings.Limits.MaxAlkalinity = CInt(PoolSettings.Limits.MaxAlkalinityLimit)
+                PoolSettings.Limits.ConcreteMin = PoolSettings.ConcreteLimit.MinConcrete
+                PoolSettings.Limits.MinAlkalinity = CInt(PoolSettings.Limits.ConcreteMin)
+                PoolSettings.Limits.ConcreteMax = PoolSettings.ConcreteLimit.MaxConcrete
+                PoolSettings.Limits.MaxAlkalinity = CInt(PoolSettings.Limits.ConcreteMax)
 
         End Select
 
         ' -----Set starting values for comparison in final equilibration
-        PoolSettings.BackupGeometry.Ph = PoolSettings.PoolShape.Ph
-        PoolSettings.BackupGeometry.Temperature = PoolSettings.PoolShape.Temperature
-        PoolSettings.BackupGeometry.CalciumHardness = PoolSettings.PoolShape.CalciumHardness
-        PoolSettings.BackupGeometry.TotalAlkalinity = PoolSettings.PoolShape.TotalAlkalinity
-        PoolSettings.BackupGeometry.Tds = PoolSettings.PoolShape.Tds
+        PoolSettings.BackupGeometry.Length = PoolSettings.PoolShape.Length
+        PoolSettings.BackupGeometry.Width = PoolSettings.PoolShape.Width
+        PoolSettings.BackupGeometry.Depth = PoolSettings.PoolShape.Depth
+        PoolSettings.BackupGeometry.Shape = PoolSettings.PoolShape.Shape
+        PoolSettings.BackupGeometry.Corners = PoolSettings.PoolShape.Corners
         ' The backup keeps the measured readings except ICA, which takes the possibly adjusted
         ' value. ShowEndParameters therefore shows the ICA the user accepted.
-        PoolSettings.BackupGeometry.Ica = icaValue
+        PoolSettings.BackupGeometry.Capacity = icaValue
 
         ' CInt rounds to the nearest integer, with halves going to the even neighbour. For
         ' example, 0.07 becomes 7 and -0.134 becomes -13. The bands ±1, ±10 and ±20 therefore
@@ -383,21 +383,21 @@ Partial Public Class PoolChemistryForm
         ' The balance checks run only when the ICA prompt left the value unchanged. If the user
         ' accepted a new ICA level, the method skips every warning and returns True, even for
         ' water already in balance.
-        If icaValue = PoolSettings.PoolShape.Ica Then
+        If icaValue = PoolSettings.PoolShape.Capacity Then
             ' The bands are tested from narrowest to widest, and each band also needs pH and total
             ' alkalinity inside the limits just set. Inside ±1 the water counts as already
             ' balanced and the method always refuses. Inside ±10 it warns, and inside ±20 it
             ' informs. Both of those ask Yes/No with No as the default.
             If (saturationIndex >= -1 And saturationIndex <= 1) And
-                (PoolSettings.PoolShape.Ph >= CSng(PoolSettings.Limits.MinPh) And PoolSettings.PoolShape.Ph <= CSng(PoolSettings.Limits.MaxPh)) And
-                (PoolSettings.PoolShape.TotalAlkalinity >= PoolSettings.Limits.MinAlkalinity And PoolSettings.PoolShape.TotalAlkalinity <= PoolSettings.Limits.MaxAlkalinity) Then
+                (PoolSettings.PoolShape.Length >= CSng(PoolSettings.Limits.MinPh) And PoolSettings.PoolShape.Length <= CSng(PoolSettings.Limits.MaxPh)) And
+                (PoolSettings.PoolShape.Shape >= PoolSettings.Limits.MinAlkalinity And PoolSettings.PoolShape.Shape <= PoolSettings.Limits.MaxAlkalinity) Then
                 Utilities.CloseOpenForms()
                 MessageBox.Show(Utilities.GetLocalizedString("M187") & vbCrLf & vbCrLf & Utilities.GetLocalizedString("M188"), Utilities.GetLocalizedString("M189"), _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return (False)
             ElseIf (saturationIndex >= -10 And saturationIndex <= 10) And
-                (PoolSettings.PoolShape.Ph >= CSng(PoolSettings.Limits.MinPh) And PoolSettings.PoolShape.Ph <= CSng(PoolSettings.Limits.MaxPh)) And
-                (PoolSettings.PoolShape.TotalAlkalinity >= PoolSettings.Limits.MinAlkalinity And PoolSettings.PoolShape.TotalAlkalinity <= PoolSettings.Limits.MaxAlkalinity) Then
+                (PoolSettings.PoolShape.Length >= CSng(PoolSettings.Limits.MinPh) And PoolSettings.PoolShape.Length <= CSng(PoolSettings.Limits.MaxPh)) And
+                (PoolSettings.PoolShape.Shape >= PoolSettings.Limits.MinAlkalinity And PoolSettings.PoolShape.Shape <= PoolSettings.Limits.MaxAlkalinity) Then
                 Utilities.CloseOpenForms()
                 result = MessageBox.Show(Utilities.GetLocalizedString("M187") & vbCrLf & vbCrLf &
                                     Utilities.GetLocalizedString("M190") & vbCrLf & vbCrLf &
@@ -410,8 +410,8 @@ Partial Public Class PoolChemistryForm
 
                 End If
             ElseIf (saturationIndex >= -20 And saturationIndex <= 20) And
-                (PoolSettings.PoolShape.Ph >= CSng(PoolSettings.Limits.MinPh) And PoolSettings.PoolShape.Ph <= CSng(PoolSettings.Limits.MaxPh)) And
-                (PoolSettings.PoolShape.TotalAlkalinity >= PoolSettings.Limits.MinAlkalinity And PoolSettings.PoolShape.TotalAlkalinity <= PoolSettings.Limits.MaxAlkalinity) Then
+                (PoolSettings.PoolShape.Length >= CSng(PoolSettings.Limits.MinPh) And PoolSettings.PoolShape.Length <= CSng(PoolSettings.Limits.MaxPh)) And
+                (PoolSettings.PoolShape.Shape >= PoolSettings.Limits.MinAlkalinity And PoolSettings.PoolShape.Shape <= PoolSettings.Limits.MaxAlkalinity) Then
                 Utilities.CloseOpenForms()
                 result = MessageBox.Show(Utilities.GetLocalizedString("M192") & vbCrLf & vbCrLf &
                                      Utilities.GetLocalizedString("M191"), Utilities.GetLocalizedString("M193"), MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2)
@@ -438,46 +438,46 @@ Partial Public Class PoolChemistryForm
 
     Public Sub ShowStartParameters()
 
-        lblpHStartVal.Text = Format(PoolSettings.PoolShape.Ph, "0.00")
+        lblpHStartVal.Text = Format(PoolSettings.PoolShape.Length, "0.00")
         ' Temperature is stored in Celsius. Code 1 shows whole degrees Fahrenheit and code 2 shows
         ' Celsius to one decimal. Any other code leaves the previous label text.
-        If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-            lblTempStartVal.Text = Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Temperature), "0")
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+            lblTempStartVal.Text = Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Width), "0")
             lblTempUnitStart.Text = PoolSettings.ProductDescriptions(1)
-        ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-            lblTempStartVal.Text = Format(PoolSettings.PoolShape.Temperature, "0.0")
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+            lblTempStartVal.Text = Format(PoolSettings.PoolShape.Width, "0.0")
             lblTempUnitStart.Text = PoolSettings.ProductDescriptions(2)
         End If
-        lblCHStartVal.Text = PoolSettings.PoolShape.CalciumHardness
-        lblppm1.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
-        lblTAStartVal.Text = PoolSettings.PoolShape.TotalAlkalinity
-        lblppm2.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
-        lblTDSStartVal.Text = PoolSettings.PoolShape.Tds
-        lblppm3.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
-        lblICAStartVal.Text = PoolSettings.PoolShape.Ica
-        lblppm4.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
+        lblCHStartVal.Text = PoolSettings.PoolShape.Depth
+        lblppm1.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        lblTAStartVal.Text = PoolSettings.PoolShape.Shape
+        lblppm2.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        lblTDSStartVal.Text = PoolSettings.PoolShape.Corners
+        lblppm3.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        lblICAStartVal.Text = PoolSettings.PoolShape.Capacity
+        lblppm4.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
         grpStartParams.Visible = True
     End Sub
 
     Public Sub ShowEndParameters()
         ' The end panel reads BackupGeometry, so it shows whatever the equilibration last stored
         ' there.
-        lblpHEndVal.Text = Format(PoolSettings.BackupGeometry.Ph, "0.00")
-        If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-            lblTempEndVal.Text = Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Temperature), "0")
+        lblpHEndVal.Text = Format(PoolSettings.BackupGeometry.Length, "0.00")
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+            lblTempEndVal.Text = Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Width), "0")
             lblTempUnitEnd.Text = PoolSettings.ProductDescriptions(1)
-        ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-            lblTempEndVal.Text = Format(PoolSettings.BackupGeometry.Temperature, "0.0")
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+            lblTempEndVal.Text = Format(PoolSettings.BackupGeometry.Width, "0.0")
             lblTempUnitEnd.Text = PoolSettings.ProductDescriptions(2)
         End If
-        lblCHEndVal.Text = PoolSettings.BackupGeometry.CalciumHardness
-        lblppm5.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
-        lblTAEndVal.Text = PoolSettings.BackupGeometry.TotalAlkalinity
-        lblppm6.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
-        lblTDSEndVal.Text = PoolSettings.BackupGeometry.Tds
-        lblppm7.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
-        lblICAEndVal.Text = PoolSettings.BackupGeometry.Ica
-        lblppm8.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main)
+        lblCHEndVal.Text = PoolSettings.BackupGeometry.Depth
+        lblppm5.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        lblTAEndVal.Text = PoolSettings.BackupGeometry.Shape
+        lblppm6.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        lblTDSEndVal.Text = PoolSettings.BackupGeometry.Corners
+        lblppm7.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        lblICAEndVal.Text = PoolSettings.BackupGeometry.Capacity
+        lblppm8.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
         grpEndParams.Visible = True
 
     End Sub
@@ -486,9 +486,9 @@ Partial Public Class PoolChemistryForm
 
         ' This form's Top is added to MainForm5's Top. For example, 100 + 50 + 220 places the side
         ' form at 370.
-        My.Forms.SideForm.Top = My.Forms.MainForm5.Top + Me.Top + 220
-        My.Forms.SideForm.TopMost = True
-        My.Forms.SideForm.Show()
+        My.Forms.ProductSelectionForm.Top = My.Forms.MainForm3.Top + Me.Top + 220
+        My.Forms.ProductSelectionForm.TopMost = True
+        My.Forms.ProductSelectionForm.Show()
 
     End Sub
 
@@ -496,10 +496,10 @@ Partial Public Class PoolChemistryForm
 
         ' This centres the form under this one. For example, 0 + 100 + 600/2 - 200/2 gives a Left
         ' of 300.
-        My.Forms.CenteredForm.Left = My.Forms.MainForm5.Left + Me.Left + (Me.Width / 2) - (My.Forms.CenteredForm.Width / 2)
-        My.Forms.CenteredForm.Top = My.Forms.MainForm5.Top + Me.Top + 70
-        My.Forms.CenteredForm.TopMost = True
-        My.Forms.CenteredForm.Show()
+        My.Forms.DosingForm.Left = My.Forms.MainForm3.Left + Me.Left + (Me.Width / 2) - (My.Forms.DosingForm.Width / 2)
+        My.Forms.DosingForm.Top = My.Forms.MainForm3.Top + Me.Top + 70
+        My.Forms.DosingForm.TopMost = True
+        My.Forms.DosingForm.Show()
 
     End Sub
 
@@ -533,14 +533,14 @@ Partial Public Class PoolChemistryForm
 
     Public Sub InitPoolDescription()
 
-        If PoolSettings.ActiveCustomer.DescriptionCount > 0 Then
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
 
             ' NumericUpDown throws when Value falls outside Minimum..Maximum, so the pool number
             ' here must lie between 1 and DescriptionCount.
             nudPoolDescription.Minimum = 1
-            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.DescriptionCount
+            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
             PoolSettings.IsEnabled = False
-            nudPoolDescription.Value = My.Forms.MainForm3.nudPoolNumber.Value
+            nudPoolDescription.Value = My.Forms.MainForm.SecondNumericUpDown2.Value
 
         Else
 

@@ -49,9 +49,9 @@ Partial Public Class PoolChemistryForm
         ' Must follow the two assignments above, since the temperature unit label is read from
         ' ProductDescriptions at the index VolumeKind.Temperature_Main and the header on the next
         ' line uses it.
-        PoolSettings.PoolConfig.UnitLabels.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.PoolConfig.VolumeKind.Temperature_Main)
+        PoolSettings.SecondaryProfile.TextParameters.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Main)
 
-        DGV1.Columns.Add("Temperature_", Utilities.GetLocalizedString("T0323", "|1", PoolSettings.PoolConfig.UnitLabels.Temperature_Main))
+        DGV1.Columns.Add("Temperature_", Utilities.GetLocalizedString("T0323", "|1", PoolSettings.SecondaryProfile.TextParameters.Temperature_Main))
 
         DGV1.Columns.Add("SatIndex", Utilities.GetLocalizedString("T0324"))
 
@@ -234,10 +234,10 @@ Partial Public Class PoolChemistryForm
                     Utilities.GetLocalizedString("H136") & vbCrLf &
                     Utilities.GetLocalizedString("H137") & vbCrLf & vbCrLf &
                     Utilities.GetLocalizedString("H138") & PoolSettings.SpaceText &
-                    Utilities.GetLocalizedString("H139", "|1", PoolSettings.ChemicalNames(PoolSettings.PoolConfig.VolumeKind.Concentr_Main)) & PoolSettings.SpaceText &
+                    Utilities.GetLocalizedString("H139", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)) & PoolSettings.SpaceText &
                     Utilities.GetLocalizedString("H140") & vbCrLf & vbCrLf &
                     Utilities.GetLocalizedString("H141") & vbCrLf &
-                    Utilities.GetLocalizedString("H142", "|1", PoolSettings.ChemicalNames(PoolSettings.PoolConfig.VolumeKind.Concentr_Main)) & PoolSettings.SpaceText &
+                    Utilities.GetLocalizedString("H142", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)) & PoolSettings.SpaceText &
                     Utilities.GetLocalizedString("H143") & vbCrLf &
                     Utilities.GetLocalizedString("H144") & vbCrLf &
                     Utilities.GetLocalizedString("H145") & PoolSettings.SpaceText &
@@ -353,15 +353,15 @@ Partial Public Class PoolChemistryForm
         ToolTip1.SetToolTip(Me.picStartParam, Utilities.GetLocalizedString("T1043"))
 
         If Utilities.HasAnyRegistrationValue() Then
-            lblCustomer.Text = PoolSettings.ActiveCustomer.Name1_ & vbCr & PoolSettings.ActiveCustomer.Name2_ & " " &
-                       PoolSettings.ActiveCustomer.Name3_ & vbCr & PoolSettings.ActiveCustomer.Address1_ & " " & PoolSettings.ActiveCustomer.Address2_
+            lblCustomer.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " &
+                       PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
         Else
             lblCustomer.Text = ""
         End If
 
         lblPoolIDandDescription.Text = ""
 
-        Call ProdAndConstDecl()
+        Call ApplyScrollBarPositions()
         Call BuildInfoTexts()
 
 
@@ -418,33 +418,33 @@ Partial Public Class PoolChemistryForm
         lblCHincreaser.Text = Utilities.GetLocalizedString("T0889")
         lblICAincreaser.Text = Utilities.GetLocalizedString("T0890")
         ' Total number of products across the six lists below.
-        _brandCount = PoolSettings.CurrentCounters.Freq_ndx_Fixed + PoolSettings.CurrentCounters.Freq_ndx_ProdAddColl + PoolSettings.CurrentCounters.Freq_ndx_ProdAddPA + PoolSettings.CurrentCounters.Freq_ndx_AddpH + PoolSettings.CurrentCounters.Freq_ndx_AddColl + PoolSettings.CurrentCounters.Freq_ndx_AddNatIncr
+        _brandCount = PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + PoolSettings.CurrentCounters.DoseCount13
         ReDim _availableFlags(_brandCount)
 
         ' Catalog entries are read from index 1 up to each counter; a counter of zero leaves its
         ' list empty. Each item starts checked when its IsAvailable is True.
-        For nSeries = 1 To PoolSettings.CurrentCounters.Freq_ndx_Fixed
-            ChkListpHMin.Items.Add(PoolSettings.CatalogStore.ChemData(nSeries).BrandName, PoolSettings.CatalogStore.ChemData(nSeries).IsAvailable)
+        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount08
+            ChkListpHMin.Items.Add(PoolSettings.CatalogStore.PhReducers(nSeries).BrandName, PoolSettings.CatalogStore.PhReducers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.Freq_ndx_ProdAddColl
-            ChkListpHPlus.Items.Add(PoolSettings.CatalogStore.ChemData_pHColl(nSeries).BrandName, PoolSettings.CatalogStore.ChemData_pHColl(nSeries).IsAvailable)
+        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount09
+            ChkListpHPlus.Items.Add(PoolSettings.CatalogStore.PhIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.PhIncreasers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.Freq_ndx_ProdAddPA
-            ChkListTAMin.Items.Add(PoolSettings.CatalogStore.ChemData_TAColl(nSeries).BrandName, PoolSettings.CatalogStore.ChemData_TAColl(nSeries).IsAvailable)
+        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount10
+            ChkListTAMin.Items.Add(PoolSettings.CatalogStore.AlkalinityReducers(nSeries).BrandName, PoolSettings.CatalogStore.AlkalinityReducers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.Freq_ndx_AddpH
-            ChkListTAPlus.Items.Add(PoolSettings.CatalogStore.ChemData_pHNat(nSeries).BrandName, PoolSettings.CatalogStore.ChemData_pHNat(nSeries).IsAvailable)
+        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount11
+            ChkListTAPlus.Items.Add(PoolSettings.CatalogStore.AlkalinityIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.AlkalinityIncreasers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.Freq_ndx_AddColl
-            ChkListCaHPlus.Items.Add(PoolSettings.CatalogStore.ChemData_CHColl(nSeries).BrandName, PoolSettings.CatalogStore.ChemData_CHColl(nSeries).IsAvailable)
+        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount12
+            ChkListCaHPlus.Items.Add(PoolSettings.CatalogStore.CalciumIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.CalciumIncreasers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.Freq_ndx_AddNatIncr
-            ChkListICAplus.Items.Add(PoolSettings.CatalogStore.ChemData_Incr(nSeries).BrandName, PoolSettings.CatalogStore.ChemData_Incr(nSeries).IsAvailable)
+        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount13
+            ChkListICAplus.Items.Add(PoolSettings.CatalogStore.CyanuricIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.CyanuricIncreasers(nSeries).IsAvailable)
         Next nSeries
 
         ' ReDim without Preserve sets every flag back to False, so anything recorded in
@@ -476,11 +476,11 @@ Partial Public Class PoolChemistryForm
         ' Minimum and Maximum are set before Value because a Value outside that range throws
         ' ArgumentOutOfRangeException. MainForm3's pool index must therefore lie in 1 to
         ' TotPoolsToStab.
-        If PoolSettings.ActiveCustomer.TotPoolsToStab > 0 Then
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
             nudPoolDescription.Minimum = 1
-            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.TotPoolsToStab
+            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
             PoolSettings.IsEnabled = False
-            nudPoolDescription.Value = My.Forms.MainForm3.nudPoolIndex.Value
+            nudPoolDescription.Value = My.Forms.MainForm.SecondNumericUpDown2.Value
         Else
             ' Minimum is not set here, so assigning 1 relies on the designer Minimum being at most
             ' 1.
@@ -504,7 +504,7 @@ Partial Public Class PoolChemistryForm
         lblPoolFilterCapacity.Text = Utilities.GetLocalizedString("X036")
 
         If PoolSettings.IsPrinting Then
-            Call My.Forms.MainForm3.nudPoolDescriptionChange(CInt(nudPoolDescription.Value))
+            Call My.Forms.MainForm.LoadPoolDetails(CInt(nudPoolDescription.Value))
         End If
 
 

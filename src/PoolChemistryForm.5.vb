@@ -48,7 +48,7 @@ Partial Public Class PoolChemistryForm
     End Sub
 
     Private Sub PhChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtpH.TextChanged
-        Calculate_WB()
+        GenerateInterpretation()
     End Sub
 
     ''' <summary>
@@ -57,17 +57,17 @@ Partial Public Class PoolChemistryForm
     ''' Each branch of the second box converts from whichever scale the main setting implies.
     ''' </summary>
     Private Sub UpdateTemperatureText(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles hscTemp.ValueChanged
-        If PoolSettings.SecondaryProfile.setupBusiness.Temperature_Main = 1 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
             txtTempMain.Text = VB.Format(hscTemp.Value, "0")
-        ElseIf PoolSettings.SecondaryProfile.setupBusiness.Temperature_Main = 2 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
             txtTempMain.Text = VB.Format(hscTemp.Value / 10, "0.0")
         End If
 
-        If PoolSettings.SecondaryProfile.setupBusiness.Temperature_Second = 1 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Second = 1 Then
             ' Divides by 10 first, because with this secondary setting the slider is read as
             ' tenths.
             txtTempSecond.Text = VB.Format(Utilities.CelsiusToFahrenheit(CSng(hscTemp.Value / 10)), "0")
-        ElseIf PoolSettings.SecondaryProfile.setupBusiness.Temperature_Second = 2 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Second = 2 Then
             txtTempSecond.Text = VB.Format(Utilities.FahrenheitToCelsius(hscTemp.Value), "0.0")
         End If
 
@@ -75,14 +75,14 @@ Partial Public Class PoolChemistryForm
 
     Private Sub CaHardScrolled(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles hscCaHard.ValueChanged
         txtCaHardMain.Text = VB.Format(hscCaHard.Value, "0")
-        txtCaHardSecond.Text = Utilities.ConvertConcentration(hscCaHard.Value, Utilities.UnitConversionMode.MainToSecond, PoolSettings.SecondaryProfile.setupBusiness.Concentr_Second, Utilities.ConcentrationTarget.CaH_2)
+        txtCaHardSecond.Text = Utilities.ConvertConcentration(hscCaHard.Value, Utilities.UnitConversionMode.MainToSecond, PoolSettings.SecondaryProfile.MainParameters.Concentr_Second, Utilities.ConcentrationTarget.CaH_2)
 
     End Sub
 
     Private Sub TotAlkScrolled(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles hscTotAlk.ValueChanged
 
         txtTotAlkMain.Text = VB.Format(hscTotAlk.Value, "0")
-        txtTotAlkSecond.Text = Utilities.ConvertConcentration(hscTotAlk.Value, Utilities.UnitConversionMode.MainToSecond, PoolSettings.SecondaryProfile.setupBusiness.Concentr_Second, Utilities.ConcentrationTarget.TA_1)
+        txtTotAlkSecond.Text = Utilities.ConvertConcentration(hscTotAlk.Value, Utilities.UnitConversionMode.MainToSecond, PoolSettings.SecondaryProfile.MainParameters.Concentr_Second, Utilities.ConcentrationTarget.TA_1)
 
         ' In manual mode, while start parameters are shown and nothing is running, any alkalinity
         ' change locks the pH inputs and shows the reset button in place of the start-parameter
@@ -153,7 +153,7 @@ Partial Public Class PoolChemistryForm
     End Sub
 
     Private Sub TotAlkChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotAlkMain.TextChanged
-        Calculate_WB()
+        GenerateInterpretation()
     End Sub
 
     Private Sub TdsKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTDS.KeyPress
@@ -178,7 +178,7 @@ Partial Public Class PoolChemistryForm
     End Sub
 
     Private Sub TdsChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTDS.TextChanged
-        Calculate_WB()
+        GenerateInterpretation()
     End Sub
 
     Private Sub IcaKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtICA.KeyPress
@@ -201,7 +201,7 @@ Partial Public Class PoolChemistryForm
     End Sub
 
     Private Sub IcaChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtICA.TextChanged
-        Calculate_WB()
+        GenerateInterpretation()
     End Sub
 
     Private Sub TempMainKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTempMain.KeyPress
@@ -209,7 +209,7 @@ Partial Public Class PoolChemistryForm
 
         ' Setting 2 takes one decimal separator, like pH. Setting 1 takes whole numbers only. Any
         ' other setting leaves every key through.
-        If PoolSettings.SecondaryProfile.setupBusiness.Temperature_Main = 2 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
             If ((KeyAscii < 48) Or (KeyAscii > 57)) And (KeyAscii <> 8) And (eventArgs.KeyChar <> PoolSettings.ReportTitle) And (eventArgs.KeyChar <> PoolSettings.ReportFooter) Then
                 eventArgs.Handled = True
             Else
@@ -221,7 +221,7 @@ Partial Public Class PoolChemistryForm
                     eventArgs.Handled = True
                 End Try
             End If
-        ElseIf PoolSettings.SecondaryProfile.setupBusiness.Temperature_Main = 1 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
             If ((KeyAscii < 48) Or (KeyAscii > 57)) And (KeyAscii <> 8) Then
                 eventArgs.Handled = True
             End If
@@ -235,7 +235,7 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub TempMainValidate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTempMain.LostFocus
         Try
-            If PoolSettings.SecondaryProfile.setupBusiness.Temperature_Main = 2 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
 
                 txtTempMain.Text = Utilities.ReplaceConfiguredSeparator(txtTempMain.Text)
 
@@ -246,7 +246,7 @@ Partial Public Class PoolChemistryForm
                     ' Stored in tenths: 25.5 becomes 255.
                     hscTemp.Value = CInt(CDbl(txtTempMain.Text) * 10)
                 End If
-            ElseIf PoolSettings.SecondaryProfile.setupBusiness.Temperature_Main = 1 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
 
                 ' Whole units in the 36 to 122 range go straight to the slider.
                 If CDbl(txtTempMain.Text) < 36 Or CDbl(txtTempMain.Text) > 122 Then
@@ -262,13 +262,13 @@ Partial Public Class PoolChemistryForm
     End Sub
 
     Private Sub TempMainChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTempMain.TextChanged
-        Calculate_WB()
+        GenerateInterpretation()
     End Sub
 
     Private Sub TempSecondKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTempSecond.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 
-        If PoolSettings.SecondaryProfile.setupBusiness.Temperature_Second = 2 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Second = 2 Then
             If ((KeyAscii < 48) Or (KeyAscii > 57)) And (KeyAscii <> 8) And (eventArgs.KeyChar <> PoolSettings.ReportTitle) And (eventArgs.KeyChar <> PoolSettings.ReportFooter) Then
                 eventArgs.Handled = True
             Else
@@ -280,7 +280,7 @@ Partial Public Class PoolChemistryForm
                     eventArgs.Handled = True
                 End Try
             End If
-        ElseIf PoolSettings.SecondaryProfile.setupBusiness.Temperature_Second = 1 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Second = 1 Then
             If ((KeyAscii < 48) Or (KeyAscii > 57)) And (KeyAscii <> 8) Then
                 eventArgs.Handled = True
             End If
@@ -293,7 +293,7 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub TempSecondValidate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTempSecond.LostFocus
         Try
-            If PoolSettings.SecondaryProfile.setupBusiness.Temperature_Second = 1 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Second = 1 Then
                 If txtTempSecond.Text = "" Then
                     txtTempMain.Text = ""
                 ElseIf CDbl(txtTempSecond.Text) < 36 Or CDbl(txtTempSecond.Text) > 122 Then
@@ -303,7 +303,7 @@ Partial Public Class PoolChemistryForm
                     ' Converted into the tenths scale the slider uses with this secondary setting.
                     hscTemp.Value = CInt(Utilities.FahrenheitToCelsius(CSng(txtTempSecond.Text)) * 10)
                 End If
-            ElseIf PoolSettings.SecondaryProfile.setupBusiness.Temperature_Second = 2 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Second = 2 Then
                 If txtTempSecond.Text = "" Then
                     txtTempMain.Text = ""
                 Else
@@ -351,7 +351,7 @@ Partial Public Class PoolChemistryForm
                     txtCaHardSecond.Text = Utilities.ReplaceConfiguredSeparator(txtCaHardSecond.Text)
 
                     Dim concentrValue As Integer
-                    concentrValue = CInt(Utilities.ConvertConcentration(CSng(txtCaHardSecond.Text), Utilities.UnitConversionMode.SecondToMain, PoolSettings.SecondaryProfile.setupBusiness.Concentr_Second, Utilities.ConcentrationTarget.CaH_2))
+                    concentrValue = CInt(Utilities.ConvertConcentration(CSng(txtCaHardSecond.Text), Utilities.UnitConversionMode.SecondToMain, PoolSettings.SecondaryProfile.MainParameters.Concentr_Second, Utilities.ConcentrationTarget.CaH_2))
 
                     If concentrValue < 0 Or concentrValue > 1000 Then
                         txtCaHardSecond.Text = ""
@@ -393,7 +393,7 @@ Partial Public Class PoolChemistryForm
                     txtTotAlkSecond.Text = Utilities.ReplaceConfiguredSeparator(txtTotAlkSecond.Text)
 
                     Dim concentrValue As Integer
-                    concentrValue = CInt(Utilities.ConvertConcentration(CSng(txtTotAlkSecond.Text), Utilities.UnitConversionMode.SecondToMain, PoolSettings.SecondaryProfile.setupBusiness.Concentr_Second, Utilities.ConcentrationTarget.TA_1))
+                    concentrValue = CInt(Utilities.ConvertConcentration(CSng(txtTotAlkSecond.Text), Utilities.UnitConversionMode.SecondToMain, PoolSettings.SecondaryProfile.MainParameters.Concentr_Second, Utilities.ConcentrationTarget.TA_1))
 
                     If concentrValue < 0 Or concentrValue > 800 Then
                         txtTotAlkSecond.Text = ""
@@ -445,7 +445,7 @@ Partial Public Class PoolChemistryForm
     ''' readings.
     ''' </summary>
     Private Sub ParametersChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCaHardMain.TextChanged
-        Calculate_WB()
+        GenerateInterpretation()
     End Sub
     ''' <summary>
     ''' The saved value must be read before the slider is forced to 1000, or the user's reading
@@ -501,7 +501,7 @@ Partial Public Class PoolChemistryForm
             PoolSettings.CurrentOptions.Corr_TA = False
         End If
 
-        Calculate_WB()
+        GenerateInterpretation()
         RecalculateGridResults()
     End Sub
 

@@ -129,7 +129,7 @@ Partial Public Class PoolChemistryForm
                 ' tenths (26.5 becomes 265) and falls back to 20. With 1 the value is used as is
                 ' and falls back to Minimum. Any other setting leaves the temperature slider
                 ' untouched.
-                If PoolSettings.SecondaryProfile.DisplayUnits.Temperature_Main = 2 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
                     Try
                         hscTemp.Value = DGV1.Item(11, a).Value * 10
                     Catch
@@ -137,7 +137,7 @@ Partial Public Class PoolChemistryForm
                         txtTempMain.Text = ""
                         txtTempSecond.Text = ""
                     End Try
-                ElseIf PoolSettings.SecondaryProfile.DisplayUnits.Temperature_Main = 1 Then
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
                     Try
                         If DGV1.Item(11, a).Value <> "" Then
                             hscTemp.Value = DGV1.Item(11, a).Value
@@ -154,7 +154,7 @@ Partial Public Class PoolChemistryForm
 
                 End If
 
-                AdjustTextEditableFields()
+                GenerateInterpretation()
                 ' Only the first selected row is loaded, even when several rows are selected.
                 Exit For
 
@@ -187,13 +187,13 @@ Partial Public Class PoolChemistryForm
         End If
         
         'Gap handling element
-        If PoolSettings.CatalogStore.MinPh(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
+        If PoolSettings.CatalogStore.PhReducers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
             ' _availableFlags is 1-based and laid out as pH-minus, pH-plus, TA-minus, TA-plus
             ' blocks. A flag is True while the pending tick differs from the stored IsAvailable,
             ' meaning an unsaved change.
             _availableFlags(e.Index + 1) = True
         Else
-            If PoolSettings.CatalogStore.MinPh(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
+            If PoolSettings.CatalogStore.PhReducers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
                 _availableFlags(e.Index + 1) = False
             End If
         End If
@@ -227,21 +227,21 @@ Partial Public Class PoolChemistryForm
         ' +1.
         If ChkListpHMin.SelectedIndex >= 0 Then
             sIndex = ChkListpHMin.SelectedIndex + 1
-            lblDescription.Text = PoolSettings.CatalogStore.MinPh(sIndex).BrandName & " (" & PoolSettings.CatalogStore.MinPh(sIndex).ChemName & ")" & vbCr & PoolSettings.CatalogStore.MinPh(sIndex).Description
+            lblDescription.Text = PoolSettings.CatalogStore.PhReducers(sIndex).BrandName & " (" & PoolSettings.CatalogStore.PhReducers(sIndex).ChemName & ")" & vbCr & PoolSettings.CatalogStore.PhReducers(sIndex).Description
             ' The weight line is added only for solids with a nonzero weight; liquids and zero
             ' weights show the description alone.
-            If PoolSettings.CatalogStore.MinPh(sIndex).IsSolid = True AndAlso PoolSettings.CatalogStore.MinPh(sIndex).Weight <> 0 Then
+            If PoolSettings.CatalogStore.PhReducers(sIndex).IsSolid = True AndAlso PoolSettings.CatalogStore.PhReducers(sIndex).Weight <> 0 Then
                 'First check whether liquid or solid
                 lblDescription.Text += vbCr
                 If PoolSettings.CurrentOptions.WeightUnits = WeightUnit.gram_1 Then
-                    lblDescription.Text += PoolSettings.CatalogStore.MinPh(sIndex).UnitSingle & " " & PoolSettings.CatalogStore.MinPh(sIndex).Weight & " g"
+                    lblDescription.Text += PoolSettings.CatalogStore.PhReducers(sIndex).UnitSingle & " " & PoolSettings.CatalogStore.PhReducers(sIndex).Weight & " g"
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = WeightUnit.ounce_2 Then
                     ' PoolSettings.ProductPrice is overwritten here and then serves as a relative
                     ' tolerance: 0.005 up to 0.2 oz, 0.001 up to 0.5 oz, 0.0005 above. The ounce
-                    ' figure is Weight divided by CurrentAlkalinity.Ounce.
-                    If Convert.ToDouble(PoolSettings.CatalogStore.MinPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce <= 0.2 Then
+                    ' figure is Weight divided by CurrentAlkalinity.Target.
+                    If Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target <= 0.2 Then
                         PoolSettings.ProductPrice = 0.005
-                    ElseIf Convert.ToDouble(PoolSettings.CatalogStore.MinPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce <= 0.5 Then
+                    ElseIf Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target <= 0.5 Then
                         PoolSettings.ProductPrice = 0.001
                     Else
                         PoolSettings.ProductPrice = 0.0005
@@ -252,15 +252,15 @@ Partial Public Class PoolChemistryForm
                     ' shown; 1.2345 oz rounds to 1.23, off by about 0.36%, over 0.0005, so 1.2345
                     ' is shown. Below 0.005 oz CInt gives 0, the ratio becomes 0 and six decimals
                     ' are always shown.
-                    If Math.Abs(1 - ((CInt(Convert.ToDouble(PoolSettings.CatalogStore.MinPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce * 100) / 100) / (Convert.ToDouble(PoolSettings.CatalogStore.MinPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce))) < PoolSettings.ProductPrice Then
-                        strAdjustLabel = CStr(CInt(Convert.ToDouble(PoolSettings.CatalogStore.MinPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce * 100) / 100)
+                    If Math.Abs(1 - ((CInt(Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target * 100) / 100) / (Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target))) < PoolSettings.ProductPrice Then
+                        strAdjustLabel = CStr(CInt(Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target * 100) / 100)
                     Else
                         ' This form relies on implicit Double-to-String conversion, so the decimal
                         ' separator follows the current culture.
-                        strAdjustLabel = Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.MinPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce, 6)
+                        strAdjustLabel = Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
                     End If
                     
-                    lblDescription.Text += PoolSettings.CatalogStore.MinPh(sIndex).UnitSingle & " " & strAdjustLabel & " oz"
+                    lblDescription.Text += PoolSettings.CatalogStore.PhReducers(sIndex).UnitSingle & " " & strAdjustLabel & " oz"
                 End If
             End If
             lblDescription.Visible = True
@@ -282,13 +282,13 @@ Partial Public Class PoolChemistryForm
         End If
         
         'Gap handling element
-        If PoolSettings.CatalogStore.PlusPh(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
+        If PoolSettings.CatalogStore.PhIncreasers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
             ' pH-plus flags start after the MinPhCount pH-minus entries. With 3 of those, the
             ' second pH-plus item (e.Index 1) uses flag 5.
-            _availableFlags(PoolSettings.CurrentCounters.MinPhCount + e.Index + 1) = True
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + e.Index + 1) = True
         Else
-            If PoolSettings.CatalogStore.PlusPh(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
-                _availableFlags(PoolSettings.CurrentCounters.MinPhCount + e.Index + 1) = False
+            If PoolSettings.CatalogStore.PhIncreasers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
+                _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + e.Index + 1) = False
             End If
         End If
         
@@ -319,30 +319,30 @@ Partial Public Class PoolChemistryForm
             
             sIndex = ChkListpHPlus.SelectedIndex + 1
             
-            lblDescription.Text = PoolSettings.CatalogStore.PlusPh(sIndex).BrandName & " (" & PoolSettings.CatalogStore.PlusPh(sIndex).ChemName & ")" & vbCr & PoolSettings.CatalogStore.PlusPh(sIndex).Description
-            If PoolSettings.CatalogStore.PlusPh(sIndex).IsSolid = True AndAlso PoolSettings.CatalogStore.PlusPh(sIndex).Weight <> 0 Then
+            lblDescription.Text = PoolSettings.CatalogStore.PhIncreasers(sIndex).BrandName & " (" & PoolSettings.CatalogStore.PhIncreasers(sIndex).ChemName & ")" & vbCr & PoolSettings.CatalogStore.PhIncreasers(sIndex).Description
+            If PoolSettings.CatalogStore.PhIncreasers(sIndex).IsSolid = True AndAlso PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight <> 0 Then
             'First check whether liquid or solid
                 lblDescription.Text += vbCr
                 If PoolSettings.CurrentOptions.WeightUnits = WeightUnit.gram_1 Then
-                    lblDescription.Text += PoolSettings.CatalogStore.PlusPh(sIndex).UnitSingle & " " & PoolSettings.CatalogStore.PlusPh(sIndex).Weight & " g"
+                    lblDescription.Text += PoolSettings.CatalogStore.PhIncreasers(sIndex).UnitSingle & " " & PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight & " g"
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = WeightUnit.ounce_2 Then
                     ' This uses the same tolerance bands as the pH-minus description.
-                    If Convert.ToDouble(PoolSettings.CatalogStore.PlusPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce <= 0.2 Then
+                    If Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target <= 0.2 Then
                         PoolSettings.ProductPrice = 0.005
-                    ElseIf Convert.ToDouble(PoolSettings.CatalogStore.PlusPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce <= 0.5 Then
+                    ElseIf Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target <= 0.5 Then
                         PoolSettings.ProductPrice = 0.001
                     Else
                         PoolSettings.ProductPrice = 0.0005
                     End If
                     ' This uses the same two-decimal-or-six-decimal choice as the pH-minus
                     ' description.
-                    If Math.Abs(1 - ((CInt(Convert.ToDouble(PoolSettings.CatalogStore.PlusPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce * 100) / 100) / (Convert.ToDouble(PoolSettings.CatalogStore.PlusPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce))) < PoolSettings.ProductPrice Then
-                        strAdjustLabel = CStr(CInt(Convert.ToDouble(PoolSettings.CatalogStore.PlusPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce * 100) / 100)
+                    If Math.Abs(1 - ((CInt(Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target * 100) / 100) / (Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target))) < PoolSettings.ProductPrice Then
+                        strAdjustLabel = CStr(CInt(Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target * 100) / 100)
                     Else
-                        strAdjustLabel = Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PlusPh(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce, 6)
+                        strAdjustLabel = Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhIncreasers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
                     End If
                     
-                    lblDescription.Text += PoolSettings.CatalogStore.PlusPh(sIndex).UnitSingle & " " & strAdjustLabel & " oz"
+                    lblDescription.Text += PoolSettings.CatalogStore.PhIncreasers(sIndex).UnitSingle & " " & strAdjustLabel & " oz"
                 End If
             End If
             lblDescription.Visible = True
@@ -362,12 +362,12 @@ Partial Public Class PoolChemistryForm
         End If
         
         'Gap handling element
-        If PoolSettings.CatalogStore.MinTa(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
+        If PoolSettings.CatalogStore.AlkalinityReducers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
             ' TA-minus flags follow the pH-minus and pH-plus blocks.
-            _availableFlags(PoolSettings.CurrentCounters.MinPhCount + PoolSettings.CurrentCounters.PlusPhCount + e.Index + 1) = True
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + e.Index + 1) = True
         Else
-            If PoolSettings.CatalogStore.MinTa(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
-                _availableFlags(PoolSettings.CurrentCounters.MinPhCount + PoolSettings.CurrentCounters.PlusPhCount + e.Index + 1) = False
+            If PoolSettings.CatalogStore.AlkalinityReducers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
+                _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + e.Index + 1) = False
             End If
         End If
         
@@ -395,30 +395,30 @@ Partial Public Class PoolChemistryForm
         Dim strAdjustLabel As String
         If ChkListTAMin.SelectedIndex >= 0 Then
             sIndex = ChkListTAMin.SelectedIndex + 1
-            lblDescription.Text = PoolSettings.CatalogStore.MinTa(sIndex).BrandName & " (" & PoolSettings.CatalogStore.MinTa(sIndex).ChemName & ")" & vbCr & PoolSettings.CatalogStore.MinTa(sIndex).Description
-            If PoolSettings.CatalogStore.MinTa(sIndex).IsSolid = True AndAlso PoolSettings.CatalogStore.MinTa(sIndex).Weight <> 0 Then
+            lblDescription.Text = PoolSettings.CatalogStore.AlkalinityReducers(sIndex).BrandName & " (" & PoolSettings.CatalogStore.AlkalinityReducers(sIndex).ChemName & ")" & vbCr & PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Description
+            If PoolSettings.CatalogStore.AlkalinityReducers(sIndex).IsSolid = True AndAlso PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight <> 0 Then
             'First check whether liquid or solid
                 lblDescription.Text += vbCr
                 If PoolSettings.CurrentOptions.WeightUnits = WeightUnit.gram_1 Then
-                    lblDescription.Text += PoolSettings.CatalogStore.MinTa(sIndex).UnitSingle & " " & PoolSettings.CatalogStore.MinTa(sIndex).Weight & " g"
+                    lblDescription.Text += PoolSettings.CatalogStore.AlkalinityReducers(sIndex).UnitSingle & " " & PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight & " g"
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = WeightUnit.ounce_2 Then
                     ' This uses the same tolerance bands as the pH-minus description.
-                    If Convert.ToDouble(PoolSettings.CatalogStore.MinTa(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce <= 0.2 Then
+                    If Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target <= 0.2 Then
                         PoolSettings.ProductPrice = 0.005
-                    ElseIf Convert.ToDouble(PoolSettings.CatalogStore.MinTa(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce <= 0.5 Then
+                    ElseIf Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target <= 0.5 Then
                         PoolSettings.ProductPrice = 0.001
                     Else
                         PoolSettings.ProductPrice = 0.0005
                     End If
                     ' This uses the same two-decimal-or-six-decimal choice as the pH-minus
                     ' description.
-                    If Math.Abs(1 - ((CInt(Convert.ToDouble(PoolSettings.CatalogStore.MinTa(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce * 100) / 100) / (Convert.ToDouble(PoolSettings.CatalogStore.MinTa(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce))) < PoolSettings.ProductPrice Then
-                        strAdjustLabel = CStr(CInt(Convert.ToDouble(PoolSettings.CatalogStore.MinTa(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce * 100) / 100)
+                    If Math.Abs(1 - ((CInt(Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target * 100) / 100) / (Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target))) < PoolSettings.ProductPrice Then
+                        strAdjustLabel = CStr(CInt(Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target * 100) / 100)
                     Else
-                        strAdjustLabel = Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.MinTa(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Ounce, 6)
+                        strAdjustLabel = Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.AlkalinityReducers(sIndex).Weight) / PoolSettings.CurrentAlkalinity.Target, 6)
                     End If
                     
-                    lblDescription.Text += PoolSettings.CatalogStore.MinTa(sIndex).UnitSingle & " " & strAdjustLabel & " oz"
+                    lblDescription.Text += PoolSettings.CatalogStore.AlkalinityReducers(sIndex).UnitSingle & " " & strAdjustLabel & " oz"
                 End If
             End If
             lblDescription.Visible = True
@@ -438,12 +438,12 @@ Partial Public Class PoolChemistryForm
         End If
         
         'Gap handling element
-        If PoolSettings.CatalogStore.PlusTa(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
+        If PoolSettings.CatalogStore.AlkalinityIncreasers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
             ' TA-plus flags form the last block, after pH-minus, pH-plus and TA-minus.
-            _availableFlags(PoolSettings.CurrentCounters.MinPhCount + PoolSettings.CurrentCounters.PlusPhCount + PoolSettings.CurrentCounters.MinTaCount + e.Index + 1) = True
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + e.Index + 1) = True
         Else
-            If PoolSettings.CatalogStore.PlusTa(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
-                _availableFlags(PoolSettings.CurrentCounters.MinPhCount + PoolSettings.CurrentCounters.PlusPhCount + PoolSettings.CurrentCounters.MinTaCount + e.Index + 1) = False
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
+                _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + e.Index + 1) = False
             End If
         End If
         

@@ -14,22 +14,22 @@ Partial Public Class PoolChemistryForm
             ' List indices start at 0, catalog entries at 1.
             Dim productIndex As Integer = ChkListTAPlus.SelectedIndex + 1
             With lblDescription
-                .Text = PoolSettings.CatalogStore.TAProd(productIndex).BrandName & " (" & PoolSettings.CatalogStore.TAProd(productIndex).ChemName & ")" & vbCr _
-                    & PoolSettings.CatalogStore.TAProd(productIndex).Description
+                .Text = PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).BrandName & " (" & PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).ChemName & ")" & vbCr _
+                    & PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Description
                 ' Liquids and zero weights get no weight line. A zero weight would make the
                 ' relative error below 0/0.
-                If PoolSettings.CatalogStore.TAProd(productIndex).IsSolid AndAlso PoolSettings.CatalogStore.TAProd(productIndex).Weight <> 0 Then
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).IsSolid AndAlso PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight <> 0 Then
                     lblDescription.Text &= vbCr
-                    If PoolSettings.CurrentOptions.globalUnit = PoolSettings.WeightUnit.gram_1 Then
-                        lblDescription.Text &= PoolSettings.CatalogStore.TAProd(productIndex).UnitSingle & " " & PoolSettings.CatalogStore.TAProd(productIndex).Weight & " g"
-                    ElseIf PoolSettings.CurrentOptions.globalUnit = PoolSettings.WeightUnit.ounce_2 Then
+                    If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                        lblDescription.Text &= PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).UnitSingle & " " & PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight & " g"
+                    ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                         Dim valString As String
                         ' PoolSettings.ProductPrice holds the allowed relative error of the
                         ' two-decimal form. Smaller amounts get a looser tolerance: 0.005 up to
                         ' 0.2 oz, 0.001 up to 0.5 oz, 0.0005 above.
-                        If (PoolSettings.CatalogStore.TAProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz <= 0.2) Then
+                        If (PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target <= 0.2) Then
                             PoolSettings.ProductPrice = 0.005D ' One significant digit after comma
-                        ElseIf (PoolSettings.CatalogStore.TAProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz <= 0.5) Then
+                        ElseIf (PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target <= 0.5) Then
                             PoolSettings.ProductPrice = 0.001D
                         Else
                             PoolSettings.ProductPrice = 0.0005D ' No Comma but still triggers the use of decimal places
@@ -38,14 +38,14 @@ Partial Public Class PoolChemistryForm
                         ' exact quotient. Example: quotient 12.001 rounds to 12, error 1 -
                         ' 12/12.001 = 0.000083, below 0.0005, so "12" is shown. Quotient 3.5274
                         ' rounds to 3.53, error 0.00074, so the six-decimal form "3.5274" is used.
-                        If Math.Abs(1 - (CInt(PoolSettings.CatalogStore.TAProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz * 100) / 100) / (PoolSettings.CatalogStore.TAProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz)) < PoolSettings.ProductPrice Then
+                        If Math.Abs(1 - (CInt(PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target * 100) / 100) / (PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target)) < PoolSettings.ProductPrice Then
                             ' CInt rounds a .5 to the even integer and throws if the quotient
                             ' times 100 exceeds the Integer range.
-                            valString = CStr(CInt(PoolSettings.CatalogStore.TAProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz * 100) / 100)
+                            valString = CStr(CInt(PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target * 100) / 100)
                         Else 'The Rounding Gods smile on you!
-                            valString = CStr(Math.Round((PoolSettings.CatalogStore.TAProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz), 6))
+                            valString = CStr(Math.Round((PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target), 6))
                         End If
-                        lblDescription.Text &= PoolSettings.CatalogStore.TAProd(productIndex).UnitSingle & " " & valString & " oz"
+                        lblDescription.Text &= PoolSettings.CatalogStore.AlkalinityIncreasers(productIndex).UnitSingle & " " & valString & " oz"
                     End If
                 End If
                 .Visible = True
@@ -73,10 +73,10 @@ Partial Public Class PoolChemistryForm
         End If
         ' Comparing against the stored value means that checking an item back to its saved state
         ' clears the flag again, instead of queuing a second toggle.
-        If PoolSettings.CatalogStore.CaHProd(e.Index + 1).IsAvailable <> _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + e.Index + 1) = True 'Turn flag for rotation on
-        ElseIf PoolSettings.CatalogStore.CaHProd(e.Index + 1).IsAvailable = _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + e.Index + 1) = False 'Turn flag for rotation off
+        If PoolSettings.CatalogStore.CalciumIncreasers(e.Index + 1).IsAvailable <> _isAvailable Then
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + e.Index + 1) = True 'Turn flag for rotation on
+        ElseIf PoolSettings.CatalogStore.CalciumIncreasers(e.Index + 1).IsAvailable = _isAvailable Then
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + e.Index + 1) = False 'Turn flag for rotation off
         End If
         Dim _isAvailablePrevious As Boolean
         ' The loop counter is PoolSettings.SelectedRowIndex. This scan leaves that field at the
@@ -102,27 +102,27 @@ Partial Public Class PoolChemistryForm
         If ChkListCaHPlus.SelectedIndex >= 0 Then
             Dim productIndex As Integer = ChkListCaHPlus.SelectedIndex + 1
             With lblDescription
-                .Text = PoolSettings.CatalogStore.CaHProd(productIndex).BrandName & " (" & PoolSettings.CatalogStore.CaHProd(productIndex).ChemName & ")" & vbCr _
-                    & PoolSettings.CatalogStore.CaHProd(productIndex).Description
-                If PoolSettings.CatalogStore.CaHProd(productIndex).IsSolid AndAlso PoolSettings.CatalogStore.CaHProd(productIndex).Weight <> 0 Then
+                .Text = PoolSettings.CatalogStore.CalciumIncreasers(productIndex).BrandName & " (" & PoolSettings.CatalogStore.CalciumIncreasers(productIndex).ChemName & ")" & vbCr _
+                    & PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Description
+                If PoolSettings.CatalogStore.CalciumIncreasers(productIndex).IsSolid AndAlso PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight <> 0 Then
                     lblDescription.Text &= vbCr
-                    If PoolSettings.CurrentOptions.globalUnit = PoolSettings.WeightUnit.gram_1 Then
-                        lblDescription.Text &= PoolSettings.CatalogStore.CaHProd(productIndex).UnitSingle & " " & PoolSettings.CatalogStore.CaHProd(productIndex).Weight & " g"
-                    ElseIf PoolSettings.CurrentOptions.globalUnit = PoolSettings.WeightUnit.ounce_2 Then
+                    If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                        lblDescription.Text &= PoolSettings.CatalogStore.CalciumIncreasers(productIndex).UnitSingle & " " & PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight & " g"
+                    ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                         Dim valString As String
-                        If (PoolSettings.CatalogStore.CaHProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz <= 0.2) Then
+                        If (PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target <= 0.2) Then
                             PoolSettings.ProductPrice = 0.005D ' One significant digit after comma
-                        ElseIf (PoolSettings.CatalogStore.CaHProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz <= 0.5) Then
+                        ElseIf (PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target <= 0.5) Then
                             PoolSettings.ProductPrice = 0.001D
                         Else
                             PoolSettings.ProductPrice = 0.0005D ' No Comma but still triggers the use of decimal places
                         End If
-                        If Math.Abs(1 - (CInt(PoolSettings.CatalogStore.CaHProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz * 100) / 100) / (PoolSettings.CatalogStore.CaHProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz)) < PoolSettings.ProductPrice Then
-                            valString = CStr(CInt(PoolSettings.CatalogStore.CaHProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz * 100) / 100)
+                        If Math.Abs(1 - (CInt(PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target * 100) / 100) / (PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target)) < PoolSettings.ProductPrice Then
+                            valString = CStr(CInt(PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target * 100) / 100)
                         Else 'The Rounding Gods smile on you!
-                            valString = CStr(Math.Round((PoolSettings.CatalogStore.CaHProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz), 6))
+                            valString = CStr(Math.Round((PoolSettings.CatalogStore.CalciumIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target), 6))
                         End If
-                        lblDescription.Text &= PoolSettings.CatalogStore.CaHProd(productIndex).UnitSingle & " " & valString & " oz"
+                        lblDescription.Text &= PoolSettings.CatalogStore.CalciumIncreasers(productIndex).UnitSingle & " " & valString & " oz"
                     End If
                 End If
                 .Visible = True
@@ -146,10 +146,10 @@ Partial Public Class PoolChemistryForm
         Else
             _isAvailable = False
         End If
-        If PoolSettings.CatalogStore.IntCaLProd(e.Index + 1).IsAvailable <> _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + PoolSettings.CurrentCounters.wTAListPlusCaH + e.Index + 1) = True 'Turn flag for rotation on
-        ElseIf PoolSettings.CatalogStore.IntCaLProd(e.Index + 1).IsAvailable = _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + PoolSettings.CurrentCounters.wTAListPlusCaH + e.Index + 1) = False 'Turn flag for rotation off
+        If PoolSettings.CatalogStore.CyanuricIncreasers(e.Index + 1).IsAvailable <> _isAvailable Then
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + e.Index + 1) = True 'Turn flag for rotation on
+        ElseIf PoolSettings.CatalogStore.CyanuricIncreasers(e.Index + 1).IsAvailable = _isAvailable Then
+            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + e.Index + 1) = False 'Turn flag for rotation off
         End If
         Dim _isAvailablePrevious As Boolean
         For PoolSettings.SelectedRowIndex = 1 To _brandCount
@@ -172,27 +172,27 @@ Partial Public Class PoolChemistryForm
         If ChkListICAplus.SelectedIndex >= 0 Then
             Dim productIndex As Integer = ChkListICAplus.SelectedIndex + 1
             With lblDescription
-                .Text = PoolSettings.CatalogStore.IntCaLProd(productIndex).BrandName & " (" & PoolSettings.CatalogStore.IntCaLProd(productIndex).ChemName & ")" & vbCr _
-                    & PoolSettings.CatalogStore.IntCaLProd(productIndex).Description
-                If PoolSettings.CatalogStore.IntCaLProd(productIndex).IsSolid AndAlso PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight <> 0 Then
+                .Text = PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).BrandName & " (" & PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).ChemName & ")" & vbCr _
+                    & PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Description
+                If PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).IsSolid AndAlso PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight <> 0 Then
                     lblDescription.Text &= vbCr
-                    If PoolSettings.CurrentOptions.globalUnit = PoolSettings.WeightUnit.gram_1 Then
-                        lblDescription.Text &= PoolSettings.CatalogStore.IntCaLProd(productIndex).UnitSingle & " " & PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight & " g"
-                    ElseIf PoolSettings.CurrentOptions.globalUnit = PoolSettings.WeightUnit.ounce_2 Then
+                    If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                        lblDescription.Text &= PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).UnitSingle & " " & PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight & " g"
+                    ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                         Dim valString As String
-                        If (PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz <= 0.2) Then
+                        If (PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target <= 0.2) Then
                             PoolSettings.ProductPrice = 0.005D ' One significant digit after comma
-                        ElseIf (PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz <= 0.5) Then
+                        ElseIf (PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target <= 0.5) Then
                             PoolSettings.ProductPrice = 0.001D
                         Else
                             PoolSettings.ProductPrice = 0.0005D ' No Comma but still triggers the use of decimal places
                         End If
-                        If Math.Abs(1 - (CInt(PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz * 100) / 100) / (PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz)) < PoolSettings.ProductPrice Then
-                            valString = CStr(CInt(PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz * 100) / 100)
+                        If Math.Abs(1 - (CInt(PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target * 100) / 100) / (PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target)) < PoolSettings.ProductPrice Then
+                            valString = CStr(CInt(PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target * 100) / 100)
                         Else 'The Rounding Gods smile on you!
-                            valString = CStr(Math.Round((PoolSettings.CatalogStore.IntCaLProd(productIndex).Weight / PoolSettings.CurrentAlkalinity.gr_oz), 6))
+                            valString = CStr(Math.Round((PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).Weight / PoolSettings.CurrentAlkalinity.Target), 6))
                         End If
-                        lblDescription.Text &= PoolSettings.CatalogStore.IntCaLProd(productIndex).UnitSingle & " " & valString & " oz"
+                        lblDescription.Text &= PoolSettings.CatalogStore.CyanuricIncreasers(productIndex).UnitSingle & " " & valString & " oz"
                     End If
                 End If
                 .Visible = True
@@ -221,56 +221,56 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub ApplyAvailabilityChanges(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveAvailableProducts.Click
         Dim i As Integer
-        For i = 1 To PoolSettings.CurrentCounters.wTAPlus
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
             If _availableFlags(i) Then
-                PoolSettings.CatalogStore.TAPlusProd(i).IsAvailable = Not PoolSettings.CatalogStore.TAPlusProd(i).IsAvailable
+                PoolSettings.CatalogStore.PhReducers(i).IsAvailable = Not PoolSettings.CatalogStore.PhReducers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAMinus
-            If _availableFlags(PoolSettings.CurrentCounters.wTAPlus + i) Then
-                PoolSettings.CatalogStore.TAMinusProd(i).IsAvailable = Not PoolSettings.CatalogStore.TAMinusProd(i).IsAvailable
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + i) Then
+                PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAList
-            If _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + i) Then
-                PoolSettings.CatalogStore.TAListProd(i).IsAvailable = Not PoolSettings.CatalogStore.TAListProd(i).IsAvailable
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + i) Then
+                PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable = Not PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAListPlus
-            If _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + i) Then
-                PoolSettings.CatalogStore.TAProd(i).IsAvailable = Not PoolSettings.CatalogStore.TAProd(i).IsAvailable
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + i) Then
+                PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAListPlusCaH
-            If _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + i) Then
-                PoolSettings.CatalogStore.CaHProd(i).IsAvailable = Not PoolSettings.CatalogStore.CaHProd(i).IsAvailable
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + i) Then
+                PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAListPlusICA
-            If _availableFlags(PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + PoolSettings.CurrentCounters.wTAListPlusCaH + i) Then
-                PoolSettings.CatalogStore.IntCaLProd(i).IsAvailable = Not PoolSettings.CatalogStore.IntCaLProd(i).IsAvailable
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + i) Then
+                PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable
             End If
         Next
 
         ' FilePut with a record number needs file number 5 open in Random mode. Record n is flat
         ' index n, so the TAMinus records start at wTAPlus + 1.
-        For i = 1 To PoolSettings.CurrentCounters.wTAPlus
-            FilePut(5, PoolSettings.CatalogStore.TAPlusProd(i), i)
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+            FilePut(5, PoolSettings.CatalogStore.PhReducers(i), i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAMinus
-            FilePut(5, PoolSettings.CatalogStore.TAMinusProd(i), PoolSettings.CurrentCounters.wTAPlus + i)
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+            FilePut(5, PoolSettings.CatalogStore.PhIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAList
-            FilePut(5, PoolSettings.CatalogStore.TAListProd(i), PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + i)
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+            FilePut(5, PoolSettings.CatalogStore.AlkalinityReducers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAListPlus
-            FilePut(5, PoolSettings.CatalogStore.TAProd(i), PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + i)
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+            FilePut(5, PoolSettings.CatalogStore.AlkalinityIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAListPlusCaH
-            FilePut(5, PoolSettings.CatalogStore.CaHProd(i), PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + i)
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+            FilePut(5, PoolSettings.CatalogStore.CalciumIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.wTAListPlusICA
-            FilePut(5, PoolSettings.CatalogStore.IntCaLProd(i), PoolSettings.CurrentCounters.wTAPlus + PoolSettings.CurrentCounters.wTAMinus + PoolSettings.CurrentCounters.wTAList + PoolSettings.CurrentCounters.wTAListPlus + PoolSettings.CurrentCounters.wTAListPlusCaH + i)
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+            FilePut(5, PoolSettings.CatalogStore.CyanuricIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + i)
         Next
         ' ReDim without Preserve resets every flag to False, so the stored values and the
         ' checkboxes agree again.
@@ -301,27 +301,27 @@ Partial Public Class PoolChemistryForm
             If Not PoolSettings.CurrentFlags.IsNewPool Then
                 PoolSettings.IsLoaded = True
             End If
-            My.Forms.MainForm3.MdiParent = My.Forms.MainForm5
+            My.Forms.MainForm.MdiParent = My.Forms.MainForm3
             Me.Cursor = Cursors.WaitCursor
-            My.Forms.MainForm3.Show()
-            My.Forms.MainForm3.Close()
+            My.Forms.MainForm.Show()
+            My.Forms.MainForm.Close()
             Me.Cursor = Cursors.Default
         End If
         ' Centres the search form horizontally over this form, in screen terms offset by
         ' MainForm5. Example: MainForm5.Left 100, Me.Left 50, Me.Width 600, search width 300 gives
         ' 100 + 50 + 300 - 150 = 300.
-        My.Forms.CustomerSearchForm.Left = CInt(My.Forms.MainForm5.Left + Me.Left + Me.Width / 2 - My.Forms.CustomerSearchForm.Width / 2)
-        My.Forms.CustomerSearchForm.Top = My.Forms.MainForm5.Top + Me.Top + 87
+        My.Forms.CustomerSearchForm.Left = CInt(My.Forms.MainForm3.Left + Me.Left + Me.Width / 2 - My.Forms.CustomerSearchForm.Width / 2)
+        My.Forms.CustomerSearchForm.Top = My.Forms.MainForm3.Top + Me.Top + 87
         My.Forms.CustomerSearchForm.TopMost = True
         My.Forms.CustomerSearchForm.Show()
-        My.Forms.CustomerSearchForm.txtSearch.Focus()
+        My.Forms.CustomerSearchForm.CustomerComboBox.Focus()
     End Sub
 
     Private Sub SyncPoolCount(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudPoolDescription.ValueChanged
         ' Not binds tighter than Or, so the count is copied only when IsPrinting is True and
         ' IsEnabled is False.
         If Not PoolSettings.IsPrinting Or PoolSettings.IsEnabled Then Exit Sub
-        My.Forms.MainForm3.nudPoolCount.Value = nudPoolDescription.Value
+        My.Forms.MainForm.SecondNumericUpDown2.Value = nudPoolDescription.Value
     End Sub
 
     Private Sub HandlePoolCountKeys(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPoolDescription.KeyDown
@@ -354,11 +354,11 @@ Partial Public Class PoolChemistryForm
     Private Sub RunStartSequence(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbStartParameters.Click
         ' The controls are refreshed on both outcomes. ApplyStartParameters runs only after a
         ' successful check, and after the refresh.
-        If CheckStartParameters(1) Then
-            RefreshStartControls()
-            ApplyStartParameters()
+        If CheckInputDataSItoProposedData(1) Then
+            HideParameterGroups()
+            ShowStartParameters()
         Else
-            RefreshStartControls()
+            HideParameterGroups()
         End If
     End Sub
 
@@ -376,7 +376,7 @@ Partial Public Class PoolChemistryForm
             isAutomatic = False
         End If
         If PoolSettings.IsVisible Then
-            My.Forms.CenteredForm.Close()
+            My.Forms.DosingForm.Close()
         End If
         If My.Forms.HelpForm.Created Then
             My.Forms.HelpForm.Close()
@@ -384,7 +384,7 @@ Partial Public Class PoolChemistryForm
         Dim message As String
         Dim answer As DialogResult
         ' Incomplete pool data stops both modes. The message gets mode-specific lines appended.
-        If Not IsPoolDataComplete(isAutomatic) Then
+        If Not isConsistentReadyForcalculation(isAutomatic) Then
             message = Utilities.GetLocalizedString("M199", New Object() {}) & PoolSettings.SpaceText & Utilities.GetLocalizedString("M200", New Object() {}) & vbCrLf & vbCrLf _
                 & Utilities.GetLocalizedString("M201", New Object() {}) & vbCrLf _
                 & Utilities.GetLocalizedString("M202", New Object() {}) & vbCrLf _
@@ -412,50 +412,50 @@ Partial Public Class PoolChemistryForm
                 MessageBox.Show(Utilities.GetLocalizedString("M210", New Object() {}) & vbCrLf & Utilities.GetLocalizedString("M211", New Object() {}), Utilities.GetLocalizedString("M212", New Object() {}), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If Not ReadStartParameters(PoolSettings.BackupGeometry) Then
+            If Not CheckInputDataSI(PoolSettings.BackupGeometry) Then
                 Utilities.CloseOpenForms()
                 MessageBox.Show(Utilities.GetLocalizedString("M213", New Object() {}) & vbCrLf & Utilities.GetLocalizedString("M214", New Object() {}), Utilities.GetLocalizedString("M215", New Object() {}), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
             ' A geometry mismatch continues only on Yes, and the readings are then read again into
             ' BackupGeometry.
-            If Not GeometryMatches(PoolSettings.PoolShape, PoolSettings.BackupGeometry) Then
+            If Not CheckIfInputValueAreDifferent(PoolSettings.PoolShape, PoolSettings.BackupGeometry) Then
                 Utilities.CloseOpenForms()
                 answer = MessageBox.Show(Utilities.GetLocalizedString("M216", New Object() {}), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                 If answer = DialogResult.No Then
                     Exit Sub
                 End If
-                ReadStartParameters(PoolSettings.BackupGeometry)
+                CheckInputDataSI(PoolSettings.BackupGeometry)
             End If
             ' If any brand list has several selections, the user picks brands first. Otherwise the
             ' plan is calculated and shown at once.
             If AnyBrandListHasMultipleSelections() Then
-                ShowBrandSelection()
+                ShowSideForm()
             Else
-                CalculateTreatment()
-                ShowTreatmentPlan()
+                CheckedAndUpdateParameterAvailability()
+                ShowCenteredForm()
             End If
         ElseIf radAutomatic.Checked Then
             ' Automatic mode runs the check with 0, loads the parameters, applies them and updates
             ' the measurements before the same brand-or-plan branch.
-            If Not CheckStartParameters(0) Then
+            If Not CheckInputDataSItoProposedData(0) Then
                 Exit Sub
             End If
-            If LoadAutomaticParameters() Then
-                ApplyStartParameters()
-                UpdateMeasurements()
+            If ConfirmEquilibration() Then
+                ShowStartParameters()
+                ShowEndParameters()
                 If AnyBrandListHasMultipleSelections() Then
-                    ShowBrandSelection()
+                    ShowSideForm()
                 Else
-                    CalculateTreatment()
-                    ShowTreatmentPlan()
+                    CheckedAndUpdateParameterAvailability()
+                    ShowCenteredForm()
                 End If
             End If
         End If
     End Sub
 
     Private Sub ResetSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles radManual.CheckedChanged
-        RefreshStartControls()
+        HideParameterGroups()
     End Sub
 
     ''' <summary>
@@ -463,7 +463,7 @@ Partial Public Class PoolChemistryForm
     ''' entered and started again.
     ''' </summary>
     Private Sub EnableParameterControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbStartParamReset.Click
-        RefreshStartControls()
+        HideParameterGroups()
         hscTotAlk.Enabled = True
         hscpH.Enabled = True
         txtTotAlkMain.Enabled = True

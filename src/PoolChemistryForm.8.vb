@@ -39,36 +39,36 @@ Partial Public Class PoolChemistryForm
 
         ' Builds "(Name - Description Location)". Each missing part drops its separator, and if
         ' all three are empty the result is "()".
-        currentText = Utilities.GetLocalizedString("T0326") & PoolSettings.SpaceText & PoolSettings.ActiveCustomer.Code.ToString & " ("
-        If PoolSettings.ActiveCustomer.Name <> "" Then
-            currentText &= PoolSettings.ActiveCustomer.Name
-            If PoolSettings.ActiveCustomer.Description <> "" Or PoolSettings.ActiveCustomer.Location <> "" Then
+        currentText = Utilities.GetLocalizedString("T0326") & PoolSettings.SpaceText & PoolSettings.ActiveCustomer.CustomerId.ToString & " ("
+        If PoolSettings.ActiveCustomer.Street2 <> "" Then
+            currentText &= PoolSettings.ActiveCustomer.Street2
+            If PoolSettings.ActiveCustomer.Mobile <> "" Or PoolSettings.ActiveCustomer.Phone2 <> "" Then
                 currentText &= " - "
-                If PoolSettings.ActiveCustomer.Description <> "" Then
-                    currentText &= PoolSettings.ActiveCustomer.Description
-                    If PoolSettings.ActiveCustomer.Location <> "" Then
-                        currentText = currentText & " " & PoolSettings.ActiveCustomer.Location
+                If PoolSettings.ActiveCustomer.Mobile <> "" Then
+                    currentText &= PoolSettings.ActiveCustomer.Mobile
+                    If PoolSettings.ActiveCustomer.Phone2 <> "" Then
+                        currentText = currentText & " " & PoolSettings.ActiveCustomer.Phone2
                     End If
                 Else
-                    currentText &= PoolSettings.ActiveCustomer.Location
+                    currentText &= PoolSettings.ActiveCustomer.Phone2
                 End If
             End If
-        ElseIf PoolSettings.ActiveCustomer.Description <> "" Or PoolSettings.ActiveCustomer.Location <> "" Then
-            If PoolSettings.ActiveCustomer.Description <> "" Then
-                currentText &= PoolSettings.ActiveCustomer.Description
-                If PoolSettings.ActiveCustomer.Location <> "" Then
-                    currentText = currentText & " " & PoolSettings.ActiveCustomer.Location
+        ElseIf PoolSettings.ActiveCustomer.Mobile <> "" Or PoolSettings.ActiveCustomer.Phone2 <> "" Then
+            If PoolSettings.ActiveCustomer.Mobile <> "" Then
+                currentText &= PoolSettings.ActiveCustomer.Mobile
+                If PoolSettings.ActiveCustomer.Phone2 <> "" Then
+                    currentText = currentText & " " & PoolSettings.ActiveCustomer.Phone2
                 End If
             Else
-                currentText &= PoolSettings.ActiveCustomer.Location
+                currentText &= PoolSettings.ActiveCustomer.Phone2
             End If
         End If
         currentText &= ")" & vbCrLf
 
         ' The numeric up-down value on MainForm3 is used directly as the index into
         ' CustomerProfiles.
-        currentText &= Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.nudCustomerProfile.Value)).Name.ToString) &
-                        " (" & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.nudCustomerProfile.Value)).Description & ")"
+        currentText &= Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number.ToString) &
+                        " (" & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name & ")"
         ' Wenn STT-Thresholds gesetzt sind
         If PoolSettings.CurrentOptions.ShowGuidelines Or PoolSettings.CurrentOptions.ShowDetectionLimit Then
             currentText &= vbCrLf & Utilities.GetLocalizedString("T0302")
@@ -76,7 +76,7 @@ Partial Public Class PoolChemistryForm
                 currentText &= vbCrLf & Utilities.GetLocalizedString("T0303")
             End If
             If PoolSettings.CurrentOptions.ShowDetectionLimit Then
-                currentText &= vbCrLf & Utilities.GetLocalizedString("T0304", "|1", PoolSettings.ChemicalNames(PoolSettings.PoolConfig.VolumeKind.Concentr_Main))
+                currentText &= vbCrLf & Utilities.GetLocalizedString("T0304", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main))
             End If
         End If
 

@@ -12,14 +12,14 @@ Partial Public Class PoolChemistryForm
         '-- set textbox position
         txtpH.Left = pnlpH.Left + (pnlpH.Width / 2) - (txtpH.Width / 2)
 
-        If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Second <> 0 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Second <> 0 Then
             txtTempMain.Left = pnlTemp.Left
             lblTempMain.Left = txtTempMain.Left + txtTempMain.Width + 2
             txtTempSecond.Left = pnlTemp.Left + pnlTemp.Width - txtTempSecond.Width
             lblTempSecond.Left = txtTempSecond.Left - lblTempSecond.Width - 2
 
-            lblTempMain.Text = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main)
-            lblTempSecond.Text = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.VolumeKind.Temperature_Second)
+            lblTempMain.Text = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Main)
+            lblTempSecond.Text = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Second)
 
             txtTempSecond.Visible = True
             lblTempSecond.Visible = True
@@ -29,7 +29,7 @@ Partial Public Class PoolChemistryForm
             txtTempMain.Left = pnlTemp.Left + (pnlTemp.Width / 2) - (txtTempMain.Width / 2)
             lblTempMain.Left = txtTempMain.Left + txtTempMain.Width + 2
 
-            lblTempMain.Text = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main)
+            lblTempMain.Text = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Main)
 
             txtTempSecond.Visible = False
             lblTempSecond.Visible = False
@@ -38,7 +38,7 @@ Partial Public Class PoolChemistryForm
         'define the max/min of the temperature slider
         'in fahrenheit | min 36 to max 122
         'in celcius  | min 20 to max 509
-        If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
             'Fahreinheit
             hscTemp.Minimum = 36
             ' Fahrenheit is in whole degrees, 36 to 122. Each call resets the slider to its
@@ -47,7 +47,7 @@ Partial Public Class PoolChemistryForm
             hscTemp.Value = 36
             hscTemp.SmallChange = 1
             hscTemp.LargeChange = 1
-        ElseIf PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
             'Celcius
             hscTemp.Minimum = 20
             ' The Celsius slider counts tenths of a degree, so 20 to 509 is 2.0 to 50.9 °C and a
@@ -65,8 +65,8 @@ Partial Public Class PoolChemistryForm
 
         ' A second concentration unit of 0 means single-unit mode. A code outside 1 to 5 still
         ' shows the second boxes, but with empty labels.
-        If PoolSettings.SecondaryProfile.VolumeKind.Concentr_Second <> 0 Then
-            Select Case PoolSettings.SecondaryProfile.VolumeKind.Concentr_Second
+        If PoolSettings.SecondaryProfile.MainParameters.Concentr_Second <> 0 Then
+            Select Case PoolSettings.SecondaryProfile.MainParameters.Concentr_Second
                 Case 1 ' ppm
                     CaHardSecondAcronym = PoolSettings.ChemicalNames(3)
                     TAcaCO3SecondAcronym = PoolSettings.ChemicalNames(3)
@@ -87,7 +87,7 @@ Partial Public Class PoolChemistryForm
             'Main unit parameters position for Water Hardness
             txtCaHardMain.Left = pnlCaHard.Left
             lblCaHardMain.Left = txtCaHardMain.Left + txtCaHardMain.Width + 2
-            lblCaHardMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main) & " (CaCO"
+            lblCaHardMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & " (CaCO"
             ' The "3" and ")" are separate labels placed over the end of the label before them (5
             ' and 4 px back), so "CaCO3" reads as one word. Their positions follow that label's
             ' width, so its text must be set before these lines.
@@ -112,7 +112,7 @@ Partial Public Class PoolChemistryForm
             txtTotAlkSecond.Left = pnlTotAlk.Left + pnlTotAlk.Width - txtTotAlkSecond.Width
             lblTotAlkSecond.Left = txtTotAlkSecond.Left - lblTotAlkSecond.Width - 2
 
-            lblTotAlkMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main) & " (CaCO"
+            lblTotAlkMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & " (CaCO"
             lbl_TA_3.Left = lblTotAlkMain.Left + lblTotAlkMain.Width - 5
             lbl_TA_CloseBracket.Left = lbl_TA_3.Left + lbl_TA_3.Width - 4
 
@@ -126,7 +126,7 @@ Partial Public Class PoolChemistryForm
             'position for Calcium Hardness
             txtCaHardMain.Left = pnlCaHard.Left + (pnlCaHard.Width / 2) - (txtCaHardMain.Width / 2)
             lblCaHardMain.Left = txtCaHardMain.Left + txtCaHardMain.Width + 2
-            lblCaHardMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main) & " (CaCO"
+            lblCaHardMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & " (CaCO"
             lbl_CH_3.Left = lblCaHardMain.Left + lblCaHardMain.Width - 5
             lbl_CH_CloseBracket.Left = lbl_CH_3.Left + lbl_CH_3.Width - 4
 
@@ -137,7 +137,7 @@ Partial Public Class PoolChemistryForm
             txtTotAlkMain.Left = pnlTotAlk.Left + (pnlTotAlk.Width / 2) - (txtTotAlkMain.Width / 2)
             lblTotAlkMain.Left = txtTotAlkMain.Left + txtTotAlkMain.Width + 2
 
-            lblTotAlkMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main) & " (CaCO"
+            lblTotAlkMain.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & " (CaCO"
             lbl_TA_3.Left = lblTotAlkMain.Left + lblTotAlkMain.Width - 5
             lbl_TA_CloseBracket.Left = lbl_TA_3.Left + lbl_TA_3.Width - 4
 
@@ -150,12 +150,12 @@ Partial Public Class PoolChemistryForm
         txtTDS.Left = pnlTDS.Left + (pnlTDS.Width / 2) - (txtTDS.Width / 2)
         ' TDS and cyanuric acid have no second unit and always use the main concentration name.
         lblTDS.Left = txtTDS.Left + txtTDS.Width + 2
-        lblTDS.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+        lblTDS.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
 
         'position for Cyanuric Acid
         txtICA.Left = pnlICA.Left + (pnlICA.Width / 2) - (txtICA.Width / 2)
         lblICA.Left = txtICA.Left + txtICA.Width + 2
-        lblICA.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+        lblICA.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
 
     End Sub
 
@@ -178,20 +178,20 @@ Partial Public Class PoolChemistryForm
             If booTempIsNull = False Then
                 If intTemperatureMainUnit = 2 Then 'change only the slider to Celcius position
                     'change the position of the slider
-                    If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2 Then 'celcius
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then 'celcius
                         hscTemp.Value = intTemperatureMainValueScrollbar
-                    ElseIf PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then 'farheinheit
+                    ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then 'farheinheit
                         ' Converts tenths to degrees, then to Fahrenheit: 250 becomes 25.0 °C,
                         ' which is 77 °F.
                         hscTemp.Value = Utilities.CelsiusToFahrenheit(intTemperatureMainValueScrollbar / 10)
                     End If
                 ElseIf intTemperatureMainUnit = 1 Then  'change only the slider to Fareinheit position
                     'change the position of the slider
-                    If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2 Then 'celcius
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then 'celcius
                         ' Converts Fahrenheit to Celsius, then to tenths: 77 °F becomes 25 °C,
                         ' which is 250.
                         hscTemp.Value = Utilities.FahrenheitToCelsius(intTemperatureMainValueScrollbar) * 10
-                    ElseIf PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then 'Farehinheit
+                    ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then 'Farehinheit
                         hscTemp.Value = intTemperatureMainValueScrollbar
                     End If
                 End If
@@ -308,12 +308,12 @@ Partial Public Class PoolChemistryForm
 
                 ' Fields are written in order, so a conversion that fails part way leaves the
                 ' earlier FillSettings fields already updated.
-                PoolSettings.FillSettings.pHValue = CType(txtpH.Text, Single)
-                PoolSettings.FillSettings.TempMain = CType(txtTempMain.Text, Single)
-                PoolSettings.FillSettings.CaHard = CType(txtCaHardMain.Text, Integer)
-                PoolSettings.FillSettings.TAcaCO3 = CType(txtTotAlkMain.Text, Integer)
-                PoolSettings.FillSettings.TDS = CType(txtTDS.Text, Integer)
-                PoolSettings.FillSettings.CyA = CyanicAc
+                PoolSettings.FillSettings.Width = CType(txtpH.Text, Single)
+                PoolSettings.FillSettings.Height = CType(txtTempMain.Text, Single)
+                PoolSettings.FillSettings.MinSize = CType(txtCaHardMain.Text, Integer)
+                PoolSettings.FillSettings.MaxSize = CType(txtTotAlkMain.Text, Integer)
+                PoolSettings.FillSettings.StepSize = CType(txtTDS.Text, Integer)
+                PoolSettings.FillSettings.Count = CyanicAc
 
             Catch
 
@@ -348,15 +348,15 @@ Partial Public Class PoolChemistryForm
 
         ' The calculation takes Celsius. TempMain here is in whole degrees as typed, not in
         ' tenths.
-        If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then
-            SngTempMain = Utilities.FahrenheitToCelsius(PoolSettings.FillSettings.TempMain)
+        If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+            SngTempMain = Utilities.FahrenheitToCelsius(PoolSettings.FillSettings.Height)
         Else
-            SngTempMain = PoolSettings.FillSettings.TempMain
+            SngTempMain = PoolSettings.FillSettings.Height
         End If
 
         ' Rounds to two decimals: 0.347 × 100 = 34.7, CInt gives 35, and dividing by 100 gives
         ' 0.35.
-        DecSIvalue = CDec(CInt(100 * Utilities.CalculatePhCorrected(bAnswer, PoolSettings.FillSettings.pHValue, SngTempMain, PoolSettings.FillSettings.CaHard, PoolSettings.FillSettings.TAcaCO3, PoolSettings.FillSettings.CyA, PoolSettings.FillSettings.TDS)))
+        DecSIvalue = CDec(CInt(100 * Utilities.CalculatePhCorrected(bAnswer, PoolSettings.FillSettings.Width, SngTempMain, PoolSettings.FillSettings.MinSize, PoolSettings.FillSettings.MaxSize, PoolSettings.FillSettings.Count, PoolSettings.FillSettings.StepSize)))
 
         DecSIvalue = DecSIvalue / 100
 
@@ -452,39 +452,39 @@ Partial Public Class PoolChemistryForm
 
         Dim intCounter As Integer
 
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.TempCount)
-            If PoolSettings.CatalogStore.TempBrands(intCounter).IsAvailable Then
-                PoolSettings.LabelSet.Temp = PoolSettings.CatalogStore.TempBrands(intCounter).BrandName
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+            If PoolSettings.CatalogStore.PhIncreasers(intCounter).IsAvailable Then
+                PoolSettings.LabelSet.Label1 = PoolSettings.CatalogStore.PhIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.PhCount)
-            If PoolSettings.CatalogStore.PhBrands(intCounter).IsAvailable Then
-                PoolSettings.LabelSet.pH = PoolSettings.CatalogStore.PhBrands(intCounter).BrandName
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+            If PoolSettings.CatalogStore.PhReducers(intCounter).IsAvailable Then
+                PoolSettings.LabelSet.Label2 = PoolSettings.CatalogStore.PhReducers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.TdsCount)
-            If PoolSettings.CatalogStore.TdsBrands(intCounter).IsAvailable Then
-                PoolSettings.LabelSet.TDS = PoolSettings.CatalogStore.TdsBrands(intCounter).BrandName
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(intCounter).IsAvailable Then
+                PoolSettings.LabelSet.Label3 = PoolSettings.CatalogStore.AlkalinityIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.CaHardCount)
-            If PoolSettings.CatalogStore.CaHardBrands(intCounter).IsAvailable Then
-                PoolSettings.LabelSet.CaHard = PoolSettings.CatalogStore.CaHardBrands(intCounter).BrandName
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+            If PoolSettings.CatalogStore.AlkalinityReducers(intCounter).IsAvailable Then
+                PoolSettings.LabelSet.Label4 = PoolSettings.CatalogStore.AlkalinityReducers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.TotAlkCount)
-            If PoolSettings.CatalogStore.TotAlkBrands(intCounter).IsAvailable Then
-                PoolSettings.LabelSet.TAlk = PoolSettings.CatalogStore.TotAlkBrands(intCounter).BrandName
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+            If PoolSettings.CatalogStore.CalciumIncreasers(intCounter).IsAvailable Then
+                PoolSettings.LabelSet.Label5 = PoolSettings.CatalogStore.CalciumIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.CyaCount)
-            If PoolSettings.CatalogStore.CyaBrands(intCounter).IsAvailable Then
-                PoolSettings.LabelSet.Cya = PoolSettings.CatalogStore.CyaBrands(intCounter).BrandName
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+            If PoolSettings.CatalogStore.CyanuricIncreasers(intCounter).IsAvailable Then
+                PoolSettings.LabelSet.Label6 = PoolSettings.CatalogStore.CyanuricIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
@@ -503,9 +503,9 @@ Partial Public Class PoolChemistryForm
 
             Attributes.Length = CSng(txtpH.Text)
 
-            If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2 Then 'Celsius
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then 'Celsius
                 Attributes.Width = CSng(txtTempMain.Text)
-            ElseIf PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then 'Fareheinheit
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then 'Fareheinheit
                 ' CInt rounds the Fahrenheit text to a whole degree before conversion, so 77.6 is
                 ' taken as 78. If the unit is neither 1 nor 2, Width keeps its previous value.
                 Attributes.Width = Utilities.FahrenheitToCelsius(CInt(txtTempMain.Text))
@@ -581,25 +581,25 @@ Partial Public Class PoolChemistryForm
 
         If PoolSettings.IsPrinting Then
 
-            If PoolSettings.ActiveCustomer.ProposedFlagNumber >= 1 And boothresholdInOutValuesEntered Then
+            If PoolSettings.ActiveCustomer.ZipCode >= 1 And boothresholdInOutValuesEntered Then
 
                 ' The profile index is nudPoolDescription.Value converted by Convert.ToInt32,
                 ' which rounds halves to even. The conditions are joined with And, so every one is
                 ' evaluated.
-                If PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).LastModifiedUniversalTime > 0D _
-                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).DelayTestSafety > 0 _
-                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).DelayDosingProducts > 0 _
-                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).ChlorineExpirationDelay > 0 _
-                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).PoolName <> "" Then
+                If PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Balance > 0D _
+                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Usage > 0 _
+                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Surface > 0 _
+                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).SanitizerKind > 0 _
+                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Name <> "" Then
                     Return True
 
                 End If
 
-            ElseIf PoolSettings.ActiveCustomer.ProposedFlagNumber >= 1 And Not boothresholdInOutValuesEntered Then
+            ElseIf PoolSettings.ActiveCustomer.ZipCode >= 1 And Not boothresholdInOutValuesEntered Then
 
-                If PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).LastModifiedUniversalTime > 0D _
-                   And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).DelayTestSafety > 0 _
-                   And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).PoolName <> "" Then
+                If PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Balance > 0D _
+                   And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Usage > 0 _
+                   And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Name <> "" Then
                     Return True
                 End If
 
@@ -634,12 +634,12 @@ Partial Public Class PoolChemistryForm
             Utilities.CloseOpenForms()
             MessageBox.Show(strKeepValue & PoolSettings.SpaceText & Utilities.GetLocalizedString("M162") & vbCrLf & vbCrLf & Utilities.GetLocalizedString("M163"), Utilities.GetLocalizedString("M164"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             attributesKeep.Width = attributesIn.Width
-            If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then 'change the position of the slider
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then 'change the position of the slider
                 ' Width is in Celsius, while the Fahrenheit slider takes whole degrees and the
                 ' Celsius slider takes tenths, so 25.3 °C becomes 253. There is no Try in this
                 ' function, so a slider value outside Minimum to Maximum throws to the caller.
                 hscTemp.Value = Utilities.CelsiusToFahrenheit(attributesIn.Width)
-            ElseIf PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
 
                 hscTemp.Value = attributesIn.Width * 10
             End If

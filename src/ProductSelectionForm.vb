@@ -33,10 +33,10 @@ Public Class ProductSelectionForm
 
         '==== determine which Elements have more than one product
 
-        For i = 1 To PoolSettings.CurrentCounters.PhPlusCount
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
             ' Brand arrays are read from 1 to the matching counter. Only available brands are
             ' counted.
-            If PoolSettings.CatalogStore.PhPlusBrands(i).IsAvailable Then
+            If PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable Then
                 bconexp = True
                 pexp = pexp + 1
             End If
@@ -49,8 +49,8 @@ Public Class ProductSelectionForm
             ' OkButton_Click. Otherwise the list shows empty and its choice is never saved.
             elementKeys(selectionCount) = "pHp"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.PhMinusCount
-            If PoolSettings.CatalogStore.PhMinusBrands(i).IsAvailable Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+            If PoolSettings.CatalogStore.PhReducers(i).IsAvailable Then
                 bconhaz = True
                 phaz = phaz + 1
             End If
@@ -59,8 +59,8 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "pHm"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.TaPlusCount
-            If PoolSettings.CatalogStore.TaPlusBrands(i).IsAvailable Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable Then
                 btahaz = True
                 tahaz = tahaz + 1
             End If
@@ -69,8 +69,8 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "TAp"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.TaMinusCount
-            If PoolSettings.CatalogStore.TaMinusBrands(i).IsAvailable Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+            If PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable Then
                 btaexp = True
                 taexp = taexp + 1
             End If
@@ -79,8 +79,8 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "TAm"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.ChlorinePlusCount
-            If PoolSettings.CatalogStore.ChlorinePlusBrands(i).IsAvailable Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+            If PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable Then
                 bchexp = True
                 chexp = chexp + 1
             End If
@@ -89,8 +89,8 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "CHp"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.CalciumPlusCount
-            If PoolSettings.CatalogStore.CalciumPlusBrands(i).IsAvailable Then
+        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+            If PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable Then
                 bcahaz = True
                 cahaz = cahaz + 1
             End If
@@ -164,92 +164,92 @@ Public Class ProductSelectionForm
                     ' the list scrolls to the top.
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0886")
-                    For j = 1 To PoolSettings.CurrentCounters.PhPlusCount
-                        If PoolSettings.CatalogStore.PhPlusBrands(j).IsAvailable Then
+                    For j = 1 To PoolSettings.CurrentCounters.DoseCount09
+                        If PoolSettings.CatalogStore.PhIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             ' If several brands share the saved name, all of them are ticked and
                             ' the list scrolls to the last one.
-                            If PoolSettings.CatalogStore.PhPlusBrands(j).BrandName = PoolSettings.LabelSet.Label1 Then
+                            If PoolSettings.CatalogStore.PhIncreasers(j).BrandName = PoolSettings.LabelSet.Label1 Then
                                 bnew = True : topIndex = itemIndex
                             Else
                                 bnew = False
                             End If
-                            chklist1.Items.Add(PoolSettings.CatalogStore.PhPlusBrands(j).BrandName, bnew)
+                            chklist1.Items.Add(PoolSettings.CatalogStore.PhIncreasers(j).BrandName, bnew)
                         End If
                     Next
                     chklist1.TopIndex = topIndex
                 Case "pHm"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0885")
-                    For j = 1 To PoolSettings.CurrentCounters.PhMinusCount
-                        If PoolSettings.CatalogStore.PhMinusBrands(j).IsAvailable Then
+                    For j = 1 To PoolSettings.CurrentCounters.DoseCount08
+                        If PoolSettings.CatalogStore.PhReducers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
-                            If PoolSettings.CatalogStore.PhMinusBrands(j).BrandName = PoolSettings.LabelSet.Label2 Then
+                            If PoolSettings.CatalogStore.PhReducers(j).BrandName = PoolSettings.LabelSet.Label2 Then
                                 bnew = True : topIndex = itemIndex
                             Else
                                 bnew = False
                             End If
-                            chklist1.Items.Add(PoolSettings.CatalogStore.PhMinusBrands(j).BrandName, bnew)
+                            chklist1.Items.Add(PoolSettings.CatalogStore.PhReducers(j).BrandName, bnew)
                         End If
                     Next
                     chklist1.TopIndex = topIndex
                 Case "TAp"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0954")
-                    For j = 1 To PoolSettings.CurrentCounters.TaPlusCount
-                        If PoolSettings.CatalogStore.TaPlusBrands(j).IsAvailable Then
+                    For j = 1 To PoolSettings.CurrentCounters.DoseCount11
+                        If PoolSettings.CatalogStore.AlkalinityIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
-                            If PoolSettings.CatalogStore.TaPlusBrands(j).BrandName = PoolSettings.LabelSet.Label3 Then
+                            If PoolSettings.CatalogStore.AlkalinityIncreasers(j).BrandName = PoolSettings.LabelSet.Label3 Then
                                 bnew = True : topIndex = itemIndex
                             Else
                                 bnew = False
                             End If
-                            chklist1.Items.Add(PoolSettings.CatalogStore.TaPlusBrands(j).BrandName, bnew)
+                            chklist1.Items.Add(PoolSettings.CatalogStore.AlkalinityIncreasers(j).BrandName, bnew)
                         End If
                     Next
                     chklist1.TopIndex = topIndex
                 Case "TAm"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0955")
-                    For j = 1 To PoolSettings.CurrentCounters.TaMinusCount
-                        If PoolSettings.CatalogStore.TaMinusBrands(j).IsAvailable Then
+                    For j = 1 To PoolSettings.CurrentCounters.DoseCount10
+                        If PoolSettings.CatalogStore.AlkalinityReducers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
-                            If PoolSettings.CatalogStore.TaMinusBrands(j).BrandName = PoolSettings.LabelSet.Label4 Then
+                            If PoolSettings.CatalogStore.AlkalinityReducers(j).BrandName = PoolSettings.LabelSet.Label4 Then
                                 bnew = True : topIndex = itemIndex
                             Else
                                 bnew = False
                             End If
-                            chklist1.Items.Add(PoolSettings.CatalogStore.TaMinusBrands(j).BrandName, bnew)
+                            chklist1.Items.Add(PoolSettings.CatalogStore.AlkalinityReducers(j).BrandName, bnew)
                         End If
                     Next
                     chklist1.TopIndex = topIndex
                 Case "CHp"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0889")
-                    For j = 1 To PoolSettings.CurrentCounters.ChlorinePlusCount
-                        If PoolSettings.CatalogStore.ChlorinePlusBrands(j).IsAvailable Then
+                    For j = 1 To PoolSettings.CurrentCounters.DoseCount12
+                        If PoolSettings.CatalogStore.CalciumIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
-                            If PoolSettings.CatalogStore.ChlorinePlusBrands(j).BrandName = PoolSettings.LabelSet.Label5 Then
+                            If PoolSettings.CatalogStore.CalciumIncreasers(j).BrandName = PoolSettings.LabelSet.Label5 Then
                                 bnew = True : topIndex = itemIndex
                             Else
                                 bnew = False
                             End If
-                            chklist1.Items.Add(PoolSettings.CatalogStore.ChlorinePlusBrands(j).BrandName, bnew)
+                            chklist1.Items.Add(PoolSettings.CatalogStore.CalciumIncreasers(j).BrandName, bnew)
                         End If
                     Next
                     chklist1.TopIndex = topIndex
                 Case "CAp"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0956")
-                    For j = 1 To PoolSettings.CurrentCounters.CalciumPlusCount
-                        If PoolSettings.CatalogStore.CalciumPlusBrands(j).IsAvailable Then
+                    For j = 1 To PoolSettings.CurrentCounters.DoseCount13
+                        If PoolSettings.CatalogStore.CyanuricIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
-                            If PoolSettings.CatalogStore.CalciumPlusBrands(j).BrandName = PoolSettings.LabelSet.Label6 Then
+                            If PoolSettings.CatalogStore.CyanuricIncreasers(j).BrandName = PoolSettings.LabelSet.Label6 Then
                                 bnew = True : topIndex = itemIndex
                             Else
                                 bnew = False
                             End If
-                            chklist1.Items.Add(PoolSettings.CatalogStore.CalciumPlusBrands(j).BrandName, bnew)
+                            chklist1.Items.Add(PoolSettings.CatalogStore.CyanuricIncreasers(j).BrandName, bnew)
                         End If
                     Next
                     chklist1.TopIndex = topIndex
@@ -287,7 +287,7 @@ Public Class ProductSelectionForm
 
         ' This runs after the resize, so the centring uses the final width. The sum treats
         ' ChemicalListForm.Left as an offset inside MainForm5. Top is not set here.
-        Me.Left = MainForm5.Left + ChemicalListForm.Left + ChemicalListForm.Width / 2 - Me.Width / 2
+        Me.Left = MainForm3.Left + PoolChemistryForm.Left + PoolChemistryForm.Width / 2 - Me.Width / 2
 
         ' The timer is started last, so its one tick runs after Load and measures the form at its
         ' final size.
@@ -362,7 +362,7 @@ Public Class ProductSelectionForm
 
         ' The chemical list is refreshed only after the record is written, so it reads the new
         ' labels.
-        ChemicalListForm.RefreshProducts()
+        PoolChemistryForm.ShowCenteredForm()
         Me.Close()
 
     End Sub

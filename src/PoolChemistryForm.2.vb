@@ -189,14 +189,14 @@ Partial Public Class PoolChemistryForm
                         If Record.Values.ICA_DateT > #1/1/1980# Then
                             DGV1(9, nent - 1).ToolTipText = Record.Values.ICA_DateT.ToShortDateString & "  " & Record.Values.ICA_DateT.ToShortTimeString
                         End If
-                    ElseIf (PoolSettings.CurrentOptions.IcaUnknown = True) Then
+                    ElseIf (PoolSettings.CurrentOptions.ShowTotals = True) Then
                         ICA = -1
                     End If
 
                     If (Record.Values.TDS <> PoolSettings.CompanyName) And (Record.Values.TDS <> "") Then
                         TDS = CInt(Record.Values.TDS)
                         DGV1(10, nent - 1).Value = Utilities.ReplaceConfiguredSeparator(Record.Values.TDS)
-                    ElseIf (PoolSettings.CurrentOptions.TdsUnknown = True) Then
+                    ElseIf (PoolSettings.CurrentOptions.ShowNotes = True) Then
                         TDS = 1000
                     End If
 
@@ -285,7 +285,7 @@ Partial Public Class PoolChemistryForm
             If (DGV1(6, i).Value <> "") Then pH = CSng(DGV1(6, i).Value)
             If (DGV1(7, i).Value <> "") Then Tot_Alk = CInt(DGV1(7, i).Value)
             If (DGV1(8, i).Value <> "") Then Ca_Hard = CInt(DGV1(8, i).Value)
-            If (DGV1(9, i).Value <> "") Then ICA = CInt(DGV1(9, i).Value) Else If (PoolSettings.CurrentOptions.IcaUnknown = True) Then ICA = -1
+            If (DGV1(9, i).Value <> "") Then ICA = CInt(DGV1(9, i).Value) Else If (PoolSettings.CurrentOptions.ShowTotals = True) Then ICA = -1
             ' Here the TDS fallback follows the checkbox, not the stored option that was used when
             ' loading.
             If (DGV1(10, i).Value <> "") Then TDS = CInt(DGV1(10, i).Value) Else If (chkTDSunknown.Checked = True) Then TDS = 1000
@@ -323,13 +323,13 @@ Partial Public Class PoolChemistryForm
 
         ' When the matching radio button is not yet checked, this path only checks it and does not
         ' sort within this method.
-        If (PoolSettings.CurrentOptions.SortDescending = True) Then
+        If (PoolSettings.CurrentOptions.ShowPageNumbers = True) Then
             If radSortDescendant.Checked = False Then
                 radSortDescendant.Checked = True
             Else
                 DGV1.Sort(New DateRowComparer(SortOrder.Descending))
             End If
-        ElseIf (PoolSettings.CurrentOptions.SortDescending = False) Then
+        ElseIf (PoolSettings.CurrentOptions.ShowPageNumbers = False) Then
             If radSortAscendant.Checked = False Then
                 radSortAscendant.Checked = True
             Else

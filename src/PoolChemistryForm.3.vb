@@ -89,7 +89,7 @@ Partial Public Class PoolChemistryForm
         ' The saturation value is computed from the measured PoolShape readings before any ICA or
         ' hardness adjustment below. The bands further down therefore judge the water as measured,
         ' while the pH limits follow the adjusted ICA.
-        saturationValue = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.SortEnabled, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+        saturationValue = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
         phValue = PoolSettings.PoolShape.Length
         alkalinity = PoolSettings.PoolShape.Shape
         calciumHardness = PoolSettings.PoolShape.Depth
@@ -127,7 +127,7 @@ Partial Public Class PoolChemistryForm
                         poolMaxIca = PoolSettings.SecondaryProfile.PoolLimits.PublicPool.MaxICA
                 End Select
 
-                If PoolSettings.CurrentOptions.IcaStabilization = True Then
+                If PoolSettings.CurrentOptions.ShowLogo = True Then
                     ' A zero ICA is offered the usage maximum only when that maximum is positive.
                     ' An unmatched usage leaves poolMaxIca at 0, so no prompt appears.
                     If icaValue = 0 Then
@@ -429,7 +429,7 @@ Partial Public Class PoolChemistryForm
 
     End Function
 
-    Private Sub HideParameterGroups()
+    Public Sub HideParameterGroups()
 
         grpStartParams.Visible = False
         grpEndParams.Visible = False
@@ -510,14 +510,14 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub PoolChemistryForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
 
-        If PoolSettings.CurrentOptions.PrintEnabled <> isPrinting Or PoolSettings.CurrentOptions.SortEnabled <> _isSorted Or PoolSettings.CurrentOptions.ModifiedFlag <> _isModified Or PoolSettings.CurrentOptions.IcaStabilization <> _icaStabilizationFlag Then
+        If PoolSettings.CurrentOptions.ShowColumns <> isPrinting Or PoolSettings.CurrentOptions.ShowTotals <> _isSorted Or PoolSettings.CurrentOptions.ShowNotes <> _isModified Or PoolSettings.CurrentOptions.ShowLogo <> _icaStabilizationFlag Then
             FilePut(6, PoolSettings.CurrentOptions, 1)
             ' Refreshing the cache means a later close writes again only if an option has changed
             ' since.
-            isPrinting = PoolSettings.CurrentOptions.PrintEnabled
-            _isSorted = PoolSettings.CurrentOptions.SortEnabled
-            _isModified = PoolSettings.CurrentOptions.ModifiedFlag
-            _icaStabilizationFlag = PoolSettings.CurrentOptions.IcaStabilization
+            isPrinting = PoolSettings.CurrentOptions.ShowColumns
+            _isSorted = PoolSettings.CurrentOptions.ShowTotals
+            _isModified = PoolSettings.CurrentOptions.ShowNotes
+            _icaStabilizationFlag = PoolSettings.CurrentOptions.ShowLogo
         End If
 
         ' Unless ShowHelp is set, closing is cancelled and the form is only hidden, so this

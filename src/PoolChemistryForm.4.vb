@@ -367,11 +367,11 @@ Partial Public Class PoolChemistryForm
 
         ' These only ever check the boxes; when an option is False the box keeps its designer
         ' state.
-        If PoolSettings.CurrentOptions.correct_TAlk_first Then chkTAcorrection.Checked = True
+        If PoolSettings.CurrentOptions.ShowTotals Then chkTAcorrection.Checked = True
 
-        If PoolSettings.CurrentOptions.TDS_is_unknown Then chkTDSunknown.Checked = True
+        If PoolSettings.CurrentOptions.ShowNotes Then chkTDSunknown.Checked = True
 
-        If PoolSettings.CurrentOptions.Stabilize_ICA_is_manual Then chkICAstabilization.Checked = True
+        If PoolSettings.CurrentOptions.ShowLogo Then chkICAstabilization.Checked = True
 
         'Reduce posible top and left edge aliasing pixel problem by rounding the container 
         'corners
@@ -509,13 +509,13 @@ Partial Public Class PoolChemistryForm
 
 
         'save copy of SWCG info and parameters:
-        isPrinting = PoolSettings.CurrentOptions.SWCG_enabled
+        isPrinting = PoolSettings.CurrentOptions.ShowColumns
         ' Together with isPrinting above, which takes SWCG_enabled and is separate from
         ' PoolSettings.IsPrinting, these keep the option values as they stood at load.
-        _isSorted = PoolSettings.CurrentOptions.correct_TAlk_first
-        _isModified = PoolSettings.CurrentOptions.TDS_is_unknown
+        _isSorted = PoolSettings.CurrentOptions.ShowTotals
+        _isModified = PoolSettings.CurrentOptions.ShowNotes
 
-        _icaStabilizationFlag = PoolSettings.CurrentOptions.Stabilize_ICA_is_manual
+        _icaStabilizationFlag = PoolSettings.CurrentOptions.ShowLogo
 
         Call ApplySortOrder()
 

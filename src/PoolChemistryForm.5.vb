@@ -463,14 +463,14 @@ Partial Public Class PoolChemistryForm
 
             ' The option is set before RecalculateGridResults, so the recalculation reads the new
             ' flag.
-            PoolSettings.CurrentOptions.TDS_unknown = True
+            PoolSettings.CurrentOptions.ShowNotes = True
         ElseIf chkTDSunknown.Checked = False Then
             txtTDS.Enabled = True
             ' Restores the reading held before the box was checked.
             hscTDS.Value = _savedTdsValue
             hscTDS.Enabled = True
 
-            PoolSettings.CurrentOptions.TDS_unknown = False
+            PoolSettings.CurrentOptions.ShowNotes = False
         End If
 
         RecalculateGridResults()
@@ -496,9 +496,9 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub TaCorrectionChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkTAcorrection.CheckedChanged
         If chkTAcorrection.Checked = True Then
-            PoolSettings.CurrentOptions.Corr_TA = True
+            PoolSettings.CurrentOptions.ShowTotals = True
         Else
-            PoolSettings.CurrentOptions.Corr_TA = False
+            PoolSettings.CurrentOptions.ShowTotals = False
         End If
 
         GenerateInterpretation()

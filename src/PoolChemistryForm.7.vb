@@ -280,14 +280,14 @@ Partial Public Class PoolChemistryForm
 
     ''' <summary>
     ''' CheckedChanged fires when this radio is unchecked as well, so choosing the other sort radio
-    ''' runs the Else branch. The choice is stored in CurrentOptions.SortDescending.
+    ''' runs the Else branch. The choice is stored in CurrentOptions.ShowPageNumbers.
     ''' </summary>
     Private Sub SortProductGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles radSortAscendant.CheckedChanged
         If radSortAscendant.Checked Then
-            PoolSettings.CurrentOptions.SortDescending = False
+            PoolSettings.CurrentOptions.ShowPageNumbers = False
             DGV1.Sort(New DateRowComparer(SortOrder.Ascending))
         Else
-            PoolSettings.CurrentOptions.SortDescending = True
+            PoolSettings.CurrentOptions.ShowPageNumbers = True
             DGV1.Sort(New DateRowComparer(SortOrder.Descending))
         End If
     End Sub
@@ -298,7 +298,7 @@ Partial Public Class PoolChemistryForm
         ' A second click while the search form is open does nothing.
         If My.Forms.CustomerSearchForm.Visible Then Exit Sub
         If Not PoolSettings.IsPrinting Then
-            If Not PoolSettings.CurrentFlags.IsNewPool Then
+            If Not PoolSettings.CurrentFlags.HasChlorine Then
                 PoolSettings.IsLoaded = True
             End If
             My.Forms.MainForm.MdiParent = My.Forms.MainForm3
@@ -471,6 +471,10 @@ Partial Public Class PoolChemistryForm
         txtpH.Enabled = True
         tsbStartParameters.Visible = True
         tsbStartParamReset.Visible = False
+    End Sub
+
+    Public Sub EnableButtons()
+        EnableParameterControls(Me, EventArgs.Empty)
     End Sub
 #End Region
 

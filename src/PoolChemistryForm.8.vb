@@ -70,12 +70,12 @@ Partial Public Class PoolChemistryForm
         currentText &= Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number.ToString) &
                         " (" & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name & ")"
         ' Wenn STT-Thresholds gesetzt sind
-        If PoolSettings.CurrentOptions.ShowGuidelines Or PoolSettings.CurrentOptions.ShowDetectionLimit Then
+        If PoolSettings.CurrentOptions.ShowTotals Or PoolSettings.CurrentOptions.ShowNotes Then
             currentText &= vbCrLf & Utilities.GetLocalizedString("T0302")
-            If PoolSettings.CurrentOptions.ShowGuidelines Then
+            If PoolSettings.CurrentOptions.ShowTotals Then
                 currentText &= vbCrLf & Utilities.GetLocalizedString("T0303")
             End If
-            If PoolSettings.CurrentOptions.ShowDetectionLimit Then
+            If PoolSettings.CurrentOptions.ShowNotes Then
                 currentText &= vbCrLf & Utilities.GetLocalizedString("T0304", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main))
             End If
         End If
@@ -292,9 +292,9 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub ToggleIcaStabilization(ByVal sender As Object, ByVal e As EventArgs) Handles chkICAstabilization.CheckedChanged
         If chkICAstabilization.Checked Then
-            PoolSettings.CurrentOptions.IcaStabilization = True
+            PoolSettings.CurrentOptions.ShowLogo = True
         ElseIf Not chkICAstabilization.Checked Then
-            PoolSettings.CurrentOptions.IcaStabilization = False
+            PoolSettings.CurrentOptions.ShowLogo = False
         End If
     End Sub
 

@@ -300,7 +300,7 @@ Partial Public Class PoolChemistryForm
 
                 ' When the CyA box is empty, -1 is passed if SharedTotalAlkalinity is on and 0
                 ' otherwise. CheckInputDataSI uses the same rule.
-                If PoolSettings.CurrentOptions.SharedTotalAlkalinity = True And txtICA.Text = "" Then
+                If PoolSettings.CurrentOptions.ShowTotals = True And txtICA.Text = "" Then
                     CyanicAc = -1
                 ElseIf txtICA.Text <> "" Then
                     CyanicAc = CType(txtICA.Text, Integer)
@@ -517,7 +517,7 @@ Partial Public Class PoolChemistryForm
 
             If txtICA.Text <> "" Then
                 Attributes.Capacity = CInt(txtICA.Text)
-            ElseIf PoolSettings.CurrentOptions.SharedTotalAlkalinity = True Then
+            ElseIf PoolSettings.CurrentOptions.ShowTotals = True Then
                 Attributes.Capacity = -1
             Else
                 Attributes.Capacity = 0
@@ -549,7 +549,7 @@ Partial Public Class PoolChemistryForm
 
         If CheckInputDataSI(PoolSettings.PoolShape) Then
 
-            Dim decSInew As Single = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.SharedTotalAlkalinity, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+            Dim decSInew As Single = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
 
             If Flag = 1 Then
 

@@ -73,15 +73,15 @@ Partial Public Class DosingForm
 
         ' The company line is drawn larger than the header size. Sizes up to 14 add 3 (12 becomes
         ' 15), up to 18 add 4 (16 becomes 20), and larger sizes add 6 (20 becomes 26).
-        If PoolSettings.CurrentOptions.HeaderFontSize <= 14 Then
+        If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
             sizeIncrease = 3
-        ElseIf PoolSettings.CurrentOptions.HeaderFontSize <= 18 Then
+        ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
             sizeIncrease = 4
         Else
             sizeIncrease = 6
         End If
 
-        headerFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize + sizeIncrease, FontStyle.Bold)
+        headerFont = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize + sizeIncrease, FontStyle.Bold)
 
         With MainPrintDocument.DefaultPageSettings
             printHeight = .PaperSize.Height - .Margins.Top - .Margins.Bottom
@@ -116,37 +116,37 @@ Partial Public Class DosingForm
 
         ' HeaderColor holds an ARGB value. The brush replaces black only for the letterhead lines
         ' chosen in HighlightItems, and only when UseHeaderColor is set.
-        accentBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeaderColor))
+        accentBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
 
-        If PoolSettings.CurrentOptions.UseHeaderColor Then
-            If PoolSettings.CurrentOptions.HighlightItems.Company Then lineBrushes(1) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.Slogan Then lineBrushes(2) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.Street Then lineBrushes(3) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.City Then lineBrushes(4) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.State Then lineBrushes(5) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.Country Then lineBrushes(6) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.Phone Then lineBrushes(7) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.CellPhone Then lineBrushes(8) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.Fax Then lineBrushes(9) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.eMail Then lineBrushes(10) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.WebSite Then lineBrushes(11) = accentBrush
-            If PoolSettings.CurrentOptions.HighlightItems.MessageText Then lineBrushes(12) = accentBrush
+        If PoolSettings.CurrentOptions.ShowHeading Then
+            If PoolSettings.CurrentOptions.ColorFlags.Company Then lineBrushes(1) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.Slogan Then lineBrushes(2) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.Street Then lineBrushes(3) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.City Then lineBrushes(4) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.State Then lineBrushes(5) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.Country Then lineBrushes(6) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.Phone Then lineBrushes(7) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.CellPhone Then lineBrushes(8) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.Fax Then lineBrushes(9) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.eMail Then lineBrushes(10) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.WebSite Then lineBrushes(11) = accentBrush
+            If PoolSettings.CurrentOptions.ColorFlags.MessageText Then lineBrushes(12) = accentBrush
         End If
 
         ' divisor holds 1, so yPos starts at TopOffset and the topMargin set above no longer
         ' applies.
-        yPos = PoolSettings.CurrentOptions.TopOffset / divisor
+        yPos = PoolSettings.CurrentOptions.ComparisonWidth / divisor
 
         ' Letterhead
-        If Not (PoolSettings.LastSaveTicks > 1 Or Not PoolSettings.CurrentOptions.PrintHeader) Then
+        If Not (PoolSettings.LastSaveTicks > 1 Or Not PoolSettings.CurrentOptions.ShowIndex) Then
 
             ' The letterhead is drawn only on page 1 and only when PrintHeader is set. Any
             ' exception ends the letterhead where it occurred, and printing continues with the
             ' date at the yPos reached.
             Try
 
-                If PoolSettings.SecondaryProfile.CompanyName.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.CompanyName.Trim()
+                If PoolSettings.SecondaryProfile.PoolName.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.PoolName.Trim()
                     e.Graphics.MeasureString(printText, headerFont, printWidth)
                     ' Every letterhead line is centred on half the paper width, (printWidth +
                     ' leftMargin + rightMargin) / 2, e.g. (650 + 100 + 100) / 2 = 425.
@@ -155,27 +155,27 @@ Partial Public Class DosingForm
                     e.Graphics.DrawString(printText, headerFont, lineBrushes(1), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
                 End If
 
-                italicHeaderFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize, FontStyle.Italic)
+                italicHeaderFont = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Italic)
 
-                If PoolSettings.SecondaryProfile.Slogan.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.Slogan.Trim()
+                If PoolSettings.SecondaryProfile.OwnerName.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.OwnerName.Trim()
                     e.Graphics.MeasureString(printText, italicHeaderFont, printWidth)
                     yPos = yPos + italicHeaderFont.Height
-                    If PoolSettings.CurrentOptions.UseHeaderColor Then
+                    If PoolSettings.CurrentOptions.ShowHeading Then
                         e.Graphics.DrawString(printText, italicHeaderFont, lineBrushes(2), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
                     Else
                         e.Graphics.DrawString(printText, italicHeaderFont, lineBrushes(2), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
                     End If
                 End If
 
-                normalHeaderFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize)
+                normalHeaderFont = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize)
 
-                If PoolSettings.SecondaryProfile.Street.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.Street.Trim()
+                If PoolSettings.SecondaryProfile.Location.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.Location.Trim()
                     ' A multi-line street needs a larger gap above it, 1.8 lines against 1.4,
                     ' because it is centred on yPos. The chosen spacing stays in effect until the
                     ' next line drawn sets it back to 1.
-                    If InStr(PoolSettings.SecondaryProfile.Street, vbCrLf) > 0 Then
+                    If InStr(PoolSettings.SecondaryProfile.Location, vbCrLf) > 0 Then
                         lineSpacing = 1.8F
                     Else
                         lineSpacing = 1.4F
@@ -185,8 +185,8 @@ Partial Public Class DosingForm
                     e.Graphics.DrawString(printText, normalHeaderFont, lineBrushes(3), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
                 End If
 
-                If PoolSettings.SecondaryProfile.City.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.City.Trim()
+                If PoolSettings.SecondaryProfile.Operator.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.Operator.Trim()
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, normalHeaderFont, lineBrushes(4), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
@@ -194,13 +194,13 @@ Partial Public Class DosingForm
                 End If
 
                 ' State and Country share one line, joined by "  -  " when both are set.
-                If PoolSettings.SecondaryProfile.State.Trim() <> "" Or PoolSettings.SecondaryProfile.Country.Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.State.Trim() <> "" And PoolSettings.SecondaryProfile.Country.Trim() <> "" Then
-                        printText = PoolSettings.SecondaryProfile.State.Trim() & "  -  " & PoolSettings.SecondaryProfile.Country.Trim()
-                    ElseIf PoolSettings.SecondaryProfile.State.Trim() <> "" Then
-                        printText = PoolSettings.SecondaryProfile.State.Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Country.Trim() <> "" Then
-                        printText = PoolSettings.SecondaryProfile.Country.Trim()
+                If PoolSettings.SecondaryProfile.Technician.Trim() <> "" Or PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Technician.Trim() <> "" And PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                        printText = PoolSettings.SecondaryProfile.Technician.Trim() & "  -  " & PoolSettings.SecondaryProfile.Notes.Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Technician.Trim() <> "" Then
+                        printText = PoolSettings.SecondaryProfile.Technician.Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                        printText = PoolSettings.SecondaryProfile.Notes.Trim()
                     End If
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
@@ -209,13 +209,13 @@ Partial Public Class DosingForm
                 End If
 
                 ' Either number is printed when set; both together are joined by " / ".
-                If PoolSettings.SecondaryProfile.Phone(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Phone(1).Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.Phone(0).Trim() <> "" And PoolSettings.SecondaryProfile.Phone(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(0).Trim() & " / " & PoolSettings.SecondaryProfile.Phone(1).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Phone(0).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(0).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Phone(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(1).Trim()
+                If PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim() & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim()
                     End If
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
@@ -223,13 +223,13 @@ Partial Public Class DosingForm
                     lineSpacing = 1
                 End If
 
-                If PoolSettings.SecondaryProfile.CellPhone(0).Trim() <> "" Or PoolSettings.SecondaryProfile.CellPhone(1).Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.CellPhone(0).Trim() <> "" And PoolSettings.SecondaryProfile.CellPhone(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(0).Trim() & " / " & PoolSettings.SecondaryProfile.CellPhone(1).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.CellPhone(0).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(0).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.CellPhone(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(1).Trim()
+                If PoolSettings.SecondaryProfile.Models(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Models(0).Trim() <> "" And PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim() & " / " & PoolSettings.SecondaryProfile.Models(1).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Models(0).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim()
                     End If
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
@@ -237,13 +237,13 @@ Partial Public Class DosingForm
                     lineSpacing = 1
                 End If
 
-                If PoolSettings.SecondaryProfile.Fax(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Fax(1).Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.Fax(0).Trim() <> "" And PoolSettings.SecondaryProfile.Fax(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(0).Trim() & " / " & PoolSettings.SecondaryProfile.Fax(1).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Fax(0).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(0).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Fax(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(1).Trim()
+                If PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim() & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim()
                     End If
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
@@ -251,40 +251,40 @@ Partial Public Class DosingForm
                     lineSpacing = 1
                 End If
 
-                If PoolSettings.SecondaryProfile.EMail.Trim() <> "" Then
-                    printText = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.EMail.Trim()
+                If PoolSettings.SecondaryProfile.Manufacturer.Trim() <> "" Then
+                    printText = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim()
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, normalHeaderFont, lineBrushes(10), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
                     lineSpacing = 1
                 End If
 
-                If PoolSettings.SecondaryProfile.WebSite.Trim() <> "" Then
-                    printText = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WebSite.Trim()
+                If PoolSettings.SecondaryProfile.Serial.Trim() <> "" Then
+                    printText = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim()
                     e.Graphics.MeasureString(printText, normalHeaderFont, printWidth)
                     yPos = CInt(yPos + normalHeaderFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, normalHeaderFont, lineBrushes(11), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
                     lineSpacing = 1
                 End If
 
-                boldHeaderFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize, FontStyle.Bold)
+                boldHeaderFont = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Bold)
 
-                If PoolSettings.SecondaryProfile.MessageText.Trim() <> "" Then
+                If PoolSettings.SecondaryProfile.Installer.Trim() <> "" Then
                     ' The spacing before the message grows with its line count: no CR gives 1.3
                     ' lines, one CR 1.9, two or more 2.6. With Height 20 that is 26, 38 or 52
                     ' units.
-                    returnPosition = InStr(PoolSettings.SecondaryProfile.MessageText.Trim(), vbCr)
+                    returnPosition = InStr(PoolSettings.SecondaryProfile.Installer.Trim(), vbCr)
                     If returnPosition > 0 Then
                         lineSpacing = 1.9F
                         returnPosition = returnPosition + 1
-                        returnPosition = InStr(returnPosition, PoolSettings.SecondaryProfile.MessageText.Trim(), vbCr)
+                        returnPosition = InStr(returnPosition, PoolSettings.SecondaryProfile.Installer.Trim(), vbCr)
                         If returnPosition > 0 Then
                             lineSpacing = 2.6F
                         End If
                     Else
                         lineSpacing = 1.3F
                     End If
-                    printText = PoolSettings.SecondaryProfile.MessageText.Trim()
+                    printText = PoolSettings.SecondaryProfile.Installer.Trim()
                     e.Graphics.MeasureString(printText, boldHeaderFont, printWidth)
                     yPos = CInt(yPos + boldHeaderFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, boldHeaderFont, lineBrushes(12), (printWidth + leftMargin + rightMargin) / 2, yPos, centerFormat)
@@ -301,7 +301,7 @@ Partial Public Class DosingForm
 
         ' Date
         If PoolSettings.LastSaveTicks = 1 Then
-            dateFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize)
+            dateFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize)
             dateFormat = New StringFormat(StringFormatFlags.LineLimit)
             ' The date is right-aligned at the print area's right edge, 1.5 lines below the
             ' letterhead, with one more line added below it.
@@ -316,7 +316,7 @@ Partial Public Class DosingForm
         End If
 
         ' Customer and pool
-        If PoolSettings.CurrentOptions.PrintCustomer Then
+        If PoolSettings.CurrentOptions.ShowRanking Then
             If PoolSettings.LastSaveTicks = 1 Then
 
                 boxPen = New Pen(Color.DarkGray, 2)
@@ -330,39 +330,39 @@ Partial Public Class DosingForm
                 ' The company line appears only when set. The first and last name are used when a
                 ' first name exists, otherwise the last name alone; the customer number line is
                 ' always present.
-                If Trim(PoolSettings.ActiveCustomer.CompanyName) <> "" Then
-                    customerText = PoolSettings.ActiveCustomer.CompanyName & vbCrLf
+                If Trim(PoolSettings.ActiveCustomer.Street2) <> "" Then
+                    customerText = PoolSettings.ActiveCustomer.Street2 & vbCrLf
                 End If
-                If PoolSettings.ActiveCustomer.FirstName <> "" Then
-                    customerText = customerText & PoolSettings.ActiveCustomer.FirstName & PoolSettings.SpaceText & PoolSettings.ActiveCustomer.LastName & vbCrLf
-                ElseIf PoolSettings.ActiveCustomer.LastName <> "" Then
-                    customerText = customerText & PoolSettings.ActiveCustomer.LastName & vbCrLf
+                If PoolSettings.ActiveCustomer.Mobile <> "" Then
+                    customerText = customerText & PoolSettings.ActiveCustomer.Mobile & PoolSettings.SpaceText & PoolSettings.ActiveCustomer.Phone2 & vbCrLf
+                ElseIf PoolSettings.ActiveCustomer.Phone2 <> "" Then
+                    customerText = customerText & PoolSettings.ActiveCustomer.Phone2 & vbCrLf
                 End If
-                customerText = customerText & Utilities.GetLocalizedString("T1406") & PoolSettings.SpaceText & CStr(PoolSettings.ActiveCustomer.CustomerNumber)
+                customerText = customerText & Utilities.GetLocalizedString("T1406") & PoolSettings.SpaceText & CStr(PoolSettings.ActiveCustomer.CustomerId)
 
-                poolText = Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).PoolName & vbCrLf
+                poolText = Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Name & vbCrLf
 
-                If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume > 0 Then
+                If PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance > 0 Then
 
                     ' Volumes under 25 in unit code 2 keep two decimals; all others are rounded to
                     ' whole numbers. The second unit appears in parentheses only when it is set
                     ' (not 0) and differs from the main unit. A volume of 0 or less leaves out the
                     ' volume line.
-                    If PoolSettings.SecondaryProfile.Units.Volume_Main = 2 And PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume < 25 Then
-                        poolText = poolText & Utilities.GetLocalizedString("T1389") & PoolSettings.SpaceText & Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume, "#,##0.00") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance < 25 Then
+                        poolText = poolText & Utilities.GetLocalizedString("T1389") & PoolSettings.SpaceText & Format(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, "#,##0.00") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                     Else
-                        poolText = poolText & Utilities.GetLocalizedString("T1389") & PoolSettings.SpaceText & Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                        poolText = poolText & Utilities.GetLocalizedString("T1389") & PoolSettings.SpaceText & Format(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                     End If
 
-                    If PoolSettings.SecondaryProfile.Units.Volume_Second <> 0 And PoolSettings.SecondaryProfile.Units.Volume_Main <> PoolSettings.SecondaryProfile.Units.Volume_Second Then
-                        If PoolSettings.SecondaryProfile.Units.Volume_Second = 2 Then
-                            If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume, PoolSettings.SecondaryProfile.Units.Volume_Main, PoolSettings.SecondaryProfile.Units.Volume_Second) < 25 Then
-                                poolText = poolText & PoolSettings.SpaceText & "(" & Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume, PoolSettings.SecondaryProfile.Units.Volume_Main, PoolSettings.SecondaryProfile.Units.Volume_Second), "#,##0.00") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & ")" & vbCrLf
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second <> 0 And PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> PoolSettings.SecondaryProfile.MainParameters.Volume_Second Then
+                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 2 Then
+                            If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second) < 25 Then
+                                poolText = poolText & PoolSettings.SpaceText & "(" & Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0.00") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & ")" & vbCrLf
                             Else
-                                poolText = poolText & PoolSettings.SpaceText & "(" & Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume, PoolSettings.SecondaryProfile.Units.Volume_Main, PoolSettings.SecondaryProfile.Units.Volume_Second), "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & ")" & vbCrLf
+                                poolText = poolText & PoolSettings.SpaceText & "(" & Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & ")" & vbCrLf
                             End If
                         Else
-                            poolText = poolText & PoolSettings.SpaceText & "(" & Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Volume, PoolSettings.SecondaryProfile.Units.Volume_Main, PoolSettings.SecondaryProfile.Units.Volume_Second), "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & ")" & vbCrLf
+                            poolText = poolText & PoolSettings.SpaceText & "(" & Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & ")" & vbCrLf
                         End If
                     Else
                         poolText &= vbCrLf
@@ -370,9 +370,9 @@ Partial Public Class DosingForm
 
                 End If
 
-                poolText = poolText & Utilities.GetLocalizedString("T0643") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).Shape.ToString()
+                poolText = poolText & Utilities.GetLocalizedString("T0643") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Number.ToString()
 
-                boxFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize)
+                boxFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize)
                 boxFormat = New StringFormat(StringFormatFlags.LineLimit)
                 boxFormat.Alignment = StringAlignment.Near
 
@@ -441,25 +441,25 @@ Partial Public Class DosingForm
         End If
 
         ' Water values
-        If PoolSettings.CurrentOptions.PrintWaterValues Then
+        If PoolSettings.CurrentOptions.ShowComparison Then
 
             labelFormat = New StringFormat(StringFormatFlags.LineLimit)
             labelFormat.Alignment = StringAlignment.Near
             valueFormat = New StringFormat(StringFormatFlags.LineLimit)
             valueFormat.Alignment = StringAlignment.Far
-            valuesFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Regular)
+            valuesFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
 
             If PoolSettings.LastSaveTicks <= 1 Then
 
-                initialCorrectedPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.IsSaltWater, PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.Alkalinity, PoolSettings.PoolShape.Chlorine, PoolSettings.PoolShape.Stabilizer, PoolSettings.PoolShape.Hardness)
+                initialCorrectedPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.IsSaltWater, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 initialTitle = Utilities.GetLocalizedString("T1056") & vbCrLf
                 ' Labels and values are built as separate vbCrLf-joined blocks and drawn side by
                 ' side. The label keys here must keep the same order as the value lines built
-                ' below: corrected pH, pH, temperature, alkalinity, chlorine, hardness,
+                ' below: corrected pH, pH, temperature, calcium hardness, alkalinity, TDS,
                 ' stabilizer.
                 initialLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & Utilities.GetLocalizedString("T1390") & vbCrLf & Utilities.GetLocalizedString("T1391") & vbCrLf & Utilities.GetLocalizedString("T1392") & vbCrLf & Utilities.GetLocalizedString("T1393") & vbCrLf & Utilities.GetLocalizedString("T1394") & vbCrLf & Utilities.GetLocalizedString("T1395")
 
-                currentCorrectedPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.IsSaltWater, PoolSettings.BackupGeometry.Ph, PoolSettings.BackupGeometry.Temperature, PoolSettings.BackupGeometry.Alkalinity, PoolSettings.BackupGeometry.Chlorine, PoolSettings.BackupGeometry.Stabilizer, PoolSettings.BackupGeometry.Hardness)
+                currentCorrectedPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.IsSaltWater, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners)
                 currentTitle = Utilities.GetLocalizedString("T1073") & vbCrLf
                 currentLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & Utilities.GetLocalizedString("T1390") & vbCrLf & Utilities.GetLocalizedString("T1391") & vbCrLf & Utilities.GetLocalizedString("T1392") & vbCrLf & Utilities.GetLocalizedString("T1393") & vbCrLf & Utilities.GetLocalizedString("T1394") & vbCrLf & Utilities.GetLocalizedString("T1395")
 
@@ -485,37 +485,37 @@ Partial Public Class DosingForm
                 textSize = e.Graphics.MeasureString(Format(initialCorrectedPh, "0.00"), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Ph, "0.00") & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Ph, "0.00"), valuesFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Length, "0.00") & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Length, "0.00"), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
                 ' Unit code 1 converts the stored Celsius value to Fahrenheit; code 2 prints it as
                 ' stored. Any other code adds no temperature line, leaving one value line fewer
                 ' than the labels.
-                If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-                    initialValues = initialValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Temperature), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Temperature), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1), valuesFont, valueWidth, valueFormat)
+                If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                    initialValues = initialValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Width), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1) & vbCrLf
+                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Width), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1), valuesFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
-                ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-                    initialValues = initialValues & Format(PoolSettings.PoolShape.Temperature, "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Temperature, "0.0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2), valuesFont, valueWidth, valueFormat)
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+                    initialValues = initialValues & Format(PoolSettings.PoolShape.Width, "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2) & vbCrLf
+                    textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Width, "0.0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2), valuesFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
                 End If
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Alkalinity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Alkalinity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Depth, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Depth, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Chlorine, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Chlorine, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Shape, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Shape, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Hardness, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Hardness, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Corners, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Corners, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Stabilizer, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Stabilizer, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Capacity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Capacity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
                 ' Current values
@@ -523,34 +523,34 @@ Partial Public Class DosingForm
                 textSize = e.Graphics.MeasureString(Format(currentCorrectedPh, "0.00"), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Ph, "0.00") & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Ph, "0.00"), valuesFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Length, "0.00") & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Length, "0.00"), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-                    currentValues = currentValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Temperature), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Temperature), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1), valuesFont, valueWidth, valueFormat)
+                If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                    currentValues = currentValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Width), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1) & vbCrLf
+                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Width), "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1), valuesFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
-                ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-                    currentValues = currentValues & Format(PoolSettings.BackupGeometry.Temperature, "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Temperature, "0.0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2), valuesFont, valueWidth, valueFormat)
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+                    currentValues = currentValues & Format(PoolSettings.BackupGeometry.Width, "0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2) & vbCrLf
+                    textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Width, "0.0") & PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2), valuesFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
                 End If
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Alkalinity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Alkalinity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Depth, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Depth, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Chlorine, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Chlorine, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Shape, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Shape, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Hardness, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Hardness, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Corners, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Corners, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Stabilizer, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Stabilizer, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valuesFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Capacity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Capacity, "0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
                 yPos = yPos + 30
@@ -673,7 +673,7 @@ Partial Public Class DosingForm
             rowIndex = 1
             itemIndex = 1
 
-            correctionFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize + 3, FontStyle.Bold)
+            correctionFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize + 3, FontStyle.Bold)
             ' Gap of 1.5 lines of the larger bold font before the notes.
             yPos = CInt(yPos + correctionFont.Height * 1.5)
 
@@ -710,9 +710,9 @@ Partial Public Class DosingForm
         textAreas = New Object(10) {}
         ' Product name font is 3 points above the body size in bold italic underline; brand is 2
         ' above; details use the body size.
-        productFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize + 3, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
-        brandFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize + 2, FontStyle.Regular)
-        detailFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Regular)
+        productFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize + 3, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
+        brandFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize + 2, FontStyle.Regular)
+        detailFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
 
         For rowIndex = CurrentPage To rowCount
 
@@ -727,8 +727,8 @@ Partial Public Class DosingForm
                         ' The 1.5-line gap before each product is added even when its name is
                         ' empty.
                         yPos = CInt(yPos + productFont.Height * 1.5)
-                        If Trim(PoolSettings.ProductDetailList(rowIndex).ProductName) <> "" Then
-                            printText = PoolSettings.ProductDetailList(rowIndex).ProductName.Trim()
+                        If Trim(PoolSettings.ProductDetailList(rowIndex).Name) <> "" Then
+                            printText = PoolSettings.ProductDetailList(rowIndex).Name.Trim()
                             remainingHeight = printHeight - yPos
                             e.Graphics.MeasureString(printText, productFont, New SizeF(printWidth, printHeight), leftFormat, charsFitted, linesFilled)
                             ' One spare line is added to the measured line count, so a block is
@@ -750,8 +750,8 @@ Partial Public Class DosingForm
                         End If
 
                     Case 2
-                        If Trim(PoolSettings.ProductDetailList(rowIndex).BrandName) <> "" Then
-                            printText = Utilities.GetLocalizedString("T1360") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).BrandName.Trim() & vbCrLf
+                        If Trim(PoolSettings.ProductDetailList(rowIndex).Category) <> "" Then
+                            printText = Utilities.GetLocalizedString("T1360") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Category.Trim() & vbCrLf
                             remainingHeight = printHeight - yPos
                             e.Graphics.MeasureString(printText, brandFont, New SizeF(printWidth, printHeight), leftFormat, charsFitted, linesFilled)
                             blockHeight = brandFont.Height * (linesFilled + 1)
@@ -770,8 +770,8 @@ Partial Public Class DosingForm
                         End If
 
                     Case 3
-                        If Trim(PoolSettings.ProductDetailList(rowIndex).Description) <> "" Then
-                            printText = PoolSettings.ProductDetailList(rowIndex).Description & vbCrLf
+                        If Trim(PoolSettings.ProductDetailList(rowIndex).Brand) <> "" Then
+                            printText = PoolSettings.ProductDetailList(rowIndex).Brand & vbCrLf
                             remainingHeight = printHeight - yPos
                             e.Graphics.MeasureString(printText, detailFont, New SizeF(printWidth, printHeight), leftFormat, charsFitted, linesFilled)
                             blockHeight = detailFont.Height * (linesFilled + 1)
@@ -796,19 +796,19 @@ Partial Public Class DosingForm
                         ' and circulation time. Above 5 gives dosage, note and application text.
                         ' CInt raises an exception on non-numeric Quantity text, and this section
                         ' has no Try.
-                        If Trim(PoolSettings.ProductDetailList(rowIndex).Quantity) = "" Then
-                            If PoolSettings.ProductDetailList(rowIndex).Dosage <> Nothing Then
-                                printText = Utilities.GetLocalizedString("T1361") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Dosage & vbCrLf
+                        If Trim(PoolSettings.ProductDetailList(rowIndex).Usage) = "" Then
+                            If PoolSettings.ProductDetailList(rowIndex).Description2 <> Nothing Then
+                                printText = Utilities.GetLocalizedString("T1361") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Description2 & vbCrLf
                             End If
-                        ElseIf CInt(PoolSettings.ProductDetailList(rowIndex).Quantity) <= 5 Then
-                            printText = Utilities.GetLocalizedString("T1362") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Dosage & vbCrLf
+                        ElseIf CInt(PoolSettings.ProductDetailList(rowIndex).Usage) <= 5 Then
+                            printText = Utilities.GetLocalizedString("T1362") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Description2 & vbCrLf
                             ' A row marked in pageFlags keeps only its first dosage line and drops
                             ' the notes.
                             If Not pageFlags(rowIndex) Then
-                                printText = printText & PoolSettings.ProductDetailList(rowIndex).DosageNote & vbCrLf
-                                printText = printText & Utilities.GetLocalizedString("T1361") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Quantity & " x " & PoolSettings.ProductDetailList(rowIndex).PackageUnit
-                                If Trim(PoolSettings.ProductDetailList(rowIndex).CirculationTime) <> "" Then
-                                    printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1363") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).CirculationTime & vbCrLf
+                                printText = printText & PoolSettings.ProductDetailList(rowIndex).Warning & vbCrLf
+                                printText = printText & Utilities.GetLocalizedString("T1361") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Usage & " x " & PoolSettings.ProductDetailList(rowIndex).Storage
+                                If Trim(PoolSettings.ProductDetailList(rowIndex).Disposal) <> "" Then
+                                    printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1363") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Disposal & vbCrLf
                                 Else
                                     printText &= vbCrLf
                                 End If
@@ -816,16 +816,16 @@ Partial Public Class DosingForm
                                 ' that row is marked in rowSelected, whichever row is being
                                 ' printed.
                                 If rowSelected(rowCount) Then
-                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).SafetyNote
+                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Signal
                                 End If
                             End If
-                        ElseIf CInt(PoolSettings.ProductDetailList(rowIndex).Quantity) > 5 Then
-                            printText = Utilities.GetLocalizedString("T1364") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Dosage & vbCrLf
+                        ElseIf CInt(PoolSettings.ProductDetailList(rowIndex).Usage) > 5 Then
+                            printText = Utilities.GetLocalizedString("T1364") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Description2 & vbCrLf
                             If Not pageFlags(rowIndex) Then
-                                printText = printText & PoolSettings.ProductDetailList(rowIndex).DosageNote & vbCrLf
-                                printText = printText & PoolSettings.ProductDetailList(rowIndex).ApplicationText & vbCrLf
+                                printText = printText & PoolSettings.ProductDetailList(rowIndex).Warning & vbCrLf
+                                printText = printText & PoolSettings.ProductDetailList(rowIndex).Statement & vbCrLf
                                 If rowSelected(rowCount) Then
-                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).SafetyNote
+                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Signal
                                 End If
                             End If
                         End If
@@ -855,8 +855,8 @@ Partial Public Class DosingForm
                         Try
                             ' Additional info is left out for rows marked in pageFlags or
                             ' rowSelected.
-                            If Not pageFlags(rowIndex) And Not rowSelected(rowIndex) AndAlso Trim(PoolSettings.ProductDetailList(rowIndex).AdditionalInfo) <> "" Then
-                                printText = PoolSettings.ProductDetailList(rowIndex).AdditionalInfo & vbCrLf
+                            If Not pageFlags(rowIndex) And Not rowSelected(rowIndex) AndAlso Trim(PoolSettings.ProductDetailList(rowIndex).Handling) <> "" Then
+                                printText = PoolSettings.ProductDetailList(rowIndex).Handling & vbCrLf
                                 remainingHeight = printHeight - yPos
                                 e.Graphics.MeasureString(printText, detailFont, New SizeF(printWidth, printHeight), leftFormat, charsFitted, linesFilled)
                                 blockHeight = detailFont.Height * (linesFilled + 1)
@@ -886,31 +886,31 @@ Partial Public Class DosingForm
                                     ' Looks up the next row's brand among catalog brands 1 to
                                     ' BrandCount. The retest line can only follow the waiting text
                                     ' when no match is found.
-                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.BrandCount)
-                                        If PoolSettings.ProductDetailList(rowIndex + 1).BrandName = PoolSettings.CatalogStore.Brands(brandIndex).BrandName Then
+                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+                                        If PoolSettings.ProductDetailList(rowIndex + 1).Category = PoolSettings.CatalogStore.CalciumIncreasers(brandIndex).BrandName Then
                                             brandFound = True
                                             Exit For
                                         End If
                                     Next
                                     If Not brandFound Then
-                                        printText = PoolSettings.ProductDetailList(rowIndex).WaitingText & vbCrLf
+                                        printText = PoolSettings.ProductDetailList(rowIndex).Hazard & vbCrLf
                                         ' The retest line is skipped when BackupGeometry has
-                                        ' higher chlorine and alkalinity than PoolShape and a pH
-                                        ' above PhMinimum. Otherwise it still needs a pH or
-                                        ' chlorine difference and non-empty RetestText.
-                                        If Not (PoolSettings.BackupGeometry.Chlorine > PoolSettings.PoolShape.Chlorine And PoolSettings.BackupGeometry.Ph > CSng(PoolSettings.Limits.PhMinimum) And PoolSettings.BackupGeometry.Alkalinity > PoolSettings.PoolShape.Alkalinity) Then
-                                            If (PoolSettings.PoolShape.Ph <> PoolSettings.BackupGeometry.Ph Or PoolSettings.PoolShape.Chlorine <> PoolSettings.BackupGeometry.Chlorine) AndAlso Trim(PoolSettings.ProductDetailList(rowIndex).RetestText) <> "" Then
-                                                printText = printText & Utilities.GetLocalizedString("T1365") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).RetestText & vbCrLf
+                                        ' higher alkalinity and hardness than PoolShape and a pH
+                                        ' above MaxPh. Otherwise it still needs a pH or
+                                        ' alkalinity difference and non-empty RetestText.
+                                        If Not (PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape And PoolSettings.BackupGeometry.Length > CSng(PoolSettings.Limits.MaxPh) And PoolSettings.BackupGeometry.Depth > PoolSettings.PoolShape.Depth) Then
+                                            If (PoolSettings.PoolShape.Length <> PoolSettings.BackupGeometry.Length Or PoolSettings.PoolShape.Shape <> PoolSettings.BackupGeometry.Shape) AndAlso Trim(PoolSettings.ProductDetailList(rowIndex).Symbol) <> "" Then
+                                                printText = printText & Utilities.GetLocalizedString("T1365") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(rowIndex).Symbol & vbCrLf
                                             End If
                                         End If
                                     Else
-                                        printText = PoolSettings.ProductDetailList(rowIndex).WaitingText & vbCrLf
+                                        printText = PoolSettings.ProductDetailList(rowIndex).Hazard & vbCrLf
                                     End If
                                     ' brandFound is declared once for the whole handler, so it
                                     ' must be cleared before the next row's search.
                                     brandFound = False
                                 ElseIf rowCount = rowIndex Then
-                                    printText = PoolSettings.ProductDetailList(rowIndex).WaitingText & vbCrLf
+                                    printText = PoolSettings.ProductDetailList(rowIndex).Hazard & vbCrLf
                                 End If
                             End If
 
@@ -945,22 +945,22 @@ Partial Public Class DosingForm
         Next
 
         ' Notices
-        If PoolSettings.CurrentOptions.BodyFontSize > 16 Then
+        If PoolSettings.CurrentOptions.CategorySize > 16 Then
             ' Notice font size steps down with the body size, e.g. 18 to 12, 16 to 12, 12 to 10
             ' and 9 to 8. Sizes under 9 stay as they are.
-            footerFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 6)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize > 14 Then
-            footerFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 4)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize >= 10 Then
-            footerFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 2)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize >= 9 Then
-            footerFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 1)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize < 9 Then
-            footerFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize)
+            footerFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 6)
+        ElseIf PoolSettings.CurrentOptions.CategorySize > 14 Then
+            footerFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 4)
+        ElseIf PoolSettings.CurrentOptions.CategorySize >= 10 Then
+            footerFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 2)
+        ElseIf PoolSettings.CurrentOptions.CategorySize >= 9 Then
+            footerFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 1)
+        ElseIf PoolSettings.CurrentOptions.CategorySize < 9 Then
+            footerFontSize = CInt(PoolSettings.CurrentOptions.CategorySize)
         End If
 
-        noticeTitleFont = New Font(PoolSettings.CurrentOptions.BodyFontName, footerFontSize, FontStyle.Underline)
-        noticeFont = New Font(PoolSettings.CurrentOptions.BodyFontName, footerFontSize, FontStyle.Regular)
+        noticeTitleFont = New Font(PoolSettings.CurrentOptions.Category, footerFontSize, FontStyle.Underline)
+        noticeFont = New Font(PoolSettings.CurrentOptions.Category, footerFontSize, FontStyle.Regular)
 
         ' One body line of space after the products, taken even when no notices follow.
         yPos = yPos + detailFont.Height
@@ -1014,10 +1014,10 @@ Partial Public Class DosingForm
             End If
 
             printText = Utilities.GetLocalizedString("T1403")
-            ' The filter note is added only when pH or chlorine differ between PoolShape and
-            ' BackupGeometry. FilterType below 3 selects T1405; any other selects T1404.
-            If PoolSettings.PoolShape.Ph <> PoolSettings.BackupGeometry.Ph Or PoolSettings.PoolShape.Chlorine <> PoolSettings.BackupGeometry.Chlorine Then
-                If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).FilterType < 3 Then
+            ' The filter note is added only when pH or alkalinity differ between PoolShape and
+            ' BackupGeometry. A filter type below 3 selects T1405; any other selects T1404.
+            If PoolSettings.PoolShape.Length <> PoolSettings.BackupGeometry.Length Or PoolSettings.PoolShape.Shape <> PoolSettings.BackupGeometry.Shape Then
+                If PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Filter < 3 Then
                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1405")
                 Else
                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1404")
@@ -1083,7 +1083,7 @@ PageDone:
             WaitLabel.Visible = False
         End If
 
-        App.Forms.MainForm5.RefreshStatus()
+        App.Forms.MainForm3.Refresh()
 
     End Sub
 

@@ -70,18 +70,18 @@ Partial Public Class DosingForm
         Dim index As Integer = 0
 
         ' Size of the company name depends on the header font size:
-        If PoolSettings.CurrentOptions.HeaderFontSize <= 14 Then
+        If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
             ' Example: a header size of 12 gives a 15-point company name, 16 gives 20, and 20
             ' gives 26.
             sizeIncrease = 3
-        ElseIf PoolSettings.CurrentOptions.HeaderFontSize <= 18 Then
+        ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
             sizeIncrease = 4
         Else
             sizeIncrease = 6
         End If
 
-        headerFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                              PoolSettings.CurrentOptions.HeaderFontSize + sizeIncrease, _
+        headerFont = New Font(PoolSettings.CurrentOptions.Heading, _
+                              PoolSettings.CurrentOptions.HeadingSize + sizeIncrease, _
                               FontStyle.Bold)
 
         Dim currentTitle, currentLabels, initialTitle, initialLabels As String
@@ -149,63 +149,63 @@ Partial Public Class DosingForm
 
         ' HeaderColor is a packed ARGB integer. The brush is used only for fields ticked in
         ' ColoredFields, and only while UseHeaderColor is on.
-        highlightBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeaderColor))
+        highlightBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
 
-        If PoolSettings.CurrentOptions.UseHeaderColor Then
-            If PoolSettings.CurrentOptions.ColoredFields.Company Then
+        If PoolSettings.CurrentOptions.ShowHeading Then
+            If PoolSettings.CurrentOptions.ColorFlags.Company Then
                 lineBrushes(1) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.Slogan Then
+            If PoolSettings.CurrentOptions.ColorFlags.Slogan Then
                 lineBrushes(2) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.Street Then
+            If PoolSettings.CurrentOptions.ColorFlags.Street Then
                 lineBrushes(3) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.City Then
+            If PoolSettings.CurrentOptions.ColorFlags.City Then
                 lineBrushes(4) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.State Then
+            If PoolSettings.CurrentOptions.ColorFlags.State Then
                 lineBrushes(5) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.Country Then
+            If PoolSettings.CurrentOptions.ColorFlags.Country Then
                 lineBrushes(6) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.Phone Then
+            If PoolSettings.CurrentOptions.ColorFlags.Phone Then
                 lineBrushes(7) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.CellPhone Then
+            If PoolSettings.CurrentOptions.ColorFlags.CellPhone Then
                 lineBrushes(8) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.Fax Then
+            If PoolSettings.CurrentOptions.ColorFlags.Fax Then
                 lineBrushes(9) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.eMail Then
+            If PoolSettings.CurrentOptions.ColorFlags.eMail Then
                 lineBrushes(10) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.WebSite Then
+            If PoolSettings.CurrentOptions.ColorFlags.WebSite Then
                 lineBrushes(11) = highlightBrush
             End If
-            If PoolSettings.CurrentOptions.ColoredFields.MessageText Then
+            If PoolSettings.CurrentOptions.ColorFlags.MessageText Then
                 lineBrushes(12) = highlightBrush
             End If
         End If
 
         ' divisor is an Object, so the division is late-bound and its Double result is converted
         ' back to Integer for currentY.
-        currentY = PoolSettings.CurrentOptions.TopOffset / divisor
+        currentY = PoolSettings.CurrentOptions.ComparisonWidth / divisor
 
         '------------------------------------------------------------------------------------------
         ' COMPANY HEADER (FIRST PAGE ONLY):
         '------------------------------------------------------------------------------------------
 
-        If PoolSettings.LastSaveTicks <= 1 And PoolSettings.CurrentOptions.PrintCompanyHeader Then
+        If PoolSettings.LastSaveTicks <= 1 And PoolSettings.CurrentOptions.ShowIndex Then
 
             ' Any exception in the header ends the header at that point without a message.
             ' currentY keeps the position reached, and the rest of the report still prints.
             Try
 
-                If PoolSettings.SecondaryProfile.CompanyName.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.CompanyName.Trim()
+                If PoolSettings.SecondaryProfile.PoolName.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.PoolName.Trim()
                     e.Graphics.MeasureString(printText, headerFont, pageWidth)
                     ' (pageWidth + leftMargin + rightMargin) / 2 is the middle of the paper width.
                     ' Example: 650 + 100 + 100 gives 425, half of an 850-wide paper. currentY is
@@ -214,17 +214,17 @@ Partial Public Class DosingForm
                                           (pageWidth + leftMargin + rightMargin) / 2, currentY, centerFormat)
                 End If
 
-                sloganFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                      PoolSettings.CurrentOptions.HeaderFontSize, _
+                sloganFont = New Font(PoolSettings.CurrentOptions.Heading, _
+                                      PoolSettings.CurrentOptions.HeadingSize, _
                                       FontStyle.Italic)
 
-                If PoolSettings.SecondaryProfile.SloganText.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.SloganText.Trim()
+                If PoolSettings.SecondaryProfile.OwnerName.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.OwnerName.Trim()
                     e.Graphics.MeasureString(printText, sloganFont, pageWidth)
                     ' The slogan is centred one slogan-font height below the company name's centre
                     ' line.
                     currentY += sloganFont.Height
-                    If PoolSettings.CurrentOptions.UseHeaderColor Then
+                    If PoolSettings.CurrentOptions.ShowHeading Then
                         e.Graphics.DrawString(printText, sloganFont, lineBrushes(2), _
                                               (pageWidth + leftMargin + rightMargin) / 2, currentY, centerFormat)
                     Else
@@ -233,13 +233,13 @@ Partial Public Class DosingForm
                     End If
                 End If
 
-                addressFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                       PoolSettings.CurrentOptions.HeaderFontSize)
+                addressFont = New Font(PoolSettings.CurrentOptions.Heading, _
+                                       PoolSettings.CurrentOptions.HeadingSize)
 
-                If PoolSettings.SecondaryProfile.StreetText.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.StreetText.Trim()
+                If PoolSettings.SecondaryProfile.Location.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.Location.Trim()
                     ' more spacing when the street has two lines:
-                    If InStr(PoolSettings.SecondaryProfile.StreetText, vbCrLf) > 0 Then
+                    If InStr(PoolSettings.SecondaryProfile.Location, vbCrLf) > 0 Then
                         lineSpacing = 1.8F
                     Else
                         lineSpacing = 1.4F
@@ -252,8 +252,8 @@ Partial Public Class DosingForm
                                           (pageWidth + leftMargin + rightMargin) / 2, currentY, centerFormat)
                 End If
 
-                If PoolSettings.SecondaryProfile.CityText.Trim() <> "" Then
-                    printText = PoolSettings.SecondaryProfile.CityText.Trim()
+                If PoolSettings.SecondaryProfile.Operator.Trim() <> "" Then
+                    printText = PoolSettings.SecondaryProfile.Operator.Trim()
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, addressFont, lineBrushes(4), _
@@ -262,13 +262,13 @@ Partial Public Class DosingForm
                 End If
 
                 ' State and country share one line and are joined by "  -  " when both are set.
-                If PoolSettings.SecondaryProfile.StateText.Trim() <> "" Or PoolSettings.SecondaryProfile.CountryText.Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.StateText.Trim() <> "" And PoolSettings.SecondaryProfile.CountryText.Trim() <> "" Then
-                        printText = PoolSettings.SecondaryProfile.StateText.Trim() & "  -  " & PoolSettings.SecondaryProfile.CountryText.Trim()
-                    ElseIf PoolSettings.SecondaryProfile.StateText.Trim() <> "" Then
-                        printText = PoolSettings.SecondaryProfile.StateText.Trim()
-                    ElseIf PoolSettings.SecondaryProfile.CountryText.Trim() <> "" Then
-                        printText = PoolSettings.SecondaryProfile.CountryText.Trim()
+                If PoolSettings.SecondaryProfile.Technician.Trim() <> "" Or PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Technician.Trim() <> "" And PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                        printText = PoolSettings.SecondaryProfile.Technician.Trim() & "  -  " & PoolSettings.SecondaryProfile.Notes.Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Technician.Trim() <> "" Then
+                        printText = PoolSettings.SecondaryProfile.Technician.Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Notes.Trim() <> "" Then
+                        printText = PoolSettings.SecondaryProfile.Notes.Trim()
                     End If
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
@@ -280,15 +280,15 @@ Partial Public Class DosingForm
                 ' Calling Trim on a Phones entry that is Nothing throws, which through the Try
                 ' ends the header here. When both numbers are set they share one line, joined by "
                 ' / ".
-                If PoolSettings.SecondaryProfile.Phones(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Phones(1).Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.Phones(0).Trim() <> "" And PoolSettings.SecondaryProfile.Phones(1).Trim() <> "" Then
+                If PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
                         printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & _
-                                    PoolSettings.SecondaryProfile.Phones(0).Trim() & " / " & _
-                                    PoolSettings.SecondaryProfile.Phones(1).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Phones(0).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(0).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Phones(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(1).Trim()
+                                    PoolSettings.SecondaryProfile.Tags(0).Trim() & " / " & _
+                                    PoolSettings.SecondaryProfile.Tags(1).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim()
                     End If
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
@@ -297,15 +297,15 @@ Partial Public Class DosingForm
                     lineSpacing = 1.0F
                 End If
 
-                If PoolSettings.SecondaryProfile.CellPhones(0).Trim() <> "" Or PoolSettings.SecondaryProfile.CellPhones(1).Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.CellPhones(0).Trim() <> "" And PoolSettings.SecondaryProfile.CellPhones(1).Trim() <> "" Then
+                If PoolSettings.SecondaryProfile.Models(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Models(0).Trim() <> "" And PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
                         printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & _
-                                    PoolSettings.SecondaryProfile.CellPhones(0).Trim() & " / " & _
-                                    PoolSettings.SecondaryProfile.CellPhones(1).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.CellPhones(0).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(0).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.CellPhones(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(1).Trim()
+                                    PoolSettings.SecondaryProfile.Models(0).Trim() & " / " & _
+                                    PoolSettings.SecondaryProfile.Models(1).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Models(0).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Models(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim()
                     End If
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
@@ -314,15 +314,15 @@ Partial Public Class DosingForm
                     lineSpacing = 1.0F
                 End If
 
-                If PoolSettings.SecondaryProfile.Faxes(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Faxes(1).Trim() <> "" Then
-                    If PoolSettings.SecondaryProfile.Faxes(0).Trim() <> "" And PoolSettings.SecondaryProfile.Faxes(1).Trim() <> "" Then
+                If PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                    If PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
                         printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & _
-                                    PoolSettings.SecondaryProfile.Faxes(0).Trim() & " / " & _
-                                    PoolSettings.SecondaryProfile.Faxes(1).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Faxes(0).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(0).Trim()
-                    ElseIf PoolSettings.SecondaryProfile.Faxes(1).Trim() <> "" Then
-                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(1).Trim()
+                                    PoolSettings.SecondaryProfile.Equipment(0).Trim() & " / " & _
+                                    PoolSettings.SecondaryProfile.Equipment(1).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim()
+                    ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim() <> "" Then
+                        printText = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim()
                     End If
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
@@ -331,8 +331,8 @@ Partial Public Class DosingForm
                     lineSpacing = 1.0F
                 End If
 
-                If PoolSettings.SecondaryProfile.EMailAddress.Trim() <> "" Then
-                    printText = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.EMailAddress.Trim()
+                If PoolSettings.SecondaryProfile.Manufacturer.Trim() <> "" Then
+                    printText = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim()
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, addressFont, lineBrushes(10), _
@@ -340,8 +340,8 @@ Partial Public Class DosingForm
                     lineSpacing = 1.0F
                 End If
 
-                If PoolSettings.SecondaryProfile.WebSiteAddress.Trim() <> "" Then
-                    printText = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WebSiteAddress.Trim()
+                If PoolSettings.SecondaryProfile.Serial.Trim() <> "" Then
+                    printText = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim()
                     e.Graphics.MeasureString(printText, addressFont, pageWidth)
                     currentY = CInt(currentY + addressFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, addressFont, lineBrushes(11), _
@@ -349,26 +349,26 @@ Partial Public Class DosingForm
                     lineSpacing = 1.0F
                 End If
 
-                messageFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, _
-                                       PoolSettings.CurrentOptions.HeaderFontSize, _
+                messageFont = New Font(PoolSettings.CurrentOptions.Heading, _
+                                       PoolSettings.CurrentOptions.HeadingSize, _
                                        FontStyle.Bold)
 
-                If PoolSettings.SecondaryProfile.MessageLines.Trim() <> "" Then
+                If PoolSettings.SecondaryProfile.Installer.Trim() <> "" Then
                     ' spacing depends on the number of lines of the message:
-                    crPosition = InStr(PoolSettings.SecondaryProfile.MessageLines.Trim(), vbCr)
+                    crPosition = InStr(PoolSettings.SecondaryProfile.Installer.Trim(), vbCr)
                     If crPosition > 0 Then
                         lineSpacing = 1.9F
                         ' Searches again from one character past the first CR to find a second
                         ' one.
                         crPosition += 1
-                        crPosition = InStr(crPosition, PoolSettings.SecondaryProfile.MessageLines.Trim(), vbCr)
+                        crPosition = InStr(crPosition, PoolSettings.SecondaryProfile.Installer.Trim(), vbCr)
                         If crPosition > 0 Then
                             lineSpacing = 2.6F
                         End If
                     Else
                         lineSpacing = 1.3F
                     End If
-                    printText = PoolSettings.SecondaryProfile.MessageLines.Trim()
+                    printText = PoolSettings.SecondaryProfile.Installer.Trim()
                     e.Graphics.MeasureString(printText, messageFont, pageWidth)
                     currentY = CInt(currentY + messageFont.Height * lineSpacing)
                     e.Graphics.DrawString(printText, messageFont, lineBrushes(12), _
@@ -391,7 +391,7 @@ Partial Public Class DosingForm
 
         If PoolSettings.LastSaveTicks = 1 Then
 
-            dateFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize)
+            dateFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize)
 
             ' LineLimit lays out only whole lines in a layout rectangle, so MeasureString's
             ' character and line counts leave out a partly visible last line.
@@ -423,7 +423,7 @@ Partial Public Class DosingForm
         ' CUSTOMER AND POOL DETAILS (FIRST PAGE ONLY):
         '------------------------------------------------------------------------------------------
 
-        If PoolSettings.CurrentOptions.PrintCustomerInfo Then
+        If PoolSettings.CurrentOptions.ShowRanking Then
             If PoolSettings.LastSaveTicks = 1 Then
 
                 boxPen = New Pen(Color.DarkGray, 2)
@@ -437,72 +437,72 @@ Partial Public Class DosingForm
 
                 ' The customer block has up to three lines: name, postal code with city (or city
                 ' alone), and the customer number, which is always present.
-                If Trim(PoolSettings.ActiveCustomer.CustomerName) <> "" Then
-                    customerText = PoolSettings.ActiveCustomer.CustomerName & vbCrLf
+                If Trim(PoolSettings.ActiveCustomer.Street2) <> "" Then
+                    customerText = PoolSettings.ActiveCustomer.Street2 & vbCrLf
                 End If
 
-                If PoolSettings.ActiveCustomer.PostalCode <> "" Then
-                    customerText = customerText & PoolSettings.ActiveCustomer.PostalCode & PoolSettings.SpaceText & _
-                                   PoolSettings.ActiveCustomer.City & vbCrLf
-                ElseIf PoolSettings.ActiveCustomer.City <> "" Then
-                    customerText = customerText & PoolSettings.ActiveCustomer.City & vbCrLf
+                If PoolSettings.ActiveCustomer.Website <> "" Then
+                    customerText = customerText & PoolSettings.ActiveCustomer.Website & PoolSettings.SpaceText & _
+                                   PoolSettings.ActiveCustomer.Company2 & vbCrLf
+                ElseIf PoolSettings.ActiveCustomer.Company2 <> "" Then
+                    customerText = customerText & PoolSettings.ActiveCustomer.Company2 & vbCrLf
                 End If
 
                 customerText = customerText & Utilities.GetLocalizedString("T1406") & PoolSettings.SpaceText & _
-                               CStr(PoolSettings.ActiveCustomer.CustomerNumber)
+                               CStr(PoolSettings.ActiveCustomer.CustomerId)
 
                 ' The pool data belong to the customer selected in
-                ' MainForm3.CustomerNumericUpDown, whose value is the index into CustomerProfiles.
+                ' the water-balance window's nudPoolDescription, whose value is the index into CustomerProfiles.
                 poolText = Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & _
-                           PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).PoolName & vbCrLf
+                           PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Name & vbCrLf
 
                 ' A volume of 0 or less leaves out the volume line; the pool name line already
                 ' ends in a line break.
-                If PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume > 0 Then
+                If PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance > 0 Then
 
                     ' In volume unit 2, a volume under 25 shows two decimals; otherwise whole
                     ' numbers. Example: 12.5 prints as 12.50 and 1234.4 as 1,234.
-                    If PoolSettings.SecondaryProfile.Units.Volume_Main = 2 And _
-                       PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume < 25 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And _
+                       PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance < 25 Then
                         poolText = poolText & Utilities.GetLocalizedString("T1389") & PoolSettings.SpaceText & _
-                                   Format(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume, "#,##0.00") & _
-                                   PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                                   Format(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, "#,##0.00") & _
+                                   PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                     Else
                         poolText = poolText & Utilities.GetLocalizedString("T1389") & PoolSettings.SpaceText & _
-                                   Format(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume, "#,##0") & _
-                                   PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Main)
+                                   Format(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, "#,##0") & _
+                                   PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                     End If
 
                     ' the volume in the second unit:
-                    If PoolSettings.SecondaryProfile.Units.Volume_Second <> 0 And _
-                       PoolSettings.SecondaryProfile.Units.Volume_Main <> PoolSettings.SecondaryProfile.Units.Volume_Second Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Second <> 0 And _
+                       PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> PoolSettings.SecondaryProfile.MainParameters.Volume_Second Then
 
                         ' The same under-25 rule applies to the converted value in unit 2.
-                        If PoolSettings.SecondaryProfile.Units.Volume_Second = 2 Then
+                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 2 Then
 
-                            If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume, _
-                                                            PoolSettings.SecondaryProfile.Units.Volume_Main, _
-                                                            PoolSettings.SecondaryProfile.Units.Volume_Second) < 25 Then
+                            If Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, _
+                                                            PoolSettings.SecondaryProfile.MainParameters.Volume_Main, _
+                                                            PoolSettings.SecondaryProfile.MainParameters.Volume_Second) < 25 Then
                                 poolText = poolText & PoolSettings.SpaceText & "(" & _
-                                           Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume, _
-                                                                               PoolSettings.SecondaryProfile.Units.Volume_Main, _
-                                                                               PoolSettings.SecondaryProfile.Units.Volume_Second), "#,##0.00") & _
-                                           PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & ")" & vbCrLf
+                                           Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, _
+                                                                               PoolSettings.SecondaryProfile.MainParameters.Volume_Main, _
+                                                                               PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0.00") & _
+                                           PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & ")" & vbCrLf
                             Else
                                 poolText = poolText & PoolSettings.SpaceText & "(" & _
-                                           Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume, _
-                                                                               PoolSettings.SecondaryProfile.Units.Volume_Main, _
-                                                                               PoolSettings.SecondaryProfile.Units.Volume_Second), "#,##0") & _
-                                           PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & ")" & vbCrLf
+                                           Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, _
+                                                                               PoolSettings.SecondaryProfile.MainParameters.Volume_Main, _
+                                                                               PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0") & _
+                                           PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & ")" & vbCrLf
                             End If
 
                         Else
 
                             poolText = poolText & PoolSettings.SpaceText & "(" & _
-                                       Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).Volume, _
-                                                                           PoolSettings.SecondaryProfile.Units.Volume_Main, _
-                                                                           PoolSettings.SecondaryProfile.Units.Volume_Second), "#,##0") & _
-                                       PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.Units.Volume_Second) & ")" & vbCrLf
+                                       Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, _
+                                                                           PoolSettings.SecondaryProfile.MainParameters.Volume_Main, _
+                                                                           PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0") & _
+                                       PoolSettings.SpaceText & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Second) & ")" & vbCrLf
 
                         End If
 
@@ -515,9 +515,9 @@ Partial Public Class DosingForm
                 End If
 
                 poolText = poolText & Utilities.GetLocalizedString("T0643") & PoolSettings.SpaceText & _
-                           PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).LastVisit.ToString()
+                           PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Number.ToString()
 
-                customerFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize)
+                customerFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize)
 
                 customerFormat = New StringFormat(StringFormatFlags.LineLimit)
                 customerFormat.Alignment = StringAlignment.Near
@@ -599,7 +599,7 @@ Partial Public Class DosingForm
         ' WATER VALUES - MEASURED AND TARGET:
         '------------------------------------------------------------------------------------------
 
-        If PoolSettings.CurrentOptions.PrintWaterValues Then
+        If PoolSettings.CurrentOptions.ShowComparison Then
 
             labelFormat = New StringFormat(StringFormatFlags.LineLimit)
             labelFormat.Alignment = StringAlignment.Near
@@ -607,7 +607,7 @@ Partial Public Class DosingForm
             valueFormat = New StringFormat(StringFormatFlags.LineLimit)
             valueFormat.Alignment = StringAlignment.Far
 
-            valueFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Regular)
+            valueFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
 
             ' The water table is drawn only on the first page. Each column is a title line
             ' followed by seven label lines.
@@ -616,18 +616,18 @@ Partial Public Class DosingForm
                 ' The first value line comes from CalculatePhCorrected over the readings in
                 ' PoolShape; the target column does the same with BackupGeometry.
                 initialPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.PhCorrection, _
-                                                           PoolSettings.PoolShape.Ph, _
-                                                           PoolSettings.PoolShape.Temperature, _
-                                                           PoolSettings.PoolShape.Alkalinity, _
-                                                           PoolSettings.PoolShape.CalciumHardness, _
-                                                           PoolSettings.PoolShape.DissolvedSolids, _
-                                                           PoolSettings.PoolShape.Stabilizer)
+                                                           PoolSettings.PoolShape.Length, _
+                                                           PoolSettings.PoolShape.Width, _
+                                                           PoolSettings.PoolShape.Depth, _
+                                                           PoolSettings.PoolShape.Shape, _
+                                                           PoolSettings.PoolShape.Capacity, _
+                                                           PoolSettings.PoolShape.Corners)
 
                 initialTitle = Utilities.GetLocalizedString("T1056") & vbCrLf
 
                 ' These seven labels pair line by line with the seven values built below: the
-                ' CalculatePhCorrected result, Ph, Temperature, Alkalinity, CalciumHardness,
-                ' Stabilizer and DissolvedSolids. Both lists must keep the same order.
+                ' CalculatePhCorrected result, pH, temperature, calcium hardness, alkalinity,
+                ' TDS and stabilizer. Both lists must keep the same order.
                 initialLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & _
                                 Utilities.GetLocalizedString("T1390") & vbCrLf & _
                                 Utilities.GetLocalizedString("T1391") & vbCrLf & _
@@ -637,12 +637,12 @@ Partial Public Class DosingForm
                                 Utilities.GetLocalizedString("T1395")
 
                 currentPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.PhCorrection, _
-                                                           PoolSettings.BackupGeometry.Ph, _
-                                                           PoolSettings.BackupGeometry.Temperature, _
-                                                           PoolSettings.BackupGeometry.Alkalinity, _
-                                                           PoolSettings.BackupGeometry.CalciumHardness, _
-                                                           PoolSettings.BackupGeometry.DissolvedSolids, _
-                                                           PoolSettings.BackupGeometry.Stabilizer)
+                                                           PoolSettings.BackupGeometry.Length, _
+                                                           PoolSettings.BackupGeometry.Width, _
+                                                           PoolSettings.BackupGeometry.Depth, _
+                                                           PoolSettings.BackupGeometry.Shape, _
+                                                           PoolSettings.BackupGeometry.Capacity, _
+                                                           PoolSettings.BackupGeometry.Corners)
 
                 currentTitle = Utilities.GetLocalizedString("T1073") & vbCrLf
 
@@ -697,8 +697,8 @@ Partial Public Class DosingForm
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Ph, "0.00") & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Ph, "0.00"), valueFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Length, "0.00") & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Length, "0.00"), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
@@ -707,18 +707,18 @@ Partial Public Class DosingForm
                 ' ProductDescriptions(1) as its unit. Temperature_Main 2 prints the value as
                 ' stored with ProductDescriptions(2). Any other setting adds no temperature line,
                 ' which leaves the value column one line shorter than the labels.
-                If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-                    initialValues = initialValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Temperature), "0") & _
+                If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                    initialValues = initialValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Width), "0") & _
                                     PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Temperature), "0") & _
+                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.PoolShape.Width), "0") & _
                                                         PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1), valueFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then
                         valueWidth = CInt(textSize.Width)
                     End If
-                ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-                    initialValues = initialValues & Format(PoolSettings.PoolShape.Temperature, "0") & _
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+                    initialValues = initialValues & Format(PoolSettings.PoolShape.Width, "0") & _
                                     PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Temperature, "0.0") & _
+                    textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Width, "0.0") & _
                                                         PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2), valueFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then
                         valueWidth = CInt(textSize.Width)
@@ -727,34 +727,34 @@ Partial Public Class DosingForm
 
                 ' Concentrations are rounded to whole numbers and carry the unit name
                 ' ChemicalNames(Concentr_Main).
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Alkalinity, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Alkalinity, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Depth, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Depth, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.CalciumHardness, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.CalciumHardness, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Shape, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Shape, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.Stabilizer, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Stabilizer, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Corners, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Corners, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                initialValues = initialValues & Format(PoolSettings.PoolShape.DissolvedSolids, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.DissolvedSolids, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                initialValues = initialValues & Format(PoolSettings.PoolShape.Capacity, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.PoolShape.Capacity, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
@@ -766,58 +766,58 @@ Partial Public Class DosingForm
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Ph, "0.00") & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Ph, "0.00"), valueFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Length, "0.00") & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Length, "0.00"), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                If PoolSettings.SecondaryProfile.Units.Temperature_Main = 1 Then
-                    currentValues = currentValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Temperature), "0") & _
+                If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                    currentValues = currentValues & Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Width), "0") & _
                                     PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Temperature), "0") & _
+                    textSize = e.Graphics.MeasureString(Format(Utilities.CelsiusToFahrenheit(PoolSettings.BackupGeometry.Width), "0") & _
                                                         PoolSettings.SpaceText & PoolSettings.ProductDescriptions(1), valueFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then
                         valueWidth = CInt(textSize.Width)
                     End If
-                ElseIf PoolSettings.SecondaryProfile.Units.Temperature_Main = 2 Then
-                    currentValues = currentValues & Format(PoolSettings.BackupGeometry.Temperature, "0") & _
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
+                    currentValues = currentValues & Format(PoolSettings.BackupGeometry.Width, "0") & _
                                     PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2) & vbCrLf
-                    textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Temperature, "0.0") & _
+                    textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Width, "0.0") & _
                                                         PoolSettings.SpaceText & PoolSettings.ProductDescriptions(2), valueFont, valueWidth, valueFormat)
                     If valueWidth < textSize.Width Then
                         valueWidth = CInt(textSize.Width)
                     End If
                 End If
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Alkalinity, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Alkalinity, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Depth, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Depth, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.CalciumHardness, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.CalciumHardness, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Shape, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Shape, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Stabilizer, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Stabilizer, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Corners, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Corners, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
 
-                currentValues = currentValues & Format(PoolSettings.BackupGeometry.DissolvedSolids, "0") & PoolSettings.SpaceText & _
-                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main) & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.DissolvedSolids, "0") & PoolSettings.SpaceText & _
-                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.Units.Concentr_Main), valueFont, valueWidth, valueFormat)
+                currentValues = currentValues & Format(PoolSettings.BackupGeometry.Capacity, "0") & PoolSettings.SpaceText & _
+                                PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(PoolSettings.BackupGeometry.Capacity, "0") & PoolSettings.SpaceText & _
+                                                    PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main), valueFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then
                     valueWidth = CInt(textSize.Width)
                 End If
@@ -953,7 +953,7 @@ Partial Public Class DosingForm
             index = 1
             section = 1
 
-            correctionFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize + 3, FontStyle.Bold)
+            correctionFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize + 3, FontStyle.Bold)
 
             ' Leaves 1.5 lines of space above the correction text.
             currentY = CInt(currentY + correctionFont.Height * 1.5)
@@ -975,7 +975,7 @@ Partial Public Class DosingForm
 
             correctionRect = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
-            With MainPrintDocument.DefaultPageSettings
+            With PreviewPrintDocument.DefaultPageSettings
                 If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), correctionFont, textBrush, correctionRect, leftFormat)
                     currentY += correctionFont.Height * lineCount
@@ -999,10 +999,10 @@ Partial Public Class DosingForm
 
         printRects = New Object(10) {}
 
-        titleFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize + 3, _
+        titleFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize + 3, _
                              FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
-        brandFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize + 2, FontStyle.Regular)
-        bodyFont = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Regular)
+        brandFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize + 2, FontStyle.Regular)
+        bodyFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
 
         ' Resumes where the last page stopped: products from CurrentPage and, within that first
         ' product, sections from FirstPage. The sections are 1 title, 2 brand, 3 description, 4
@@ -1018,9 +1018,9 @@ Partial Public Class DosingForm
                         ' product title:
                         currentY = CInt(currentY + titleFont.Height * 1.5)
 
-                        If Trim(PoolSettings.ProductDetailList(index).Title) <> "" Then
+                        If Trim(PoolSettings.ProductDetailList(index).Name) <> "" Then
 
-                            printText = PoolSettings.ProductDetailList(index).Title.Trim()
+                            printText = PoolSettings.ProductDetailList(index).Name.Trim()
 
                             availableHeight = pageHeight - currentY
 
@@ -1047,10 +1047,10 @@ Partial Public Class DosingForm
                     Case 2
 
                         ' brand:
-                        If Trim(PoolSettings.ProductDetailList(index).Brand) <> "" Then
+                        If Trim(PoolSettings.ProductDetailList(index).Category) <> "" Then
 
                             printText = Utilities.GetLocalizedString("T1360") & PoolSettings.SpaceText & _
-                                        PoolSettings.ProductDetailList(index).Brand.Trim() & vbCrLf
+                                        PoolSettings.ProductDetailList(index).Category.Trim() & vbCrLf
 
                             availableHeight = pageHeight - currentY
 
@@ -1077,9 +1077,9 @@ Partial Public Class DosingForm
                     Case 3
 
                         ' description:
-                        If Trim(PoolSettings.ProductDetailList(index).Description) <> "" Then
+                        If Trim(PoolSettings.ProductDetailList(index).Brand) <> "" Then
 
-                            printText = PoolSettings.ProductDetailList(index).Description & vbCrLf
+                            printText = PoolSettings.ProductDetailList(index).Brand & vbCrLf
 
                             availableHeight = pageHeight - currentY
 
@@ -1113,35 +1113,35 @@ Partial Public Class DosingForm
                         ' quantity times the package unit, and the interval. Above 5 adds the
                         ' instruction and LongDoseText. When pageFlags is set, only the first line
                         ' of each case prints.
-                        If Trim(PoolSettings.ProductDetailList(index).Quantity) = "" Then
+                        If Trim(PoolSettings.ProductDetailList(index).Usage) = "" Then
 
-                            If PoolSettings.ProductDetailList(index).Dose <> Nothing Then
+                            If PoolSettings.ProductDetailList(index).Description2 <> Nothing Then
                                 printText = Utilities.GetLocalizedString("T1361") & PoolSettings.SpaceText & _
-                                            PoolSettings.ProductDetailList(index).Dose & vbCrLf
+                                            PoolSettings.ProductDetailList(index).Description2 & vbCrLf
                             End If
 
-                        ElseIf CInt(PoolSettings.ProductDetailList(index).Quantity) <= 5 Then
+                        ElseIf CInt(PoolSettings.ProductDetailList(index).Usage) <= 5 Then
 
                             printText = Utilities.GetLocalizedString("T1362") & PoolSettings.SpaceText & _
-                                        PoolSettings.ProductDetailList(index).Dose & vbCrLf
+                                        PoolSettings.ProductDetailList(index).Description2 & vbCrLf
 
                             If Not pageFlags(index) Then
 
-                                printText = printText & PoolSettings.ProductDetailList(index).Instruction & vbCrLf
+                                printText = printText & PoolSettings.ProductDetailList(index).Warning & vbCrLf
 
                                 printText = printText & Utilities.GetLocalizedString("T1361") & PoolSettings.SpaceText & _
-                                            PoolSettings.ProductDetailList(index).Quantity & " x " & _
-                                            PoolSettings.ProductDetailList(index).PackageUnit
+                                            PoolSettings.ProductDetailList(index).Usage & " x " & _
+                                            PoolSettings.ProductDetailList(index).Storage
 
-                                If Trim(PoolSettings.ProductDetailList(index).Interval) <> "" Then
+                                If Trim(PoolSettings.ProductDetailList(index).Disposal) <> "" Then
 
                                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1363") & _
-                                                PoolSettings.SpaceText & PoolSettings.ProductDetailList(index).Interval & vbCrLf
+                                                PoolSettings.SpaceText & PoolSettings.ProductDetailList(index).Disposal & vbCrLf
 
                                     ' This note is taken from the last row, rowCount, and follows
                                     ' the interval line.
                                     If rowSelected(rowCount) Then
-                                        printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Note
+                                        printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Signal
                                     End If
 
                                 Else
@@ -1152,14 +1152,14 @@ Partial Public Class DosingForm
 
                             End If
 
-                        ElseIf CInt(PoolSettings.ProductDetailList(index).Quantity) > 5 Then
+                        ElseIf CInt(PoolSettings.ProductDetailList(index).Usage) > 5 Then
 
                             printText = Utilities.GetLocalizedString("T1364") & PoolSettings.SpaceText & _
-                                        PoolSettings.ProductDetailList(index).Dose & vbCrLf
+                                        PoolSettings.ProductDetailList(index).Description2 & vbCrLf
 
                             If Not pageFlags(index) Then
-                                printText = printText & PoolSettings.ProductDetailList(index).Instruction & vbCrLf
-                                printText = printText & PoolSettings.ProductDetailList(index).LongDoseText & vbCrLf
+                                printText = printText & PoolSettings.ProductDetailList(index).Warning & vbCrLf
+                                printText = printText & PoolSettings.ProductDetailList(index).Statement & vbCrLf
                             End If
 
                         End If
@@ -1198,9 +1198,9 @@ Partial Public Class DosingForm
                             ' AndAlso binds more loosely than And, so Remark is read only when
                             ' both flags are False. The Try drops the remark silently if any
                             ' lookup throws.
-                            If Not pageFlags(index) And Not rowSelected(index) AndAlso Trim(PoolSettings.ProductDetailList(index).Remark) <> "" Then
+                            If Not pageFlags(index) And Not rowSelected(index) AndAlso Trim(PoolSettings.ProductDetailList(index).Handling) <> "" Then
 
-                                printText = PoolSettings.ProductDetailList(index).Remark & vbCrLf
+                                printText = PoolSettings.ProductDetailList(index).Handling & vbCrLf
 
                                 availableHeight = pageHeight - currentY
 
@@ -1243,8 +1243,8 @@ Partial Public Class DosingForm
                                 ' exist, hence the rowCount test.
                                 If rowCount > index Then
 
-                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.BrandCount)
-                                        If PoolSettings.ProductDetailList(index + 1).Brand = PoolSettings.CatalogStore.Brands(brandIndex).BrandName Then
+                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+                                        If PoolSettings.ProductDetailList(index + 1).Category = PoolSettings.CatalogStore.CalciumIncreasers(brandIndex).BrandName Then
                                             brandFound = True
                                             Exit For
                                         End If
@@ -1255,29 +1255,29 @@ Partial Public Class DosingForm
                                     ' waiting text alone.
                                     If Not brandFound Then
 
-                                        printText = PoolSettings.ProductDetailList(index).WaitText & vbCrLf
+                                        printText = PoolSettings.ProductDetailList(index).Hazard & vbCrLf
 
                                         ' The retest line is left out when the targets raise both
                                         ' calcium hardness and alkalinity above the measured
-                                        ' values and the target pH exceeds PhLimit. Otherwise it
-                                        ' is added if pH or hardness changed and RetestText is
+                                        ' values and the target pH exceeds MaxPh. Otherwise it
+                                        ' is added if pH or alkalinity changed and RetestText is
                                         ' set.
-                                        If Not (PoolSettings.BackupGeometry.CalciumHardness > PoolSettings.PoolShape.CalciumHardness And _
-                                                PoolSettings.BackupGeometry.Ph > CSng(PoolSettings.Limits.PhLimit) And _
-                                                PoolSettings.BackupGeometry.Alkalinity > PoolSettings.PoolShape.Alkalinity) Then
+                                        If Not (PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape And _
+                                                PoolSettings.BackupGeometry.Length > CSng(PoolSettings.Limits.MaxPh) And _
+                                                PoolSettings.BackupGeometry.Depth > PoolSettings.PoolShape.Depth) Then
 
-                                            If (PoolSettings.PoolShape.Ph <> PoolSettings.BackupGeometry.Ph Or _
-                                                PoolSettings.PoolShape.CalciumHardness <> PoolSettings.BackupGeometry.CalciumHardness) AndAlso _
-                                               Trim(PoolSettings.ProductDetailList(index).RetestText) <> "" Then
+                                            If (PoolSettings.PoolShape.Length <> PoolSettings.BackupGeometry.Length Or _
+                                                PoolSettings.PoolShape.Shape <> PoolSettings.BackupGeometry.Shape) AndAlso _
+                                               Trim(PoolSettings.ProductDetailList(index).Symbol) <> "" Then
                                                 printText = printText & Utilities.GetLocalizedString("T1365") & PoolSettings.SpaceText & _
-                                                            PoolSettings.ProductDetailList(index).RetestText & vbCrLf
+                                                            PoolSettings.ProductDetailList(index).Symbol & vbCrLf
                                             End If
 
                                         End If
 
                                     Else
 
-                                        printText = PoolSettings.ProductDetailList(index).WaitText & vbCrLf
+                                        printText = PoolSettings.ProductDetailList(index).Hazard & vbCrLf
 
                                     End If
 
@@ -1287,7 +1287,7 @@ Partial Public Class DosingForm
 
                                 ElseIf rowCount = index Then
 
-                                    printText = PoolSettings.ProductDetailList(index).WaitText & vbCrLf
+                                    printText = PoolSettings.ProductDetailList(index).Hazard & vbCrLf
 
                                 End If
 
@@ -1334,20 +1334,20 @@ Partial Public Class DosingForm
         ' CLOSING NOTES:
         '------------------------------------------------------------------------------------------
 
-        If PoolSettings.CurrentOptions.BodyFontSize > 16 Then
-            noteFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 6)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize > 14 Then
-            noteFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 4)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize >= 10 Then
-            noteFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 2)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize >= 9 Then
-            noteFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize - 1)
-        ElseIf PoolSettings.CurrentOptions.BodyFontSize < 9 Then
-            noteFontSize = CInt(PoolSettings.CurrentOptions.BodyFontSize)
+        If PoolSettings.CurrentOptions.CategorySize > 16 Then
+            noteFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 6)
+        ElseIf PoolSettings.CurrentOptions.CategorySize > 14 Then
+            noteFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 4)
+        ElseIf PoolSettings.CurrentOptions.CategorySize >= 10 Then
+            noteFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 2)
+        ElseIf PoolSettings.CurrentOptions.CategorySize >= 9 Then
+            noteFontSize = CInt(PoolSettings.CurrentOptions.CategorySize - 1)
+        ElseIf PoolSettings.CurrentOptions.CategorySize < 9 Then
+            noteFontSize = CInt(PoolSettings.CurrentOptions.CategorySize)
         End If
 
-        noteTitleFont = New Font(PoolSettings.CurrentOptions.BodyFontName, noteFontSize, FontStyle.Underline)
-        noteFont = New Font(PoolSettings.CurrentOptions.BodyFontName, noteFontSize, FontStyle.Regular)
+        noteTitleFont = New Font(PoolSettings.CurrentOptions.Category, noteFontSize, FontStyle.Underline)
+        noteFont = New Font(PoolSettings.CurrentOptions.Category, noteFontSize, FontStyle.Regular)
 
         currentY += bodyFont.Height
 
@@ -1374,7 +1374,7 @@ Partial Public Class DosingForm
 
                 printRects(7) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
-                With MainPrintDocument.DefaultPageSettings
+                With PreviewPrintDocument.DefaultPageSettings
                     If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
                         e.Graphics.DrawString(Mid(noteTitle, maximumDose + 1, charCount), noteTitleFont, textBrush, printRects(7), leftFormat)
                         ' Only the title line is drawn here, so currentY advances by one line.
@@ -1398,7 +1398,7 @@ Partial Public Class DosingForm
 
                 printRects(8) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
-                With MainPrintDocument.DefaultPageSettings
+                With PreviewPrintDocument.DefaultPageSettings
                     If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), noteFont, textBrush, printRects(8), leftFormat)
                         currentY += noteFont.Height * lineCount
@@ -1415,11 +1415,11 @@ Partial Public Class DosingForm
 
             printText = Utilities.GetLocalizedString("T1403")
 
-            ' When pH or calcium hardness changes, T1403 gets a suffix: T1405 for a PoolKind below
+            ' When pH or alkalinity changes, T1403 gets a suffix: T1405 for a filter type below
             ' 3, otherwise T1404.
-            If PoolSettings.PoolShape.Ph <> PoolSettings.BackupGeometry.Ph Or _
-               PoolSettings.PoolShape.CalciumHardness <> PoolSettings.BackupGeometry.CalciumHardness Then
-                If CInt(PoolSettings.CustomerProfiles(CInt(My.Forms.MainForm3.CustomerNumericUpDown.Value)).PoolKind) < 3 Then
+            If PoolSettings.PoolShape.Length <> PoolSettings.BackupGeometry.Length Or _
+               PoolSettings.PoolShape.Shape <> PoolSettings.BackupGeometry.Shape Then
+                If CInt(PoolSettings.CustomerProfiles(CInt(My.Forms.PoolChemistryForm.nudPoolDescription.Value)).Filter) < 3 Then
                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1405")
                 Else
                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1404")
@@ -1434,7 +1434,7 @@ Partial Public Class DosingForm
 
             printRects(9) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
-            With MainPrintDocument.DefaultPageSettings
+            With PreviewPrintDocument.DefaultPageSettings
                 If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), noteFont, textBrush, printRects(9), leftFormat)
                     currentY += noteFont.Height * lineCount

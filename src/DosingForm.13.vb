@@ -7,6 +7,15 @@ Partial Public Class DosingForm
         Me.WaitLabel.Visible = True
         Procurar_Atualizar()
     End Sub
+    ''' <summary>
+    ''' Renders the preview again from the first product row. The renderer hides WaitLabel on the
+    ''' last page.
+    ''' </summary>
+    Private Sub Procurar_Atualizar()
+        CurrentPage = 1
+        FirstPage = 1
+        LoadPreview()
+    End Sub
     Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WarningButton.Click
         WarningPanel.Visible = False
         UnitUpDown.Focus()
@@ -51,14 +60,14 @@ Partial Public Class DosingForm
     Private Sub btnConfigurar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFourth.Click
         ' Centres the options form over this form, e.g. Left 100, Width 800 and dialog width 400
         ' give 300.
-        App.Forms.PrintOptionsForm.Left = CInt(Me.Left + Me.Width / 2 - App.Forms.PrintOptionsForm.Width / 2)
-        App.Forms.PrintOptionsForm.Top = CInt(Me.Top + Me.Height / 2 - App.Forms.PrintOptionsForm.Height / 2)
-        App.Forms.PrintOptionsForm.TopMost = True
-        If App.Forms.PrintOptionsForm.ShowDialog() = DialogResult.OK Then
-            If PoolSettings.CurrentOptions.PrinterName <> "" Then
+        App.Forms.PrintOptionsDialog6.Left = CInt(Me.Left + Me.Width / 2 - App.Forms.PrintOptionsDialog6.Width / 2)
+        App.Forms.PrintOptionsDialog6.Top = CInt(Me.Top + Me.Height / 2 - App.Forms.PrintOptionsDialog6.Height / 2)
+        App.Forms.PrintOptionsDialog6.TopMost = True
+        If App.Forms.PrintOptionsDialog6.ShowDialog() = DialogResult.OK Then
+            If PoolSettings.CurrentOptions.Comparison <> "" Then
                 ' A failure is ignored, so the setup dialog still opens with its current printer.
                 Try
-                    PrintSetupDialog.PrinterSettings.PrinterName = PoolSettings.CurrentOptions.PrinterName
+                    PrintSetupDialog.PrinterSettings.PrinterName = PoolSettings.CurrentOptions.Comparison
                 Catch ex As Exception
                 End Try
             End If
@@ -71,17 +80,17 @@ Partial Public Class DosingForm
                     PreviewPrintDocument.PrinterSettings.Copies = PrintSetupDialog.PrinterSettings.Copies
                     ' The margins always come from the stored options, never from the dialog, in
                     ' hundredths of an inch.
-                    PreviewPrintDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.MarginLeft
-                    PreviewPrintDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.MarginRight
-                    PreviewPrintDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.MarginTop
-                    PreviewPrintDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.MarginBottom
+                    PreviewPrintDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.ComparisonRows
+                    PreviewPrintDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.ComparisonIndent
+                    PreviewPrintDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.ComparisonWidth
+                    PreviewPrintDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.ComparisonSpacing
                     PreviewPrintDocument.Print()
                     If PrintSetupDialog.PrinterSettings.PrinterName <> "" Then
-                        Dim previousPrinter As Object = PoolSettings.CurrentOptions.PrinterName
-                        PoolSettings.CurrentOptions.PrinterName = PrintSetupDialog.PrinterSettings.PrinterName
+                        Dim previousPrinter As Object = PoolSettings.CurrentOptions.Comparison
+                        PoolSettings.CurrentOptions.Comparison = PrintSetupDialog.PrinterSettings.PrinterName
                         ' Record 1 of file number 6 is rewritten only when the printer actually
                         ' changed, and that file must already be open.
-                        If previousPrinter <> PoolSettings.CurrentOptions.PrinterName Then
+                        If previousPrinter <> PoolSettings.CurrentOptions.Comparison Then
                             FilePut(6, PoolSettings.CurrentOptions, 1)
                         End If
                     End If
@@ -107,8 +116,8 @@ Partial Public Class DosingForm
             Me.Size = New Size(866 + extraWidth - 6, 668 + extraHeight - 25)
         Else
             Me.Size = New Size(Me.Width + extraWidth - 6, Me.Height + extraHeight - 25)
-            Me.Top = App.Forms.MainForm5.Top + App.Forms.ChemicalListForm.Top + 87
-            Me.Left = CInt(App.Forms.ChemicalListForm.Left + App.Forms.ChemicalListForm.Width / 2 - Me.Width / 2)
+            Me.Top = App.Forms.MainForm3.Top + App.Forms.PoolChemistryForm.Top + 87
+            Me.Left = CInt(App.Forms.PoolChemistryForm.Left + App.Forms.PoolChemistryForm.Width / 2 - Me.Width / 2)
         End If
         RefreshTimer2.Enabled = True
     End Sub

@@ -10,7 +10,7 @@ Partial Public Class DosingForm
     ''' 2.5 and rounds to 3, while -2.5 rounds to -2.
     ''' </summary>
     Private Function RoundToUnits(value As Decimal) As Integer
-        Return CInt(Math.Floor(CDbl(value) * PoolSettings.CurrentAlkalinity.MassFactor + 0.5))
+        Return CInt(Math.Floor(CDbl(value) * PoolSettings.CurrentAlkalinity.Target + 0.5))
     End Function
 
     ''' <summary>
@@ -22,31 +22,31 @@ Partial Public Class DosingForm
         Select Case kind
             Case "pHp"
                 If unitMode <= 3 Then
-                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.PhPlusBrands(brandIndex).Density))
+                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.PhIncreasers(brandIndex).Density))
                 End If
                 If unitMode = 4 Then
-                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.PhPlusBrands(brandIndex).Density))
+                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.PhIncreasers(brandIndex).Density))
                 End If
             Case "pHm"
                 If unitMode <= 3 Then
-                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.PhMinusBrands(brandIndex).Density))
+                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.PhReducers(brandIndex).Density))
                 End If
                 If unitMode = 4 Then
-                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.PhMinusBrands(brandIndex).Density))
+                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.PhReducers(brandIndex).Density))
                 End If
             Case "TAp"
                 If unitMode <= 3 Then
-                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.AlkalinityPlusBrands(brandIndex).Density))
+                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.AlkalinityIncreasers(brandIndex).Density))
                 End If
                 If unitMode = 4 Then
-                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.AlkalinityPlusBrands(brandIndex).Density))
+                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.AlkalinityIncreasers(brandIndex).Density))
                 End If
             Case "TAm"
                 If unitMode <= 3 Then
-                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.AlkalinityMinusBrands(brandIndex).Density))
+                    Return Utilities.FormatMillilitresAndLitres(CStr(amount / PoolSettings.CatalogStore.AlkalinityReducers(brandIndex).Density))
                 End If
                 If unitMode = 4 Then
-                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.AlkalinityMinusBrands(brandIndex).Density))
+                    Return Utilities.FormatImperialVolume(CStr(amount / PoolSettings.CatalogStore.AlkalinityReducers(brandIndex).Density))
                 End If
         End Select
         ' An unknown kind or a unit mode above 4 reaches this line with result never assigned, so
@@ -108,7 +108,7 @@ Partial Public Class DosingForm
 
     ''' <summary>
     ''' Walks the level from start in steps of 0.0001 until the dose it implies lands within 1% of
-    ''' dose. The direction is up when BackupGeometry.Level is above PoolShape.Level and down when
+    ''' dose. The direction is up when BackupGeometry.Shape is above PoolShape.Shape and down when
     ''' it is below. Equal levels return 0 without searching.
     ''' </summary>
     Private Function FindTargetLevel(dose As Decimal, start As Decimal, factor As Decimal) As Decimal
@@ -117,7 +117,7 @@ Partial Public Class DosingForm
         Dim delta As Decimal, achieved As Decimal
         Dim level As Decimal = start
         Dim average As Decimal
-        If PoolSettings.BackupGeometry.Level > PoolSettings.PoolShape.Level Then
+        If PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape Then
             Do
                 steps += 1
                 ' The step goes through Double, so level picks up binary rounding over many steps
@@ -128,8 +128,8 @@ Partial Public Class DosingForm
                 average = (start + level) / 2D
                 ' Volume is a cubic in the midpoint of start and the trial level, so each step
                 ' re-evaluates it over the span covered. This volume is then scaled by
-                ' (PoolShape.Level + FlowRate) / TargetPh.
-                volume = CDec((PoolSettings.PoolVolumeLitres + PoolSettings.PoolLengthMetres * CDbl(average) + PoolSettings.PoolWidthMetres * CDbl(average) * CDbl(average) + PoolSettings.PoolDepthMetres * CDbl(average) * CDbl(average) * CDbl(average)) * (PoolSettings.PoolShape.Level + PoolSettings.FlowRate) / PoolSettings.TargetPh)
+                ' (PoolShape.Shape + FlowRate) / TargetPh.
+                volume = CDec((PoolSettings.PoolVolumeLitres + PoolSettings.PoolLengthMetres * CDbl(average) + PoolSettings.PoolWidthMetres * CDbl(average) * CDbl(average) + PoolSettings.PoolDepthMetres * CDbl(average) * CDbl(average) * CDbl(average)) * (PoolSettings.PoolShape.Shape + PoolSettings.FlowRate) / PoolSettings.TargetPh)
                 delta = delta * volume
                 achieved = CDec(CDbl(delta) / PoolSettings.TargetAlkalinity)
                 ' The search stops after 300000 steps, which is 30 units of travel, and returns
@@ -141,14 +141,14 @@ Partial Public Class DosingForm
             Loop Until CDbl(achieved) < 1.01 * CDbl(dose) And CDbl(achieved) > CDbl(dose) / 1.01
             Return level
         End If
-        If PoolSettings.BackupGeometry.Level < PoolSettings.PoolShape.Level Then
+        If PoolSettings.BackupGeometry.Shape < PoolSettings.PoolShape.Shape Then
             Do
                 steps += 1
                 level = CDec(CDbl(level) - 0.0001)
                 delta = level - start
                 delta = delta * factor
                 average = (start + level) / 2D
-                volume = CDec((PoolSettings.PoolVolumeLitres + PoolSettings.PoolLengthMetres * CDbl(average) + PoolSettings.PoolWidthMetres * CDbl(average) * CDbl(average) + PoolSettings.PoolDepthMetres * CDbl(average) * CDbl(average) * CDbl(average)) * (PoolSettings.PoolShape.Level + PoolSettings.FlowRate) / PoolSettings.TargetPh)
+                volume = CDec((PoolSettings.PoolVolumeLitres + PoolSettings.PoolLengthMetres * CDbl(average) + PoolSettings.PoolWidthMetres * CDbl(average) * CDbl(average) + PoolSettings.PoolDepthMetres * CDbl(average) * CDbl(average) * CDbl(average)) * (PoolSettings.PoolShape.Shape + PoolSettings.FlowRate) / PoolSettings.TargetPh)
                 delta = delta * volume
                 ' Downward steps divide by TargetChlorine, while upward steps divide by
                 ' TargetAlkalinity.
@@ -164,7 +164,7 @@ Partial Public Class DosingForm
 
     ''' <summary>
     ''' Works like FindTargetLevel, but targetLevel against baseLevel picks the direction, and
-    ''' baseLevel replaces PoolShape.Level in the volume scale. Equal levels return 0.
+    ''' baseLevel replaces PoolShape.Shape in the volume scale. Equal levels return 0.
     ''' </summary>
     Private Function FindTargetLevelBetween(dose As Decimal, start As Decimal, factor As Decimal, baseLevel As Integer, targetLevel As Integer) As Decimal
         Dim volume As Decimal, result As Decimal
@@ -214,8 +214,8 @@ Partial Public Class DosingForm
     Private Function FindIntegerAgentBrand(current As Integer, target As Integer) As Integer
         Dim index As Integer, lastIndex As Integer, available As Integer
         Dim found As Boolean = False
-        For index = 1 To CInt(PoolSettings.CurrentCounters.IntegerAgentCount)
-            If PoolSettings.CatalogStore.IntegerAgentBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.IntegerAgentBrands(index).IsAvailable Then
+        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+            If PoolSettings.CatalogStore.CalciumIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CalciumIncreasers(index).IsAvailable Then
                 available += 1
                 lastIndex = index
             End If
@@ -223,10 +223,10 @@ Partial Public Class DosingForm
         ' When exactly one brand is available, it becomes the saved choice, overwriting whatever
         ' was stored before. With two or more available, the earlier choice is kept.
         If available = 1 Then
-            PoolSettings.LabelSet.IntegerAgentBrand = PoolSettings.CatalogStore.IntegerAgentBrands(lastIndex).BrandName
+            PoolSettings.LabelSet.Label5 = PoolSettings.CatalogStore.CalciumIncreasers(lastIndex).BrandName
         End If
-        For index = 1 To CInt(PoolSettings.CurrentCounters.IntegerAgentCount)
-            If PoolSettings.CatalogStore.IntegerAgentBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.IntegerAgentBrands(index).BrandName = PoolSettings.LabelSet.IntegerAgentBrand Then
+        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+            If PoolSettings.CatalogStore.CalciumIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CalciumIncreasers(index).BrandName = PoolSettings.LabelSet.Label5 Then
                 found = True
                 Exit For
             End If
@@ -242,17 +242,17 @@ Partial Public Class DosingForm
     Private Function FindAlternateAgentBrand(current As Integer, target As Integer) As Integer
         Dim index As Integer, lastIndex As Integer, available As Integer
         Dim found As Boolean = False
-        For index = 1 To CInt(PoolSettings.CurrentCounters.AlternateAgentCount)
-            If PoolSettings.CatalogStore.AlternateAgentBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlternateAgentBrands(index).IsAvailable Then
+        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+            If PoolSettings.CatalogStore.CyanuricIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CyanuricIncreasers(index).IsAvailable Then
                 available += 1
                 lastIndex = index
             End If
         Next
         If available = 1 Then
-            PoolSettings.LabelSet.AlternateAgentBrand = PoolSettings.CatalogStore.AlternateAgentBrands(lastIndex).BrandName
+            PoolSettings.LabelSet.Label6 = PoolSettings.CatalogStore.CyanuricIncreasers(lastIndex).BrandName
         End If
-        For index = 1 To CInt(PoolSettings.CurrentCounters.AlternateAgentCount)
-            If PoolSettings.CatalogStore.AlternateAgentBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlternateAgentBrands(index).BrandName = PoolSettings.LabelSet.AlternateAgentBrand Then
+        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+            If PoolSettings.CatalogStore.CyanuricIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CyanuricIncreasers(index).BrandName = PoolSettings.LabelSet.Label6 Then
                 found = True
                 Exit For
             End If
@@ -272,17 +272,17 @@ Partial Public Class DosingForm
         Dim found As Boolean = False
         Dim result As Integer
         If target - current > 0 Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityPlusCount)
-                If PoolSettings.CatalogStore.AlkalinityPlusBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityPlusBrands(index).IsAvailable Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityIncreasers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
                 End If
             Next
             If available = 1 Then
-                PoolSettings.LabelSet.AlkalinityPlusBrand = PoolSettings.CatalogStore.AlkalinityPlusBrands(lastIndex).BrandName
+                PoolSettings.LabelSet.Label3 = PoolSettings.CatalogStore.AlkalinityIncreasers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityPlusCount)
-                If PoolSettings.CatalogStore.AlkalinityPlusBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityPlusBrands(index).BrandName = PoolSettings.LabelSet.AlkalinityPlusBrand Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityIncreasers(index).BrandName = PoolSettings.LabelSet.Label3 Then
                     found = True
                     Exit For
                 End If
@@ -293,17 +293,17 @@ Partial Public Class DosingForm
             Return index
         End If
         If target - current < 0 Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityMinusCount)
-                If PoolSettings.CatalogStore.AlkalinityMinusBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityMinusBrands(index).IsAvailable Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+                If PoolSettings.CatalogStore.AlkalinityReducers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityReducers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
                 End If
             Next
             If available = 1 Then
-                PoolSettings.LabelSet.AlkalinityMinusBrand = PoolSettings.CatalogStore.AlkalinityMinusBrands(lastIndex).BrandName
+                PoolSettings.LabelSet.Label4 = PoolSettings.CatalogStore.AlkalinityReducers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityMinusCount)
-                If PoolSettings.CatalogStore.AlkalinityMinusBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityMinusBrands(index).BrandName = PoolSettings.LabelSet.AlkalinityMinusBrand Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+                If PoolSettings.CatalogStore.AlkalinityReducers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityReducers(index).BrandName = PoolSettings.LabelSet.Label4 Then
                     found = True
                     Exit For
                 End If
@@ -324,17 +324,17 @@ Partial Public Class DosingForm
         Dim found As Boolean = False
         Dim result As Integer
         If target - current > 0D Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.PhPlusCount)
-                If PoolSettings.CatalogStore.PhPlusBrands(index).IsAvailable Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+                If PoolSettings.CatalogStore.PhIncreasers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
                 End If
             Next
             If available = 1 Then
-                PoolSettings.LabelSet.PhPlusBrand = PoolSettings.CatalogStore.PhPlusBrands(lastIndex).BrandName
+                PoolSettings.LabelSet.Label1 = PoolSettings.CatalogStore.PhIncreasers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.PhPlusCount)
-                If PoolSettings.CatalogStore.PhPlusBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.PhPlusBrands(index).BrandName = PoolSettings.LabelSet.PhPlusBrand Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+                If PoolSettings.CatalogStore.PhIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.PhIncreasers(index).BrandName = PoolSettings.LabelSet.Label1 Then
                     found = True
                     Exit For
                 End If
@@ -345,17 +345,17 @@ Partial Public Class DosingForm
             Return index
         End If
         If target - current < 0D Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.PhMinusCount)
-                If PoolSettings.CatalogStore.PhMinusBrands(index).IsAvailable Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+                If PoolSettings.CatalogStore.PhReducers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
                 End If
             Next
             If available = 1 Then
-                PoolSettings.LabelSet.PhMinusBrand = PoolSettings.CatalogStore.PhMinusBrands(lastIndex).BrandName
+                PoolSettings.LabelSet.Label2 = PoolSettings.CatalogStore.PhReducers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.PhMinusCount)
-                If PoolSettings.CatalogStore.PhMinusBrands(index).IsAvailable AndAlso PoolSettings.CatalogStore.PhMinusBrands(index).BrandName = PoolSettings.LabelSet.PhMinusBrand Then
+            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+                If PoolSettings.CatalogStore.PhReducers(index).IsAvailable AndAlso PoolSettings.CatalogStore.PhReducers(index).BrandName = PoolSettings.LabelSet.Label2 Then
                     found = True
                     Exit For
                 End If
@@ -379,18 +379,18 @@ Partial Public Class DosingForm
             If kind = "TAp" Then
                 ' The TAp brand is taken at agentIndex and the pHp brand at allowDecimalIncrease,
                 ' so both must hold valid brand indices when this runs.
-                If PoolSettings.CatalogStore.AlkalinityPlusBrands(agentIndex).ChemName = PoolSettings.ChemicalProducts(index).Name Then
-                    If PoolSettings.ChemicalProducts(index).Limit > 0F Then
-                        If CSng(amount) > PoolSettings.ChemicalProducts(index).Limit - used Then
-                            amount = CDec(PoolSettings.ChemicalProducts(index).Limit - used)
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).ChemName = PoolSettings.ChemicalProducts(index).Code Then
+                    If PoolSettings.ChemicalProducts(index).UnitCost > 0F Then
+                        If CSng(amount) > PoolSettings.ChemicalProducts(index).UnitCost - used Then
+                            amount = CDec(PoolSettings.ChemicalProducts(index).UnitCost - used)
                         End If
                     End If
                     Exit For
                 End If
-            ElseIf kind = "pHp" AndAlso PoolSettings.CatalogStore.PhPlusBrands(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(index).Name Then
-                If PoolSettings.ChemicalProducts(index).Limit > 0F Then
-                    If CSng(amount) > PoolSettings.ChemicalProducts(index).Limit - used Then
-                        amount = CDec(PoolSettings.ChemicalProducts(index).Limit - used)
+            ElseIf kind = "pHp" AndAlso PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(index).Code Then
+                If PoolSettings.ChemicalProducts(index).UnitCost > 0F Then
+                    If CSng(amount) > PoolSettings.ChemicalProducts(index).UnitCost - used Then
+                        amount = CDec(PoolSettings.ChemicalProducts(index).UnitCost - used)
                     End If
                 End If
                 Exit For
@@ -405,9 +405,9 @@ Partial Public Class DosingForm
     ''' </summary>
     Private Function FormatDoseWeight(value As Decimal) As String
         Dim result As String = ""
-        If PoolSettings.SecondaryProfile.Units.Volume_Main <= 3 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 Then
             result = Utilities.FormatGramWithMeasure(value.ToString())
-        ElseIf PoolSettings.SecondaryProfile.Units.Volume_Main = 4 Then
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             result = Utilities.FormatImperialWeight(value.ToString())
         End If
         Return result

@@ -13,47 +13,47 @@ Partial Public Class DosingForm
         ' The sign of the change picks the chemical. A rise uses AlkalinityUp with agentIndex and
         ' key "TAp"; a fall uses AlkalinityDown with allowChemDecrease and key "TAm". No change
         ' returns an empty string.
-        If PoolSettings.CurrentState.TotalAlkalinity - PoolSettings.InitialState.TotalAlkalinity > 0 Then
-            If PoolSettings.BrandLists.AlkalinityUp(agentIndex).ConcentrPcent > 0 Then
+        If PoolSettings.BackupGeometry.Shape - PoolSettings.PoolShape.Shape > 0 Then
+            If PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).ConcentrPcent > 0 Then
                 ' Math.Floor(x + 0.5) rounds halves upward: 2.5 gives 3 and 2.4 gives 2. CInt
                 ' alone would round 2.5 to 2.
-                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("TAp", PoolSettings.PoolConfig.VolumeKind.Volume_Main, agentIndex, CInt(Math.Floor(Precision + 0.5)))
+                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("TAp", PoolSettings.SecondaryProfile.MainParameters.Volume_Main, agentIndex, CInt(Math.Floor(Precision + 0.5)))
             End If
             ' The parenthesised second-unit text appears only for a metric/imperial pairing (main
             ' ≤ 3 with second 4, or main 4 with second 1 to 3). Every other pairing leaves just
             ' the main-unit part. Both inner branches close the parenthesis, with or without the
             ' ratio text. The raw Precision is shown here, not the rounded value passed to
-            ' FormatOpRatio.
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
+            ' FormatDoseVolume.
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                 strRatio = strRatio & " (" & Utilities.FormatImperialWeight(Precision.ToString)
-                If PoolSettings.BrandLists.AlkalinityUp(agentIndex).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("TAp", PoolSettings.PoolConfig.VolumeKind.Volume_Second, agentIndex, CInt(Math.Floor(Precision + 0.5))) & ")"
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("TAp", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, agentIndex, CInt(Math.Floor(Precision + 0.5))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 And (PoolSettings.PoolConfig.VolumeKind.Volume_Second <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0) Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0) Then
                 strRatio = strRatio & " (" & Utilities.FormatGramWithMeasure(Precision.ToString)
-                If PoolSettings.BrandLists.AlkalinityUp(agentIndex).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("TAp", PoolSettings.PoolConfig.VolumeKind.Volume_Second, agentIndex, CInt(Math.Floor(Precision + 0.5))) & ")"
+                If PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("TAp", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, agentIndex, CInt(Math.Floor(Precision + 0.5))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
             End If
-        ElseIf PoolSettings.CurrentState.TotalAlkalinity - PoolSettings.InitialState.TotalAlkalinity < 0 Then
-            If PoolSettings.BrandLists.AlkalinityDown(allowChemDecrease).ConcentrPcent > 0 Then
-                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("TAm", PoolSettings.PoolConfig.VolumeKind.Volume_Main, allowChemDecrease, CInt(Math.Floor(Precision + 0.5)))
+        ElseIf PoolSettings.BackupGeometry.Shape - PoolSettings.PoolShape.Shape < 0 Then
+            If PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).ConcentrPcent > 0 Then
+                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("TAm", PoolSettings.SecondaryProfile.MainParameters.Volume_Main, allowChemDecrease, CInt(Math.Floor(Precision + 0.5)))
             End If
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                 strRatio = strRatio & " (" & Utilities.FormatImperialWeight(Precision.ToString)
-                If PoolSettings.BrandLists.AlkalinityDown(allowChemDecrease).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("TAm", PoolSettings.PoolConfig.VolumeKind.Volume_Second, allowChemDecrease, CInt(Math.Floor(Precision + 0.5))) & ")"
+                If PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("TAm", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, allowChemDecrease, CInt(Math.Floor(Precision + 0.5))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 And (PoolSettings.PoolConfig.VolumeKind.Volume_Second <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0) Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0) Then
                 strRatio = strRatio & " (" & Utilities.FormatGramWithMeasure(Precision.ToString)
-                If PoolSettings.BrandLists.AlkalinityDown(allowChemDecrease).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("TAm", PoolSettings.PoolConfig.VolumeKind.Volume_Second, allowChemDecrease, CInt(Math.Floor(Precision + 0.5))) & ")"
+                If PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("TAm", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, allowChemDecrease, CInt(Math.Floor(Precision + 0.5))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
@@ -74,23 +74,23 @@ Partial Public Class DosingForm
 
         ' Volume_Main ≤ 3 selects the metric format and 4 the imperial one. Any larger value, or
         ' an unchanged pH, returns an empty string.
-        If PoolSettings.CurrentState.PhValue - PoolSettings.InitialState.PhValue > 0 Then
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 Then
+        If PoolSettings.BackupGeometry.Length - PoolSettings.PoolShape.Length > 0 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 Then
 
-                strRatio = Utilities.FormatGramWithMeasure(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp2).EquivRatio * Precision))))
+                strRatio = Utilities.FormatGramWithMeasure(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp2).EquivRatio * Precision))))
 
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
 
-                strRatio = Utilities.FormatImperialWeight(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp2).EquivRatio * Precision))))
+                strRatio = Utilities.FormatImperialWeight(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp2).EquivRatio * Precision))))
             End If
-        ElseIf PoolSettings.CurrentState.PhValue - PoolSettings.InitialState.PhValue < 0 Then
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 Then
+        ElseIf PoolSettings.BackupGeometry.Length - PoolSettings.PoolShape.Length < 0 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 Then
 
-                strRatio = Utilities.FormatGramWithMeasure(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp2).EquivRatio * Precision))))
+                strRatio = Utilities.FormatGramWithMeasure(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp2).EquivRatio * Precision))))
 
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
 
-                strRatio = Utilities.FormatImperialWeight(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp2).EquivRatio * Precision))))
+                strRatio = Utilities.FormatImperialWeight(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp2).EquivRatio * Precision))))
             End If
         End If
         FormatEquivalent = strRatio
@@ -108,46 +108,46 @@ Partial Public Class DosingForm
 
         ' Nothing is assigned before the first concatenation. & treats Nothing as empty, but when
         ' pH is unchanged the function returns Nothing rather than an empty string.
-        If PoolSettings.CurrentState.PhValue - PoolSettings.InitialState.PhValue > 0 Then
-            If PoolSettings.BrandLists.PhUp(iWhichComp).ConcentrPcent > 0 Then
+        If PoolSettings.BackupGeometry.Length - PoolSettings.PoolShape.Length > 0 Then
+            If PoolSettings.CatalogStore.PhIncreasers(iWhichComp).ConcentrPcent > 0 Then
                 ' Both unit parts use the same converted amount, EquivRatio × Precision passed
-                ' through rtnROValue, so they describe one quantity in two units. A concentration
+                ' through RoundToUnits, so they describe one quantity in two units. A concentration
                 ' of zero or less drops the ratio text but not the weight.
-                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("pHp", PoolSettings.PoolConfig.VolumeKind.Volume_Main, iWhichComp, rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp).EquivRatio * Precision)))
+                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("pHp", PoolSettings.SecondaryProfile.MainParameters.Volume_Main, iWhichComp, RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp).EquivRatio * Precision)))
 
             End If
 
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
-                strRatio = strRatio & " (" & Utilities.FormatImperialWeight(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp).EquivRatio * Precision))))
-                If PoolSettings.BrandLists.PhUp(iWhichComp).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("pHp", PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp).EquivRatio * Precision))) & ")"
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
+                strRatio = strRatio & " (" & Utilities.FormatImperialWeight(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp).EquivRatio * Precision))))
+                If PoolSettings.CatalogStore.PhIncreasers(iWhichComp).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("pHp", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp).EquivRatio * Precision))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 And (PoolSettings.PoolConfig.VolumeKind.Volume_Second <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0) Then
-                strRatio = strRatio & " (" & Utilities.FormatGramWithMeasure(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp).EquivRatio * Precision))))
-                If PoolSettings.BrandLists.PhUp(iWhichComp).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("pHp", PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(PoolSettings.BrandLists.PhUp(iWhichComp).EquivRatio * Precision))) & ")"
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0) Then
+                strRatio = strRatio & " (" & Utilities.FormatGramWithMeasure(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp).EquivRatio * Precision))))
+                If PoolSettings.CatalogStore.PhIncreasers(iWhichComp).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("pHp", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(iWhichComp).EquivRatio * Precision))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
             End If
-        ElseIf PoolSettings.CurrentState.PhValue - PoolSettings.InitialState.PhValue < 0 Then
-            If PoolSettings.BrandLists.PhDown(iWhichComp).ConcentrPcent > 0 Then
-                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("pHm", PoolSettings.PoolConfig.VolumeKind.Volume_Main, iWhichComp, rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp).EquivRatio * Precision)))
+        ElseIf PoolSettings.BackupGeometry.Length - PoolSettings.PoolShape.Length < 0 Then
+            If PoolSettings.CatalogStore.PhReducers(iWhichComp).ConcentrPcent > 0 Then
+                strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("pHm", PoolSettings.SecondaryProfile.MainParameters.Volume_Main, iWhichComp, RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp).EquivRatio * Precision)))
             End If
 
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
-                strRatio = strRatio & " (" & Utilities.FormatImperialWeight(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp).EquivRatio * Precision))))
-                If PoolSettings.BrandLists.PhDown(iWhichComp).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("pHm", PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp).EquivRatio * Precision))) & ")"
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
+                strRatio = strRatio & " (" & Utilities.FormatImperialWeight(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp).EquivRatio * Precision))))
+                If PoolSettings.CatalogStore.PhReducers(iWhichComp).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("pHm", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp).EquivRatio * Precision))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 And (PoolSettings.PoolConfig.VolumeKind.Volume_Second <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0) Then
-                strRatio = strRatio & " (" & Utilities.FormatGramWithMeasure(CStr(rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp).EquivRatio * Precision))))
-                If PoolSettings.BrandLists.PhDown(iWhichComp).ConcentrPcent > 0 Then
-                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio("pHm", PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(PoolSettings.BrandLists.PhDown(iWhichComp).EquivRatio * Precision))) & ")"
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0) Then
+                strRatio = strRatio & " (" & Utilities.FormatGramWithMeasure(CStr(RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp).EquivRatio * Precision))))
+                If PoolSettings.CatalogStore.PhReducers(iWhichComp).ConcentrPcent > 0 Then
+                    strRatio = strRatio & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume("pHm", PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(iWhichComp).EquivRatio * Precision))) & ")"
                 Else
                     strRatio = strRatio & ")"
                 End If
@@ -170,20 +170,20 @@ Partial Public Class DosingForm
         ' FormatGramWithMeasure. The imperial text is the same either way. A Volume_Main above 4
         ' returns an empty string.
         If Not NoRounding Then
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 Then
 
                 strRatio = Utilities.FormatGramWithMeasure(WeightInGram.ToString)
 
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
 
                 strRatio = Utilities.FormatImperialWeight(WeightInGram.ToString)
             End If
         ElseIf NoRounding Then
-            If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 Then
 
                 strRatio = Utilities.FormatGramWeight(WeightInGram.ToString)
 
-            ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
 
                 strRatio = Utilities.FormatImperialWeight(WeightInGram.ToString)
             End If
@@ -207,7 +207,7 @@ Partial Public Class DosingForm
 
         ' A concentration of zero or less returns an empty string, so no ratio text is shown.
         If concentration > 0 Then
-            strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Main, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit)))
+            strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target)))
         End If
         FormatLabelPart = strRatio
     End Function
@@ -246,14 +246,14 @@ Partial Public Class DosingForm
         Dim strRatio As String
         strRatio = ""
 
-        If PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
             ' The parenthesis opened here is left open. FormatSpeciesSuffix, under the same unit
             ' condition, returns the text that ends in ")". Integer / Integer gives a Double in
-            ' VB, so the weight is not truncated before rtnROValue: 1500 g with GramsPerUnit 1000
+            ' VB, so the weight is not truncated before RoundToUnits: 1500 g with the unit factor 1000
             ' gives 1.5.
-            strRatio = " (" & Utilities.FormatImperialWeight(CStr(rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))))
-        ElseIf PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 And (PoolSettings.PoolConfig.VolumeKind.Volume_Second <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0) Then
-            strRatio = " (" & Utilities.FormatGramWithMeasure(CStr(rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))))
+            strRatio = " (" & Utilities.FormatImperialWeight(CStr(RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))))
+        ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And (PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0) Then
+            strRatio = " (" & Utilities.FormatGramWithMeasure(CStr(RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))))
         End If
         FormatWeightSuffix = strRatio
     End Function
@@ -273,43 +273,43 @@ Partial Public Class DosingForm
         ' And binds tighter than Or, so this reads as (main ≤ 3 with second = 4) or (main = 4 with
         ' second 1 to 3), the same pairing FormatWeightSuffix checks. Any other pairing returns an
         ' empty string, so no closing parenthesis is added.
-        If (PoolSettings.PoolConfig.VolumeKind.Volume_Main <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second = 4 Or PoolSettings.PoolConfig.VolumeKind.Volume_Main = 4 And PoolSettings.PoolConfig.VolumeKind.Volume_Second <= 3 And PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0) AndAlso PoolSettings.PoolConfig.VolumeKind.Volume_Second > 0 Then
+        If (PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Or PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0) AndAlso PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0 Then
             ' An unrecognised key matches no Case and leaves the result empty, without the closing
             ' parenthesis.
             Select Case strCompound
                 Case "CHp"
-                    If PoolSettings.BrandLists.HardnessUp(iWhichComp).ConcentrPcent > 0 Then
-                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))) & ")"
+                    If PoolSettings.CatalogStore.CalciumIncreasers(iWhichComp).ConcentrPcent > 0 Then
+                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))) & ")"
                     Else
                         strRatio = ")"
                     End If
                 Case "CAp"
-                    If PoolSettings.BrandLists.HardnessUp(iWhichComp).ConcentrPcent > 0 Then
-                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))) & ")"
+                    If PoolSettings.CatalogStore.CalciumIncreasers(iWhichComp).ConcentrPcent > 0 Then
+                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))) & ")"
                     Else
                         strRatio = ")"
                     End If
                 Case "pHp"
-                    If PoolSettings.BrandLists.PhUp(iWhichComp).ConcentrPcent > 0 Then
-                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))) & ")"
+                    If PoolSettings.CatalogStore.PhIncreasers(iWhichComp).ConcentrPcent > 0 Then
+                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))) & ")"
                     Else
                         strRatio = ")"
                     End If
                 Case "pHm"
-                    If PoolSettings.BrandLists.PhDown(iWhichComp).ConcentrPcent > 0 Then
-                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))) & ")"
+                    If PoolSettings.CatalogStore.PhReducers(iWhichComp).ConcentrPcent > 0 Then
+                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))) & ")"
                     Else
                         strRatio = ")"
                     End If
                 Case "TAp"
-                    If PoolSettings.BrandLists.AlkalinityUp(iWhichComp).ConcentrPcent > 0 Then
-                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))) & ")"
+                    If PoolSettings.CatalogStore.AlkalinityIncreasers(iWhichComp).ConcentrPcent > 0 Then
+                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))) & ")"
                     Else
                         strRatio = ")"
                     End If
                 Case "TAm"
-                    If PoolSettings.BrandLists.AlkalinityDown(iWhichComp).ConcentrPcent > 0 Then
-                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatOpRatio(strCompound, PoolSettings.PoolConfig.VolumeKind.Volume_Second, iWhichComp, rtnROValue(CDec(WeightInGram / PoolSettings.ConversionFactors.GramsPerUnit))) & ")"
+                    If PoolSettings.CatalogStore.AlkalinityReducers(iWhichComp).ConcentrPcent > 0 Then
+                        strRatio = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText & FormatDoseVolume(strCompound, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, iWhichComp, RoundToUnits(CDec(WeightInGram / PoolSettings.CurrentAlkalinity.Target))) & ")"
                     Else
                         strRatio = ")"
                     End If
@@ -319,13 +319,13 @@ Partial Public Class DosingForm
     End Function
 
     Private Sub DisableInputHandler(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' The unit label on MainForm5 stays disabled while this form is active. It is re-enabled
+        ' The main window's toolbar stays disabled while this form is active. It is re-enabled
         ' when focus moves away.
-        App.Forms.MainForm5.lblAlkUnit.Enabled = False
+        App.Forms.MainForm3.MainToolStrip.Enabled = False
     End Sub
 
     Private Sub EnableInputHandler(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        App.Forms.MainForm5.lblAlkUnit.Enabled = True
+        App.Forms.MainForm3.MainToolStrip.Enabled = True
     End Sub
 
     Private Sub ResetFlagHandler(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
@@ -346,8 +346,8 @@ Partial Public Class DosingForm
             ' product slightly below 745 still gives 745. Setting ScrollBar.Value outside
             ' Minimum..Maximum throws ArgumentOutOfRangeException, which the empty Catch swallows.
             ' A failure on pH also skips the alkalinity assignment.
-            App.Forms.ChemicalListForm.hscpH.Value = CInt(ph * 100)
-            App.Forms.ChemicalListForm.hscTotAlk.Value = TotAlk
+            App.Forms.PoolChemistryForm.hscpH.Value = CInt(ph * 100)
+            App.Forms.PoolChemistryForm.hscTotAlk.Value = TotAlk
         Catch
         End Try
     End Sub

@@ -18,11 +18,11 @@ Partial Public Class DosingForm
             Return ""
         End If
         ' Only kinds 1 and 2 set the unit label. Any other value keeps the label already stored.
-        Select Case PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main
+        Select Case PoolSettings.SecondaryProfile.MainParameters.Concentr_Main
             Case 1
-                PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main = PoolSettings.ChemicalNames(1)
+                PoolSettings.SecondaryProfile.TextParameters.Concentr_Main = PoolSettings.ChemicalNames(1)
             Case 2
-                PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main = PoolSettings.ChemicalNames(2)
+                PoolSettings.SecondaryProfile.TextParameters.Concentr_Main = PoolSettings.ChemicalNames(2)
         End Select
 
         Dim zax As Boolean
@@ -69,15 +69,15 @@ Partial Public Class DosingForm
             End If
 
             PoolSettings.ProductDetailList(rowCount).Name = Utilities.GetLocalizedString("T1302")
-            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.Tank_Product(allowIntegerIncrease).BrandName
+            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName
             volumeText = Format(targetLevel - currentLevel, "0") 'volume to add
-            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1303", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
+            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1303", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
             PoolSettings.ProductDetailList(rowCount).Warning = Utilities.GetLocalizedString("T1304") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1305")
-            TabStr(14) = PoolSettings.CatalogStore.Tank_Product(allowIntegerIncrease).UnitSingle
-            TabStr(15) = PoolSettings.CatalogStore.Tank_Product(allowIntegerIncrease).UnitPlural
+            TabStr(14) = PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).UnitSingle
+            TabStr(15) = PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).UnitPlural
             ' SNP is the unit weight. A value of 0 turns off the tablet counting and splitting
             ' below.
-            SNP = CSng(PoolSettings.CatalogStore.Tank_Product(allowIntegerIncrease).Weight)
+            SNP = CSng(PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).Weight)
             TabStr(0) = Utilities.GetLocalizedString("T1306") & PoolSettings.SpaceText
             TabStr(1) = Utilities.GetLocalizedString("T1307")
             TabStr(3) = PoolSettings.SpaceText & Utilities.GetLocalizedString("T1308") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1309") & vbCrLf & Utilities.GetLocalizedString("T1310")
@@ -86,7 +86,7 @@ Partial Public Class DosingForm
             TabStr(5) = Format(doseHistory(layerCount), "#,##0")
             TabStr(7) = Format(targetLevel, "0")
             TabStr(9) = Utilities.GetLocalizedString("T1311")
-            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             ' Rounds targetLevel - 20 to the nearest ten, with halves going to even. 300 gives
             ' 280, 275 gives 260 (25.5 to 26), and 265 gives 240 (24.5 to 24).
             TabStr(16) = Utilities.GetLocalizedString("T1318", "|1", CStr(Int(Math.Round((targetLevel - 20) / 10, MidpointRounding.ToEven) * 10)))
@@ -138,7 +138,7 @@ Partial Public Class DosingForm
             End If
             ' concentration and productIndex feed the label and concentration texts built after
             ' the branches.
-            concentration = PoolSettings.CatalogStore.Tank_Product(allowIntegerIncrease).ConcentrPcent
+            concentration = PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).ConcentrPcent
             productIndex = allowIntegerIncrease
 
         ElseIf Str_Renamed = "CAp" Then
@@ -146,35 +146,35 @@ Partial Public Class DosingForm
             ' This branch has no left_test reload, so doseHistory must already hold this product's
             ' doses.
             PoolSettings.ProductDetailList(rowCount).Name = Utilities.GetLocalizedString("T1313")
-            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).BrandName
+            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).BrandName
             volumeText = Format(targetLevel - currentLevel, "0") 'volume to add
-            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1314", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
-            TabStr(14) = PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).UnitSingle
-            TabStr(15) = PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).UnitPlural
-            SNP = CSng(PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).Weight)
+            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1314", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
+            TabStr(14) = PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).UnitSingle
+            TabStr(15) = PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).UnitPlural
+            SNP = CSng(PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).Weight)
             TabStr(0) = Utilities.GetLocalizedString("T1315") & PoolSettings.SpaceText
             ' Zero Weight makes SNP 0, so FormatTabletCount and SplitDoseQuantities are skipped
             ' below and this hazard text is used. TempStr is filled only for temperature kinds 2
             ' and 1. Kind 2 uses 60 as is, and kind 1 passes 60 through CelsiusToFahrenheit.
-            If PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).Weight = 0 Then
+            If PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).Weight = 0 Then
                 Dim TempStr As String
                 PoolSettings.ProductDetailList(rowCount).Hazard = Utilities.GetLocalizedString("T1316") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1317") & vbCrLf
-                If PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 2 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
                     TempStr = Utilities.GetLocalizedString("T1318", "|1", "60" & PoolSettings.ProductDescriptions(2))
-                ElseIf PoolSettings.SecondaryProfile.VolumeKind.Temperature_Main = 1 Then
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
                     TempStr = Utilities.GetLocalizedString("T1318", "|1", CStr(Utilities.CelsiusToFahrenheit(60)) & PoolSettings.ProductDescriptions(1))
                 End If
-                PoolSettings.ProductDetailList(rowCount).Hazard &= Utilities.GetLocalizedString("T1319", "|1", PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).BrandName, "|2", TempStr) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1320")
+                PoolSettings.ProductDetailList(rowCount).Hazard &= Utilities.GetLocalizedString("T1319", "|1", PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).BrandName, "|2", TempStr) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1320")
                 PoolSettings.ProductDetailList(rowCount).Symbol = Utilities.GetLocalizedString("T1321") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1308") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1309") & vbCrLf & Utilities.GetLocalizedString("T1322")
-            ElseIf PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).Weight > 0 Then
-                PoolSettings.ProductDetailList(rowCount).Hazard = Utilities.GetLocalizedString("T1323", "|1", PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).BrandName, "|2", PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).UnitPlural)
+            ElseIf PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).Weight > 0 Then
+                PoolSettings.ProductDetailList(rowCount).Hazard = Utilities.GetLocalizedString("T1323", "|1", PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).BrandName, "|2", PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).UnitPlural)
                 PoolSettings.ProductDetailList(rowCount).Symbol = Utilities.GetLocalizedString("T1324") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1325") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1309") & vbCrLf & Utilities.GetLocalizedString("T1326")
             End If
             TabStr(2) = Format(targetLevel - currentLevel, "0")
             TabStr(5) = Format(doseHistory(layerCount), "#,##0")
             TabStr(7) = Format(targetLevel, "0")
             TabStr(9) = Utilities.GetLocalizedString("T0321")
-            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             TabStr(13) = ""
             If layerCount > 1 Then
                 If doseHistory(layerCount) <= 0.1 * doseHistory(1) Then
@@ -206,7 +206,7 @@ Partial Public Class DosingForm
                     StartEtage = CInt(wp / (layerCount - 1))
                 End If
             End If
-            concentration = PoolSettings.CatalogStore.Tank_Dilution(allowAlternateIncrease).ConcentrPcent
+            concentration = PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).ConcentrPcent
             productIndex = allowAlternateIncrease
 
         ElseIf Str_Renamed = "TAp" Then
@@ -214,9 +214,9 @@ Partial Public Class DosingForm
             ' This branch has no left_test reload either, so doseHistory must already hold these
             ' doses.
             PoolSettings.ProductDetailList(rowCount).Name = Utilities.GetLocalizedString("T1327")
-            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.Tank_Dilution2(agentIndex).BrandName
+            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName
             volumeText = Format(targetLevel - currentLevel, "0") 'volume to add
-            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1328", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
+            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1328", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
             ' The handling line appears only for a rise of at least 0.01, the smallest step the
             ' "0.00" format shows.
             If targetDose - currentDose >= 0.01 Then
@@ -224,9 +224,9 @@ Partial Public Class DosingForm
                 PoolSettings.ProductDetailList(rowCount).Handling &= Format(targetDose - currentDose, "0.00")
             End If
             PoolSettings.ProductDetailList(rowCount).Warning = Utilities.GetLocalizedString("T1304") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1330")
-            TabStr(14) = PoolSettings.CatalogStore.Tank_Dilution2(agentIndex).UnitSingle
-            TabStr(15) = PoolSettings.CatalogStore.Tank_Dilution2(agentIndex).UnitPlural
-            SNP = CSng(PoolSettings.CatalogStore.Tank_Dilution2(agentIndex).Weight)
+            TabStr(14) = PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).UnitSingle
+            TabStr(15) = PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).UnitPlural
+            SNP = CSng(PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Weight)
             TabStr(0) = Utilities.GetLocalizedString("T1331") & PoolSettings.SpaceText
             TabStr(1) = Utilities.GetLocalizedString("T1332") & PoolSettings.SpaceText
             TabStr(2) = Format(targetLevel - currentLevel, "0")
@@ -237,7 +237,7 @@ Partial Public Class DosingForm
             TabStr(8) = Format(targetDose, "0.0")
             TabStr(9) = Utilities.GetLocalizedString("X063")
             TabStr(10) = Utilities.GetLocalizedString("X064")
-            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             TabStr(16) = Utilities.GetLocalizedString("T1318", "|1", CStr(Int(Math.Round((targetLevel - 20) / 10, MidpointRounding.ToEven) * 10)))
             TabStr(13) = ""
 
@@ -271,7 +271,7 @@ Partial Public Class DosingForm
                     StartEtage = CInt(wp / (layerCount - 1))
                 End If
             End If
-            concentration = PoolSettings.CatalogStore.Tank_Dilution2(agentIndex).ConcentrPcent
+            concentration = PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).ConcentrPcent
             productIndex = agentIndex
 
         ElseIf Str_Renamed = "TAm" Then
@@ -279,19 +279,19 @@ Partial Public Class DosingForm
             ' This branch has no left_test reload either, so doseHistory must already hold these
             ' doses.
             PoolSettings.ProductDetailList(rowCount).Name = Utilities.GetLocalizedString("T1333")
-            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.Tank_Dilution3(allowChemDecrease).BrandName
+            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).BrandName
             ' For a removal the amount is currentLevel - targetLevel, which is positive when
             ' lowering.
             volumeText = Format(currentLevel - targetLevel, "0") 'volume to take out
-            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1334", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
+            PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1334", "|1", volumeText & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
             If currentDose - targetDose >= 0.01 Then
                 PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1335") & PoolSettings.SpaceText
                 PoolSettings.ProductDetailList(rowCount).Handling &= Format(currentDose - targetDose, "0.00")
             End If
             PoolSettings.ProductDetailList(rowCount).Warning = Utilities.GetLocalizedString("T1304") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1330")
-            TabStr(14) = PoolSettings.CatalogStore.Tank_Dilution3(allowChemDecrease).UnitSingle
-            TabStr(15) = PoolSettings.CatalogStore.Tank_Dilution3(allowChemDecrease).UnitPlural
-            SNP = CSng(PoolSettings.CatalogStore.Tank_Dilution3(allowChemDecrease).Weight)
+            TabStr(14) = PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).UnitSingle
+            TabStr(15) = PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).UnitPlural
+            SNP = CSng(PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).Weight)
             TabStr(0) = Utilities.GetLocalizedString("T1336") & PoolSettings.SpaceText
             TabStr(1) = Utilities.GetLocalizedString("T1337") & PoolSettings.SpaceText
             TabStr(2) = Format(currentLevel - targetLevel, "0")
@@ -302,7 +302,7 @@ Partial Public Class DosingForm
             TabStr(8) = Format(targetDose, "0.0")
             TabStr(9) = Utilities.GetLocalizedString("X063")
             TabStr(10) = Utilities.GetLocalizedString("X064")
-            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+            TabStr(12) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             TabStr(13) = ""
             ' For a decrease the hint level is targetLevel + 20 rounded to ten, so 80 gives 100.
             TabStr(16) = Utilities.GetLocalizedString("T1338", "|1", CStr(Int(Math.Round((targetLevel + 20) / 10, MidpointRounding.ToEven) * 10)))
@@ -336,7 +336,7 @@ Partial Public Class DosingForm
                     StartEtage = CInt(wp / (layerCount - 1))
                 End If
             End If
-            concentration = PoolSettings.CatalogStore.Tank_Dilution3(allowChemDecrease).ConcentrPcent
+            concentration = PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).ConcentrPcent
             productIndex = allowChemDecrease
 
         ElseIf Str_Renamed = "pHp" Then
@@ -350,7 +350,7 @@ Partial Public Class DosingForm
             End If
 
             PoolSettings.ProductDetailList(rowCount).Name = Utilities.GetLocalizedString("T1339")
-            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.Tank_Alkalinity_Inc(allowDecimalIncrease).BrandName
+            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).BrandName
             volumeText = Format(targetLevel - currentLevel, "0.00")
             PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1340", "|1", volumeText)
             PoolSettings.ProductDetailList(rowCount).Warning = Utilities.GetLocalizedString("T1304") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1330")
@@ -358,12 +358,12 @@ Partial Public Class DosingForm
             If targetDose - currentDose >= 1 Then
                 PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1341") & PoolSettings.SpaceText
                 PoolSettings.ProductDetailList(rowCount).Handling &= Format(targetDose - currentDose, "0")
-                PoolSettings.ProductDetailList(rowCount).Handling &= PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main & "."
+                PoolSettings.ProductDetailList(rowCount).Handling &= PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main & "."
             End If
 
-            TabStr(14) = PoolSettings.CatalogStore.Tank_Alkalinity_Inc(allowDecimalIncrease).UnitSingle
-            TabStr(15) = PoolSettings.CatalogStore.Tank_Alkalinity_Inc(allowDecimalIncrease).UnitPlural
-            SNP = CSng(PoolSettings.CatalogStore.Tank_Alkalinity_Inc(allowDecimalIncrease).Weight)
+            TabStr(14) = PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).UnitSingle
+            TabStr(15) = PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).UnitPlural
+            SNP = CSng(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).Weight)
             TabStr(0) = Utilities.GetLocalizedString("T1342") & PoolSettings.SpaceText
             TabStr(1) = Utilities.GetLocalizedString("T1343") & PoolSettings.SpaceText
             TabStr(2) = Format(targetLevel - currentLevel, "0.00")
@@ -374,7 +374,7 @@ Partial Public Class DosingForm
             TabStr(8) = Format(targetDose, "0")
             TabStr(9) = Utilities.GetLocalizedString("X064")
             TabStr(10) = Utilities.GetLocalizedString("X063")
-            TabStr(13) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+            TabStr(13) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             TabStr(12) = ""
             If layerCount > 1 Then
                 If doseHistory(layerCount) <= 0.1 * doseHistory(1) Then
@@ -439,7 +439,7 @@ Partial Public Class DosingForm
                 End If
                 TabStr(16) = Utilities.GetLocalizedString("T1318", "|1", ApStr)
             End If
-            concentration = PoolSettings.CatalogStore.Tank_Alkalinity_Inc(allowDecimalIncrease).ConcentrPcent
+            concentration = PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ConcentrPcent
             productIndex = allowDecimalIncrease
 
         ElseIf Str_Renamed = "pHm" Then
@@ -452,18 +452,18 @@ Partial Public Class DosingForm
                 Next
             End If
             PoolSettings.ProductDetailList(rowCount).Name = Utilities.GetLocalizedString("T1344")
-            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.Tank_Alkalinity_Dec(allowDecimalDecrease).BrandName
+            PoolSettings.ProductDetailList(rowCount).Category = PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName
             volumeText = Format(currentLevel - targetLevel, "0.00")
             PoolSettings.ProductDetailList(rowCount).Brand = Utilities.GetLocalizedString("T1345", "|1", volumeText)
             PoolSettings.ProductDetailList(rowCount).Warning = Utilities.GetLocalizedString("T1304") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1330")
             If currentDose - targetDose >= 1 Then
                 PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1346") & PoolSettings.SpaceText
                 PoolSettings.ProductDetailList(rowCount).Handling &= Format(currentDose - targetDose, "0")
-                PoolSettings.ProductDetailList(rowCount).Handling &= PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main & "."
+                PoolSettings.ProductDetailList(rowCount).Handling &= PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main & "."
             End If
-            TabStr(14) = PoolSettings.CatalogStore.Tank_Alkalinity_Dec(allowDecimalDecrease).UnitSingle
-            TabStr(15) = PoolSettings.CatalogStore.Tank_Alkalinity_Dec(allowDecimalDecrease).UnitPlural
-            SNP = CSng(PoolSettings.CatalogStore.Tank_Alkalinity_Dec(allowDecimalDecrease).Weight)
+            TabStr(14) = PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).UnitSingle
+            TabStr(15) = PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).UnitPlural
+            SNP = CSng(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).Weight)
             TabStr(0) = Utilities.GetLocalizedString("T1347") & PoolSettings.SpaceText
             TabStr(1) = Utilities.GetLocalizedString("T1348") & PoolSettings.SpaceText
             TabStr(2) = Format(targetLevel - currentLevel, "0.00")
@@ -474,7 +474,7 @@ Partial Public Class DosingForm
             TabStr(8) = Format(targetDose, "0")
             TabStr(9) = Utilities.GetLocalizedString("X064")
             TabStr(10) = Utilities.GetLocalizedString("X063")
-            TabStr(13) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.VolumeKind.Concentr_Main)
+            TabStr(13) = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             TabStr(12) = ""
             If layerCount > 1 Then
                 If doseHistory(layerCount) <= 0.1 * doseHistory(1) Then
@@ -536,7 +536,7 @@ Partial Public Class DosingForm
                 End If
                 TabStr(16) = Utilities.GetLocalizedString("T1338", "|1", ApStr)
             End If
-            concentration = PoolSettings.CatalogStore.Tank_Alkalinity_Dec(allowDecimalDecrease).ConcentrPcent
+            concentration = PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).ConcentrPcent
             productIndex = allowDecimalDecrease
         End If
 
@@ -551,7 +551,7 @@ Partial Public Class DosingForm
         ' into the first.
         If layerCount = 1 Then 'cas ou on fait le mel dans un meme etage
             If SNP > 0 Then
-                comboText = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(wp + doseHistory(layerCount)), TabStr(14), TabStr(15))
+                comboText = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(wp + doseHistory(layerCount)), TabStr(14), TabStr(15))
             End If
             If SNP > 0 And comboText <> wholeUnitStr Then
                 ' Passes layerCount + 1, which is 2, and keeps only element 1 as the dose. zax
@@ -586,7 +586,7 @@ Partial Public Class DosingForm
             prod_combi_str = ""
             prod_combi_str2 = ""
             If SNP > 0 Then
-                comboText = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(wp + doseHistory(layerCount)), TabStr(14), TabStr(15))
+                comboText = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(wp + doseHistory(layerCount)), TabStr(14), TabStr(15))
             End If
             If SNP > 0 And comboText <> wholeUnitStr Then
                 layers = Utilities.SplitDoseQuantities(wp + doseHistory(layerCount), StartEtage, layerCount, CDec(SNP), TR, TabStr(14), TabStr(15))
@@ -632,10 +632,10 @@ Partial Public Class DosingForm
             If SNP = 0 Then
                 ' Volume_Main below 4 uses the metric formatters and 4 uses the imperial one. Any
                 ' other value leaves both texts empty.
-                If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main < 4 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main < 4 Then
                     layerText = Utilities.FormatGramWithMeasure(CStr(StartEtage))
                     lastLayerText = Utilities.FormatGramWithMeasure(CStr(doseHistory(layerCount)))
-                ElseIf PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 4 Then
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                     layerText = Utilities.FormatImperialWeight(CStr(StartEtage))
                     lastLayerText = Utilities.FormatImperialWeight(CStr(doseHistory(layerCount)))
                 End If
@@ -648,12 +648,12 @@ Partial Public Class DosingForm
                 ' the wrong slot.
                 prod_addition.SetValue(lastLayerText, i)
                 ' This replaces the total text built just above with the per-layer list.
-                PoolSettings.ProductDetailList(rowCount).Description2 = Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Weight_1, CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
+                PoolSettings.ProductDetailList(rowCount).Description2 = Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Weight_1, CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
             Else
-                If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main < 4 Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main < 4 Then
                     layerText = Utilities.FormatGramWeight(CStr(StartEtage))
                     lastLayerText = Utilities.FormatGramWeight(CStr(doseHistory(layerCount)))
-                ElseIf PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 4 Then
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                     layerText = Utilities.FormatImperialWeight(CStr(StartEtage))
                     lastLayerText = Utilities.FormatImperialWeight(CStr(doseHistory(layerCount)))
                 End If
@@ -661,34 +661,34 @@ Partial Public Class DosingForm
                     prod_addition.SetValue(layerText, i)
                 Next
                 prod_addition.SetValue(lastLayerText, i)
-                PoolSettings.ProductDetailList(rowCount).Description2 = Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Weight_1, CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
+                PoolSettings.ProductDetailList(rowCount).Description2 = Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Weight_1, CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
             End If
             ' These are the tablet texts per share. prod_combi_str is built for each equal
             ' addition, and prod_combi_str2 only when a non-empty remainder exists.
             If SNP > 0 And comboText <> wholeUnitStr Then
-                prod_combi_str = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(StartEtage), TabStr(14), TabStr(15))
+                prod_combi_str = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(StartEtage), TabStr(14), TabStr(15))
                 If layerCount > 1 And doseHistory(layerCount) > 0 Then
-                    prod_combi_str2 = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(doseHistory(layerCount)), TabStr(14), TabStr(15))
+                    prod_combi_str2 = Utilities.FormatTabletCount(CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), PoolSettings.ProductDetailList(rowCount).Category, CDec(SNP), CDec(doseHistory(layerCount)), TabStr(14), TabStr(15))
                 End If
             End If
 
             'complete total product concentration
             If concentration > 0 Then
-                layerText = FormatLayerConcentration(Protocol_sequence, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, productIndex, StartEtage)
-                lastLayerText = FormatLayerConcentration(Protocol_sequence, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, productIndex, doseHistory(layerCount))
+                layerText = FormatDoseVolume(Protocol_sequence, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, productIndex, StartEtage)
+                lastLayerText = FormatDoseVolume(Protocol_sequence, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, productIndex, doseHistory(layerCount))
                 For i = 0 To layerCount - 2
                     prod_addition.SetValue(layerText, i)
                 Next
                 prod_addition.SetValue(lastLayerText, i)
                 PoolSettings.ProductDetailList(rowCount).Description2 &= PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText
-                PoolSettings.ProductDetailList(rowCount).Description2 &= Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Volume_2, CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
+                PoolSettings.ProductDetailList(rowCount).Description2 &= Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Volume_2, CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
             End If
             'Add secundary product quantity
-            If PoolSettings.SecondaryProfile.VolumeKind.Volume_Second > 0 And Not (PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = PoolSettings.SecondaryProfile.VolumeKind.Volume_Second) And (PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 4 Or PoolSettings.SecondaryProfile.VolumeKind.Volume_Second = 4) Then
-                If PoolSettings.SecondaryProfile.VolumeKind.Volume_Second < 4 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0 And Not (PoolSettings.SecondaryProfile.MainParameters.Volume_Main = PoolSettings.SecondaryProfile.MainParameters.Volume_Second) And (PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Or PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4) Then
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Second < 4 Then
                     layerText = Utilities.FormatGramWithMeasure(CStr(StartEtage))
                     lastLayerText = Utilities.FormatGramWithMeasure(CStr(doseHistory(layerCount)))
-                ElseIf PoolSettings.SecondaryProfile.VolumeKind.Volume_Second = 4 Then
+                ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                     layerText = Utilities.FormatImperialWeight(CStr(StartEtage))
                     lastLayerText = Utilities.FormatImperialWeight(CStr(doseHistory(layerCount)))
                 End If
@@ -697,16 +697,16 @@ Partial Public Class DosingForm
                 Next
                 prod_addition.SetValue(lastLayerText, i)
                 PoolSettings.ProductDetailList(rowCount).Description2 &= PoolSettings.SpaceText & "("
-                PoolSettings.ProductDetailList(rowCount).Description2 &= Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Weight_1, CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
+                PoolSettings.ProductDetailList(rowCount).Description2 &= Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Weight_1, CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Second, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
                 If concentration > 0 Then
-                    layerText = FormatLayerConcentration(Protocol_sequence, PoolSettings.SecondaryProfile.VolumeKind.Volume_Second, productIndex, StartEtage)
-                    lastLayerText = FormatLayerConcentration(Protocol_sequence, PoolSettings.SecondaryProfile.VolumeKind.Volume_Second, productIndex, doseHistory(layerCount))
+                    layerText = FormatDoseVolume(Protocol_sequence, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, productIndex, StartEtage)
+                    lastLayerText = FormatDoseVolume(Protocol_sequence, PoolSettings.SecondaryProfile.MainParameters.Volume_Second, productIndex, doseHistory(layerCount))
                     For i = 0 To layerCount - 2
                         prod_addition.SetValue(layerText, i)
                     Next
                     prod_addition.SetValue(lastLayerText, i)
                     PoolSettings.ProductDetailList(rowCount).Description2 &= PoolSettings.SpaceText & Utilities.GetLocalizedString("T1301") & PoolSettings.SpaceText
-                    PoolSettings.ProductDetailList(rowCount).Description2 &= Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Volume_2, CType(PoolSettings.SecondaryProfile.VolumeKind.Volume_Second, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
+                    PoolSettings.ProductDetailList(rowCount).Description2 &= Utilities.ParseWeightText(Utilities.WeightOrVolumeKind.Volume_2, CType(PoolSettings.SecondaryProfile.MainParameters.Volume_Second, PoolSettings.VolumeUnit), prod_addition, layerCount - 1)
                     PoolSettings.ProductDetailList(rowCount).Description2 &= ")"
                 Else
                     PoolSettings.ProductDetailList(rowCount).Description2 &= ")"
@@ -823,25 +823,25 @@ Partial Public Class DosingForm
             If Str_Renamed = "pHp" Or Str_Renamed = "pHm" Then
                 ' When the target stays at or below MaxLevel, Handling keeps the dose-rise text
                 ' set earlier.
-                If targetDose - currentDose >= 1 And currentDose < PoolSettings.Limits.MaxLevel Then
-                    If targetDose > PoolSettings.Limits.MaxLevel Then
-                        If targetDose - PoolSettings.Limits.MaxLevel < 50 Then
-                            PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1354", "|1", CStr(PoolSettings.Limits.MaxLevel) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
-                        ElseIf targetDose - PoolSettings.Limits.MaxLevel < 100 Then
-                            PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1355", "|1", CStr(PoolSettings.Limits.MaxLevel) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
-                        ElseIf targetDose - PoolSettings.Limits.MaxLevel >= 100 Then
+                If targetDose - currentDose >= 1 And currentDose < PoolSettings.Limits.MaxAlkalinity Then
+                    If targetDose > PoolSettings.Limits.MaxAlkalinity Then
+                        If targetDose - PoolSettings.Limits.MaxAlkalinity < 50 Then
+                            PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1354", "|1", CStr(PoolSettings.Limits.MaxAlkalinity) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
+                        ElseIf targetDose - PoolSettings.Limits.MaxAlkalinity < 100 Then
+                            PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1355", "|1", CStr(PoolSettings.Limits.MaxAlkalinity) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
+                        ElseIf targetDose - PoolSettings.Limits.MaxAlkalinity >= 100 Then
                             Dim prog_high_result As Integer
-                            If targetDose - PoolSettings.Limits.MaxLevel < 250 Then
+                            If targetDose - PoolSettings.Limits.MaxAlkalinity < 250 Then
                                 prog_high_result = CInt(Math.Floor(targetDose / 10) * 10)
                             Else
                                 prog_high_result = CInt(Math.Floor(targetDose / 100) * 100)
                             End If
-                            PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1356", "|1", CStr(prog_high_result) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
+                            PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1356", "|1", CStr(prog_high_result) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
                         End If
                     End If
-                ElseIf currentDose - targetDose >= 1 And currentDose > PoolSettings.Limits.MinLevel Then
-                    If targetDose < PoolSettings.Limits.MinLevel Then
-                        PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1357", "|1", CStr(PoolSettings.Limits.MinLevel) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.UnitLabels.Concentr_Main)
+                ElseIf currentDose - targetDose >= 1 And currentDose > PoolSettings.Limits.MinAlkalinity Then
+                    If targetDose < PoolSettings.Limits.MinAlkalinity Then
+                        PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1357", "|1", CStr(PoolSettings.Limits.MinAlkalinity) & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.TextParameters.Concentr_Main)
                         PoolSettings.ProductDetailList(rowCount).Handling &= PoolSettings.SpaceText & Utilities.GetLocalizedString("T1358")
                     End If
                 Else
@@ -854,9 +854,9 @@ Partial Public Class DosingForm
                 ' This applies only when the selected product shares its ChemName with
                 ' ChemicalProducts(30). The text appears only when targetDose, rounded to two
                 ' decimals and converted to Single, equals that DilutionRatio exactly.
-                If targetDose > PoolSettings.Limits.MaxAcidLevel AndAlso PoolSettings.CatalogStore.Tank_Dilution2(agentIndex).ChemName = PoolSettings.ChemicalProducts(30).ChemName Then
-                    If CSng(Math.Round(targetDose, 2)) = PoolSettings.ChemicalProducts(30).DilutionRatio Then
-                        PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1359", "|1", PoolSettings.ChemicalProducts(30).DilutionRatio)
+                If targetDose > PoolSettings.Limits.MaxPh AndAlso PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).ChemName = PoolSettings.ChemicalProducts(30).Code Then
+                    If CSng(Math.Round(targetDose, 2)) = PoolSettings.ChemicalProducts(30).UnitCost Then
+                        PoolSettings.ProductDetailList(rowCount).Handling = Utilities.GetLocalizedString("T1359", "|1", PoolSettings.ChemicalProducts(30).UnitCost)
                     End If
                 End If
             End If

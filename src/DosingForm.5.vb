@@ -31,11 +31,11 @@ Partial Public Class DosingForm
                     dosageUnit = dosageUnit & PoolSettings.ProductDetailList(index).Handling & vbCrLf
                     If rowCount > index Then
                         Dim found As Boolean = False
-                        For brand = 1 To PoolSettings.CurrentCounters.CalciumCount
+                        For brand = 1 To PoolSettings.CurrentCounters.DoseCount12
                             ' This looks one row ahead. When the next product's category names a
                             ' calcium brand, this row's hazard gets the T1366 note about that
                             ' category.
-                            If PoolSettings.ProductDetailList(index + 1).Category = PoolSettings.CatalogStore.CalciumProducts(brand).BrandName Then
+                            If PoolSettings.ProductDetailList(index + 1).Category = PoolSettings.CatalogStore.CalciumIncreasers(brand).BrandName Then
                                 found = True
                                 Exit For
                             End If
@@ -44,7 +44,7 @@ Partial Public Class DosingForm
                             dosageUnit = dosageUnit & PoolSettings.ProductDetailList(index).Hazard & vbCrLf
                             ' The symbol line is added only when the planned pH or alkalinity
                             ' differs from the current water.
-                            If PoolSettings.PoolShape.Ph <> PoolSettings.BackupGeometry.Ph Or PoolSettings.PoolShape.Alkalinity <> PoolSettings.BackupGeometry.Alkalinity Then dosageUnit = dosageUnit & Utilities.GetLocalizedString("T1365") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(index).Symbol & vbCrLf
+                            If PoolSettings.PoolShape.Length <> PoolSettings.BackupGeometry.Length Or PoolSettings.PoolShape.Shape <> PoolSettings.BackupGeometry.Shape Then dosageUnit = dosageUnit & Utilities.GetLocalizedString("T1365") & PoolSettings.SpaceText & PoolSettings.ProductDetailList(index).Symbol & vbCrLf
                         Else
                             ' This rewrites the stored Hazard of the entry, not only the report
                             ' text. Every run of BuildReport appends the T1366 line to it once
@@ -67,22 +67,22 @@ Partial Public Class DosingForm
         lineCounts = New Integer(0) {}
         count = 0
         ' The target hardness is written to BackupGeometry before the dose is worked out.
-        PoolSettings.BackupGeometry.CalciumHardness = targetValue
+        PoolSettings.BackupGeometry.Depth = targetValue
         ' The total dose is volume × rise × CalciumFactor × EquivRatio. For example, volume 10,
         ' rise 50, factor 1.5 and ratio 2 give 1500. Single results are rounded to Integer on
         ' assignment.
-        remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.CalciumHardness - PoolSettings.PoolShape.CalciumHardness)) * (PoolSettings.FlowCurveSettings.CalciumFactor * PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio)
+        remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth)) * (PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio)
         ' The threshold reduces to 30 × CalciumFactor per unit of volume, and the portion to
         ' volume × 30 × CalciumFactor. With the numbers above, 1500 / 10 = 150 > 45, so the dose
         ' splits into 450, 450, 450 and 150, and the function returns 4.
-        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumFactor) Then
+        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4) Then
             count = count + 1
             ReDim Preserve lineCounts(count)
             ' A target at or below the current hardness yields a single zero or negative entry
             ' here.
             lineCounts(count) = remaining
         Else
-            portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumFactor)
+            portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4)
             ' portion must be above zero, or remaining never falls and this loop does not end.
             ' volume must not be zero, since remaining / volume divides by it.
             Do
@@ -104,16 +104,16 @@ Partial Public Class DosingForm
         Dim portion As Integer, count As Integer, remaining As Integer
         fontSizes = New Integer(0) {}
         count = 0
-        PoolSettings.BackupGeometry.CalciumHardness = targetValue
+        PoolSettings.BackupGeometry.Depth = targetValue
         ' This is the dose for the alkalinity gap between BackupGeometry and PoolShape. It is
         ' split below into portions of volume × 30 × EquivRatio, stored in fontSizes.
-        remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Alkalinity - PoolSettings.PoolShape.Alkalinity)) * PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).Dosage
-        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).EquivRatio * PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).Dosage Then
+        remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Shape - PoolSettings.PoolShape.Shape)) * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage
+        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage Then
             count = count + 1
             ReDim Preserve fontSizes(count)
             fontSizes(count) = remaining
         Else
-            portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).EquivRatio)
+            portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)
             Do
                 count = count + 1
                 ReDim Preserve fontSizes(count)
@@ -146,13 +146,13 @@ Partial Public Class DosingForm
                 currentPh = currentPh - 0.0001
                 segment = CalculateSegmentAmount(volume, startPh, currentPh, alkalinity)
                 demand = segment / PoolSettings.TargetChlorine
-                dose = RoundDose(PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio * demand)
+                dose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * demand)
                 ' The acid dose is turned back into an alkalinity drop. newAlkalinity is an
                 ' Integer, so the result is rounded.
-                alkalinityDrop = dose / PoolSettings.FlowCurveSettings.AcidFactor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) / volumeFactor
+                alkalinityDrop = dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volumeFactor
                 newAlkalinity = alkalinity - alkalinityDrop
-                result = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Temperature, calcium, newAlkalinity, cyanuric, PoolSettings.PoolShape.DissolvedSolids)
-            Loop While result > 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio)
+                result = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Width, calcium, newAlkalinity, cyanuric, PoolSettings.PoolShape.Corners)
+            Loop While result > 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)
             stepCount = stepIndex
             ReDim Preserve rowOffsets(stepCount)
             rowOffsets(stepCount) = dose
@@ -161,8 +161,8 @@ Partial Public Class DosingForm
             ' Only a balanced result is copied into BackupGeometry and the scroll values. If 20
             ' steps pass without one, 20 is returned and BackupGeometry is left alone.
             If result <= 0 Then
-                PoolSettings.BackupGeometry.Ph = currentPh
-                PoolSettings.BackupGeometry.Alkalinity = newAlkalinity
+                PoolSettings.BackupGeometry.Length = currentPh
+                PoolSettings.BackupGeometry.Shape = newAlkalinity
                 SetScrollValues(currentPh, newAlkalinity)
                 Exit For
             End If
@@ -189,24 +189,24 @@ Partial Public Class DosingForm
                 currentPh = currentPh + 0.0001
                 segment = CalculateSegmentAmount(volume, startPh, currentPh, alkalinity)
                 Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
-                dose = RoundDose(PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio * demand)
+                dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                 phRise = currentPh - Convert.ToSingle(startPh)
-                riseLimit = GetChangeLimit("pHp", phRise, PoolSettings.PoolShape.Ph)
+                riseLimit = LimitDose("pHp", phRise, PoolSettings.PoolShape.Length)
                 If phRise > riseLimit Then phRise = riseLimit
                 ' Base products whose ChemName matches ChemicalProducts(1) or (2) leave alkalinity
                 ' unchanged.
-                If PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).ChemName And PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).ChemName Then
-                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.BaseFactor / (PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Strength) / volumeFactor
+                If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
+                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
                 Else : alkalinityRise = 0
                 End If
                 newAlkalinity = alkalinity + alkalinityRise
-            Loop While currentPh < PoolSettings.BackupGeometry.Ph And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio)
+            Loop While currentPh < PoolSettings.BackupGeometry.Length And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
             stepCount = stepIndex
             ReDim Preserve columnWidths(stepCount)
             columnWidths(stepCount) = dose
             startPh = currentPh
             alkalinity = newAlkalinity
-            If currentPh >= PoolSettings.BackupGeometry.Ph Then Exit For
+            If currentPh >= PoolSettings.BackupGeometry.Length Then Exit For
         Next
         Return stepCount
     End Function
@@ -245,33 +245,33 @@ Partial Public Class DosingForm
         hardness = 0
         doseHistory = New Integer(0) {}
         cancelled = True
-        If PoolSettings.PoolShape.CalciumHardness < PoolSettings.Limits.MinCalcium Then
-            If CanRaiseCalcium(PoolSettings.PoolShape.CalciumHardness, PoolSettings.BackupGeometry.CalciumHardness, rowCount) = False Then
+        If PoolSettings.PoolShape.Depth < PoolSettings.Limits.MinHardness Then
+            If CanApplyIntegerAgent(PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, rowCount) = False Then
                 Me.Cursor = Cursors.Default
             Else
                 cancelled = False
             End If
             ' Starting at MinCalcium - 1 makes the first pass test MinCalcium itself. The search
             ' stops at the first hardness with a non-negative corrected result, or at MaxCalcium.
-            hardness = PoolSettings.Limits.MinCalcium - 1
+            hardness = PoolSettings.Limits.MinHardness - 1
             Do
                 If cancelled Then Exit Do
                 hardness = hardness + 1
-                result = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Temperature, hardness, PoolSettings.PoolShape.Alkalinity, PoolSettings.PoolShape.CyanuricAcid, PoolSettings.PoolShape.DissolvedSolids)
-            Loop While result < 0 And hardness < PoolSettings.Limits.MaxCalcium
+                result = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, hardness, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+            Loop While result < 0 And hardness < PoolSettings.Limits.MaxHardness
         End If
         If cancelled = False Then
             doseHistory = New Integer(0) {}
             count = 0
-            PoolSettings.BackupGeometry.CalciumHardness = hardness
+            PoolSettings.BackupGeometry.Depth = hardness
             ' Same split as SplitByEquivalence, in portions of volume × 30 × CalciumFactor.
-            total = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.CalciumHardness - PoolSettings.PoolShape.CalciumHardness)) * (PoolSettings.FlowCurveSettings.CalciumFactor * PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio)
-            If Convert.ToSingle(total / volume) <= 30 * PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumFactor) Then
+            total = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth)) * (PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio)
+            If Convert.ToSingle(total / volume) <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4) Then
                 count = count + 1
                 ReDim Preserve doseHistory(count)
                 doseHistory(count) = total
             Else
-                portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumProducts(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumFactor)
+                portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4)
                 remaining = total
                 Do
                     count = count + 1
@@ -285,7 +285,7 @@ Partial Public Class DosingForm
                     End If
                 Loop While remaining > 0
             End If
-            App.Forms.ChemicalListForm.hscCaHard.Value = hardness
+            App.Forms.PoolChemistryForm.hscCaHard.Value = hardness
             Return "3|True|" & count.ToString
         Else
             Return "3|False|0"
@@ -301,10 +301,10 @@ Partial Public Class DosingForm
     Private Function BuildFullPlan(ByVal startValue As Decimal, ByVal volumeFactor As Decimal, ByVal volume As Decimal) As String
         Dim segment As Decimal, count As Integer = 0, demand As Decimal, dose As Integer, attempt As Integer
         Dim alkalinityRise As Decimal, currentPh As Single, phResult As Decimal, newAlkalinity As Integer
-        Dim basePh As Single = PoolSettings.PoolShape.Ph
+        Dim basePh As Single = PoolSettings.PoolShape.Length
         phResult = startValue
-        Dim baseAlkalinity As Integer = PoolSettings.PoolShape.Alkalinity
-        newAlkalinity = PoolSettings.PoolShape.Alkalinity
+        Dim baseAlkalinity As Integer = PoolSettings.PoolShape.Shape
+        newAlkalinity = PoolSettings.PoolShape.Shape
         doseHistory = New Integer(0) {}
         currentPh = basePh
         attempt = 1
@@ -313,15 +313,15 @@ Partial Public Class DosingForm
                 currentPh = currentPh + 0.0001
                 segment = CalculateSegmentAmount(volume, basePh, currentPh, baseAlkalinity)
                 demand = segment / PoolSettings.TargetAlkalinity
-                dose = RoundDose(PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio * demand)
-                If PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).ChemName And PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).ChemName Then
-                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.BaseFactor / (PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Strength) / volumeFactor
+                dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
+                If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
+                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
                     ' For products matching ChemicalProducts(1) or (2), newAlkalinity keeps its
                     ' last value, which is the starting pool alkalinity if nothing has changed it.
                     newAlkalinity = baseAlkalinity + alkalinityRise
                 End If
-                phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.CyanuricAcid, PoolSettings.PoolShape.DissolvedSolids)
-            Loop While phResult < 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio)
+                phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+            Loop While phResult < 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
             count = attempt
             ReDim Preserve doseHistory(count)
             doseHistory(count) = dose
@@ -349,14 +349,14 @@ Partial Public Class DosingForm
     Private Function BuildDirectedPlan(ByVal startValue As Decimal, ByVal volumeFactor As Decimal, ByVal volume As Decimal, ByVal reachMinimum As Boolean, ByVal targetValue As Decimal) As String
         Dim segment As Decimal, count As Integer, dose As Integer, attempt As Integer
         Dim originalPh As Single, originalAlkalinity As Integer, currentPh As Single, phResult As Decimal, newAlkalinity As Integer
-        Dim basePh As Single = PoolSettings.PoolShape.Ph
+        Dim basePh As Single = PoolSettings.PoolShape.Length
         phResult = startValue
         count = 0
-        Dim baseAlkalinity As Integer = PoolSettings.PoolShape.Alkalinity
-        newAlkalinity = PoolSettings.PoolShape.Alkalinity
+        Dim baseAlkalinity As Integer = PoolSettings.PoolShape.Shape
+        newAlkalinity = PoolSettings.PoolShape.Shape
         doseHistory = New Integer(0) {}
-        originalAlkalinity = PoolSettings.PoolShape.Alkalinity
-        originalPh = PoolSettings.PoolShape.Ph
+        originalAlkalinity = PoolSettings.PoolShape.Shape
+        originalPh = PoolSettings.PoolShape.Length
         If reachMinimum Then
             currentPh = basePh
             attempt = 1
@@ -365,13 +365,13 @@ Partial Public Class DosingForm
                     currentPh = currentPh + 0.0001
                     segment = CalculateSegmentAmount(volume, basePh, currentPh, baseAlkalinity)
                     Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
-                    dose = RoundDose(PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio * demand)
-                    If PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).ChemName And PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).ChemName Then
-                        Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.BaseFactor / (PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Strength) / volumeFactor
+                    dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
+                    If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
+                        Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
                         newAlkalinity = baseAlkalinity + alkalinityRise
                     End If
-                    phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.CyanuricAcid, PoolSettings.PoolShape.DissolvedSolids)
-                Loop While currentPh < PoolSettings.Limits.MinPh And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio)
+                    phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                Loop While currentPh < PoolSettings.Limits.MinPh And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
                 count = attempt
                 ReDim Preserve doseHistory(count)
                 doseHistory(count) = dose
@@ -398,13 +398,13 @@ Partial Public Class DosingForm
                         currentPh = currentPh + 0.0001
                         segment = CalculateSegmentAmount(volume, basePh, currentPh, baseAlkalinity)
                         Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
-                        dose = RoundDose(PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio * demand)
-                        If PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).ChemName And PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).ChemName Then
-                            Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.BaseFactor / (PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Strength) / volumeFactor
+                        dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
+                        If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
+                            Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
                             newAlkalinity = baseAlkalinity + alkalinityRise
                         End If
-                        phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.CyanuricAcid, PoolSettings.PoolShape.DissolvedSolids)
-                    Loop While phResult < targetValue And currentPh < PoolSettings.Limits.MaxPh And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.BaseProducts(allowDecimalIncrease).EquivRatio)
+                        phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.CorrectionEnabled, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                    Loop While phResult < targetValue And currentPh < PoolSettings.Limits.MaxPh And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
                     count = attempt
                     ReDim Preserve doseHistory(count)
                     doseHistory(count) = dose

@@ -28,17 +28,17 @@ Partial Public Class DosingForm
                 newPh = CSng(newPh - 0.0001)
                 segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                 ppm = CDec(segment / PoolSettings.TargetChlorine)
-                dose = RoundDose(CDec(PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio * ppm))
+                dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                 ' Converts the rounded product dose back into the alkalinity it removes across the
                 ' pool volume. CInt then rounds this to a whole ppm.
-                alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.Factor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) / volume)
+                alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                 newAlkalinity = CInt(alkalinity - alkalinityDrop)
-                saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.DissolvedSolids, PoolSettings.PoolShape.Cyanuric))
+                saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' A step is recorded only when saturation has come down to the target, or when the
                 ' dose since the last recorded step has reached the cap of volume * 30 *
                 ' EquivRatio. Until then pH keeps dropping by 0.0001. Each recorded step becomes
                 ' the new baseline, so a large total is split into capped portions.
-                If Not (saturation > targetIndex And dose < volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio)) Then
+                If Not (saturation > targetIndex And dose < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)) Then
                     doseCount = stepNo
                     ReDim Preserve doseHistory(doseCount)
                     doseHistory(doseCount) = dose
@@ -67,13 +67,13 @@ Partial Public Class DosingForm
                     newPh = CSng(newPh - 0.0001)
                     segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                     ppm = CDec(segment / PoolSettings.TargetChlorine)
-                    dose = RoundDose(CDec(PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.Factor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) / volume)
+                    dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
+                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
-                    saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.DissolvedSolids, PoolSettings.PoolShape.Cyanuric))
+                    saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Every step at or below MaxPh is recorded. Once pH is under MaxPh, each
                     ' 0.0001 decrement becomes its own dose entry.
-                    If newPh <= PoolSettings.Limits.MaxPh Or dose > volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                    If newPh <= PoolSettings.Limits.MaxPh Or dose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                         doseCount = stepNo
                         ReDim Preserve doseHistory(doseCount)
                         doseHistory(doseCount) = dose
@@ -103,11 +103,11 @@ Partial Public Class DosingForm
                     newPh = CSng(newPh - 0.0001)
                     segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                     ppm = CDec(segment / PoolSettings.TargetChlorine)
-                    dose = RoundDose(CDec(PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.Factor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) / volume)
+                    dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
+                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
-                    saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.DissolvedSolids, PoolSettings.PoolShape.Cyanuric))
-                    If newPh <= PoolSettings.Limits.MinPh Or saturation <= 0 Or dose > volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                    saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    If newPh <= PoolSettings.Limits.MinPh Or saturation <= 0 Or dose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                         doseCount = stepNo
                         ReDim Preserve doseHistory(doseCount)
                         doseHistory(doseCount) = dose
@@ -149,7 +149,7 @@ Partial Public Class DosingForm
         Dim newPh As Single
         Dim saturation As Decimal
         Dim newAlkalinity As Integer
-        Dim currentPh As Single = PoolSettings.PoolShape.Ph
+        Dim currentPh As Single = PoolSettings.PoolShape.Length
         doseCount = 0
         pendingCount = 0
         ReDim pendingDoses(0)
@@ -158,22 +158,22 @@ Partial Public Class DosingForm
         Dim alkalinityDrop As Decimal = 0
         ReDim doseHistory(0)
         newAlkalinity = alkalinity
-        currentPh = PoolSettings.PoolShape.Ph
+        currentPh = PoolSettings.PoolShape.Length
         stepNo = 1
         Do
             ' Alkalinity rises 1 ppm per pass. amount is measured from the last recorded
             ' alkalinity, so each entry covers only the rise since the previous one.
             newAlkalinity = newAlkalinity + 1
             amount = newAlkalinity - alkalinity
-            bufferDose = CInt(volume * PoolSettings.CatalogStore.Buffers(agentIndex).Dosage * amount)
-            phChange = CDec(CSng(CalculatePhAfterDose(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Factor / (PoolSettings.ChemicalProducts(4).Strength / PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
-            phChange = CDec(LimitChange("TAp", phChange, currentPh))
+            bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
+            phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+            phChange = CDec(LimitDose("TAp", phChange, currentPh))
             newPh = currentPh + phChange
-            saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newAlkalinity, PoolSettings.PoolShape.DissolvedSolids, PoolSettings.PoolShape.Cyanuric))
+            saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
             ' A buffer step is recorded once saturation is at least -0.005 or the dose reaches the
             ' cap. The loop stops only when saturation is strictly above -0.005, so a value of
             ' exactly -0.005 records a step and keeps going.
-            If Not (saturation < -0.005 And bufferDose < volume * (30 * PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio)) Then
+            If Not (saturation < -0.005 And bufferDose < volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)) Then
                 doseCount = stepNo
                 ReDim Preserve doseHistory(doseCount)
                 doseHistory(doseCount) = bufferDose
@@ -198,12 +198,12 @@ Partial Public Class DosingForm
         ' Buffering left pH above MaxPh, so a second phase tries more buffer followed by acid.
         ' This runs only when CheckLimits passes; otherwise the result is flagged outOfRange.
         If newPh > PoolSettings.Limits.MaxPh Then
-            If CheckLimits(7D, 6.9D, rowCount) Then
+            If CanApplyPhChange(7D, 6.9D, rowCount) Then
                 carryDose = 0
                 ' A final first-phase buffer dose smaller than one application is carried forward
                 ' and merged into the next buffer entry, so it is not left as a separate small
                 ' dose.
-                If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                     carryDose = doseHistory(doseCount)
                 End If
                 stepNo = 1
@@ -216,9 +216,9 @@ Partial Public Class DosingForm
                         Exit Do
                     End If
                     amount = newAlkalinity - alkalinity
-                    bufferDose = CInt(volume * PoolSettings.CatalogStore.Buffers(agentIndex).Dosage * amount)
-                    phChange = CDec(CSng(CalculatePhAfterDose(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Factor / (PoolSettings.ChemicalProducts(4).Strength / PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
-                    phChange = CDec(LimitChange("TAp", phChange, currentPh))
+                    bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
+                    phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+                    phChange = CDec(LimitDose("TAp", phChange, currentPh))
                     newPh = currentPh + phChange
                     testAlkalinity = newAlkalinity
                     stepAlkalinity = newAlkalinity
@@ -235,17 +235,17 @@ Partial Public Class DosingForm
                         testPh = CDec(testPh - 0.0001)
                         amount = CalculateSegmentAmount(factor, CDec(stepPh), testPh, stepAlkalinity)
                         ppm = CDec(amount / PoolSettings.TargetChlorine)
-                        acidDose = RoundDose(CDec(PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio * ppm))
-                        alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.Factor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) / volume)
+                        acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
+                        alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                         testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
-                        testSaturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(testPh), PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, testAlkalinity, PoolSettings.PoolShape.DissolvedSolids, PoolSettings.PoolShape.Cyanuric))
+                        testSaturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         ' This inner loop tries acid on top of the candidate buffer dose, lowering
                         ' pH by 0.0001 from the buffered pH. A step moves the baseline when
                         ' saturation reaches 0, when pH falls more than 0.1 below MaxPh, or when
                         ' the acid dose passes the cap. Only capped doses and the final dose go
                         ' into labelIndexes.
-                        If testSaturation <= 0 Or testPh < PoolSettings.Limits.MaxPh - 0.1 Or acidDose > volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
-                            If acidDose > volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                        If testSaturation <= 0 Or testPh < PoolSettings.Limits.MaxPh - 0.1 Or acidDose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                            If acidDose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                                 labelCount = labelCount + 1
                                 ReDim Preserve labelIndexes(labelCount)
                                 labelIndexes(labelCount) = acidDose
@@ -272,7 +272,7 @@ Partial Public Class DosingForm
                     ' carried portion, is still under one application's cap. Nothing is recorded
                     ' in that case; alkalinity keeps rising and the buffer keeps growing from the
                     ' last committed level until it fills a portion.
-                    If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                    If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                         Continue Do
                     End If
                     ' A nonzero carry means the last buffer entry from the first phase was under
@@ -324,7 +324,7 @@ Partial Public Class DosingForm
         Dim outOfRange, limitReached As Boolean
         Dim amount, phChange As Decimal
         Dim doseCount, labelCount, pendingCount, acidDose, bufferDose, stepNo As Integer
-        Dim currentPh As Single = PoolSettings.PoolShape.Ph
+        Dim currentPh As Single = PoolSettings.PoolShape.Length
         doseCount = 0
         pendingCount = 0
         ReDim pendingDoses(0)
@@ -339,11 +339,11 @@ Partial Public Class DosingForm
         Dim testSaturation As Decimal
         Dim stepPh As Single
         Dim stepAlkalinity As Integer
-        If CheckLimits(7D, 6.9D, rowCount) Then
+        If CanApplyPhChange(7D, 6.9D, rowCount) Then
             carryDose = 0
             ' doseCount is always 0 here, so no carry is ever taken and every recorded buffer
             ' portion is a new entry.
-            If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+            If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                 carryDose = doseHistory(doseCount)
             End If
             newAlkalinity = alkalinity
@@ -355,9 +355,9 @@ Partial Public Class DosingForm
                     Exit Do
                 End If
                 amount = newAlkalinity - alkalinity
-                bufferDose = CInt(volume * PoolSettings.CatalogStore.Buffers(agentIndex).Dosage * amount)
-                phChange = CDec(CSng(CalculatePhAfterDose(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Factor / (PoolSettings.ChemicalProducts(4).Strength / PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
-                phChange = CDec(LimitChange("TAp", phChange, currentPh))
+                bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
+                phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+                phChange = CDec(LimitDose("TAp", phChange, currentPh))
                 newPh = currentPh + phChange
                 testAlkalinity = newAlkalinity
                 stepAlkalinity = newAlkalinity
@@ -372,15 +372,15 @@ Partial Public Class DosingForm
                     testPh = CDec(testPh - 0.0001)
                     amount = CalculateSegmentAmount(factor, CDec(stepPh), testPh, stepAlkalinity)
                     ppm = CDec(amount / PoolSettings.TargetChlorine)
-                    acidDose = RoundDose(CDec(PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.Factor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) / volume)
+                    acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
+                    alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
-                    testSaturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(testPh), PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, testAlkalinity, PoolSettings.PoolShape.DissolvedSolids, PoolSettings.PoolShape.Cyanuric))
+                    testSaturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Unlike PlanBufferThenAcid, a step here is accepted only when saturation
                     ' reaches 0 or the dose passes the cap. There is no early step at 0.1 below
                     ' MaxPh.
-                    If testSaturation <= 0 Or acidDose > volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
-                        If acidDose > volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                    If testSaturation <= 0 Or acidDose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                        If acidDose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                             labelCount = labelCount + 1
                             ReDim Preserve labelIndexes(labelCount)
                             labelIndexes(labelCount) = acidDose
@@ -405,7 +405,7 @@ Partial Public Class DosingForm
                         End If
                     End If
                 Loop
-                If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.Acids(allowDecimalDecrease).EquivRatio) Then
+                If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                     Continue Do
                 End If
                 If carryDose = 0 Then
@@ -443,18 +443,18 @@ Partial Public Class DosingForm
     Private Function PlanBufferIncrease(ByVal alkalinity As Integer, ByVal increase As Integer, ByVal volume As Decimal, ByVal factor As Decimal) As String
         Dim phChange As Decimal
         Dim portion, portionCount, remainder, reportedDose, totalDose, i As Integer
-        totalDose = CInt(volume * PoolSettings.CatalogStore.Buffers(agentIndex).Dosage * increase)
-        phChange = CDec(CSng(CalculatePhAfterDose(CDec(totalDose / PoolSettings.CurrentAlkalinity.Factor / (PoolSettings.ChemicalProducts(4).Strength / PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio)), CDec(PoolSettings.PoolShape.Ph), factor, PoolSettings.PoolShape.Alkalinity, PoolSettings.PoolShape.Alkalinity + increase)) - PoolSettings.PoolShape.Ph)
-        phChange = CDec(LimitChange("TAp", phChange, PoolSettings.PoolShape.Ph))
+        totalDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * increase)
+        phChange = CDec(CSng(FindTargetLevelBetween(CDec(totalDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(PoolSettings.PoolShape.Length), factor, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape + increase)) - PoolSettings.PoolShape.Length)
+        phChange = CDec(LimitDose("TAp", phChange, PoolSettings.PoolShape.Length))
         ' The predicted pH and alkalinity are written to BackupGeometry; this method does not
         ' write PoolShape.
-        PoolSettings.BackupGeometry.Ph = PoolSettings.PoolShape.Ph + phChange
-        PoolSettings.BackupGeometry.Alkalinity = alkalinity + increase
-        portionCount = CInt(Math.Floor(totalDose / (volume * (30 * PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio))))
-        portion = CInt(volume * (30 * PoolSettings.CatalogStore.Buffers(agentIndex).EquivRatio))
+        PoolSettings.BackupGeometry.Length = PoolSettings.PoolShape.Length + phChange
+        PoolSettings.BackupGeometry.Shape = alkalinity + increase
+        portionCount = CInt(Math.Floor(totalDose / (volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio))))
+        portion = CInt(volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio))
         remainder = totalDose - portionCount * portion
         reportedDose = totalDose
-        SetScrollValues(PoolSettings.BackupGeometry.Ph, PoolSettings.BackupGeometry.Alkalinity)
+        SetScrollValues(PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Shape)
         If remainder <> 0 Then
             portionCount = portionCount + 1
             ReDim doseHistory(portionCount)

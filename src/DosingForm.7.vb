@@ -16,8 +16,8 @@ Partial Public Class DosingForm
             ' before margin reaches 1. When hardness is not below CalciumLow, nothing changes
             ' between passes, so all 20 run unless the backup values are already in range.
             margin += 0.05
-            If PoolSettings.PoolShape.CalciumHardness < PoolSettings.Limits.CalciumLow Then
-                If Not CheckCalciumProduct(PoolSettings.PoolShape.CalciumHardness, PoolSettings.BackupGeometry.CalciumHardness, rowCount) Then
+            If PoolSettings.PoolShape.Depth < PoolSettings.Limits.MinHardness Then
+                If Not CanApplyIntegerAgent(PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, rowCount) Then
                     Me.Cursor = Cursors.Default
                 Else
                     blocked = False
@@ -25,14 +25,14 @@ Partial Public Class DosingForm
                 lowerPh = ph - 0.1
                 ' blocked is cleared when the calcium check passes or this test fails. It is never
                 ' set back to True on later passes.
-                If PoolSettings.PoolShape.Ph > PoolSettings.Limits.PhLow And CheckPhProduct(ph, lowerPh, rowCount) Then
+                If PoolSettings.PoolShape.Length > PoolSettings.Limits.MinPh And CanApplyPhChange(ph, lowerPh, rowCount) Then
                     Me.Cursor = Cursors.Default
                 Else
                     blocked = False
                 End If
 
 
-                level = PoolSettings.PoolShape.CalciumHardness
+                level = PoolSettings.PoolShape.Depth
                 ' Raises hardness one unit at a time until the balance index reaches the pH
                 ' overshoot above PhHigh plus margin, or until CalciumTop. For example, pH 7.9,
                 ' PhHigh 7.6 and margin 0.1 give a target of 0.4.
@@ -40,16 +40,16 @@ Partial Public Class DosingForm
                     If blocked = True Then Exit Do
                     level += 1
 
-                    balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Temperature, level, PoolSettings.PoolShape.Alkalinity, PoolSettings.PoolShape.Cyanuric, PoolSettings.PoolShape.Tds)
-                Loop While balance < 0 + (PoolSettings.PoolShape.Ph - PoolSettings.Limits.PhHigh) + margin And level < PoolSettings.Limits.CalciumTop
+                    balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, level, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                Loop While balance < 0 + (PoolSettings.PoolShape.Length - PoolSettings.Limits.MaxPh) + margin And level < PoolSettings.Limits.MaxHardness
                 If blocked = False Then
-                    splitCount = SplitByEquivalence(PoolSettings.PoolShape.CalciumHardness, level, volume)
-                    PoolSettings.PoolShape.CalciumHardness = level
+                    splitCount = SplitByEquivalence(PoolSettings.PoolShape.Depth, level, volume)
+                    PoolSettings.PoolShape.Depth = level
                 End If
 
-                searchResult = SearchLowerSteps(PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Alkalinity, level, PoolSettings.PoolShape.Cyanuric, reference, volume)
+                searchResult = SearchLowerSteps(PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Shape, level, PoolSettings.PoolShape.Capacity, reference, volume)
             End If
-        Loop Until ((PoolSettings.BackupGeometry.Ph >= PoolSettings.Limits.PhLow) And (PoolSettings.BackupGeometry.Ph <= PoolSettings.Limits.PhHigh) And (PoolSettings.BackupGeometry.Alkalinity >= PoolSettings.Limits.AlkalinityLow) And (PoolSettings.BackupGeometry.CalciumHardness <= PoolSettings.Limits.CalciumHigh)) Or margin >= 1
+        Loop Until ((PoolSettings.BackupGeometry.Length >= PoolSettings.Limits.MinPh) And (PoolSettings.BackupGeometry.Length <= PoolSettings.Limits.MaxPh) And (PoolSettings.BackupGeometry.Shape >= PoolSettings.Limits.MinAlkalinity) And (PoolSettings.BackupGeometry.Depth <= PoolSettings.Limits.MaxHardness)) Or margin >= 1
         ' The leading number is the field count including itself: 5 here, for the count, margin,
         ' splitCount, searchResult and level.
         Return "5|" + margin.ToString + "|" + splitCount.ToString + "|" + searchResult.ToString + "|" + level.ToString
@@ -77,16 +77,16 @@ Partial Public Class DosingForm
             newPh -= 0.0001
             amount = CalculateSegmentAmount(reference, ph, newPh, level)
             acidAmount = amount / PoolSettings.TargetChlorine
-            acidDose = RoundDose(PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio * acidAmount)
+            acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
             ' Converts the acid dose into the alkalinity it removes per unit volume. newLevel is
             ' an Integer, so level minus drop is rounded to a whole unit.
-            drop = acidDose / PoolSettings.FlowCurveSettings.AcidFactor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) / volume
+            drop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
             newLevel = level - drop
-            balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, newPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, newLevel, PoolSettings.PoolShape.Cyanuric, PoolSettings.PoolShape.Tds)
+            balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             ' A step is recorded once the balance index reaches zero or the dose reaches the cap
             ' of 30 times EquivRatio per volume unit. For example, volume 40 and ratio 1 give a
             ' cap of 1200.
-            If Not (balance > 0 And acidDose < CSng(volume) * (30 * PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio)) Then
+            If Not (balance > 0 And acidDose < CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)) Then
                 lastIndex = stepCount
                 ReDim Preserve doseHistory(lastIndex)
                 doseHistory(lastIndex) = acidDose
@@ -94,7 +94,7 @@ Partial Public Class DosingForm
                 level = newLevel
                 ' Stops only when the balance is at or below zero without pH falling below PhLow.
                 ' Otherwise it keeps going, up to 20 recorded steps.
-                If balance <= 0 And newPh >= PoolSettings.Limits.PhLow Then
+                If balance <= 0 And newPh >= PoolSettings.Limits.MinPh Then
                     SetScrollValues(newPh, newLevel)
                     Exit Do
                 End If
@@ -113,7 +113,7 @@ Partial Public Class DosingForm
         Dim level As Integer = 0
         ' A product for a 10-unit rise is required. Without one, blocked stays True and the result
         ' reports the current hardness with no steps.
-        If Not CheckCalciumProduct(PoolSettings.PoolShape.CalciumHardness, PoolSettings.PoolShape.CalciumHardness + 10, rowCount) Then
+        If Not CanApplyIntegerAgent(PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Depth + 10, rowCount) Then
             Me.Cursor = Cursors.Default
             blocked = True
         Else
@@ -122,22 +122,22 @@ Partial Public Class DosingForm
 
         stepSize = 1
         splitCount = 0
-        level = PoolSettings.PoolShape.CalciumHardness
+        level = PoolSettings.PoolShape.Depth
         ' The loop condition reads the backup pH, which nothing in this method changes after here,
         ' so the backup must be seeded with the current pH and alkalinity before the first pass.
-        PoolSettings.BackupGeometry.Ph = PoolSettings.PoolShape.Ph
-        PoolSettings.BackupGeometry.Alkalinity = PoolSettings.PoolShape.Alkalinity
+        PoolSettings.BackupGeometry.Length = PoolSettings.PoolShape.Length
+        PoolSettings.BackupGeometry.Shape = PoolSettings.PoolShape.Shape
         Dim balance As Decimal
         If blocked = False Then
             Do
                 level += stepSize
-                balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Temperature, level, PoolSettings.PoolShape.Alkalinity, PoolSettings.PoolShape.Cyanuric, PoolSettings.PoolShape.Tds)
-                If blocked = False Then splitCount = SplitByEquivalence(PoolSettings.PoolShape.CalciumHardness, level, volume)
-                searchResult = SearchLowerSteps(PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Alkalinity, level, PoolSettings.PoolShape.Cyanuric, reference, volume)
+                balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, level, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                If blocked = False Then splitCount = SplitByEquivalence(PoolSettings.PoolShape.Depth, level, volume)
+                searchResult = SearchLowerSteps(PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Shape, level, PoolSettings.PoolShape.Capacity, reference, volume)
                 ' Balance is recomputed from the backup pH and alkalinity, and this value, not the
                 ' one above, is the one returned.
-                balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, PoolSettings.BackupGeometry.Ph, PoolSettings.PoolShape.Temperature, level, PoolSettings.BackupGeometry.Alkalinity, PoolSettings.PoolShape.Cyanuric, PoolSettings.PoolShape.Tds)
-            Loop While level < maxLevel And PoolSettings.BackupGeometry.Ph > PoolSettings.Limits.PhHigh
+                balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, PoolSettings.BackupGeometry.Length, PoolSettings.PoolShape.Width, level, PoolSettings.BackupGeometry.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+            Loop While level < maxLevel And PoolSettings.BackupGeometry.Length > PoolSettings.Limits.MaxPh
         End If
         Return "6|" + blocked.ToString & "|" + balance.ToString + "|" + level.ToString + "|" + splitCount.ToString + "|" + searchResult.ToString
     End Function
@@ -151,12 +151,12 @@ Partial Public Class DosingForm
         Dim limitReached As Boolean = False
         ' Both the alkalinity and pH products must exist. If either is missing, dosing is skipped
         ' and the fallback result reports the limit as reached with zero acid fields.
-        If Not CheckAlkalinityProduct(PoolSettings.PoolShape.Alkalinity, PoolSettings.PoolShape.Alkalinity + 10, rowCount) Then
+        If Not CanApplyAlkalinityChange(PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape + 10, rowCount) Then
             Me.Cursor = Cursors.Default
         Else
             noAlkalinityProduct = False
         End If
-        If Not CheckPhProduct(PoolSettings.PoolShape.Ph, PoolSettings.PoolShape.Ph - 0.1, rowCount) Then
+        If Not CanApplyPhChange(PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Length - 0.1, rowCount) Then
             Me.Cursor = Cursors.Default
         Else
             noPhProduct = False
@@ -167,11 +167,11 @@ Partial Public Class DosingForm
         Dim acidDose As Integer
         Dim dose As Integer
         Dim stepCount As Integer
-        Dim level As Integer = PoolSettings.PoolShape.Alkalinity
+        Dim level As Integer = PoolSettings.PoolShape.Shape
         Dim currentPh As Single
         Dim alkalinityDrop As Decimal
-        PoolSettings.BackupGeometry.Ph = PoolSettings.PoolShape.Ph
-        PoolSettings.BackupGeometry.Alkalinity = PoolSettings.PoolShape.Alkalinity
+        PoolSettings.BackupGeometry.Length = PoolSettings.PoolShape.Length
+        PoolSettings.BackupGeometry.Shape = PoolSettings.PoolShape.Shape
         Dim acidAmount As Decimal
         Dim merged As Boolean
         Dim innerSteps As Integer
@@ -181,26 +181,26 @@ Partial Public Class DosingForm
         Dim stepLevel As Integer
         If Not (noAlkalinityProduct) And Not (noPhProduct) Then
             level = startLevel
-            currentPh = PoolSettings.PoolShape.Ph
+            currentPh = PoolSettings.PoolShape.Length
             merged = False
             ' Dosing runs only when pH starts above PhHigh. Otherwise the result returns
             ' startLevel and the given pH unchanged.
-            If ph > PoolSettings.Limits.PhHigh Then
+            If ph > PoolSettings.Limits.MaxPh Then
                 carriedDose = 0
-                If historyIndex > 0 AndAlso doseHistory(historyIndex) < CSng(volume) * (30 * PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).EquivRatio) Then carriedDose = doseHistory(historyIndex)
+                If historyIndex > 0 AndAlso doseHistory(historyIndex) < CSng(volume) * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio) Then carriedDose = doseHistory(historyIndex)
                 stepCount = 1
                 Do
                     level += 1
-                    If level > PoolSettings.Limits.AlkalinityHigh Then
+                    If level > PoolSettings.Limits.MaxAlkalinity Then
                         limitReached = True
                         Exit Do
                     End If
                     amount = level - startLevel
-                    dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).Dosage * amount
+                    dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount
                     ' The pH change is predicted from startLevel, so amount and dose cover
                     ' everything since the last recorded step, not a single unit.
-                    phChange = CSng(CalculatePhAfterDose(dose / PoolSettings.CurrentAlkalinity.AlkalinityFactor / (PoolSettings.ChemicalProducts(4).Strength / PoolSettings.CatalogStore.AlkalinityProducts(agentIndex).EquivRatio), currentPh, reference, startLevel, level) - currentPh)
-                    phChange = AdjustPhChange("TAp", phChange, currentPh)
+                    phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio), currentPh, reference, startLevel, level) - currentPh)
+                    phChange = LimitDose("TAp", phChange, currentPh)
                     ph = currentPh + phChange
                     acidLevel = level
                     stepLevel = level
@@ -219,19 +219,19 @@ Partial Public Class DosingForm
                         acidPh -= 0.0001
                         amount = CalculateSegmentAmount(reference, stepPh, acidPh, stepLevel)
                         acidAmount = amount / PoolSettings.TargetChlorine
-                        acidDose = RoundDose(PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio * acidAmount)
-                        alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.AcidFactor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) / volume
+                        acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
+                        alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
                         acidLevel = stepLevel - alkalinityDrop
-                        balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, CSng(acidPh), PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, acidLevel, PoolSettings.PoolShape.Cyanuric, PoolSettings.PoolShape.Tds)
-                        If balance <= 0 Or CDbl(acidPh) < CDbl(PoolSettings.Limits.PhHigh) - 0.1 Or acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) Then
-                            If acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) Then
+                        balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, CSng(acidPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, acidLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                        If balance <= 0 Or CDbl(acidPh) < CDbl(PoolSettings.Limits.MaxPh) - 0.1 Or acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                            If acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                                 ' labelIndexes collects over-cap acid doses and the closing dose.
                                 ' Index 0 is unused.
                                 labelIndex += 1
                                 ReDim Preserve labelIndexes(labelIndex)
                                 labelIndexes(labelIndex) = acidDose
                             End If
-                            If balance <= 0 And acidPh < PoolSettings.Limits.PhHigh Then
+                            If balance <= 0 And acidPh < PoolSettings.Limits.MaxPh Then
                                 labelIndex += 1
                                 ReDim Preserve labelIndexes(labelIndex)
                                 labelIndexes(labelIndex) = acidDose
@@ -249,7 +249,7 @@ Partial Public Class DosingForm
                         End If
                     Loop
 
-                    If dose + carriedDose >= CSng(volume) * (30 * PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) Then
+                    If dose + carriedDose >= CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
 samenvoegen:
                         ' A carried dose means the last history slot is still open, so it is
                         ' overwritten with the sum instead of a new slot being added.
@@ -264,7 +264,7 @@ samenvoegen:
                         currentPh = ph
                         ' The next step's dose and pH change are measured from here.
                         startLevel = level
-                        If balance <= 0 And acidPh < PoolSettings.Limits.PhHigh Then
+                        If balance <= 0 And acidPh < PoolSettings.Limits.MaxPh Then
                             SetScrollValues(acidPh, acidLevel)
                             Exit Do
                         End If
@@ -289,31 +289,31 @@ samenvoegen:
         Dim dose As Integer
         Dim newPh As Single
         Dim level As Integer
-        level = PoolSettings.PoolShape.Alkalinity
+        level = PoolSettings.PoolShape.Shape
         newPh = ph
         Dim carriedDose As Integer
-        If newPh > CSng(PoolSettings.Limits.PhLow) Then
+        If newPh > CSng(PoolSettings.Limits.MinPh) Then
 
             carriedDose = 0
-            If historyIndex > 0 AndAlso doseHistory(historyIndex) < CSng(volume) * (30 * PoolSettings.CatalogStore.TaReducers(allowChemDecrease).EquivRatio) Then carriedDose = doseHistory(historyIndex)
+            If historyIndex > 0 AndAlso doseHistory(historyIndex) < CSng(volume) * (30 * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio) Then carriedDose = doseHistory(historyIndex)
 
             stepCount = 1
             Do
                 level -= 1
-                If level < PoolSettings.Limits.AlkalinityLow Or newPh < CSng(PoolSettings.Limits.PhLow) Then
+                If level < PoolSettings.Limits.MinAlkalinity Or newPh < CSng(PoolSettings.Limits.MinPh) Then
                     limitReached = True
                     Exit Do
                 End If
                 ' level starts at the pool's current alkalinity, while amount is measured from
                 ' startLevel, which moves to the last recorded level.
                 amount = startLevel - level
-                dose = CSng(volume) * PoolSettings.CatalogStore.TaReducers(allowChemDecrease).Dosage * amount
-                phChange = CSng(CalculatePhAfterDose(dose / PoolSettings.CurrentAlkalinity.AlkalinityFactor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.TaReducers(allowChemDecrease).EquivRatio), ph, reference, startLevel, level) - ph)
+                dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).Dosage * amount
+                phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio), ph, reference, startLevel, level) - ph)
                 newPh = ph + phChange
-                balance = CSng(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, newPh, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CalciumHardness, level, PoolSettings.PoolShape.Cyanuric, PoolSettings.PoolShape.Tds))
+                balance = CSng(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCyaCorrection, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, level, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' This search stops at a balance of 0.005 or below, slightly above the zero used
                 ' by the pH and calcium searches.
-                If Not (CDbl(balance) > 0.005 And dose + carriedDose < CSng(volume) * (30 * PoolSettings.CatalogStore.TaReducers(allowChemDecrease).EquivRatio)) Then
+                If Not (CDbl(balance) > 0.005 And dose + carriedDose < CSng(volume) * (30 * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)) Then
                     If carriedDose = 0 Then
                         historyIndex += 1
                         ReDim Preserve doseHistory(historyIndex)
@@ -332,7 +332,7 @@ samenvoegen:
         End If
         ' Ending above AlkalinityHigh or PhHigh also counts as a limit, and in that case the
         ' scroll values are left unchanged.
-        If level > PoolSettings.Limits.AlkalinityHigh Or newPh > CSng(PoolSettings.Limits.PhHigh) Then limitReached = True
+        If level > PoolSettings.Limits.MaxAlkalinity Or newPh > CSng(PoolSettings.Limits.MaxPh) Then limitReached = True
         If limitReached = False Then SetScrollValues(newPh, level)
         Return "5|" + limitReached.ToString + "|" + level.ToString + "|" + newPh.ToString + "|" + historyIndex.ToString
 
@@ -355,14 +355,14 @@ samenvoegen:
             toPh -= 0.01
             amount = CalculateSegmentAmount(reference, fromPh, toPh, stepLevel)
             ' acidAmount is an Integer here, so the segment amount is rounded to a whole number
-            ' before RoundDose.
+            ' before RoundToUnits.
             acidAmount = amount / PoolSettings.TargetChlorine
 
-            acidDose = RoundDose(PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio * acidAmount)
+            acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
 
             ' pH moves in 0.01 segments, each measured from the last recorded pH. A segment is
             ' taken when it reaches targetPh or its dose reaches the cap.
-            If Not (toPh > targetPh And acidDose < volume * (30 * PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio)) Then
+            If Not (toPh > targetPh And acidDose < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)) Then
                 totalDose += acidDose
 
                 fromPh = toPh
@@ -376,15 +376,15 @@ samenvoegen:
         Loop
         ' The summed acid is converted into one alkalinity drop, rounded to an Integer before it
         ' is subtracted.
-        drop = totalDose / PoolSettings.FlowCurveSettings.AcidFactor * (PoolSettings.ChemicalProducts(10).Strength / PoolSettings.CatalogStore.AcidProducts(allowDecimalDecrease).EquivRatio) / volume
+        drop = totalDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
         Return level - drop
     End Function
     Private Function RestoreStabilizer(ByVal volume As Decimal) As String
         Dim added As Boolean = False
-        If CheckProduct(10, 20, 0) And PoolSettings.BackupGeometry.Cyanuric > PoolSettings.PoolShape.Cyanuric Then
+        If CanApplyAlternateAgent(10, 20, 0) And PoolSettings.BackupGeometry.Capacity > PoolSettings.PoolShape.Capacity Then
             ' For example, volume 50, a stabilizer gap of 10 and dosage 2 give 1000, stored as an
             ' Integer.
-            Dim dose As Integer = volume * (PoolSettings.BackupGeometry.Cyanuric - PoolSettings.PoolShape.Cyanuric) * PoolSettings.CatalogStore.StabilizerProducts(allowAlternateIncrease).Dosage
+            Dim dose As Integer = volume * (PoolSettings.BackupGeometry.Capacity - PoolSettings.PoolShape.Capacity) * PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).Dosage
             ' Replaces the whole history with a single entry at index 1.
             ReDim doseHistory(1)
             doseHistory(1) = dose

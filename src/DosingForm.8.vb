@@ -35,28 +35,28 @@ Partial Public Class DosingForm
         ' below change PoolShape directly, because CalculatePhCorrected reads its inputs from
         ' there. The snapshots restore those values at the end, and also when a lowering plan is
         ' rejected.
-        x = PoolSettings.PoolShape.CaHardness
-        y = PoolSettings.PoolShape.PH
-        z = PoolSettings.PoolShape.TotalAlkalinity
+        x = PoolSettings.PoolShape.Depth
+        y = PoolSettings.PoolShape.Length
+        z = PoolSettings.PoolShape.Shape
 
         '------choose the products to use for each adjustment
-        allowIntegerIncrease = FindHardnessProduct(100, 110)
-        allowDecimalIncrease = FindPhProduct(7D, 7.2D)
-        allowDecimalDecrease = FindPhProduct(7D, 6.8D)
-        agentIndex = FindAlkalinityProduct(100, 110)
-        allowChemDecrease = FindAlkalinityProduct(100, 90)
-        allowAlternateIncrease = FindIcaProduct(10, 20)
+        allowIntegerIncrease = FindIntegerAgentBrand(100, 110)
+        allowDecimalIncrease = FindPhBrand(7D, 7.2D)
+        allowDecimalDecrease = FindPhBrand(7D, 6.8D)
+        agentIndex = FindAlkalinityBrand(100, 110)
+        allowChemDecrease = FindAlkalinityBrand(100, 90)
+        allowAlternateIncrease = FindAlternateAgentBrand(10, 20)
 
         ' Manual mode doses toward the targets set on the scrollbars. Automatic mode works out its
         ' own targets from the corrected pH value.
-        If App.Forms.ChemicalListForm.radManual.Checked Then
+        If App.Forms.PoolChemistryForm.radManual.Checked Then
             ' If no ICA product can make the rise, the target is set back to the current value so
             ' the dosing block below is skipped. This first message assigns dosageUnit and
             ' correctionMode, and the later ones append to them.
-            If PoolSettings.BackupGeometry.Ica - PoolSettings.PoolShape.Ica > 0 Then
-                If Not CanDoseIca(PoolSettings.PoolShape.Ica, PoolSettings.BackupGeometry.Ica, rowCount) Then
+            If PoolSettings.BackupGeometry.Capacity - PoolSettings.PoolShape.Capacity > 0 Then
+                If Not CanApplyAlternateAgent(PoolSettings.PoolShape.Capacity, PoolSettings.BackupGeometry.Capacity, rowCount) Then
                     Me.Cursor = Cursors.Default
-                    PoolSettings.BackupGeometry.Ica = PoolSettings.PoolShape.Ica
+                    PoolSettings.BackupGeometry.Capacity = PoolSettings.PoolShape.Capacity
                     dosageUnit = "NO CA product!" & vbCrLf
                     correctionMode = Utilities.GetLocalizedString("T1367") & vbCrLf
                 End If
@@ -64,42 +64,42 @@ Partial Public Class DosingForm
 
             ' ICA is always given as one bolus. doseHistory is used from index 1, and its slot 0
             ' stays unused.
-            If PoolSettings.BackupGeometry.Ica > PoolSettings.PoolShape.Ica Then
+            If PoolSettings.BackupGeometry.Capacity > PoolSettings.PoolShape.Capacity Then
                 ReDim doseHistory(0)
                 m = 0
-                PossibleBlend = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2)
+                PossibleBlend = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
                 ' Example: volume 40, ICA 10 to 20 and IcaFactor 1.5 give 600. CInt rounds halves
                 ' to the nearest even number.
-                CAinDepth = CInt((PossibleBlend * (PoolSettings.BackupGeometry.Ica - PoolSettings.PoolShape.Ica)) * PoolSettings.FlowCurveSettings.IcaFactor)
+                CAinDepth = CInt((PossibleBlend * (PoolSettings.BackupGeometry.Capacity - PoolSettings.PoolShape.Capacity)) * PoolSettings.FlowCurveSettings.FlowAt5)
                 m = 1
                 ReDim Preserve doseHistory(m)
                 doseHistory(m) = CAinDepth
                 rowCount = rowCount + 1
                 ' Each product row is added only after the list has grown by one, so rowCount
-                ' stays equal to its upper bound. Every AddProductRow below follows the same
+                ' stays equal to its upper bound. Every BuildDosageInstructions below follows the same
                 ' pattern.
                 ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                AddProductRow("CAp", PoolSettings.CatalogStore.IcaProducts(allowAlternateIncrease).BrandName, PoolSettings.PoolShape.Ica, PoolSettings.BackupGeometry.Ica, 0, 0, m, 0, False)
+                BuildDosageInstructions("CAp", PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).BrandName, PoolSettings.PoolShape.Capacity, PoolSettings.BackupGeometry.Capacity, 0, 0, m, 0, False)
             End If
 
-            If PoolSettings.BackupGeometry.CaHardness - PoolSettings.PoolShape.CaHardness > 0 Then
-                If Not CanDoseHardness(PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, rowCount) Then
+            If PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth > 0 Then
+                If Not CanApplyIntegerAgent(PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, rowCount) Then
                     Me.Cursor = Cursors.Default
-                    PoolSettings.BackupGeometry.CaHardness = PoolSettings.PoolShape.CaHardness
+                    PoolSettings.BackupGeometry.Depth = PoolSettings.PoolShape.Depth
                     dosageUnit = dosageUnit & "NO CH plus!" & vbCrLf
                     correctionMode = correctionMode & Utilities.GetLocalizedString("T1368") & vbCrLf
                 End If
             End If
-            If PoolSettings.BackupGeometry.CaHardness > PoolSettings.PoolShape.CaHardness Then
+            If PoolSettings.BackupGeometry.Depth > PoolSettings.PoolShape.Depth Then
                 ReDim doseHistory(0)
                 l = 0
-                PossibleBlend = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2)
-                AddCaHbolus = CInt(PossibleBlend * (PoolSettings.BackupGeometry.CaHardness - PoolSettings.PoolShape.CaHardness) * (PoolSettings.FlowCurveSettings.HardnessFactor * PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).EquivRatio))
+                PossibleBlend = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
+                AddCaHbolus = CInt(PossibleBlend * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth) * (PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio))
                 EquiAmmOut = AddCaHbolus / PossibleBlend
                 ' The limit simplifies to 30 * HardnessFactor per unit volume, because EquivRatio
                 ' cancels. It is the existing 30 g/m3 single-dose rule expressed in product
                 ' amount.
-                If EquiAmmOut <= 30 * PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.HardnessFactor) Then
+                If EquiAmmOut <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4) Then
                     l = 1
                     ReDim Preserve doseHistory(l)
                     doseHistory(l) = AddCaHbolus
@@ -107,7 +107,7 @@ Partial Public Class DosingForm
                     ' This is the largest single hardness dose. Example: volume 50, HardnessFactor
                     ' 2 gives intres 3000. A total of 7000 is then recorded as 3000, 3000 and
                     ' 1000, leaving l = 3.
-                    intres = CInt(PossibleBlend * (30 * PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.HardnessFactor))
+                    intres = CInt(PossibleBlend * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4))
                     subst = AddCaHbolus
                     Do
                         l = l + 1
@@ -123,37 +123,37 @@ Partial Public Class DosingForm
                 End If
                 rowCount = rowCount + 1
                 ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, l, 0, False)
+                BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, l, 0, False)
             End If
 
             ' This check runs even when alkalinity is unchanged. On failure, the target is pulled
             ' back to the measured value in whichever direction was asked for.
-            If Not CanDoseAlkalinity(PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, rowCount) Then
+            If Not CanApplyAlkalinityChange(PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, rowCount) Then
                 Me.Cursor = Cursors.Default
                 PoolSettings.IsRunning = False
-                If PoolSettings.BackupGeometry.TotalAlkalinity > PoolSettings.PoolShape.TotalAlkalinity Then
-                    PoolSettings.BackupGeometry.TotalAlkalinity = PoolSettings.PoolShape.TotalAlkalinity
+                If PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape Then
+                    PoolSettings.BackupGeometry.Shape = PoolSettings.PoolShape.Shape
                     dosageUnit = dosageUnit & "NO TA plus!" & vbCrLf
                     correctionMode = correctionMode & Utilities.GetLocalizedString("T1369") & vbCrLf
-                ElseIf PoolSettings.BackupGeometry.TotalAlkalinity < PoolSettings.PoolShape.TotalAlkalinity Then
-                    PoolSettings.BackupGeometry.TotalAlkalinity = PoolSettings.PoolShape.TotalAlkalinity
+                ElseIf PoolSettings.BackupGeometry.Shape < PoolSettings.PoolShape.Shape Then
+                    PoolSettings.BackupGeometry.Shape = PoolSettings.PoolShape.Shape
                     dosageUnit = dosageUnit & "NO TA minus!" & vbCrLf
                     correctionMode = correctionMode & Utilities.GetLocalizedString("T1370") & vbCrLf
                 End If
             End If
 
-            BlendDepthTA = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2)
+            BlendDepthTA = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
             stepIndex = 0
             ReDim doseHistory(0)
-            ExVolMatuAsh = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 4)
+            ExVolMatuAsh = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 4)
             ' Alkalinity is dosed only when the target differs and the alkalinity scrollbar is
             ' enabled.
-            If PoolSettings.PoolShape.TotalAlkalinity <> PoolSettings.BackupGeometry.TotalAlkalinity AndAlso App.Forms.ChemicalListForm.hscTotAlk.Enabled Then
+            If PoolSettings.PoolShape.Shape <> PoolSettings.BackupGeometry.Shape AndAlso App.Forms.PoolChemistryForm.hscTotAlk.Enabled Then
                 TA_Targetset = False
-                If PoolSettings.PoolShape.TotalAlkalinity < PoolSettings.BackupGeometry.TotalAlkalinity Then
-                    startValue = PoolSettings.PoolShape.TotalAlkalinity
+                If PoolSettings.PoolShape.Shape < PoolSettings.BackupGeometry.Shape Then
+                    startValue = PoolSettings.PoolShape.Shape
                     newTA = startValue
-                    newPhStep = PoolSettings.PoolShape.PH
+                    newPhStep = PoolSettings.PoolShape.Length
                     stepIndex = 1
                     ' Alkalinity is walked one unit per pass. The dose e covers only the units
                     ' added since the last recorded bolus, so each bolus is sized on its own. If
@@ -162,17 +162,17 @@ Partial Public Class DosingForm
                     Do
                         newTA = newTA + 1
                         e = newTA - startValue
-                        doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).Dosage * e)
+                        doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * e)
                         ' The pH effect is computed from the pH at the start of the current bolus
                         ' (newPhStep) over the whole bolus, not from the previous one-unit step.
-                        o = CalculatePhAfterAlkalinity(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Divisor / (PoolSettings.ChemicalProducts(4).Equivalence / PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
-                        o = CDec(LimitPhStep("TAp", o, CSng(newPhStep)))
+                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
+                        o = CDec(LimitDose("TAp", o, CSng(newPhStep)))
                         newPH = newPhStep + o
                         ' A bolus is closed when the target is reached or when its dose hits the
                         ' per-dose cap. Example: volume 50, EquivRatio 1 and Dosage 75 per unit
                         ' give a cap of 1500. That cap is reached at e = 20, so a rise of 50
                         ' splits into 20 + 20 + 10.
-                        If Not (newTA < PoolSettings.BackupGeometry.TotalAlkalinity And doseAmount < BlendDepthTA * (30 * PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).EquivRatio)) Then
+                        If Not (newTA < PoolSettings.BackupGeometry.Shape And doseAmount < BlendDepthTA * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)) Then
                             'no single dose may exceed 30 g/m3
                             bolusIndex = stepIndex
                             ReDim Preserve doseHistory(bolusIndex)
@@ -182,7 +182,7 @@ Partial Public Class DosingForm
                             ' values.
                             newPhStep = newPH
                             startValue = newTA
-                            If newTA >= PoolSettings.BackupGeometry.TotalAlkalinity Then
+                            If newTA >= PoolSettings.BackupGeometry.Shape Then
                                 TA_Targetset = True
                                 Exit Do
                             Else
@@ -192,25 +192,25 @@ Partial Public Class DosingForm
                     Loop Until stepIndex > 20
                     rowCount = rowCount + 1
                     ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                    AddProductRow("TAp", PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).BrandName, PoolSettings.PoolShape.TotalAlkalinity, newTA, PoolSettings.PoolShape.PH, newPH, bolusIndex, 0, False)
-                ElseIf PoolSettings.PoolShape.TotalAlkalinity > PoolSettings.BackupGeometry.TotalAlkalinity Then
-                    startValue = PoolSettings.PoolShape.TotalAlkalinity
+                    BuildDosageInstructions("TAp", PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName, PoolSettings.PoolShape.Shape, newTA, PoolSettings.PoolShape.Length, newPH, bolusIndex, 0, False)
+                ElseIf PoolSettings.PoolShape.Shape > PoolSettings.BackupGeometry.Shape Then
+                    startValue = PoolSettings.PoolShape.Shape
                     newTA = startValue
-                    newPhStep = PoolSettings.PoolShape.PH
+                    newPhStep = PoolSettings.PoolShape.Length
                     stepIndex = 1
                     Do
                         newTA = newTA - 1
                         e = startValue - newTA
-                        doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityMinusProducts(allowChemDecrease).Dosage * e)
-                        o = CalculatePhAfterAlkalinity(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Divisor * (PoolSettings.ChemicalProducts(10).Equivalence / PoolSettings.CatalogStore.AlkalinityMinusProducts(allowChemDecrease).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
+                        doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).Dosage * e)
+                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
                         newPH = newPhStep + o
-                        If Not (newTA > PoolSettings.BackupGeometry.TotalAlkalinity And doseAmount < BlendDepthTA * (30 * PoolSettings.CatalogStore.AlkalinityMinusProducts(allowChemDecrease).EquivRatio)) Then
+                        If Not (newTA > PoolSettings.BackupGeometry.Shape And doseAmount < BlendDepthTA * (30 * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)) Then
                             bolusIndex = stepIndex
                             ReDim Preserve doseHistory(bolusIndex)
                             doseHistory(bolusIndex) = doseAmount
                             newPhStep = newPH
                             startValue = newTA
-                            If newTA <= PoolSettings.BackupGeometry.TotalAlkalinity Then
+                            If newTA <= PoolSettings.BackupGeometry.Shape Then
                                 TA_Targetset = True
                                 Exit Do
                             Else
@@ -220,7 +220,7 @@ Partial Public Class DosingForm
                     Loop Until stepIndex > 20
                     rowCount = rowCount + 1
                     ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                    AddProductRow("TAm", PoolSettings.CatalogStore.AlkalinityMinusProducts(allowChemDecrease).BrandName, PoolSettings.PoolShape.TotalAlkalinity, newTA, PoolSettings.PoolShape.PH, newPH, bolusIndex, 0, False)
+                    BuildDosageInstructions("TAm", PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).BrandName, PoolSettings.PoolShape.Shape, newTA, PoolSettings.PoolShape.Length, newPH, bolusIndex, 0, False)
                 End If
 
                 ' The scrollbars follow the result only when the alkalinity target was actually
@@ -229,28 +229,28 @@ Partial Public Class DosingForm
             End If
 
             ''''' pH High/Low
-            If PoolSettings.PoolShape.PH <> PoolSettings.BackupGeometry.PH AndAlso App.Forms.ChemicalListForm.hscpH.Enabled Then
+            If PoolSettings.PoolShape.Length <> PoolSettings.BackupGeometry.Length AndAlso App.Forms.PoolChemistryForm.hscpH.Enabled Then
                 'bolus size checks
-                If Not CanDosePh(CDec(PoolSettings.PoolShape.PH), CDec(PoolSettings.BackupGeometry.PH), rowCount) Then
+                If Not CanApplyPhChange(CDec(PoolSettings.PoolShape.Length), CDec(PoolSettings.BackupGeometry.Length), rowCount) Then
                     Me.Cursor = Cursors.Default
                     PoolSettings.IsRunning = False
-                    If PoolSettings.BackupGeometry.PH > PoolSettings.PoolShape.PH Then
-                        PoolSettings.BackupGeometry.PH = PoolSettings.PoolShape.PH
+                    If PoolSettings.BackupGeometry.Length > PoolSettings.PoolShape.Length Then
+                        PoolSettings.BackupGeometry.Length = PoolSettings.PoolShape.Length
                         dosageUnit = dosageUnit & "NO pH plus!" & vbCrLf
                         correctionMode = correctionMode & Utilities.GetLocalizedString("T1371") & vbCrLf
-                    ElseIf PoolSettings.BackupGeometry.PH < PoolSettings.PoolShape.PH Then
-                        PoolSettings.BackupGeometry.PH = PoolSettings.PoolShape.PH
+                    ElseIf PoolSettings.BackupGeometry.Length < PoolSettings.PoolShape.Length Then
+                        PoolSettings.BackupGeometry.Length = PoolSettings.PoolShape.Length
                         dosageUnit = dosageUnit & "NO pH minus!" & vbCrLf
                         correctionMode = correctionMode & Utilities.GetLocalizedString("T1372") & vbCrLf
                     End If
                 End If 'end pH OK checks
 
-                ExVolCaClear = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 4)
-                ExVolCaDis = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2)
-                If PoolSettings.PoolShape.PH < PoolSettings.BackupGeometry.PH Then
-                    newPhStep = PoolSettings.PoolShape.PH
+                ExVolCaClear = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 4)
+                ExVolCaDis = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
+                If PoolSettings.PoolShape.Length < PoolSettings.BackupGeometry.Length Then
+                    newPhStep = PoolSettings.PoolShape.Length
                     newPH = newPhStep
-                    startValue = PoolSettings.PoolShape.TotalAlkalinity
+                    startValue = PoolSettings.PoolShape.Shape
                     stepIndex = 1
                     Do
                         ' pH advances in fixed 0.01 steps, so the loop stops on the first step at
@@ -262,15 +262,15 @@ Partial Public Class DosingForm
                         ' bolus.
                         e = CalculateSegmentAmount(ExVolCaClear, newPhStep, newPH, startValue)
                         delta_pHmoles = e / PoolSettings.TargetAlkalinity
-                        VolOneEqBolus = RoundDose(CDec(PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).EquivRatio * CSng(delta_pHmoles)))
+                        VolOneEqBolus = RoundToUnits(CDec(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * CSng(delta_pHmoles)))
                         checkdecA = newPH - newPhStep
-                        o = CDec(LimitPhStep("pHp", checkdecA, CSng(newPhStep)))
+                        o = CDec(LimitDose("pHp", checkdecA, CSng(newPhStep)))
                         ' The whole run stops when the next 0.01 pH step exceeds what LimitPhStep
                         ' allows for the pH-plus product. The message goes into the Symbol of the
                         ' last row added. Exiting here also skips the BackupGeometry re-read and
                         ' the report at the end.
                         If checkdecA > o Then
-                            PoolSettings.ProductDetailList(rowCount).Symbol = Utilities.GetLocalizedString("T1408", "|1", Format(PoolSettings.BackupGeometry.PH, "0.00"), "|2", PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).BrandName)
+                            PoolSettings.ProductDetailList(rowCount).Symbol = Utilities.GetLocalizedString("T1408", "|1", Format(PoolSettings.BackupGeometry.Length, "0.00"), "|2", PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).BrandName)
                             Me.Cursor = Cursors.Default
                             PoolSettings.IsRunning = False
                             Exit Sub
@@ -279,20 +279,20 @@ Partial Public Class DosingForm
                         ' A pH-plus product matching ChemicalProducts(1) or (2) is treated as
                         ' adding no alkalinity. Any other product adds CausesTA units for the dose
                         ' accumulated in this bolus.
-                        If Not PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(1).ProductName And Not PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(2).ProductName Then
-                            CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.PhPlusFactor / (PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Equivalence) / ExVolCaDis)
+                        If Not PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(1).Code And Not PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(2).Code Then
+                            CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / ExVolCaDis)
                         End If
                         newTA = startValue + CausesTA
                         ' As in the alkalinity loop, a bolus is recorded when the target pH is
                         ' reached or the dose reaches the 30 g/m3 cap. The comparison is made in
                         ' Single precision against the Single target.
-                        If Not (CSng(newPH) < PoolSettings.BackupGeometry.PH And VolOneEqBolus < ExVolCaDis * (30 * PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).EquivRatio)) Then
+                        If Not (CSng(newPH) < PoolSettings.BackupGeometry.Length And VolOneEqBolus < ExVolCaDis * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)) Then
                             bolusIndex = stepIndex
                             ReDim Preserve doseHistory(bolusIndex)
                             doseHistory(bolusIndex) = VolOneEqBolus
                             newPhStep = newPH
                             startValue = newTA
-                            If CSng(newPH) >= PoolSettings.BackupGeometry.PH Then
+                            If CSng(newPH) >= PoolSettings.BackupGeometry.Length Then
                                 Exit Do
                             Else
                                 stepIndex = stepIndex + 1
@@ -301,28 +301,28 @@ Partial Public Class DosingForm
                     Loop Until stepIndex > 20
                     rowCount = rowCount + 1
                     ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                    AddProductRow("pHp", PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).BrandName, PoolSettings.PoolShape.PH, newPH, PoolSettings.PoolShape.TotalAlkalinity, newTA, bolusIndex, 0, False)
-                ElseIf PoolSettings.PoolShape.PH > PoolSettings.BackupGeometry.PH Then
-                    newPhStep = PoolSettings.PoolShape.PH
+                    BuildDosageInstructions("pHp", PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).BrandName, PoolSettings.PoolShape.Length, newPH, PoolSettings.PoolShape.Shape, newTA, bolusIndex, 0, False)
+                ElseIf PoolSettings.PoolShape.Length > PoolSettings.BackupGeometry.Length Then
+                    newPhStep = PoolSettings.PoolShape.Length
                     newPH = newPhStep
-                    startValue = PoolSettings.PoolShape.TotalAlkalinity
+                    startValue = PoolSettings.PoolShape.Shape
                     stepIndex = 1
                     Do
                         newPH = newPH - 0.01
                         e = CalculateSegmentAmount(ExVolCaClear, newPhStep, newPH, startValue)
                         delta_pHmoles = e / PoolSettings.TargetChlorine
-                        VolOneEqBolus = RoundDose(CDec(PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).EquivRatio * CSng(delta_pHmoles)))
+                        VolOneEqBolus = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * CSng(delta_pHmoles)))
                         checkdecA = newPH - newPhStep
                         CausesTA = 0
-                        CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.PhMinusFactor * (PoolSettings.ChemicalProducts(10).Equivalence / PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).EquivRatio) / ExVolCaDis)
+                        CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / ExVolCaDis)
                         newTA = startValue - CausesTA
-                        If Not (CSng(newPH) > PoolSettings.BackupGeometry.PH And VolOneEqBolus < ExVolCaDis * (30 * PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).EquivRatio)) Then
+                        If Not (CSng(newPH) > PoolSettings.BackupGeometry.Length And VolOneEqBolus < ExVolCaDis * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)) Then
                             bolusIndex = stepIndex
                             ReDim Preserve doseHistory(bolusIndex)
                             doseHistory(bolusIndex) = VolOneEqBolus
                             newPhStep = newPH
                             startValue = newTA
-                            If CSng(newPH) <= PoolSettings.BackupGeometry.PH Then
+                            If CSng(newPH) <= PoolSettings.BackupGeometry.Length Then
                                 Exit Do
                             Else
                                 stepIndex = stepIndex + 1
@@ -331,42 +331,42 @@ Partial Public Class DosingForm
                     Loop Until stepIndex > 20
                     rowCount = rowCount + 1
                     ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                    AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, newPH, PoolSettings.PoolShape.TotalAlkalinity, newTA, bolusIndex, 0, False)
+                    BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, newPH, PoolSettings.PoolShape.Shape, newTA, bolusIndex, 0, False)
                 End If
             End If
             ' pH dosing can shift alkalinity, and either loop can stop short after 20 boluses. The
             ' scrollbars are then moved to the values actually reached.
-            If Not newTA = PoolSettings.BackupGeometry.TotalAlkalinity Or Not CSng(newPH) = PoolSettings.BackupGeometry.PH Then SetScrollValues(CSng(newPH), newTA)
+            If Not newTA = PoolSettings.BackupGeometry.Shape Or Not CSng(newPH) = PoolSettings.BackupGeometry.Length Then SetScrollValues(CSng(newPH), newTA)
 
             ' newPH and newTA stay 0 when neither loop ran. These guards keep the existing targets
             ' in that case.
             If newPH > 0 Then
                 ' Rounding to two decimals goes through Format and CSng, which both use the
                 ' current culture, so the value parses back.
-                PoolSettings.BackupGeometry.PH = CSng(Format(newPH, "0.00"))
+                PoolSettings.BackupGeometry.Length = CSng(Format(newPH, "0.00"))
             End If
             If newTA > 0 Then
-                PoolSettings.BackupGeometry.TotalAlkalinity = CInt(CSng(Format(newTA, "0.00")))
+                PoolSettings.BackupGeometry.Shape = CInt(CSng(Format(newTA, "0.00")))
             End If
 
-            App.Forms.ChemicalListForm.UpdateTargets()
-        ElseIf App.Forms.ChemicalListForm.radAutomatic.Checked Then
-            recBlendDepth = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 2)
-            ExVolCaDis1 = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.ChemicalListForm.nudPoolDescription.Value)).Volume, PoolSettings.PoolConfig.VolumeKind.Volume_Main, 4)
+            App.Forms.PoolChemistryForm.ShowEndParameters()
+        ElseIf App.Forms.PoolChemistryForm.radAutomatic.Checked Then
+            recBlendDepth = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
+            ExVolCaDis1 = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 4)
             ' Plan builders return pipe-separated fields, read by GetPipeField from position 1.
             ' Field positions must match the builder exactly.
-            koef = BuildIcaPlan(recBlendDepth)
+            koef = RestoreStabilizer(recBlendDepth)
             planIndex = CInt(GetPipeField(koef, 1)) 'index
             AddICA = CBool(GetPipeField(koef, 2))
             ICAadd = CInt(GetPipeField(koef, 3)) 'ICA addon
             If AddICA Then
                 rowCount = rowCount + 1
                 ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                AddProductRow("CAp", PoolSettings.CatalogStore.IcaProducts(allowAlternateIncrease).BrandName, PoolSettings.PoolShape.Ica, PoolSettings.BackupGeometry.Ica, 0, 0, 1, 0, False)
+                BuildDosageInstructions("CAp", PoolSettings.CatalogStore.CyanuricIncreasers(allowAlternateIncrease).BrandName, PoolSettings.PoolShape.Capacity, PoolSettings.BackupGeometry.Capacity, 0, 0, 1, 0, False)
                 Try
                     ' ScrollBar.Value throws when the value is outside Minimum..Maximum. The empty
                     ' Catch leaves the scrollbar where it was.
-                    App.Forms.ChemicalListForm.hscICA.Value = PoolSettings.BackupGeometry.Ica
+                    App.Forms.PoolChemistryForm.hscICA.Value = PoolSettings.BackupGeometry.Capacity
                 Catch ex As Exception
                 End Try
                 ' The ICA row alone does not count as a plan. The pH and alkalinity stages still
@@ -376,33 +376,33 @@ Partial Public Class DosingForm
 
             ' The sign of the corrected value picks the strategy. Below zero, pH plus, alkalinity
             ' plus and hardness are tried. Above zero, acid and alkalinity minus are tried first.
-            MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.PH, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CaHardness, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds))
-            sTARGETpH = PoolSettings.PoolShape.PH
+            MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+            sTARGETpH = PoolSettings.PoolShape.Length
             mTARGETpH = MBOTobject
             bolusCount = 0
             ReDim pendingDoses(0)
             pHBoluses = 0
             ReDim labelIndexes(0)
-            startTA = PoolSettings.PoolShape.TotalAlkalinity
-            targetTA = PoolSettings.PoolShape.TotalAlkalinity
+            startTA = PoolSettings.PoolShape.Shape
+            targetTA = PoolSettings.PoolShape.Shape
             newHardness = 0
             ReDim doseHistory(0)
 
             'sanity check..
             If MBOTobject = 0 Then
-                If PoolSettings.PoolShape.PH < PoolSettings.Limits.MinPh Then
-                    PoolSettings.PoolShape.PH = CSng(PoolSettings.PoolShape.PH - 0.001)
-                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.PH, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CaHardness, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds))
-                ElseIf PoolSettings.PoolShape.PH > PoolSettings.Limits.MaxPh Then
-                    PoolSettings.PoolShape.PH = CSng(PoolSettings.PoolShape.PH + 0.001)
-                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.PH, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CaHardness, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds))
+                If PoolSettings.PoolShape.Length < PoolSettings.Limits.MinPh Then
+                    PoolSettings.PoolShape.Length = CSng(PoolSettings.PoolShape.Length - 0.001)
+                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                ElseIf PoolSettings.PoolShape.Length > PoolSettings.Limits.MaxPh Then
+                    PoolSettings.PoolShape.Length = CSng(PoolSettings.PoolShape.Length + 0.001)
+                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 End If
             End If
 
             If MBOTobject < 0 Then
                 ' The fixed rising pair is the same one used to pick the hardness product. It
                 ' tests only that a hardness raise is possible, not this pool's values.
-                If CanDoseHardness(100, 110, rowCount) Then
+                If CanApplyIntegerAgent(100, 110, rowCount) Then
                     planText = BuildStepPlan(MBOTobject, recBlendDepth)
                     planIndex = CInt(GetPipeField(planText, 1))
                     hardnessAdded = CBool(GetPipeField(planText, 2))
@@ -410,15 +410,15 @@ Partial Public Class DosingForm
                     If hardnessAdded Then
                         rowCount = rowCount + 1
                         ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                        AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, hardnessBoluses, 0, False)
+                        BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, hardnessBoluses, 0, False)
                         iai = 3
                     End If
                 End If
 
-                If PoolSettings.PoolShape.TotalAlkalinity < PoolSettings.Limits.MinAlkalinity And CanDoseAlkalinity(100, 110, rowCount) Then
+                If PoolSettings.PoolShape.Shape < PoolSettings.Limits.MinAlkalinity And CanApplyAlkalinityChange(100, 110, rowCount) Then
                     ' The amount asked for is the gap to IdealAlkalinity + 10. Example: ideal 100
                     ' and measured 60 ask for 50.
-                    taPlan = BuildAlkalinityPlan(startTA, CInt(PoolSettings.Limits.IdealAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
+                    taPlan = PlanBufferIncrease(startTA, CInt(PoolSettings.Limits.IdealAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(taPlan, 1))
                     e = CDec(GetPipeField(taPlan, 2))
                     alkSubtract = CInt(GetPipeField(taPlan, 3))
@@ -427,13 +427,13 @@ Partial Public Class DosingForm
                     alkNatural = CInt(GetPipeField(taPlan, 6))
                     rowCount = rowCount + 1
                     ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                    AddProductRow("TAp", PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).BrandName, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, PoolSettings.PoolShape.PH, PoolSettings.BackupGeometry.PH, alkBoluses, 0, True)
+                    BuildDosageInstructions("TAp", PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName, PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, PoolSettings.PoolShape.Length, PoolSettings.BackupGeometry.Length, alkBoluses, 0, True)
                     iai = 3 'to avoid pH up dosing as well
                 End If
 
                 If iai = 0 Then
                     targetPH = CSng(sTARGETpH + 0.1)
-                    If PoolSettings.PoolShape.PH <= PoolSettings.Limits.MaxPh And CanDosePh(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
+                    If PoolSettings.PoolShape.Length <= PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                         fullPlan = BuildFullPlan(MBOTobject, recBlendDepth, ExVolCaDis1)
                         planIndex = CInt(GetPipeField(fullPlan, 1))
                         planFound = CBool(GetPipeField(fullPlan, 2))
@@ -442,18 +442,18 @@ Partial Public Class DosingForm
                         targetTA = CInt(GetPipeField(fullPlan, 5))
                         bolusTotal = CInt(GetPipeField(fullPlan, 6))
                         hardnessSteps = 0
-                        If Not planFound And PoolSettings.PoolShape.CaHardness < PoolSettings.Limits.MaxHardness And CanDoseHardness(100, 110, rowCount) Then
-                            newHardness = PoolSettings.PoolShape.CaHardness
-                            savedHardness = PoolSettings.PoolShape.CaHardness
+                        If Not planFound And PoolSettings.PoolShape.Depth < PoolSettings.Limits.MaxHardness And CanApplyIntegerAgent(100, 110, rowCount) Then
+                            newHardness = PoolSettings.PoolShape.Depth
+                            savedHardness = PoolSettings.PoolShape.Depth
                             ' PoolShape.CaHardness is raised one unit at a time because
                             ' CalculatePhCorrected takes hardness from PoolShape. The pH plan is
                             ' retried on each pass until one is found or hardness passes
                             ' MaxHardness.
                             Do
-                                PoolSettings.PoolShape.CaHardness = PoolSettings.PoolShape.CaHardness + 1
-                                loopPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.PH, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CaHardness, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds))
+                                PoolSettings.PoolShape.Depth = PoolSettings.PoolShape.Depth + 1
+                                loopPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                                 targetPH = CSng(sTARGETpH + 0.1)
-                                If PoolSettings.PoolShape.PH < PoolSettings.Limits.MaxPh And CanDosePh(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
+                                If PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                                     fullPlan = BuildFullPlan(loopPH, recBlendDepth, ExVolCaDis1)
                                     planIndex = CInt(GetPipeField(fullPlan, 1))
                                     planFound = CBool(GetPipeField(fullPlan, 2))
@@ -462,20 +462,20 @@ Partial Public Class DosingForm
                                     targetTA = CInt(GetPipeField(fullPlan, 5))
                                     bolusTotal = CInt(GetPipeField(fullPlan, 6))
                                 End If
-                            Loop While Not planFound And PoolSettings.PoolShape.CaHardness <= PoolSettings.Limits.MaxHardness
+                            Loop While Not planFound And PoolSettings.PoolShape.Depth <= PoolSettings.Limits.MaxHardness
                             ' PoolShape must be given back the measured hardness on both paths.
                             ' When a plan is found, the hardness it needed first becomes the
                             ' BackupGeometry target.
                             If Not planFound Then
-                                PoolSettings.PoolShape.CaHardness = CInt(savedHardness)
+                                PoolSettings.PoolShape.Depth = CInt(savedHardness)
                             Else
-                                PoolSettings.BackupGeometry.CaHardness = PoolSettings.PoolShape.CaHardness
-                                PoolSettings.PoolShape.CaHardness = CInt(savedHardness)
-                                hardnessSteps = SplitByEquivalence(PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, recBlendDepth)
+                                PoolSettings.BackupGeometry.Depth = PoolSettings.PoolShape.Depth
+                                PoolSettings.PoolShape.Depth = CInt(savedHardness)
+                                hardnessSteps = SplitByEquivalence(PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, recBlendDepth)
                             End If
                         End If
                         If planFound Then
-                            PoolSettings.BackupGeometry.PH = targetPH
+                            PoolSettings.BackupGeometry.Length = targetPH
                         End If
                         If planFound Then
                             iai = 1
@@ -487,24 +487,24 @@ Partial Public Class DosingForm
                     ' the raised target hardness. Its count replaces the bolus count from the
                     ' plan.
                     If bolusTotal <= 20 And iai = 1 Then
-                        If PoolSettings.PoolShape.CaHardness < PoolSettings.BackupGeometry.CaHardness Then
+                        If PoolSettings.PoolShape.Depth < PoolSettings.BackupGeometry.Depth Then
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, hardnessSteps, 0, True)
-                            App.Forms.ChemicalListForm.hscCaHard.Value = PoolSettings.BackupGeometry.CaHardness
+                            BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, hardnessSteps, 0, True)
+                            App.Forms.PoolChemistryForm.hscCaHard.Value = PoolSettings.BackupGeometry.Depth
                         End If
                         rowCount = rowCount + 1
                         ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                        bolusCount = SearchUpperSteps(CDec(PoolSettings.PoolShape.PH), PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.CaHardness, PoolSettings.PoolShape.Ica, ExVolCaDis1, recBlendDepth)
-                        AddProductRow("pHp", PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).BrandName, PoolSettings.PoolShape.PH, targetPH, PoolSettings.PoolShape.TotalAlkalinity, targetTA, bolusCount, 0, True)
+                        bolusCount = SearchUpperSteps(CDec(PoolSettings.PoolShape.Length), PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Depth, PoolSettings.PoolShape.Capacity, ExVolCaDis1, recBlendDepth)
+                        BuildDosageInstructions("pHp", PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).BrandName, PoolSettings.PoolShape.Length, targetPH, PoolSettings.PoolShape.Shape, targetTA, bolusCount, 0, True)
                     End If
                 End If
 
                 If iai = 0 Then
-                    startTA = PoolSettings.PoolShape.TotalAlkalinity
+                    startTA = PoolSettings.PoolShape.Shape
                     targetTA = startTA + 1
-                    If PoolSettings.PoolShape.TotalAlkalinity < PoolSettings.Limits.MaxAlkalinity And CanDoseAlkalinity(startTA, targetTA, rowCount) AndAlso PoolSettings.PoolShape.TotalAlkalinity >= PoolSettings.Limits.MinAlkalinity Then
-                        raisePlan = BuildAlkalinityRaisePlan(startTA, recBlendDepth, ExVolCaDis1)
+                    If PoolSettings.PoolShape.Shape < PoolSettings.Limits.MaxAlkalinity And CanApplyAlkalinityChange(startTA, targetTA, rowCount) AndAlso PoolSettings.PoolShape.Shape >= PoolSettings.Limits.MinAlkalinity Then
+                        raisePlan = PlanBufferThenAcid(startTA, recBlendDepth, ExVolCaDis1)
                         planIndex = CInt(GetPipeField(raisePlan, 1))
                         raiseFailed = CBool(GetPipeField(raisePlan, 2))
                         needsAcid = CBool(GetPipeField(raisePlan, 3))
@@ -520,7 +520,7 @@ Partial Public Class DosingForm
                         If Not raiseFailed Then
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("TAp", PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).BrandName, PoolSettings.PoolShape.TotalAlkalinity, targetTA, PoolSettings.PoolShape.PH, targetPH, bolusCount, 0, False)
+                            BuildDosageInstructions("TAp", PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName, PoolSettings.PoolShape.Shape, targetTA, PoolSettings.PoolShape.Length, targetPH, bolusCount, 0, False)
                         End If
                         If needsAcid Then
                             ' The acid follow-up takes its bolus amounts from labelIndexes,
@@ -532,7 +532,7 @@ Partial Public Class DosingForm
                             Next
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, targetPH, acidTargetPH, targetTA, acidTA, pHBoluses, 0, False)
+                            BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, targetPH, acidTargetPH, targetTA, acidTA, pHBoluses, 0, False)
                         End If
                         If Not raiseFailed Then
                             iai = 1
@@ -543,8 +543,8 @@ Partial Public Class DosingForm
                     End If
                 End If
 
-                If iai = 0 AndAlso (PoolSettings.PoolShape.PH > PoolSettings.Limits.MaxPh And CanDosePh(CDec(sTARGETpH), CDec(sTARGETpH - 0.1), rowCount) And CanDoseHardness(100, 110, rowCount)) Then
-                    lowerPlan = BuildPhLowerPlan(CDec(sTARGETpH), recBlendDepth, ExVolCaDis1)
+                If iai = 0 AndAlso (PoolSettings.PoolShape.Length > PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(sTARGETpH - 0.1), rowCount) And CanApplyIntegerAgent(100, 110, rowCount)) Then
+                    lowerPlan = AdjustCalcium(CDec(sTARGETpH), recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(lowerPlan, 1))
                     lowerExcess = CDec(GetPipeField(lowerPlan, 2))
                     hardnessBoluses = CInt(GetPipeField(lowerPlan, 3))
@@ -553,38 +553,38 @@ Partial Public Class DosingForm
                     ' An excess of 1 or more rejects the lowering plan. Every target and scrollbar
                     ' is set back to the measured hardness, pH and alkalinity.
                     If lowerExcess >= 1 Then
-                        PoolSettings.BackupGeometry.CaHardness = CInt(x)
-                        PoolSettings.PoolShape.CaHardness = CInt(x)
-                        PoolSettings.BackupGeometry.PH = CSng(y)
-                        PoolSettings.PoolShape.PH = CSng(y)
-                        PoolSettings.BackupGeometry.TotalAlkalinity = CInt(z)
-                        PoolSettings.PoolShape.TotalAlkalinity = CInt(z)
-                        App.Forms.ChemicalListForm.hscCaHard.Value = PoolSettings.BackupGeometry.CaHardness
+                        PoolSettings.BackupGeometry.Depth = CInt(x)
+                        PoolSettings.PoolShape.Depth = CInt(x)
+                        PoolSettings.BackupGeometry.Length = CSng(y)
+                        PoolSettings.PoolShape.Length = CSng(y)
+                        PoolSettings.BackupGeometry.Shape = CInt(z)
+                        PoolSettings.PoolShape.Shape = CInt(z)
+                        App.Forms.PoolChemistryForm.hscCaHard.Value = PoolSettings.BackupGeometry.Depth
                         ' The pH scrollbar works in hundredths, so 7.45 is stored as 745.
-                        App.Forms.ChemicalListForm.hscpH.Value = CInt(PoolSettings.BackupGeometry.PH * 100)
-                        App.Forms.ChemicalListForm.hscTotAlk.Value = PoolSettings.BackupGeometry.TotalAlkalinity
+                        App.Forms.PoolChemistryForm.hscpH.Value = CInt(PoolSettings.BackupGeometry.Length * 100)
+                        App.Forms.PoolChemistryForm.hscTotAlk.Value = PoolSettings.BackupGeometry.Shape
                     Else
                         If bolusCount > 0 Then
                             ' Hardness is set back to the measured value so that the row runs from
                             ' measured to target hardness.
-                            PoolSettings.PoolShape.CaHardness = CInt(x)
+                            PoolSettings.PoolShape.Depth = CInt(x)
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, hardnessBoluses, 0, True)
+                            BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, hardnessBoluses, 0, True)
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, PoolSettings.BackupGeometry.PH, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, bolusCount, 0, True)
+                            BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, PoolSettings.BackupGeometry.Length, PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, bolusCount, 0, True)
                             iai = 1
                         End If
                         ' The hardness scrollbar is set to the plan's hardness even when no
                         ' boluses were planned.
-                        App.Forms.ChemicalListForm.hscCaHard.Value = newHardness
+                        App.Forms.PoolChemistryForm.hscCaHard.Value = newHardness
                     End If
                 End If
 
                 If iai = 0 Then
                     targetPH = CSng(sTARGETpH + 0.1)
-                    If PoolSettings.PoolShape.PH <= PoolSettings.Limits.MaxPh And CanDosePh(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
+                    If PoolSettings.PoolShape.Length <= PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                         directedPlan = ""
                         ' Offsets run from -0.01 to -0.19. Index 0 is left unused.
                         ReDim phOffsets(19)
@@ -593,9 +593,9 @@ Partial Public Class DosingForm
                         Next
                         ' At or below MinPh only one directed plan is tried with no offset. Inside
                         ' the limits, offsets are tried in order until one gives a plan.
-                        If PoolSettings.PoolShape.PH <= PoolSettings.Limits.MinPh Then
+                        If PoolSettings.PoolShape.Length <= PoolSettings.Limits.MinPh Then
                             directedPlan = BuildDirectedPlan(MBOTobject, recBlendDepth, ExVolCaDis1, True, 0D)
-                        ElseIf PoolSettings.PoolShape.PH > PoolSettings.Limits.MinPh And PoolSettings.PoolShape.PH <= PoolSettings.Limits.MaxPh Then
+                        ElseIf PoolSettings.PoolShape.Length > PoolSettings.Limits.MinPh And PoolSettings.PoolShape.Length <= PoolSettings.Limits.MaxPh Then
                             For stepNo = 1 To 19
                                 directedPlan = BuildDirectedPlan(MBOTobject, recBlendDepth, ExVolCaDis1, False, phOffsets(stepNo))
                                 If CBool(GetPipeField(directedPlan, 2)) Then
@@ -611,22 +611,22 @@ Partial Public Class DosingForm
                         bolusTotal = CInt(GetPipeField(directedPlan, 6))
                         mTARGETpH = CDec(CSng(GetPipeField(directedPlan, 7)))
                         directedSteps = 0
-                        If Not directedFound And PoolSettings.PoolShape.CaHardness < PoolSettings.Limits.MaxHardness And CanDoseHardness(100, 110, rowCount) Then
-                            baseHardness = PoolSettings.PoolShape.CaHardness
+                        If Not directedFound And PoolSettings.PoolShape.Depth < PoolSettings.Limits.MaxHardness And CanApplyIntegerAgent(100, 110, rowCount) Then
+                            baseHardness = PoolSettings.PoolShape.Depth
                             ' Each offset restarts the hardness climb from the measured hardness,
                             ' so the climbs do not build on each other.
                             For stepNo = 1 To 19
-                                PoolSettings.PoolShape.CaHardness = baseHardness
-                                newHardness = PoolSettings.PoolShape.CaHardness
+                                PoolSettings.PoolShape.Depth = baseHardness
+                                newHardness = PoolSettings.PoolShape.Depth
                                 Do
-                                    PoolSettings.PoolShape.CaHardness = PoolSettings.PoolShape.CaHardness + 1
-                                    stepPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.PH, PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CaHardness, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds))
+                                    PoolSettings.PoolShape.Depth = PoolSettings.PoolShape.Depth + 1
+                                    stepPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                                     targetPH = CSng(sTARGETpH + 0.1)
-                                    If PoolSettings.PoolShape.PH < PoolSettings.Limits.MaxPh And CanDosePh(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
+                                    If PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                                         If Not CBool(GetPipeField(directedPlan, 2)) Then
-                                            If PoolSettings.PoolShape.PH < PoolSettings.Limits.MinPh Then
+                                            If PoolSettings.PoolShape.Length < PoolSettings.Limits.MinPh Then
                                                 directedPlan = BuildDirectedPlan(stepPH, recBlendDepth, ExVolCaDis1, True, 0D)
-                                            ElseIf PoolSettings.PoolShape.PH >= PoolSettings.Limits.MinPh And PoolSettings.PoolShape.PH < PoolSettings.Limits.MaxPh Then
+                                            ElseIf PoolSettings.PoolShape.Length >= PoolSettings.Limits.MinPh And PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh Then
                                                 directedPlan = BuildDirectedPlan(stepPH, recBlendDepth, ExVolCaDis1, False, phOffsets(stepNo))
                                             End If
                                         End If
@@ -637,23 +637,23 @@ Partial Public Class DosingForm
                                         targetTA = CInt(GetPipeField(directedPlan, 5))
                                         bolusTotal = CInt(GetPipeField(directedPlan, 6))
                                     End If
-                                Loop While Not directedFound And PoolSettings.PoolShape.CaHardness <= PoolSettings.Limits.MaxHardness
+                                Loop While Not directedFound And PoolSettings.PoolShape.Depth <= PoolSettings.Limits.MaxHardness
                                 ' Below MinPh there is only the single no-offset attempt, so
                                 ' further offsets are not tried.
-                                If directedFound Or PoolSettings.PoolShape.PH < PoolSettings.Limits.MinPh Then
+                                If directedFound Or PoolSettings.PoolShape.Length < PoolSettings.Limits.MinPh Then
                                     Exit For
                                 End If
                             Next
                             If Not directedFound Then
-                                PoolSettings.PoolShape.CaHardness = baseHardness
+                                PoolSettings.PoolShape.Depth = baseHardness
                             Else
-                                PoolSettings.BackupGeometry.CaHardness = PoolSettings.PoolShape.CaHardness
-                                PoolSettings.PoolShape.CaHardness = baseHardness
-                                directedSteps = SplitByEquivalence(PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, recBlendDepth)
+                                PoolSettings.BackupGeometry.Depth = PoolSettings.PoolShape.Depth
+                                PoolSettings.PoolShape.Depth = baseHardness
+                                directedSteps = SplitByEquivalence(PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, recBlendDepth)
                             End If
                         End If
                         If directedFound Then
-                            PoolSettings.BackupGeometry.PH = targetPH
+                            PoolSettings.BackupGeometry.Length = targetPH
                         End If
                         If directedFound Then
                             ' A remaining corrected value within ±0.005 counts as reaching the
@@ -669,42 +669,42 @@ Partial Public Class DosingForm
                         End If
                     End If
                     If bolusTotal <= 20 And (iai = 1 Or iai = 2) Then
-                        If PoolSettings.PoolShape.CaHardness < PoolSettings.BackupGeometry.CaHardness Then
+                        If PoolSettings.PoolShape.Depth < PoolSettings.BackupGeometry.Depth Then
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, directedSteps, 0, True)
-                            App.Forms.ChemicalListForm.hscCaHard.Value = PoolSettings.BackupGeometry.CaHardness
+                            BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, directedSteps, 0, True)
+                            App.Forms.PoolChemistryForm.hscCaHard.Value = PoolSettings.BackupGeometry.Depth
                         End If
                         rowCount = rowCount + 1
                         ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                        bolusCount = SearchUpperSteps(CDec(PoolSettings.PoolShape.PH), PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.CaHardness, PoolSettings.PoolShape.Ica, ExVolCaDis1, recBlendDepth)
-                        AddProductRow("pHp", PoolSettings.CatalogStore.PhPlusProducts(allowDecimalIncrease).BrandName, PoolSettings.PoolShape.PH, targetPH, PoolSettings.PoolShape.TotalAlkalinity, targetTA, bolusCount, 0, True)
+                        bolusCount = SearchUpperSteps(CDec(PoolSettings.PoolShape.Length), PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Depth, PoolSettings.PoolShape.Capacity, ExVolCaDis1, recBlendDepth)
+                        BuildDosageInstructions("pHp", PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).BrandName, PoolSettings.PoolShape.Length, targetPH, PoolSettings.PoolShape.Shape, targetTA, bolusCount, 0, True)
                     End If
                 End If
 
                 If iai = 0 Then
-                    App.Forms.ChemicalListForm.txtpH.Text = Format(PoolSettings.PoolShape.PH, "0.00")
-                    App.Forms.ChemicalListForm.txtTotAlkMain.Text = Format(PoolSettings.PoolShape.TotalAlkalinity, "0")
-                    App.Forms.ChemicalListForm.txtCaHardMain.Text = Format(PoolSettings.PoolShape.CaHardness, "0")
+                    App.Forms.PoolChemistryForm.txtpH.Text = Format(PoolSettings.PoolShape.Length, "0.00")
+                    App.Forms.PoolChemistryForm.txtTotAlkMain.Text = Format(PoolSettings.PoolShape.Shape, "0")
+                    App.Forms.PoolChemistryForm.txtCaHardMain.Text = Format(PoolSettings.PoolShape.Depth, "0")
                 End If
                 ' Text that fails to convert throws. The empty Catch keeps whichever
                 ' BackupGeometry fields were already assigned.
                 Try
-                    PoolSettings.BackupGeometry.PH = CSng(App.Forms.ChemicalListForm.txtpH.Text)
-                    If PoolSettings.PoolConfig.VolumeKind.Temperature_Main = 1 Then
-                        PoolSettings.BackupGeometry.Temperature = Utilities.FahrenheitToCelsius(CSng(App.Forms.ChemicalListForm.txtTempMain.Text))
+                    PoolSettings.BackupGeometry.Length = CSng(App.Forms.PoolChemistryForm.txtpH.Text)
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                        PoolSettings.BackupGeometry.Width = Utilities.FahrenheitToCelsius(CSng(App.Forms.PoolChemistryForm.txtTempMain.Text))
                     Else
-                        PoolSettings.BackupGeometry.Temperature = CSng(App.Forms.ChemicalListForm.txtTempMain.Text)
+                        PoolSettings.BackupGeometry.Width = CSng(App.Forms.PoolChemistryForm.txtTempMain.Text)
                     End If
-                    PoolSettings.BackupGeometry.CaHardness = CInt(App.Forms.ChemicalListForm.txtCaHardMain.Text)
-                    PoolSettings.BackupGeometry.TotalAlkalinity = CInt(App.Forms.ChemicalListForm.txtTotAlkMain.Text)
-                    PoolSettings.BackupGeometry.Tds = CInt(App.Forms.ChemicalListForm.txtTDS.Text)
-                    PoolSettings.BackupGeometry.Ica = CInt(App.Forms.ChemicalListForm.txtICA.Text)
-                    App.Forms.ChemicalListForm.UpdateTargets()
+                    PoolSettings.BackupGeometry.Depth = CInt(App.Forms.PoolChemistryForm.txtCaHardMain.Text)
+                    PoolSettings.BackupGeometry.Shape = CInt(App.Forms.PoolChemistryForm.txtTotAlkMain.Text)
+                    PoolSettings.BackupGeometry.Corners = CInt(App.Forms.PoolChemistryForm.txtTDS.Text)
+                    PoolSettings.BackupGeometry.Capacity = CInt(App.Forms.PoolChemistryForm.txtICA.Text)
+                    App.Forms.PoolChemistryForm.ShowEndParameters()
                 Catch ex As Exception
                 End Try
             ElseIf MBOTobject > 0 Then
-                If CanDoseHardness(100, 110, rowCount) Then
+                If CanApplyIntegerAgent(100, 110, rowCount) Then
                     planText = BuildStepPlan(MBOTobject, recBlendDepth)
                     planIndex = CInt(GetPipeField(planText, 1))
                     hardnessAdded = CBool(GetPipeField(planText, 2))
@@ -712,13 +712,13 @@ Partial Public Class DosingForm
                     If hardnessAdded Then
                         rowCount = rowCount + 1
                         ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                        AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, hardnessBoluses, 0, False)
+                        BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, hardnessBoluses, 0, False)
                         iai = 3
                     End If
                 End If
 
-                If PoolSettings.PoolShape.TotalAlkalinity < PoolSettings.Limits.MinAlkalinity And CanDoseAlkalinity(100, 110, rowCount) Then
-                    taPlan = BuildAlkalinityPlan(startTA, CInt(PoolSettings.Limits.IdealAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
+                If PoolSettings.PoolShape.Shape < PoolSettings.Limits.MinAlkalinity And CanApplyAlkalinityChange(100, 110, rowCount) Then
+                    taPlan = PlanBufferIncrease(startTA, CInt(PoolSettings.Limits.IdealAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(taPlan, 1))
                     e = CDec(GetPipeField(taPlan, 2))
                     alkSubtract = CInt(GetPipeField(taPlan, 3))
@@ -727,13 +727,13 @@ Partial Public Class DosingForm
                     alkNatural = CInt(GetPipeField(taPlan, 6))
                     rowCount = rowCount + 1
                     ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                    AddProductRow("TAp", PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).BrandName, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, PoolSettings.PoolShape.PH, PoolSettings.BackupGeometry.PH, alkBoluses, 0, True)
+                    BuildDosageInstructions("TAp", PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName, PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, PoolSettings.PoolShape.Length, PoolSettings.BackupGeometry.Length, alkBoluses, 0, True)
                     iai = 3 'to avoid pH up dosing as well
                 End If
 
                 hardnessFailed = True
-                If iai = 0 AndAlso (PoolSettings.PoolShape.PH > PoolSettings.Limits.MinPh And CanDosePh(CDec(sTARGETpH), CDec(targetPH), rowCount)) Then
-                    acidPlan = BuildAcidPlan(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1)
+                If iai = 0 AndAlso (PoolSettings.PoolShape.Length > PoolSettings.Limits.MinPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount)) Then
+                    acidPlan = LowerPh(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(acidPlan, 1))
                     targetPH = CSng(GetPipeField(acidPlan, 2))
                     targetTA = CInt(GetPipeField(acidPlan, 3))
@@ -745,9 +745,9 @@ Partial Public Class DosingForm
                         iai = 1
                         rowCount = rowCount + 1
                         ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                        AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, targetPH, PoolSettings.PoolShape.TotalAlkalinity, targetTA, bolusCount, 0, False)
-                    ElseIf targetTA < PoolSettings.Limits.MinAlkalinity And CanDoseAlkalinity(100, 110, rowCount) Then
-                        boostPlan = BuildAlkalinityBoostPlan(startTA, recBlendDepth, ExVolCaDis1)
+                        BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, targetPH, PoolSettings.PoolShape.Shape, targetTA, bolusCount, 0, False)
+                    ElseIf targetTA < PoolSettings.Limits.MinAlkalinity And CanApplyAlkalinityChange(100, 110, rowCount) Then
+                        boostPlan = PlanAcidAfterBuffer(startTA, recBlendDepth, ExVolCaDis1)
                         planIndex = CInt(GetPipeField(boostPlan, 1))
                         boostFailed = CBool(GetPipeField(boostPlan, 2))
                         boostNeedsAcid = CBool(GetPipeField(boostPlan, 3))
@@ -763,7 +763,7 @@ Partial Public Class DosingForm
                         If Not boostFailed Then
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("TAp", PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).BrandName, PoolSettings.PoolShape.TotalAlkalinity, targetTA, PoolSettings.PoolShape.PH, targetPH, bolusCount, 0, False)
+                            BuildDosageInstructions("TAp", PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName, PoolSettings.PoolShape.Shape, targetTA, PoolSettings.PoolShape.Length, targetPH, bolusCount, 0, False)
                         End If
                         If boostNeedsAcid Then
                             ReDim doseHistory(pHBoluses)
@@ -772,7 +772,7 @@ Partial Public Class DosingForm
                             Next
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, targetPH, boostAcidPH, targetTA, boostAcidTA, pHBoluses, 0, False)
+                            BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, targetPH, boostAcidPH, targetTA, boostAcidTA, pHBoluses, 0, False)
                         End If
                         If Not boostFailed Then
                             iai = 1
@@ -786,8 +786,8 @@ Partial Public Class DosingForm
                 reduceFailed = True
                 ' A drop of 5 only probes whether an alkalinity-minus product can act from the
                 ' measured value.
-                If iai = 0 AndAlso (PoolSettings.PoolShape.PH > PoolSettings.Limits.MinPh And PoolSettings.PoolShape.TotalAlkalinity > PoolSettings.Limits.MinAlkalinity And CanDoseAlkalinity(PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.TotalAlkalinity - 5, rowCount)) Then
-                    reducePlan = BuildAlkalinityReducePlan(PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.PoolShape.PH, recBlendDepth, ExVolCaDis1)
+                If iai = 0 AndAlso (PoolSettings.PoolShape.Length > PoolSettings.Limits.MinPh And PoolSettings.PoolShape.Shape > PoolSettings.Limits.MinAlkalinity And CanApplyAlkalinityChange(PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape - 5, rowCount)) Then
+                    reducePlan = LowerAlkalinity(PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Length, recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(reducePlan, 1))
                     reduceFailed = CBool(GetPipeField(reducePlan, 2))
                     If Not reduceFailed Then
@@ -797,11 +797,11 @@ Partial Public Class DosingForm
                         iai = 1
                     End If
                     If iai = 1 Then
-                        PoolSettings.BackupGeometry.TotalAlkalinity = targetTA
-                        PoolSettings.BackupGeometry.PH = targetPH
+                        PoolSettings.BackupGeometry.Shape = targetTA
+                        PoolSettings.BackupGeometry.Length = targetPH
                         rowCount = rowCount + 1
                         ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                        AddProductRow("TAm", PoolSettings.CatalogStore.AlkalinityMinusProducts(allowChemDecrease).BrandName, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, PoolSettings.PoolShape.PH, PoolSettings.BackupGeometry.PH, reduceBoluses, 0, True)
+                        BuildDosageInstructions("TAm", PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).BrandName, PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, PoolSettings.PoolShape.Length, PoolSettings.BackupGeometry.Length, reduceBoluses, 0, True)
                     Else
                         iai = 0
                         reduceFailed = True
@@ -813,8 +813,8 @@ Partial Public Class DosingForm
                 ' This path is tried only when the acid plans left pH above MaxPh and hardness is
                 ' below IdealHardness. It also needs both a pH-lowering and a hardness-raising
                 ' product.
-                If iai = 0 AndAlso (targetPH > PoolSettings.Limits.MaxPh And PoolSettings.PoolShape.CaHardness < PoolSettings.Limits.IdealHardness And (CanDosePh(7D, 6.9D, rowCount) And CanDoseHardness(100, 110, rowCount))) Then
-                    hardnessPlan = BuildHardnessPlan(PoolSettings.Limits.IdealHardness, x, recBlendDepth, ExVolCaDis1)
+                If iai = 0 AndAlso (targetPH > PoolSettings.Limits.MaxPh And PoolSettings.PoolShape.Depth < PoolSettings.Limits.IdealHardness And (CanApplyPhChange(7D, 6.9D, rowCount) And CanApplyIntegerAgent(100, 110, rowCount))) Then
+                    hardnessPlan = PlanCalciumIncrease(PoolSettings.Limits.IdealHardness, x, recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(hardnessPlan, 1))
                     hardnessFailed = CBool(GetPipeField(hardnessPlan, 2))
                     mTARGETpH = CDec(GetPipeField(hardnessPlan, 3))
@@ -824,26 +824,26 @@ Partial Public Class DosingForm
                     If Not hardnessFailed Then
                         ' The plan is used only if it leaves no positive corrected value and the
                         ' pH target it leaves in BackupGeometry is within the limits.
-                        If mTARGETpH <= 0 And PoolSettings.BackupGeometry.PH >= PoolSettings.Limits.MinPh And PoolSettings.BackupGeometry.PH <= PoolSettings.Limits.MaxPh Then
+                        If mTARGETpH <= 0 And PoolSettings.BackupGeometry.Length >= PoolSettings.Limits.MinPh And PoolSettings.BackupGeometry.Length <= PoolSettings.Limits.MaxPh Then
                             iai = 1
-                            PoolSettings.BackupGeometry.CaHardness = newHardness
+                            PoolSettings.BackupGeometry.Depth = newHardness
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, PoolSettings.BackupGeometry.PH, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, bolusCount, 0, True)
-                            App.Forms.ChemicalListForm.hscCaHard.Value = PoolSettings.BackupGeometry.CaHardness 'change CA before moving the curve
-                            SetScrollValues(PoolSettings.BackupGeometry.PH, PoolSettings.BackupGeometry.TotalAlkalinity)
+                            BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, PoolSettings.BackupGeometry.Length, PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, bolusCount, 0, True)
+                            App.Forms.PoolChemistryForm.hscCaHard.Value = PoolSettings.BackupGeometry.Depth 'change CA before moving the curve
+                            SetScrollValues(PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Shape)
                             hardnessShifted = True
                         Else
                             iai = 0
-                            PoolSettings.BackupGeometry.CaHardness = CInt(x)
+                            PoolSettings.BackupGeometry.Depth = CInt(x)
                             hardnessShifted = False
                         End If
                     End If
                 End If
 
                 If iai = 0 Then
-                    If PoolSettings.PoolShape.TotalAlkalinity < PoolSettings.Limits.UpperAlkalinity And Not hardnessShifted And (CanDoseAlkalinity(100, 110, rowCount) And CanDosePh(7D, 6.9D, rowCount)) Then
-                        combinedPlan = BuildCombinedPlan(startTA, targetPH, recBlendDepth, ExVolCaDis1)
+                    If PoolSettings.PoolShape.Shape < PoolSettings.Limits.MaxAlkalinity And Not hardnessShifted And (CanApplyAlkalinityChange(100, 110, rowCount) And CanApplyPhChange(7D, 6.9D, rowCount)) Then
+                        combinedPlan = RaiseAlkalinity(startTA, targetPH, recBlendDepth, ExVolCaDis1)
                         planIndex = CInt(GetPipeField(combinedPlan, 1))
                         combinedFailed = CBool(GetPipeField(combinedPlan, 2))
                         targetTA = CInt(GetPipeField(combinedPlan, 3))
@@ -858,14 +858,14 @@ Partial Public Class DosingForm
                         If combinedFailed Then
                             iai = 0
                             PoolSettings.IsRunning = False
-                            PoolSettings.BackupGeometry.PH = CSng(y)
-                            PoolSettings.BackupGeometry.TotalAlkalinity = CInt(z)
-                            SetScrollValues(PoolSettings.BackupGeometry.PH, PoolSettings.BackupGeometry.TotalAlkalinity)
-                        ElseIf PoolSettings.PoolShape.TotalAlkalinity <> targetTA Then
+                            PoolSettings.BackupGeometry.Length = CSng(y)
+                            PoolSettings.BackupGeometry.Shape = CInt(z)
+                            SetScrollValues(PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Shape)
+                        ElseIf PoolSettings.PoolShape.Shape <> targetTA Then
                             iai = 1
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("TAp", PoolSettings.CatalogStore.AlkalinityPlusProducts(agentIndex).BrandName, PoolSettings.PoolShape.TotalAlkalinity, targetTA, PoolSettings.PoolShape.PH, targetPH, bolusCount, 0, False)
+                            BuildDosageInstructions("TAp", PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).BrandName, PoolSettings.PoolShape.Shape, targetTA, PoolSettings.PoolShape.Length, targetPH, bolusCount, 0, False)
                             If combinedNeedsAcid Then
                                 ReDim doseHistory(pHBoluses)
                                 For kk As Integer = 1 To pHBoluses
@@ -873,7 +873,7 @@ Partial Public Class DosingForm
                                 Next
                                 rowCount = rowCount + 1
                                 ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                                AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, targetPH, combinedAcidPH, targetTA, combinedAcidTA, pHBoluses, 0, False)
+                                BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, targetPH, combinedAcidPH, targetTA, combinedAcidTA, pHBoluses, 0, False)
                             End If
                         End If
                     Else
@@ -881,8 +881,8 @@ Partial Public Class DosingForm
                     End If
                 End If
 
-                If iai = 0 AndAlso (targetPH > PoolSettings.Limits.MaxPh And PoolSettings.PoolShape.CaHardness < PoolSettings.Limits.MaxHardness And (CanDoseHardness(100, 110, rowCount) And CanDosePh(7D, 6.9D, CInt(rowCount = -1)))) Then
-                    hardnessPlan = BuildHardnessPlan(PoolSettings.Limits.MaxHardness, x, recBlendDepth, ExVolCaDis1)
+                If iai = 0 AndAlso (targetPH > PoolSettings.Limits.MaxPh And PoolSettings.PoolShape.Depth < PoolSettings.Limits.MaxHardness And (CanApplyIntegerAgent(100, 110, rowCount) And CanApplyPhChange(7D, 6.9D, CInt(rowCount = -1)))) Then
+                    hardnessPlan = PlanCalciumIncrease(PoolSettings.Limits.MaxHardness, x, recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(hardnessPlan, 1))
                     hardnessFailed = CBool(GetPipeField(hardnessPlan, 2))
                     mTARGETpH = CDec(GetPipeField(hardnessPlan, 3))
@@ -890,27 +890,27 @@ Partial Public Class DosingForm
                     hardnessBoluses = CInt(GetPipeField(hardnessPlan, 5))
                     bolusCount = CInt(GetPipeField(hardnessPlan, 6))
                     If Not hardnessFailed Then
-                        If mTARGETpH <= 0 And PoolSettings.BackupGeometry.PH >= PoolSettings.Limits.MinPh And PoolSettings.BackupGeometry.PH <= PoolSettings.Limits.MaxPh Then
-                            PoolSettings.BackupGeometry.CaHardness = newHardness
+                        If mTARGETpH <= 0 And PoolSettings.BackupGeometry.Length >= PoolSettings.Limits.MinPh And PoolSettings.BackupGeometry.Length <= PoolSettings.Limits.MaxPh Then
+                            PoolSettings.BackupGeometry.Depth = newHardness
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("CHp", PoolSettings.CatalogStore.HardnessProducts(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.CaHardness, PoolSettings.BackupGeometry.CaHardness, 0, 0, hardnessBoluses, 0, True)
+                            BuildDosageInstructions("CHp", PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).BrandName, PoolSettings.PoolShape.Depth, PoolSettings.BackupGeometry.Depth, 0, 0, hardnessBoluses, 0, True)
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, PoolSettings.BackupGeometry.PH, PoolSettings.PoolShape.TotalAlkalinity, PoolSettings.BackupGeometry.TotalAlkalinity, bolusCount, 0, True)
-                            App.Forms.ChemicalListForm.hscCaHard.Value = PoolSettings.BackupGeometry.CaHardness 'change CA before moving the curve
-                            SetScrollValues(PoolSettings.BackupGeometry.PH, PoolSettings.BackupGeometry.TotalAlkalinity)
+                            BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, PoolSettings.BackupGeometry.Length, PoolSettings.PoolShape.Shape, PoolSettings.BackupGeometry.Shape, bolusCount, 0, True)
+                            App.Forms.PoolChemistryForm.hscCaHard.Value = PoolSettings.BackupGeometry.Depth 'change CA before moving the curve
+                            SetScrollValues(PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Shape)
                             hardnessShifted = True
                             iai = 1
                         Else
-                            PoolSettings.BackupGeometry.CaHardness = CInt(x)
+                            PoolSettings.BackupGeometry.Depth = CInt(x)
                             hardnessShifted = False
                             iai = 0
                         End If
                     End If
                 End If
 
-                If iai = 0 AndAlso (PoolSettings.PoolShape.PH > PoolSettings.Limits.MinPh And CanDosePh(CDec(sTARGETpH), CDec(targetPH), rowCount)) Then
+                If iai = 0 AndAlso (PoolSettings.PoolShape.Length > PoolSettings.Limits.MinPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount)) Then
                     stepwisePlan = ""
                     ' Steps run from 0.01 to 0.19 and are tried smallest first. Any accepted
                     ' result is reported with its residual (iai 2).
@@ -918,9 +918,9 @@ Partial Public Class DosingForm
                     For stepNo = 1 To 19
                         phSteps(stepNo) = CDec(stepNo * 0.01)
                     Next
-                    If PoolSettings.PoolShape.PH <= PoolSettings.Limits.MaxPh Then
+                    If PoolSettings.PoolShape.Length <= PoolSettings.Limits.MaxPh Then
                         For stepNo = 1 To 19
-                            stepwisePlan = BuildStepwiseAcidPlan(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, phSteps(stepNo), True, False)
+                            stepwisePlan = CalculateAcidDoses(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, phSteps(stepNo), True, False)
                             planIndex = CInt(GetPipeField(stepwisePlan, 1))
                             targetPH = CSng(GetPipeField(stepwisePlan, 2))
                             targetTA = CInt(GetPipeField(stepwisePlan, 3))
@@ -933,21 +933,21 @@ Partial Public Class DosingForm
                             iai = 2
                             rowCount = rowCount + 1
                             ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                            AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, targetPH, PoolSettings.PoolShape.TotalAlkalinity, targetTA, bolusCount, 0, False)
+                            BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, targetPH, PoolSettings.PoolShape.Shape, targetTA, bolusCount, 0, False)
                         Else
                             iai = 0
                         End If
                         If iai = 2 Then
-                            PoolSettings.BackupGeometry.PH = targetPH
-                            PoolSettings.BackupGeometry.TotalAlkalinity = targetTA
+                            PoolSettings.BackupGeometry.Length = targetPH
+                            PoolSettings.BackupGeometry.Shape = targetTA
                         End If
-                    ElseIf PoolSettings.PoolShape.PH > PoolSettings.Limits.MaxPh Then
+                    ElseIf PoolSettings.PoolShape.Length > PoolSettings.Limits.MaxPh Then
                         ' Alkalinity is estimated at MaxPh. A negative corrected value there
                         ' allows one acid plan straight to that point.
-                        alkalinityAtMax = CalculateAlkalinityAtPh(PoolSettings.PoolShape.PH, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.TotalAlkalinity, ExVolCaDis1, recBlendDepth)
-                        phAtMax = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Temperature, PoolSettings.PoolShape.CaHardness, alkalinityAtMax, PoolSettings.PoolShape.Ica, PoolSettings.PoolShape.Tds))
+                        alkalinityAtMax = CalculateAcidAlkalinity(PoolSettings.PoolShape.Length, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Shape, ExVolCaDis1, recBlendDepth)
+                        phAtMax = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, alkalinityAtMax, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         If phAtMax < 0 Then
-                            stepwisePlan = BuildStepwiseAcidPlan(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, 0D, False, True)
+                            stepwisePlan = CalculateAcidDoses(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, 0D, False, True)
                             planIndex = CInt(GetPipeField(stepwisePlan, 1))
                             targetPH = CSng(GetPipeField(stepwisePlan, 2))
                             targetTA = CInt(GetPipeField(stepwisePlan, 3))
@@ -956,17 +956,17 @@ Partial Public Class DosingForm
                                 iai = 2
                                 rowCount = rowCount + 1
                                 ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                                AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, targetPH, PoolSettings.PoolShape.TotalAlkalinity, targetTA, bolusCount, 0, False)
+                                BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, targetPH, PoolSettings.PoolShape.Shape, targetTA, bolusCount, 0, False)
                             Else
                                 iai = 0
                             End If
                             If iai = 2 Then
-                                PoolSettings.BackupGeometry.PH = targetPH
-                                PoolSettings.BackupGeometry.TotalAlkalinity = targetTA
+                                PoolSettings.BackupGeometry.Length = targetPH
+                                PoolSettings.BackupGeometry.Shape = targetTA
                             End If
                         Else
                             For stepNo = 1 To 19
-                                stepwisePlan = BuildStepwiseAcidPlan(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, phSteps(stepNo), False, False)
+                                stepwisePlan = CalculateAcidDoses(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, phSteps(stepNo), False, False)
                                 planIndex = CInt(GetPipeField(stepwisePlan, 1))
                                 targetPH = CSng(GetPipeField(stepwisePlan, 2))
                                 targetTA = CInt(GetPipeField(stepwisePlan, 3))
@@ -988,13 +988,13 @@ Partial Public Class DosingForm
                                 iai = 2
                                 rowCount = rowCount + 1
                                 ReDim Preserve PoolSettings.ProductDetailList(rowCount)
-                                AddProductRow("pHm", PoolSettings.CatalogStore.PhMinusProducts(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.PH, targetPH, PoolSettings.PoolShape.TotalAlkalinity, targetTA, bolusCount, 0, False)
+                                BuildDosageInstructions("pHm", PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).BrandName, PoolSettings.PoolShape.Length, targetPH, PoolSettings.PoolShape.Shape, targetTA, bolusCount, 0, False)
                             Else
                                 iai = 0
                             End If
                             If iai = 2 Then
-                                PoolSettings.BackupGeometry.PH = targetPH
-                                PoolSettings.BackupGeometry.TotalAlkalinity = targetTA
+                                PoolSettings.BackupGeometry.Length = targetPH
+                                PoolSettings.BackupGeometry.Shape = targetTA
                             End If
                         End If
                     End If
@@ -1006,43 +1006,43 @@ Partial Public Class DosingForm
         ' targets that the plans above wrote into BackupGeometry. If any conversion throws, the
         ' fields assigned before it keep their new values and the rest keep their old ones.
         Try
-            PoolSettings.BackupGeometry.PH = CSng(App.Forms.ChemicalListForm.txtpH.Text)
-            If PoolSettings.PoolConfig.VolumeKind.Temperature_Main = 1 Then
-                PoolSettings.BackupGeometry.Temperature = Utilities.FahrenheitToCelsius(CSng(App.Forms.ChemicalListForm.txtTempMain.Text))
+            PoolSettings.BackupGeometry.Length = CSng(App.Forms.PoolChemistryForm.txtpH.Text)
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
+                PoolSettings.BackupGeometry.Width = Utilities.FahrenheitToCelsius(CSng(App.Forms.PoolChemistryForm.txtTempMain.Text))
             Else
-                PoolSettings.BackupGeometry.Temperature = CSng(App.Forms.ChemicalListForm.txtTempMain.Text)
+                PoolSettings.BackupGeometry.Width = CSng(App.Forms.PoolChemistryForm.txtTempMain.Text)
             End If
-            PoolSettings.BackupGeometry.CaHardness = CInt(App.Forms.ChemicalListForm.txtCaHardMain.Text)
-            PoolSettings.BackupGeometry.TotalAlkalinity = CInt(App.Forms.ChemicalListForm.txtTotAlkMain.Text)
-            PoolSettings.BackupGeometry.Tds = CInt(App.Forms.ChemicalListForm.txtTDS.Text)
+            PoolSettings.BackupGeometry.Depth = CInt(App.Forms.PoolChemistryForm.txtCaHardMain.Text)
+            PoolSettings.BackupGeometry.Shape = CInt(App.Forms.PoolChemistryForm.txtTotAlkMain.Text)
+            PoolSettings.BackupGeometry.Corners = CInt(App.Forms.PoolChemistryForm.txtTDS.Text)
             ' A blank ICA box gives 0 instead of a conversion error, so the fields before it are
             ' not left half updated for that reason.
-            If App.Forms.ChemicalListForm.txtICA.Text.Trim() <> "" Then
-                PoolSettings.BackupGeometry.Ica = CInt(App.Forms.ChemicalListForm.txtICA.Text)
+            If App.Forms.PoolChemistryForm.txtICA.Text.Trim() <> "" Then
+                PoolSettings.BackupGeometry.Capacity = CInt(App.Forms.PoolChemistryForm.txtICA.Text)
             Else
-                PoolSettings.BackupGeometry.Ica = 0
+                PoolSettings.BackupGeometry.Capacity = 0
             End If
-            App.Forms.ChemicalListForm.UpdateTargets()
+            App.Forms.PoolChemistryForm.ShowEndParameters()
         Catch ex As Exception
         End Try
 
         ' Each iai outcome gets its own text. Under iai 3 the later checks overwrite
         ' correctionMode, so the last one that matches wins.
-        If App.Forms.ChemicalListForm.radAutomatic.Checked Then
+        If App.Forms.PoolChemistryForm.radAutomatic.Checked Then
             If iai = 0 Then
                 dosageUnit = Utilities.GetLocalizedString("T1373")
                 correctionMode = Utilities.GetLocalizedString("T1373")
             ElseIf iai = 2 Then
-                correctionMode = Utilities.GetLocalizedString("T1374", "|1", Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.BackupGeometry.PH, PoolSettings.BackupGeometry.Temperature, PoolSettings.BackupGeometry.CaHardness, PoolSettings.BackupGeometry.TotalAlkalinity, PoolSettings.BackupGeometry.Ica, PoolSettings.BackupGeometry.Tds), "0.00"))
+                correctionMode = Utilities.GetLocalizedString("T1374", "|1", Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners), "0.00"))
                 dosageUnit = correctionMode & vbLf & vbLf
             ElseIf iai = 3 Then
-                If PoolSettings.BackupGeometry.TotalAlkalinity > PoolSettings.PoolShape.TotalAlkalinity And PoolSettings.BackupGeometry.PH > PoolSettings.Limits.MaxPh Then
-                    correctionMode = Utilities.GetLocalizedString("T1375") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1376", "|1", Format(PoolSettings.BackupGeometry.PH, "0.00")) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1377") & vbCrLf & Utilities.GetLocalizedString("T1378") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1379")
+                If PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape And PoolSettings.BackupGeometry.Length > PoolSettings.Limits.MaxPh Then
+                    correctionMode = Utilities.GetLocalizedString("T1375") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1376", "|1", Format(PoolSettings.BackupGeometry.Length, "0.00")) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1377") & vbCrLf & Utilities.GetLocalizedString("T1378") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1379")
                 End If
-                If PoolSettings.BackupGeometry.CaHardness > PoolSettings.PoolShape.CaHardness Then
+                If PoolSettings.BackupGeometry.Depth > PoolSettings.PoolShape.Depth Then
                     correctionMode = Utilities.GetLocalizedString("T1380") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1381") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1379")
                 End If
-                If PoolSettings.BackupGeometry.TotalAlkalinity > PoolSettings.PoolShape.TotalAlkalinity And PoolSettings.BackupGeometry.PH > PoolSettings.Limits.MaxPh And PoolSettings.BackupGeometry.CaHardness > PoolSettings.PoolShape.CaHardness Then
+                If PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape And PoolSettings.BackupGeometry.Length > PoolSettings.Limits.MaxPh And PoolSettings.BackupGeometry.Depth > PoolSettings.PoolShape.Depth Then
                     correctionMode = Utilities.GetLocalizedString("T1382") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1381") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1379")
                 End If
             End If
@@ -1061,15 +1061,15 @@ Partial Public Class DosingForm
                 dosageUnit = Utilities.GetLocalizedString("T1383")
                 correctionMode = Utilities.GetLocalizedString("T1383")
             End If
-        ElseIf App.Forms.ChemicalListForm.radManual.Checked Then
+        ElseIf App.Forms.PoolChemistryForm.radManual.Checked Then
             BuildReport()
         End If
 
         ' PoolShape must hold the measured values again for the next run, because the automatic
         ' searches and the pH nudge changed it.
-        PoolSettings.PoolShape.CaHardness = CInt(x)
-        PoolSettings.PoolShape.PH = CSng(y)
-        PoolSettings.PoolShape.TotalAlkalinity = CInt(z)
+        PoolSettings.PoolShape.Depth = CInt(x)
+        PoolSettings.PoolShape.Length = CSng(y)
+        PoolSettings.PoolShape.Shape = CInt(z)
 
         Me.Cursor = Cursors.Default
         PoolSettings.IsRunning = False

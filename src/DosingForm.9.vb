@@ -41,10 +41,10 @@ Partial Public Class DosingForm
         Try
 
             pageMargins = MainPrintDocument.DefaultPageSettings.Margins 'set margins and paper size
-            pageMargins.Top = PoolSettings.CurrentOptions.TopMargin
-            pageMargins.Bottom = PoolSettings.CurrentOptions.BottomMargin
-            pageMargins.Left = PoolSettings.CurrentOptions.LeftMargin
-            pageMargins.Right = PoolSettings.CurrentOptions.RightMargin
+            pageMargins.Top = PoolSettings.CurrentOptions.ComparisonWidth
+            pageMargins.Bottom = PoolSettings.CurrentOptions.ComparisonSpacing
+            pageMargins.Left = PoolSettings.CurrentOptions.ComparisonRows
+            pageMargins.Right = PoolSettings.CurrentOptions.ComparisonIndent
             MainPrintDocument.DefaultPageSettings.PaperSize = PreviewPrintDocument.DefaultPageSettings.PaperSize
 
             With PrintPreview
@@ -97,8 +97,8 @@ Partial Public Class DosingForm
     End Sub
 
     Private Sub InitializeOverlay(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Top = App.Forms.MainForm5.Top + App.Forms.ChemicalListForm.Top + 87
-        Me.Left = App.Forms.ChemicalListForm.Left + ((App.Forms.ChemicalListForm.Width - Me.Width) / 2)
+        Me.Top = App.Forms.MainForm3.Top + App.Forms.PoolChemistryForm.Top + 87
+        Me.Left = App.Forms.PoolChemistryForm.Left + ((App.Forms.PoolChemistryForm.Width - Me.Width) / 2)
 
         PoolSettings.IsRunning = True
         PoolSettings.IsVisible = True

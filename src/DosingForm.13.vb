@@ -16,6 +16,10 @@ Partial Public Class DosingForm
         FirstPage = 1
         LoadPreview()
     End Sub
+    Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshButton.Click
+        RefreshButton.Enabled = False
+        StatusTimer.Enabled = True
+    End Sub
     Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WarningButton.Click
         WarningPanel.Visible = False
         UnitUpDown.Focus()

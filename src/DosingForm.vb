@@ -92,6 +92,7 @@ Partial Public Class DosingForm
         Me.ToolStripMain = New System.Windows.Forms.ToolStrip
         Me.ButtonFirst = New System.Windows.Forms.ToolStripButton
         Me.ButtonFourth = New System.Windows.Forms.ToolStripButton
+        Me.RefreshButton = New System.Windows.Forms.ToolStripButton
         Me.ButtonSecond = New System.Windows.Forms.ToolStripButton
         Me.LabelRight = New System.Windows.Forms.ToolStripLabel
         Me.ButtonThird = New System.Windows.Forms.ToolStripButton
@@ -218,12 +219,12 @@ Partial Public Class DosingForm
         Me.ToolStripMain.Dock = System.Windows.Forms.DockStyle.None
         Me.ToolStripMain.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStripMain.ImageScalingSize = New System.Drawing.Size(32, 32)
-        Me.ToolStripMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ButtonFirst, Me.ButtonFourth, Me.ButtonSecond, Me.LabelRight, Me.ButtonThird, Me.SeparatorToolbar, Me.LabelLeft})
+        Me.ToolStripMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ButtonFirst, Me.ButtonFourth, Me.RefreshButton, Me.ButtonSecond, Me.LabelRight, Me.ButtonThird, Me.SeparatorToolbar, Me.LabelLeft})
         Me.ToolStripMain.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
-        Me.ToolStripMain.Location = New System.Drawing.Point(299, 606)
+        Me.ToolStripMain.Location = New System.Drawing.Point(263, 606)
         Me.ToolStripMain.Name = "ToolStrip1"
         Me.ToolStripMain.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
-        Me.ToolStripMain.Size = New System.Drawing.Size(302, 39)
+        Me.ToolStripMain.Size = New System.Drawing.Size(338, 39)
         Me.ToolStripMain.TabIndex = 84
         Me.ToolStripMain.Text = "ToolStrip1"
         '
@@ -245,6 +246,16 @@ Partial Public Class DosingForm
         Me.ButtonFourth.Name = "tsbPrint"
         Me.ButtonFourth.Size = New System.Drawing.Size(36, 36)
         Me.ButtonFourth.Text = "ToolStripButton1"
+        '
+        'tsbRefresh
+        '
+        Me.RefreshButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.RefreshButton.Enabled = False
+        Me.RefreshButton.Image = CType(resources.GetObject("tsbRefresh.Image"), System.Drawing.Image)
+        Me.RefreshButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.RefreshButton.Name = "tsbRefresh"
+        Me.RefreshButton.Size = New System.Drawing.Size(36, 36)
+        Me.RefreshButton.Text = "ToolStripButton1"
         '
         'tsbNextPage
         '
@@ -405,6 +416,11 @@ Partial Public Class DosingForm
     Friend WithEvents ToolStripMain As System.Windows.Forms.ToolStrip
     Friend WithEvents ButtonFirst As System.Windows.Forms.ToolStripButton
     Friend WithEvents ButtonFourth As System.Windows.Forms.ToolStripButton
+    ''' <summary>
+    ''' Enabled by the print options dialog when its changes are to be seen before printing; a
+    ''' click starts StatusTimer, which renders the preview again.
+    ''' </summary>
+    Friend WithEvents RefreshButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ButtonSecond As System.Windows.Forms.ToolStripButton
     Friend WithEvents LabelRight As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ButtonThird As System.Windows.Forms.ToolStripButton

@@ -14,9 +14,9 @@ Partial Public Class AcidDemandForm
         Dim tmp_Acid_Dem_Item As PoolSettings.TestResults
 
         If Utilities.HasAnyRegistrationValue() Then
-            lblCustomer.Text = PoolSettings.ActiveCustomer.Company &
-    Chr(13) & PoolSettings.ActiveCustomer.FirstName & " " & PoolSettings.ActiveCustomer.LastName & Chr(13) &
-    PoolSettings.ActiveCustomer.PostalCode & " " & PoolSettings.ActiveCustomer.City
+            lblCustomer.Text = PoolSettings.ActiveCustomer.Street2 &
+    Chr(13) & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & Chr(13) &
+    PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
         Else
             lblCustomer.Text = ""
         End If
@@ -24,7 +24,7 @@ Partial Public Class AcidDemandForm
 
         lblPoolVolume.Text = Utilities.GetLocalizedString("T0251")
 
-        lblVolumeUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)
+        lblVolumeUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
         lblDropCount.Text = Utilities.GetLocalizedString("T0252")
 
         lblChoiceOfAcid.Text = Utilities.GetLocalizedString("T0253")
@@ -43,7 +43,7 @@ Partial Public Class AcidDemandForm
         radConvToUS.Text = Utilities.GetLocalizedString("T0260")
         radOnlyOz.Text = Utilities.GetLocalizedString("T0261")
         radConvAndOz.Text = Utilities.GetLocalizedString("T0262")
-        Select Case PoolSettings.CurrentOptions.UsUnitsMode
+        Select Case PoolSettings.CurrentOptions.PageMargin
             Case 1
                 radConvToUS.Checked = True
             Case 2
@@ -52,7 +52,7 @@ Partial Public Class AcidDemandForm
                 radConvAndOz.Checked = True
         End Select
 
-        If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             pnlUS_Units.Visible = True
         Else
             pnlUS_Units.Visible = False
@@ -66,10 +66,10 @@ Partial Public Class AcidDemandForm
             acid_index = cboAcids.SelectedIndex
         End If
         cboAcids.Items.Clear()
-        For i = 0 To PoolSettings.CurrentCounters.BrandCount - 1
+        For i = 0 To PoolSettings.CurrentCounters.DoseCount08 - 1
             ' List item i maps to Brands(i + 1), because Brands is read from index 1. Every lookup
             ' in this form uses cboAcids.SelectedIndex + 1 for that reason.
-            cboAcids.Items.Add(PoolSettings.CatalogStore.Brands(i + 1).BrandName)
+            cboAcids.Items.Add(PoolSettings.CatalogStore.PhReducers(i + 1).BrandName)
         Next
 
 
@@ -81,20 +81,20 @@ Partial Public Class AcidDemandForm
             cboAcids.Text = ""
         End Try
 
-        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
             ' The pool is the one chosen by PoolNumberSelector on MainForm3. The volume is filled
             ' in only when that pool has a positive WaterVolume.
-            If PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).WaterVolume > 0 Then
+            If PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
 
-                lblPool.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).PoolNum) & vbCrLf
-                lblPool.Text = lblPool.Text & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).Location)
+                lblPool.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbCrLf
+                lblPool.Text = lblPool.Text & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name)
 
                 ' For unit code 2, volumes below 25 keep two decimals, and all others are shown as
                 ' whole numbers. The printed report uses the same rule.
-                If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 2 And PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).WaterVolume < 25 Then
-                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).WaterVolume, "0.00")
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance < 25 Then
+                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0.00")
                 Else
-                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).WaterVolume, "0")
+                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0")
                 End If
             Else
                 lblPool.Text = ""
@@ -133,7 +133,7 @@ Partial Public Class AcidDemandForm
 
             'отобразим список сохраненных результатов расчета расхода кислоты для
             'выбранного объекта и бассейна (объекта аквакультуры)
-            For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.RecordCount
+            For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.DoseCount04
                 ' FileGet reads fixed-size records from file number 3 by 1-based record number.
                 ' That file must already be open for random access under that number.
                 FileGet(3, tmp_Acid_Dem_Item, PoolSettings.SelectedRowIndex)
@@ -146,7 +146,7 @@ Partial Public Class AcidDemandForm
                         DayItem = Utilities.ExtractCustomerNumber(tmp_Acid_Dem_Item.Sample)
                         MonthItem = Utilities.ExtractPoolNumber(tmp_Acid_Dem_Item.Sample)
 
-                        If DayItem = PoolSettings.ActiveCustomer.Number And MonthItem = PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).PoolNum Then
+                        If DayItem = PoolSettings.ActiveCustomer.CustomerId And MonthItem = PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number Then
                             DGV1.Rows.Add()
                             j = j + 1
                             DGV1.Item(0, j - 1).Value = tmp_Acid_Dem_Item.TestedOn.ToShortDateString
@@ -249,11 +249,11 @@ Partial Public Class AcidDemandForm
         ' The radio choice is copied into the options before calculating, because the unit-code-4
         ' branches read UsUnitsMode. If no radio is checked, the stored mode is kept.
         If radConvToUS.Checked = True Then
-            PoolSettings.CurrentOptions.UsUnitsMode = 1
+            PoolSettings.CurrentOptions.PageMargin = 1
         ElseIf radOnlyOz.Checked = True Then
-            PoolSettings.CurrentOptions.UsUnitsMode = 2
+            PoolSettings.CurrentOptions.PageMargin = 2
         ElseIf radConvAndOz.Checked = True Then
-            PoolSettings.CurrentOptions.UsUnitsMode = 3
+            PoolSettings.CurrentOptions.PageMargin = 3
         End If
 
         txtDosageResult.Text = ""
@@ -274,17 +274,17 @@ Partial Public Class AcidDemandForm
 
                 ' The volume, converted to unit code 2, must lie between 4 and 25,000. The
                 ' messages show these limits converted back to the unit the user typed.
-                If Utilities.ConvertVolumeUnits(Volume_dec, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, 2) > 25000 Then
+                If Utilities.ConvertVolumeUnits(Volume_dec, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) > 25000 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(Convert.ToInt64(Utilities.ConvertVolumeUnits(25000, 2, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)), "#,###"), "|2", lblVolumeUnit.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(Convert.ToInt64(Utilities.ConvertVolumeUnits(25000, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", lblVolumeUnit.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
                     txtPoolVolume.Text = ""
 
                     Exit Sub
                 End If
 
-                If Utilities.ConvertVolumeUnits(Volume_dec, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, 2) < 4 Then
+                If Utilities.ConvertVolumeUnits(Volume_dec, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) < 4 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(Convert.ToInt64(Utilities.ConvertVolumeUnits(4, 2, PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)), "#,###"), "|2", lblVolumeUnit.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(Convert.ToInt64(Utilities.ConvertVolumeUnits(4, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", lblVolumeUnit.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
                     txtPoolVolume.Text = ""
 
                     Exit Sub
@@ -341,15 +341,15 @@ Partial Public Class AcidDemandForm
                 If cboAcids.SelectedIndex > -1 Then
                     Dim Equiv As Single
                     ' Reading the brand for the selected index checks that it still exists in
-                    ' CatalogStore.Brands. If the read throws, the list is rebuilt, the selection
+                    ' CatalogStore.PhReducers. If the read throws, the list is rebuilt, the selection
                     ' is cleared and the user is asked to choose again.
-                    Equiv = PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).EquivRatio
+                    Equiv = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).EquivRatio
                 End If
             Catch ex As Exception
                 cboAcids.Items.Clear()
                 cboAcids.Text = ""
-                For i = 0 To PoolSettings.CurrentCounters.BrandCount - 1
-                    cboAcids.Items.Add(PoolSettings.CatalogStore.Brands(i + 1).BrandName)
+                For i = 0 To PoolSettings.CurrentCounters.DoseCount08 - 1
+                    cboAcids.Items.Add(PoolSettings.CatalogStore.PhReducers(i + 1).BrandName)
                 Next
                 cboAcids.SelectedIndex = -1
 
@@ -369,7 +369,7 @@ Partial Public Class AcidDemandForm
         End If
 
         'перевод объема бассейна в литры
-        Vol_L = Convert.ToInt64(Utilities.ConvertVolumeUnits(CDec(txtPoolVolume.Text), PoolSettings.SecondaryProfile.VolumeKind.Volume_Main, 1))
+        Vol_L = Convert.ToInt64(Utilities.ConvertVolumeUnits(CDec(txtPoolVolume.Text), PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 1))
         DropCount = CInt(txtDropCount.Text)
         ' The dose grows linearly with volume and drop count. For example, 10,000 L and 5 drops
         ' give 10000 × 0.004 × 5 = 200. Storing the product in a Long rounds it to a whole number,
@@ -378,29 +378,29 @@ Partial Public Class AcidDemandForm
         ' Rslt_Mass is the amount of the chosen brand, rounded to a whole number by the Long. The
         ' formatters below treat it as grams. With an EquivRatio of 1.5, the dose of 200 becomes
         ' 300.
-        Rslt_Mass = Rslt_Dose * PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).EquivRatio
+        Rslt_Mass = Rslt_Dose * PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).EquivRatio
 
         ' Below 1.1 times the brand's MaxDosage for this volume, the whole amount is given as one
         ' dose. At or above that limit, the Else branch splits it into several doses. Example:
         ' MaxDosage 50 and 10,000 L give a limit of 50 × (10000 / 1000) × 1.1 = 550.
-        If Rslt_Mass < PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000) * 1.1 Then
+        If Rslt_Mass < PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000) * 1.1 Then
             PoolSettings.LastError = Utilities.GetLocalizedString("T0269", "|1", Rslt_Mass)
             ' Unit code 4 is the only code for which the US-unit panel is shown. UsUnitsMode 1
             ' formats with FormatImperialWeight, 2 with FormatPoundsAndOunces, and 3 with both.
             ' Any other mode keeps the T0269 text set just above.
-            If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 4 Then
-                If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
-                    PoolSettings.LastError = Utilities.GetLocalizedString("T0270", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", Utilities.FormatImperialWeight(CStr(Rslt_Mass)))
-                ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
-                    PoolSettings.LastError = Utilities.GetLocalizedString("T0270", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", Utilities.FormatPoundsAndOunces(CStr(Rslt_Mass)))
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
+                If PoolSettings.CurrentOptions.PageMargin = 1 Then
+                    PoolSettings.LastError = Utilities.GetLocalizedString("T0270", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", Utilities.FormatImperialWeight(CStr(Rslt_Mass)))
+                ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
+                    PoolSettings.LastError = Utilities.GetLocalizedString("T0270", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", Utilities.FormatPoundsAndOunces(CStr(Rslt_Mass)))
                 End If
-                If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
-                    PoolSettings.LastError = Utilities.GetLocalizedString("T0270", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", Utilities.FormatImperialWeight(CStr(Rslt_Mass)))
+                If PoolSettings.CurrentOptions.PageMargin = 3 Then
+                    PoolSettings.LastError = Utilities.GetLocalizedString("T0270", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", Utilities.FormatImperialWeight(CStr(Rslt_Mass)))
                     PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(Rslt_Mass)))
                 End If
-                If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight > 0 Then
+                If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
                     For i = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
+                        If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_oz = i
                             Exit For
                         End If
@@ -416,30 +416,30 @@ Partial Public Class AcidDemandForm
                     ' stops. Example: 1030 with a weight of 200 leaves 30, which is 2.9%, so the
                     ' count is 5. With a weight of 300 it leaves 130, which is 12.6%, so the
                     ' method stops.
-                    Rem_Mass_oz = Convert.ToInt64(Rslt_Mass Mod PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                    Rem_Mass_oz = Convert.ToInt64(Rslt_Mass Mod PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                     If Rem_Mass_oz = 0 Then
-                        Units_oz = Convert.ToInt64(Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                        Units_oz = Convert.ToInt64(Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                         ' Counts of 101 or more are not appended, and the text carries the mass
                         ' only.
                         If Units_oz < 101 Then
                             If Units_oz > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & " (" & CStr(Units_oz) & " " & PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural & ")"
+                                PoolSettings.LastError = PoolSettings.LastError & " (" & CStr(Units_oz) & " " & PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural & ")"
                             ElseIf Units_oz = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & " (" & CStr(Units_oz) & " " & PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle & ")"
+                                PoolSettings.LastError = PoolSettings.LastError & " (" & CStr(Units_oz) & " " & PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle & ")"
                             End If
                         End If
                     ElseIf Rem_Mass_oz / Rslt_Mass <= 0.05 Then
-                        Units_oz = Convert.ToInt64(Math.Round(Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight, 0))
+                        Units_oz = Convert.ToInt64(Math.Round(Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight, 0))
                         If Units_oz < 101 Then
                             If Units_oz > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_oz, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_oz, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_oz = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_oz, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_oz, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
                     ElseIf Rem_Mass_oz / Rslt_Mass > 0.05 Then
-                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.BrandCount > 1 Then
+                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
+                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         ' This exit skips the final assignment at the end of the method, so the
@@ -448,27 +448,27 @@ Partial Public Class AcidDemandForm
                         Exit Sub
                     End If
                 End If
-                If Not PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).IsSolid Then
+                If Not PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).IsSolid Then
                     ' The liquid volume is mass divided by density, rounded to a whole number by
                     ' the Long. Example: 1200 with a density of 1.2 gives 1000.
-                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density
-                    If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
+                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density
+                    If PoolSettings.CurrentOptions.PageMargin = 1 Then
                         PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0275") & PoolSettings.SpaceText & Utilities.FormatImperialVolume(CStr(Vol_ml))
-                    ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
+                    ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
                         PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0275") & PoolSettings.SpaceText & Utilities.FormatFluidOunces(CStr(Vol_ml))
                     End If
-                    If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
+                    If PoolSettings.CurrentOptions.PageMargin = 3 Then
                         PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0275") & PoolSettings.SpaceText & Utilities.FormatImperialVolume(CStr(Vol_ml))
                         PoolSettings.LastError = PoolSettings.LastError & " " & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(Vol_ml)))
                     End If
                 End If
-            ElseIf PoolSettings.SecondaryProfile.VolumeKind.Volume_Main <> 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> 4 Then
                 ' For every unit code except 4 the text is rebuilt in metric, replacing the T0269
                 ' text.
                 PoolSettings.LastError = Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatGramWithMeasure(CStr(Rslt_Mass)))
-                If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight > 0 Then
+                If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
                     For i = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
+                        If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_g = i
                             Exit For
                         End If
@@ -476,46 +476,46 @@ Partial Public Class AcidDemandForm
                 End If
                 ' This follows the same unit-count rules as the branch for unit code 4.
                 If ShapeIndex_g >= 6 And ShapeIndex_g <= 8 Then
-                    Rem_Mass_g = Convert.ToInt64(Rslt_Mass Mod PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                    Rem_Mass_g = Convert.ToInt64(Rslt_Mass Mod PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                     If Rem_Mass_g = 0 Then
-                        Units_g = Convert.ToInt64(Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                        Units_g = Convert.ToInt64(Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                         If Units_g < 101 Then
                             If Units_g > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_g = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
                     ElseIf Rem_Mass_g / Rslt_Mass <= 0.05 Then
-                        Units_g = Convert.ToInt64(Math.Round(Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight, 0))
+                        Units_g = Convert.ToInt64(Math.Round(Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight, 0))
                         If Units_g < 101 Then
                             If Units_g > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_g = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
                     ElseIf Rem_Mass_g / Rslt_Mass > 0.05 Then
-                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.BrandCount > 1 Then
+                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
+                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         txtDosageResult.Text = PoolSettings.LastError
                         Exit Sub
                     End If
                 End If
-                If Not PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).IsSolid Then
-                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density
+                If Not PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).IsSolid Then
+                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density
                     PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0278", "|1", Utilities.FormatMillilitresAndLitres(CStr(Vol_ml)))
                 End If
-                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName)
+                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName)
             End If
         Else
-            If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main <> 4 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <> 4 Then
                 ' The split works on display-rounded values, so the shown doses add up to the
                 ' shown total.
                 Rslt_Mass_Rounded = Utilities.RoundVolumeForDisplay(Rslt_Mass)
-                MaxDose_Mass = PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
+                MaxDose_Mass = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
                 MaxDose_Rounded = Utilities.RoundVolumeForDisplay(MaxDose_Mass)
                 ' Int floors the ratio, so FullBox counts only whole doses. Example: 1300 / 500
                 ' gives 2.
@@ -539,37 +539,37 @@ Partial Public Class AcidDemandForm
                     CountBoxes = FullBox
                 End If
                 PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatGramWithMeasure(CStr(Rslt_Mass_Rounded)))
-                If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight > 0 Then
+                If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
                     For i = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
+                        If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_Max_g = i
                             Exit For
                         End If
                     Next
                 End If
                 If ShapeIndex_Max_g >= 6 And ShapeIndex_Max_g <= 8 Then
-                    Rem_MaxMass_g = Convert.ToInt64(Rslt_Mass_Rounded Mod PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                    Rem_MaxMass_g = Convert.ToInt64(Rslt_Mass_Rounded Mod PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                     If Rem_MaxMass_g = 0 Then
-                        Units_MaxMass_g = Convert.ToInt64(Rslt_Mass_Rounded / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                        Units_MaxMass_g = Convert.ToInt64(Rslt_Mass_Rounded / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                         If Units_MaxMass_g < 101 Then
                             If Units_MaxMass_g > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_MaxMass_g = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
                     ElseIf Rem_MaxMass_g / Rslt_Mass_Rounded <= 0.05 Then
-                        Units_MaxMass_g = Convert.ToInt64(Math.Round(Rslt_Mass_Rounded / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight, 0))
+                        Units_MaxMass_g = Convert.ToInt64(Math.Round(Rslt_Mass_Rounded / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight, 0))
                         If Units_MaxMass_g < 101 Then
                             If Units_MaxMass_g > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_MaxMass_g = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_g, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
                     ElseIf Rem_MaxMass_g / Rslt_Mass_Rounded > 0.05 Then
-                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.BrandCount > 1 Then
+                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
+                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         txtDosageResult.Text = PoolSettings.LastError
@@ -577,7 +577,7 @@ Partial Public Class AcidDemandForm
                     End If
                 End If
                 PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                    Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                    Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                     Utilities.GetLocalizedString("T0280", "|1", CountBoxes) & PoolSettings.SpaceText &
                     Utilities.GetLocalizedString("T0287") & vbCrLf &
                     Utilities.GetLocalizedString("T0281", "|1", FullBox, "|2", Utilities.FormatGramWithMeasure(CStr(MaxDose_Rounded)))
@@ -586,10 +586,10 @@ Partial Public Class AcidDemandForm
                 End If
                 ' Liquid brands get a second split of the same doses expressed in ml, computed
                 ' from the unrounded mass and MaxDose_Mass.
-                If Not PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).IsSolid Then
-                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density
+                If Not PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).IsSolid Then
+                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density
                     Vol_ml_Rounded = Utilities.RoundVolumeForDisplay(Vol_ml)
-                    MaxDose_ml = MaxDose_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density
+                    MaxDose_ml = MaxDose_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density
                     MaxDose_ml_Rounded = Utilities.RoundVolumeForDisplay(MaxDose_ml)
                     ' This repeats the dose split of the mass branch on the rounded liquid volume
                     ' in ml, including the 10% merge rule.
@@ -606,32 +606,32 @@ Partial Public Class AcidDemandForm
                     End If
                     PoolSettings.LastError = PoolSettings.LastError & vbCrLf &
                         Utilities.GetLocalizedString("T0283") & vbCrLf &
-                        Utilities.GetLocalizedString("T0284", "|1", Utilities.FormatMillilitresAndLitres(CStr(Vol_ml_Rounded)), "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                        Utilities.GetLocalizedString("T0284", "|1", Utilities.FormatMillilitresAndLitres(CStr(Vol_ml_Rounded)), "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                         Utilities.GetLocalizedString("T0285", "|1", CountBoxes) & vbCrLf &
                         Utilities.GetLocalizedString("T0281", "|1", FullBox_ml, "|2", Utilities.FormatMillilitresAndLitres(CStr(MaxDose_ml_Rounded)))
                     If RemBx_ml > 0 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatMillilitres(CStr(RemBx_ml)))
                     End If
                 End If
-            ElseIf PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                 ' This rounds the mass to the nearest whole ounce, then adds a quarter-ounce step
                 ' when the part dropped is at least 5% of the total. Example: 2.3 oz gives 2 whole
                 ' ounces. The 0.3 oz dropped is at least 5% of 2.3 (0.115), and 0.3 lies between
                 ' 0.125 and 0.375 of an ounce, so Rslt_oz becomes 2.25.
-                Rslt_oz_Whole = Math.Round(Rslt_Mass / PoolSettings.ConversionFactors.GramsPerOunce, 0)
-                Rslt_oz_Diff = Math.Abs(Rslt_Mass - Rslt_oz_Whole * PoolSettings.ConversionFactors.GramsPerOunce)
+                Rslt_oz_Whole = Math.Round(Rslt_Mass / PoolSettings.CurrentAlkalinity.Target, 0)
+                Rslt_oz_Diff = Math.Abs(Rslt_Mass - Rslt_oz_Whole * PoolSettings.CurrentAlkalinity.Target)
                 ' Small totals keep their fraction, while large totals lose it. Example: 20.4 oz
                 ' drops 0.4 oz, which is under 5% of 20.4 (1.02), so the result stays 20 oz.
                 If Rslt_oz_Diff >= 0.05 * Rslt_Mass Then
-                    If Rslt_oz_Diff < 0.125 * PoolSettings.ConversionFactors.GramsPerOunce Then
+                    If Rslt_oz_Diff < 0.125 * PoolSettings.CurrentAlkalinity.Target Then
                         Rslt_oz_Fraction = 0
-                    ElseIf Rslt_oz_Diff < 0.375 * PoolSettings.ConversionFactors.GramsPerOunce Then
+                    ElseIf Rslt_oz_Diff < 0.375 * PoolSettings.CurrentAlkalinity.Target Then
                         Rslt_oz_Fraction = 0.25D
-                    ElseIf Rslt_oz_Diff < 0.625 * PoolSettings.ConversionFactors.GramsPerOunce Then
+                    ElseIf Rslt_oz_Diff < 0.625 * PoolSettings.CurrentAlkalinity.Target Then
                         Rslt_oz_Fraction = 0.5D
-                    ElseIf Rslt_oz_Diff < 0.875 * PoolSettings.ConversionFactors.GramsPerOunce Then
+                    ElseIf Rslt_oz_Diff < 0.875 * PoolSettings.CurrentAlkalinity.Target Then
                         Rslt_oz_Fraction = 0.75D
-                    ElseIf Rslt_oz_Diff >= 0.875 * PoolSettings.ConversionFactors.GramsPerOunce Then
+                    ElseIf Rslt_oz_Diff >= 0.875 * PoolSettings.CurrentAlkalinity.Target Then
                         Rslt_oz_Fraction = 1D
                     End If
                 Else
@@ -640,8 +640,8 @@ Partial Public Class AcidDemandForm
                 ' Rslt_oz is in ounces. Every display below multiplies it back by GramsPerOunce,
                 ' because the formatters take grams as text.
                 Rslt_oz = Rslt_oz_Whole + Rslt_oz_Fraction
-                MaxDose_Mass = PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
-                MaxDose_oz = Math.Round(MaxDose_Mass / PoolSettings.ConversionFactors.GramsPerOunce, 0)
+                MaxDose_Mass = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
+                MaxDose_oz = Math.Round(MaxDose_Mass / PoolSettings.CurrentAlkalinity.Target, 0)
                 ' With a maximum dose that rounds to 0 oz, the method returns here before dividing
                 ' by it. The result box keeps the empty text set at the start.
                 If MaxDose_oz = 0 Then
@@ -654,18 +654,18 @@ Partial Public Class AcidDemandForm
                 ' leftover is merged; any positive leftover adds one more dose, shown as
                 ' FullBox_oz + 1.
                 RemBx_oz = Rslt_oz - FullBox_oz * MaxDose_oz
-                If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
-                    PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialWeight(CStr(CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce)))
-                ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
-                    PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce)))
+                If PoolSettings.CurrentOptions.PageMargin = 1 Then
+                    PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialWeight(CStr(CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target)))
+                ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
+                    PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target)))
                 End If
-                If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
-                    PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialWeight(CStr(CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce))) &
-                        PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce)))
+                If PoolSettings.CurrentOptions.PageMargin = 3 Then
+                    PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialWeight(CStr(CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target))) &
+                        PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target)))
                 End If
-                If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight > 0 Then
+                If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
                     For i = 1 To PoolSettings.GridRow
-                        If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
+                        If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_Max_oz = i
                             Exit For
                         End If
@@ -674,28 +674,28 @@ Partial Public Class AcidDemandForm
                 If ShapeIndex_Max_oz >= 6 And ShapeIndex_Max_oz <= 8 Then
                     ' Mod binds looser than * and /, so this takes the gram value of Rslt_oz
                     ' modulo the unit weight. Storing in a Long rounds it.
-                    Rem_MaxMass_oz = CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce Mod CDbl(PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                    Rem_MaxMass_oz = CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target Mod CDbl(PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                     If Rem_MaxMass_oz = 0 Then
-                        Units_MaxMass_oz = CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce / CDbl(PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight)
+                        Units_MaxMass_oz = CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target / CDbl(PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight)
                         If Units_MaxMass_oz < 101 Then
                             If Units_MaxMass_oz > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_oz, "|2", CStr(Units_MaxMass_oz) & " " & PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_oz, "|2", CStr(Units_MaxMass_oz) & " " & PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_MaxMass_oz = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_oz, "|2", CStr(Units_MaxMass_oz) & " " & PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0277", "|1", Units_MaxMass_oz, "|2", CStr(Units_MaxMass_oz) & " " & PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
-                    ElseIf Rem_MaxMass_oz / (CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce) <= 0.05 Then
-                        Units_MaxMass_oz = Math.Round(CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce / CDbl(PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight), 0)
+                    ElseIf Rem_MaxMass_oz / (CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target) <= 0.05 Then
+                        Units_MaxMass_oz = Math.Round(CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target / CDbl(PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight), 0)
                         If Units_MaxMass_oz < 101 Then
                             If Units_MaxMass_oz > 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_oz, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_oz, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
                             ElseIf Units_MaxMass_oz = 1 Then
-                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_oz, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitSingle)
+                                PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0272", "|1", Units_MaxMass_oz, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitSingle)
                             End If
                         End If
-                    ElseIf Rem_MaxMass_oz / (CDbl(Rslt_oz) * PoolSettings.ConversionFactors.GramsPerOunce) > 0.05 Then
-                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.BrandCount > 1 Then
+                    ElseIf Rem_MaxMass_oz / (CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target) > 0.05 Then
+                        PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
+                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         txtDosageResult.Text = PoolSettings.LastError
@@ -703,70 +703,70 @@ Partial Public Class AcidDemandForm
                     End If
                 End If
                 If RemBx_oz > 0 Then
-                    If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
+                    If PoolSettings.CurrentOptions.PageMargin = 1 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                             Utilities.GetLocalizedString("T0280", "|1", FullBox_oz + 1) & PoolSettings.SpaceText &
                             Utilities.GetLocalizedString("T0287") & vbCrLf &
-                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce))) & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialWeight(CStr(CDbl(RemBx_oz) * PoolSettings.ConversionFactors.GramsPerOunce)))
-                    ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
+                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target))) & PoolSettings.SpaceText &
+                            Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialWeight(CStr(CDbl(RemBx_oz) * PoolSettings.CurrentAlkalinity.Target)))
+                    ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                             Utilities.GetLocalizedString("T0280", "|1", FullBox_oz + 1) & PoolSettings.SpaceText &
                             Utilities.GetLocalizedString("T0287") & vbCrLf &
-                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce))) & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(RemBx_oz) * PoolSettings.ConversionFactors.GramsPerOunce)))
+                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target))) & PoolSettings.SpaceText &
+                            Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(RemBx_oz) * PoolSettings.CurrentAlkalinity.Target)))
                     End If
-                    If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
+                    If PoolSettings.CurrentOptions.PageMargin = 3 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                             Utilities.GetLocalizedString("T0280", "|1", FullBox_oz + 1) & PoolSettings.SpaceText &
                             Utilities.GetLocalizedString("T0287") & vbCrLf &
-                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce))) & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce))) & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialWeight(CStr(CDbl(RemBx_oz) * PoolSettings.ConversionFactors.GramsPerOunce))) & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(RemBx_oz) * PoolSettings.ConversionFactors.GramsPerOunce)))
+                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target))) & PoolSettings.SpaceText &
+                            Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target))) & PoolSettings.SpaceText &
+                            Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialWeight(CStr(CDbl(RemBx_oz) * PoolSettings.CurrentAlkalinity.Target))) & PoolSettings.SpaceText &
+                            Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(RemBx_oz) * PoolSettings.CurrentAlkalinity.Target)))
                     End If
                 Else
-                    If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
+                    If PoolSettings.CurrentOptions.PageMargin = 1 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                             Utilities.GetLocalizedString("T0280", "|1", FullBox_oz) & PoolSettings.SpaceText &
                             Utilities.GetLocalizedString("T0287") & vbCrLf &
-                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce)))
-                    ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
+                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target)))
+                    ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                             Utilities.GetLocalizedString("T0280", "|1", FullBox_oz) & PoolSettings.SpaceText &
                             Utilities.GetLocalizedString("T0287") & vbCrLf &
-                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce)))
+                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target)))
                     End If
-                    If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
+                    If PoolSettings.CurrentOptions.PageMargin = 3 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                            Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                             Utilities.GetLocalizedString("T0280", "|1", FullBox_oz) & PoolSettings.SpaceText &
                             Utilities.GetLocalizedString("T0287") & vbCrLf &
-                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce))) & PoolSettings.SpaceText &
-                            Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.ConversionFactors.GramsPerOunce)))
+                            Utilities.GetLocalizedString("T0281", "|1", FullBox_oz, "|2", Utilities.FormatImperialWeight(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target))) & PoolSettings.SpaceText &
+                            Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(MaxDose_oz * PoolSettings.CurrentAlkalinity.Target)))
                     End If
                 End If
-                If Not PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).IsSolid Then
-                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density
+                If Not PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).IsSolid Then
+                    Vol_ml = Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density
                     ' This is the same quarter-step rounding as for ounces of mass, here applied
                     ' to fluid ounces of the liquid volume.
-                    Vol_floz_Whole = Math.Round(Rslt_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density / PoolSettings.CurrentReadings.MillilitresPerFluidOunce, 0)
-                    Vol_floz_Diff = Math.Abs(Vol_ml - Vol_floz_Whole * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)
+                    Vol_floz_Whole = Math.Round(Rslt_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density / PoolSettings.CurrentReadings.Temperature, 0)
+                    Vol_floz_Diff = Math.Abs(Vol_ml - Vol_floz_Whole * PoolSettings.CurrentReadings.Temperature)
                     If Vol_floz_Diff >= 0.05 * Vol_ml Then
-                        If Vol_floz_Diff < 0.125 * PoolSettings.CurrentReadings.MillilitresPerFluidOunce Then
+                        If Vol_floz_Diff < 0.125 * PoolSettings.CurrentReadings.Temperature Then
                             Vol_floz_Fraction = 0
-                        ElseIf Vol_floz_Diff < 0.375 * PoolSettings.CurrentReadings.MillilitresPerFluidOunce Then
+                        ElseIf Vol_floz_Diff < 0.375 * PoolSettings.CurrentReadings.Temperature Then
                             Vol_floz_Fraction = 0.25D
-                        ElseIf Vol_floz_Diff < 0.625 * PoolSettings.CurrentReadings.MillilitresPerFluidOunce Then
+                        ElseIf Vol_floz_Diff < 0.625 * PoolSettings.CurrentReadings.Temperature Then
                             Vol_floz_Fraction = 0.5D
-                        ElseIf Vol_floz_Diff < 0.875 * PoolSettings.CurrentReadings.MillilitresPerFluidOunce Then
+                        ElseIf Vol_floz_Diff < 0.875 * PoolSettings.CurrentReadings.Temperature Then
                             Vol_floz_Fraction = 0.75D
-                        ElseIf Vol_floz_Diff >= 0.875 * PoolSettings.CurrentReadings.MillilitresPerFluidOunce Then
+                        ElseIf Vol_floz_Diff >= 0.875 * PoolSettings.CurrentReadings.Temperature Then
                             Vol_floz_Fraction = 1D
                         End If
                     Else
@@ -775,67 +775,67 @@ Partial Public Class AcidDemandForm
                     ' Vol_floz is in fluid ounces and is converted back to ml for every formatter
                     ' call below.
                     Vol_floz = Vol_floz_Whole + Vol_floz_Fraction
-                    MaxDose_Mass = PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
-                    MaxDose_ml_Total = Math.Round(CDbl(MaxDose_Mass / PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Density), 0)
-                    MaxDose_floz = Math.Round(MaxDose_ml_Total / PoolSettings.CurrentReadings.MillilitresPerFluidOunce, 0)
+                    MaxDose_Mass = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
+                    MaxDose_ml_Total = Math.Round(CDbl(MaxDose_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density), 0)
+                    MaxDose_floz = Math.Round(MaxDose_ml_Total / PoolSettings.CurrentReadings.Temperature, 0)
                     ' This splits the fluid-ounce volume into full doses of MaxDose_floz and a
                     ' leftover. As with mass in ounces, there is no merging of a small leftover.
                     FullBox_floz = Int(Vol_floz / MaxDose_floz)
                     RemBx_floz = Vol_floz - FullBox_floz * MaxDose_floz
                     If RemBx_floz > 0 Then
-                        If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
+                        If PoolSettings.CurrentOptions.PageMargin = 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0283") & vbCrLf
-                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature)))
                             PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                                 Utilities.GetLocalizedString("T0285", "|1", FullBox_floz + 1) & vbCrLf &
-                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialVolume(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
-                        ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
+                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature))) & PoolSettings.SpaceText &
+                                Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialVolume(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.Temperature)))
+                        ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0283") & vbCrLf
-                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatFluidOunces(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatFluidOunces(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature)))
                             PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                                 Utilities.GetLocalizedString("T0285", "|1", FullBox_floz + 1) & vbCrLf &
-                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatFluidOunces(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature))) & PoolSettings.SpaceText &
+                                Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatFluidOunces(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.Temperature)))
                         End If
-                        If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
+                        If PoolSettings.CurrentOptions.PageMargin = 3 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0283") & vbCrLf
-                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature)))
                             PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                                 Utilities.GetLocalizedString("T0285", "|1", FullBox_floz + 1) & vbCrLf &
-                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialVolume(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature))) & PoolSettings.SpaceText &
+                                Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature))) & PoolSettings.SpaceText &
+                                Utilities.GetLocalizedString("T0282", "|1", Utilities.FormatImperialVolume(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.Temperature))) & PoolSettings.SpaceText &
+                                Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(CDbl(RemBx_floz) * PoolSettings.CurrentReadings.Temperature)))
                         End If
                     Else
-                        If PoolSettings.CurrentOptions.UsUnitsMode = 1 Then
+                        If PoolSettings.CurrentOptions.PageMargin = 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0283") & vbCrLf
-                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature)))
                             PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                                 Utilities.GetLocalizedString("T0285", "|1", FullBox_floz) & vbCrLf &
-                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
-                        ElseIf PoolSettings.CurrentOptions.UsUnitsMode = 2 Then
+                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature)))
+                        ElseIf PoolSettings.CurrentOptions.PageMargin = 2 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0283") & vbCrLf
-                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatFluidOunces(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatFluidOunces(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature)))
                             PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                                 Utilities.GetLocalizedString("T0285", "|1", FullBox_floz) & vbCrLf &
-                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature)))
                         End If
-                        If PoolSettings.CurrentOptions.UsUnitsMode = 3 Then
+                        If PoolSettings.CurrentOptions.PageMargin = 3 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0283") & vbCrLf
-                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) &
-                                PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                            PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatImperialVolume(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature))) &
+                                PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(CDbl(Vol_floz) * PoolSettings.CurrentReadings.Temperature)))
                             PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
+                                Utilities.GetLocalizedString("T0279", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName) & vbCrLf &
                                 Utilities.GetLocalizedString("T0285", "|1", FullBox_floz) & vbCrLf &
-                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce))) & PoolSettings.SpaceText &
-                                Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.MillilitresPerFluidOunce)))
+                                Utilities.GetLocalizedString("T0281", "|1", FullBox_floz, "|2", Utilities.FormatImperialVolume(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature))) & PoolSettings.SpaceText &
+                                Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatFluidOunces(CStr(MaxDose_floz * PoolSettings.CurrentReadings.Temperature)))
                         End If
                     End If
                 End If
@@ -856,13 +856,13 @@ Partial Public Class AcidDemandForm
     ''' </summary>
     Private Sub frmAcidDemand_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If radConvToUS.Checked = True Then
-            PoolSettings.CurrentOptions.UsUnitsMode = 1
+            PoolSettings.CurrentOptions.PageMargin = 1
         ElseIf radOnlyOz.Checked = True Then
-            PoolSettings.CurrentOptions.UsUnitsMode = 2
+            PoolSettings.CurrentOptions.PageMargin = 2
         ElseIf radConvAndOz.Checked = True Then
-            PoolSettings.CurrentOptions.UsUnitsMode = 3
+            PoolSettings.CurrentOptions.PageMargin = 3
         End If
-        If savedUnitsMode <> PoolSettings.CurrentOptions.UsUnitsMode Then
+        If savedUnitsMode <> PoolSettings.CurrentOptions.PageMargin Then
             FilePut(6, PoolSettings.CurrentOptions, 1)
         End If
     End Sub
@@ -880,15 +880,15 @@ Partial Public Class AcidDemandForm
         PoolSettings.IsChanged = True
         ' This value is captured before anything on the form can change the mode, so FormClosing
         ' can tell whether it needs saving.
-        savedUnitsMode = PoolSettings.CurrentOptions.UsUnitsMode
+        savedUnitsMode = PoolSettings.CurrentOptions.PageMargin
 
         ApplyLocalizedText()
         ' If any margin assignment fails, the margins not yet set keep their defaults.
         Try
-            PrintDocument1.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.MarginTop
-            PrintDocument1.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.MarginLeft
-            PrintDocument1.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.MarginRight
-            PrintDocument1.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.MarginBottom
+            PrintDocument1.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.PrefixWidth
+            PrintDocument1.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.MaxRows
+            PrintDocument1.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.MinRows
+            PrintDocument1.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.RowLimit
         Catch
 
         End Try
@@ -915,23 +915,23 @@ Partial Public Class AcidDemandForm
             ' For solid brands, the label shows the chemical name and the unit size in g or oz,
             ' following MassUnit. The ounce value is rounded to 6 decimals. A Weight of 0 shows
             ' the UnitShape instead. Liquid brands show the concentration in percent.
-            If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).IsSolid = True Then
-                lblChemicalName.Text = PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).ChemName
+            If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).IsSolid = True Then
+                lblChemicalName.Text = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).ChemName
                 'масса кислоты в упаковке
-                If PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight > 0 Then
-                    lblChemicalName.Text = lblChemicalName.Text & " (" & PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitPlural
-                    If PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.gram_1 Then
-                        lblChemicalName.Text = lblChemicalName.Text & " " & CStr(PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight) & " g)"
-                    ElseIf PoolSettings.CurrentOptions.MassUnit = PoolSettings.WeightUnit.ounce_2 Then
-                        lblChemicalName.Text = lblChemicalName.Text & " " & CStr(Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight) / PoolSettings.ConversionFactors.GramsPerOunce,
+                If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
+                    lblChemicalName.Text = lblChemicalName.Text & " (" & PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural
+                    If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
+                        lblChemicalName.Text = lblChemicalName.Text & " " & CStr(PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight) & " g)"
+                    ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
+                        lblChemicalName.Text = lblChemicalName.Text & " " & CStr(Math.Round(Convert.ToDouble(PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight) / PoolSettings.CurrentAlkalinity.Target,
                              6)) & " oz)"
                     End If
-                ElseIf PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).Weight = 0 Then
-                    lblChemicalName.Text = lblChemicalName.Text & " (" & PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).UnitShape & ")"
+                ElseIf PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight = 0 Then
+                    lblChemicalName.Text = lblChemicalName.Text & " (" & PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape & ")"
                 End If
 
-            ElseIf PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).IsSolid = False Then
-                lblChemicalName.Text = PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).ChemName & " (" & CStr(PoolSettings.CatalogStore.Brands(cboAcids.SelectedIndex + 1).ConcentrPcent) & "%)"
+            ElseIf PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).IsSolid = False Then
+                lblChemicalName.Text = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).ChemName & " (" & CStr(PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).ConcentrPcent) & "%)"
 
             End If
         End If
@@ -1016,20 +1016,20 @@ Partial Public Class AcidDemandForm
 
             'Напечатаем шапку
             If PoolSettings.LastSaveTicks <= 1 Then
-                If PoolSettings.CurrentOptions.PrintHeader = True Then
+                If PoolSettings.CurrentOptions.ShowRegister = True Then
 
                     ' The company line is printed larger than the header font. Up to 14 pt it
                     ' grows by 3, up to 18 pt by 4, and above that by 6. Example: a 12 pt header
                     ' gives a 15 pt bold company line.
-                    If PoolSettings.CurrentOptions.HeaderFontSize <= 14 Then
+                    If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
                         Font_Size_AcidDemand = 3
-                    ElseIf PoolSettings.CurrentOptions.HeaderFontSize <= 18 Then
+                    ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
                         Font_Size_AcidDemand = 4
                     Else
                         Font_Size_AcidDemand = 6
                     End If
 
-                    Font_AcidDemandHeader = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize + Font_Size_AcidDemand, FontStyle.Bold)
+                    Font_AcidDemandHeader = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize + Font_Size_AcidDemand, FontStyle.Bold)
 
                     CenterFormat = New System.Drawing.StringFormat()
                     CenterFormat.LineAlignment = StringAlignment.Center
@@ -1046,66 +1046,66 @@ Partial Public Class AcidDemandForm
                         BrushColor(BrushIndex) = Brushes.Black
                     Next BrushIndex
 
-                    drawBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeaderColor))
-                    If PoolSettings.CurrentOptions.UseHeaderColor = True Then
+                    drawBrush = New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
+                    If PoolSettings.CurrentOptions.ShowHeading = True Then
 
-                        If PoolSettings.CurrentOptions.ColoredFields.Company = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.Company = True Then
                             BrushColor(1) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.Slogan = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.Slogan = True Then
                             BrushColor(2) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.Street = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.Street = True Then
                             BrushColor(3) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.City = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.City = True Then
                             BrushColor(4) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.State = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.State = True Then
                             BrushColor(5) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.Country = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.Country = True Then
                             BrushColor(6) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.Phone = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.Phone = True Then
                             BrushColor(7) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.CellPhone = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.CellPhone = True Then
                             BrushColor(8) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.Fax = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.Fax = True Then
                             BrushColor(9) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.eMail = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.eMail = True Then
                             BrushColor(10) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.WebSite = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.WebSite = True Then
                             BrushColor(11) = drawBrush
                         End If
 
-                        If PoolSettings.CurrentOptions.ColoredFields.MessageText = True Then
+                        If PoolSettings.CurrentOptions.ColorFlags.MessageText = True Then
                             BrushColor(12) = drawBrush
                         End If
                     End If
 
                     ' PozX is 1, so the header starts at the top margin.
-                    VerticalOffset = PoolSettings.CurrentOptions.MarginTop / PozX
+                    VerticalOffset = PoolSettings.CurrentOptions.PrefixWidth / PozX
 
                     'Название организации
 
                     Try
-                        If PoolSettings.SecondaryProfile.Company.Trim <> "" Then
-                            TmpStr = PoolSettings.SecondaryProfile.Company.Trim
+                        If PoolSettings.SecondaryProfile.PoolName.Trim <> "" Then
+                            TmpStr = PoolSettings.SecondaryProfile.PoolName.Trim
                             e.Graphics.MeasureString(TmpStr, Font_AcidDemandHeader, PrintAreaWidth)
 
                             ' The x coordinate is half of width plus both margins, which is the
@@ -1115,16 +1115,16 @@ Partial Public Class AcidDemandForm
 
                         End If
 
-                        bFont = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize, FontStyle.Italic)
+                        bFont = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Italic)
 
-                        If PoolSettings.SecondaryProfile.Slogan.Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.OwnerName.Trim <> "" Then
 
-                            TmpStr = PoolSettings.SecondaryProfile.Slogan.Trim
+                            TmpStr = PoolSettings.SecondaryProfile.OwnerName.Trim
                             e.Graphics.MeasureString(TmpStr, bFont, PrintAreaWidth)
 
                             VerticalOffset = VerticalOffset + bFont.Height
 
-                            If PoolSettings.CurrentOptions.UseHeaderColor = True Then
+                            If PoolSettings.CurrentOptions.ShowHeading = True Then
                                 e.Graphics.DrawString(TmpStr, bFont, BrushColor(2), (PrintAreaWidth + PrintAreaMarginLeft + PrintAreaMarginRight) / 2, VerticalOffset, CenterFormat)
                             Else
                                 e.Graphics.DrawString(TmpStr, bFont, BrushColor(2), (PrintAreaWidth + PrintAreaMarginLeft + PrintAreaMarginRight) / 2, VerticalOffset, CenterFormat)
@@ -1133,16 +1133,16 @@ Partial Public Class AcidDemandForm
 
                         End If
 
-                        bFontStreet = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize)
+                        bFontStreet = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize)
 
-                        If PoolSettings.SecondaryProfile.Street.Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Location.Trim <> "" Then
 
-                            TmpStr = PoolSettings.SecondaryProfile.Street.Trim
+                            TmpStr = PoolSettings.SecondaryProfile.Location.Trim
 
                             ' A street with a line break gets 1.8 line heights before it instead
                             ' of 1.4. The same spacing also applies to the city line, which then
                             ' resets it to 1.
-                            If InStr(PoolSettings.SecondaryProfile.Street, Chr(13) & Chr(10)) > 0 Then
+                            If InStr(PoolSettings.SecondaryProfile.Location, Chr(13) & Chr(10)) > 0 Then
                                 Spacing = 1.8
                             Else
                                 Spacing = 1.4
@@ -1158,8 +1158,8 @@ Partial Public Class AcidDemandForm
 
                         End If
 
-                        If PoolSettings.SecondaryProfile.City.Trim <> "" Then
-                            TmpStr = PoolSettings.SecondaryProfile.City.Trim
+                        If PoolSettings.SecondaryProfile.Operator.Trim <> "" Then
+                            TmpStr = PoolSettings.SecondaryProfile.Operator.Trim
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
 
                             VerticalOffset = VerticalOffset + bFontStreet.Height * Spacing
@@ -1168,13 +1168,13 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        If PoolSettings.SecondaryProfile.State.Trim <> "" Or PoolSettings.SecondaryProfile.Country.Trim <> "" Then
-                            If PoolSettings.SecondaryProfile.State.Trim <> "" And PoolSettings.SecondaryProfile.Country.Trim <> "" Then
-                                TmpStr = PoolSettings.SecondaryProfile.State.Trim & "  -  " & PoolSettings.SecondaryProfile.Country.Trim
-                            ElseIf PoolSettings.SecondaryProfile.State.Trim <> "" Then
-                                TmpStr = PoolSettings.SecondaryProfile.State.Trim
-                            ElseIf PoolSettings.SecondaryProfile.Country.Trim <> "" Then
-                                TmpStr = PoolSettings.SecondaryProfile.Country.Trim
+                        If PoolSettings.SecondaryProfile.Technician.Trim <> "" Or PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            If PoolSettings.SecondaryProfile.Technician.Trim <> "" And PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                                TmpStr = PoolSettings.SecondaryProfile.Technician.Trim & "  -  " & PoolSettings.SecondaryProfile.Notes.Trim
+                            ElseIf PoolSettings.SecondaryProfile.Technician.Trim <> "" Then
+                                TmpStr = PoolSettings.SecondaryProfile.Technician.Trim
+                            ElseIf PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                                TmpStr = PoolSettings.SecondaryProfile.Notes.Trim
                             End If
 
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
@@ -1185,13 +1185,13 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        If PoolSettings.SecondaryProfile.Phones(0).Trim <> "" Or PoolSettings.SecondaryProfile.Phones(1).Trim <> "" Then
-                            If PoolSettings.SecondaryProfile.Phones(0).Trim <> "" And PoolSettings.SecondaryProfile.Phones(1).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(0).Trim & " / " & PoolSettings.SecondaryProfile.Phones(1).Trim
-                            ElseIf PoolSettings.SecondaryProfile.Phones(0).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(0).Trim
-                            ElseIf PoolSettings.SecondaryProfile.Phones(1).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phones(1).Trim
+                        If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim
+                            ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim
+                            ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim
                             End If
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
 
@@ -1201,13 +1201,13 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        If PoolSettings.SecondaryProfile.CellPhones(0).Trim <> "" Or PoolSettings.SecondaryProfile.CellPhones(1).Trim <> "" Then
-                            If PoolSettings.SecondaryProfile.CellPhones(0).Trim <> "" And PoolSettings.SecondaryProfile.CellPhones(1).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(0).Trim & " / " & PoolSettings.SecondaryProfile.CellPhones(1).Trim
-                            ElseIf PoolSettings.SecondaryProfile.CellPhones(0).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(0).Trim
-                            ElseIf PoolSettings.SecondaryProfile.CellPhones(1).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhones(1).Trim
+                        If PoolSettings.SecondaryProfile.Models(0).Trim <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            If PoolSettings.SecondaryProfile.Models(0).Trim <> "" And PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim & " / " & PoolSettings.SecondaryProfile.Models(1).Trim
+                            ElseIf PoolSettings.SecondaryProfile.Models(0).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim
+                            ElseIf PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim
                             End If
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
 
@@ -1217,13 +1217,13 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        If PoolSettings.SecondaryProfile.Faxes(0).Trim <> "" Or PoolSettings.SecondaryProfile.Faxes(1).Trim <> "" Then
-                            If PoolSettings.SecondaryProfile.Faxes(0).Trim <> "" And PoolSettings.SecondaryProfile.Faxes(1).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(0).Trim & " / " & PoolSettings.SecondaryProfile.Faxes(1).Trim
-                            ElseIf PoolSettings.SecondaryProfile.Faxes(0).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(0).Trim
-                            ElseIf PoolSettings.SecondaryProfile.Faxes(1).Trim <> "" Then
-                                TmpStr = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Faxes(1).Trim
+                        If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim
+                            ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim
+                            ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                                TmpStr = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim
                             End If
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
 
@@ -1233,8 +1233,8 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        If PoolSettings.SecondaryProfile.Email.Trim <> "" Then
-                            TmpStr = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Email.Trim
+                        If PoolSettings.SecondaryProfile.Manufacturer.Trim <> "" Then
+                            TmpStr = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
 
                             VerticalOffset = VerticalOffset + bFontStreet.Height * Spacing
@@ -1243,8 +1243,8 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        If PoolSettings.SecondaryProfile.WebSite.Trim <> "" Then
-                            TmpStr = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WebSite.Trim
+                        If PoolSettings.SecondaryProfile.Serial.Trim <> "" Then
+                            TmpStr = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim
                             e.Graphics.MeasureString(TmpStr, bFontStreet, PrintAreaWidth)
 
                             VerticalOffset = VerticalOffset + bFontStreet.Height * Spacing
@@ -1253,18 +1253,18 @@ Partial Public Class AcidDemandForm
                             Spacing = 1
                         End If
 
-                        bFontMSG = New Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderFontSize, FontStyle.Bold)
+                        bFontMSG = New Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Bold)
 
-                        If PoolSettings.SecondaryProfile.MessageText.Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Installer.Trim <> "" Then
                             ' The spacing grows with the number of CR characters in the message:
                             ' none gives 1.3, one gives 1.9, and two or more give 2.6.
                             ' CenterFormat centres the text vertically on VerticalOffset, so
                             ' taller text reaches further up and needs more room above.
-                            Ln = InStr(PoolSettings.SecondaryProfile.MessageText.Trim, Chr(13))
+                            Ln = InStr(PoolSettings.SecondaryProfile.Installer.Trim, Chr(13))
                             If Ln > 0 Then
                                 Spacing = 1.9
                                 Ln = Ln + 1
-                                Ln = InStr(Ln, PoolSettings.SecondaryProfile.MessageText.Trim, Chr(13))
+                                Ln = InStr(Ln, PoolSettings.SecondaryProfile.Installer.Trim, Chr(13))
                                 If Ln > 0 Then
                                     Spacing = 2.6
                                 End If
@@ -1272,7 +1272,7 @@ Partial Public Class AcidDemandForm
                                 Spacing = 1.3
                             End If
 
-                            TmpStr = PoolSettings.SecondaryProfile.MessageText.Trim
+                            TmpStr = PoolSettings.SecondaryProfile.Installer.Trim
                             e.Graphics.MeasureString(TmpStr, bFontMSG, PrintAreaWidth)
 
                             VerticalOffset = VerticalOffset + bFontMSG.Height * Spacing
@@ -1294,37 +1294,37 @@ Partial Public Class AcidDemandForm
             End If
 
             ' Later pages, and a first page without a header, start the body at the top margin.
-            If PoolSettings.LastSaveTicks > 1 Or (PoolSettings.LastSaveTicks = 1 And PoolSettings.CurrentOptions.PrintHeader = False) Then
-                VerticalOffset = PoolSettings.CurrentOptions.MarginTop / PozX
+            If PoolSettings.LastSaveTicks > 1 Or (PoolSettings.LastSaveTicks = 1 And PoolSettings.CurrentOptions.ShowRegister = False) Then
+                VerticalOffset = PoolSettings.CurrentOptions.PrefixWidth / PozX
             End If
 
             '-------------- ДОБАВИМ ИМЯ ОБЪЕКТА И БАССЕЙНА
             CustEquipString = ""
-            If PoolSettings.CurrentOptions.PrintCustomerInfo = True Then
-                If PoolSettings.ActiveCustomer.Number > 0 Then
-                    If PoolSettings.ActiveCustomer.Company.Trim <> "" Then
-                        CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.Company & Chr(13) & Chr(10)
+            If PoolSettings.CurrentOptions.ShowSignature = True Then
+                If PoolSettings.ActiveCustomer.CustomerId > 0 Then
+                    If PoolSettings.ActiveCustomer.Street2.Trim <> "" Then
+                        CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.Street2 & Chr(13) & Chr(10)
                     End If
 
-                    If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Or PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
+                    If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Or PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
                         ' The title is left out when it is empty or equals the placeholder "(" +
                         ' X013 + ")".
-                        If PoolSettings.ActiveCustomer.Title.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.Title.Trim <> "" Then
-                            CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.Title & " "
+                        If PoolSettings.ActiveCustomer.State2.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.State2.Trim <> "" Then
+                            CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.State2 & " "
                         End If
-                        If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Then
-                            CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.FirstName & " "
+                        If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Then
+                            CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.Mobile & " "
                         End If
-                        If PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
-                            CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.LastName
+                        If PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
+                            CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.Phone2
                         End If
                         CustEquipString = CustEquipString & Chr(13) & Chr(10)
                     End If
 
-                    If PoolSettings.ActiveCustomer.City.Trim <> "" Then
+                    If PoolSettings.ActiveCustomer.Company2.Trim <> "" Then
                         ' The city line is followed by a blank line that separates the customer
                         ' block.
-                        CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.City & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                        CustEquipString = CustEquipString & PoolSettings.ActiveCustomer.Company2 & Chr(13) & Chr(10) & Chr(13) & Chr(10)
                     End If
                 End If
             End If
@@ -1332,17 +1332,17 @@ Partial Public Class AcidDemandForm
             ' With pool records, the report names the selected pool and its location and then the
             ' volume. Without records, it shows only the volume, with the unit label from the
             ' form. If the volume text is not a number, the volume lines are skipped silently.
-            If PoolSettings.CurrentOptions.PrintPoolInfo = True Then
-                If PoolSettings.ActiveCustomer.PoolCount > 0 Then
+            If PoolSettings.CurrentOptions.ShowStamp = True Then
+                If PoolSettings.ActiveCustomer.ZipCode > 0 Then
                     Try
                         PoolVolume_dec = txtPoolVolume.Text
                         If PoolVolume_dec > 0 Then
-                            CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & CStr(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).PoolNum) & vbCrLf &
-                                Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm3.PoolNumberSelector.Value)).Location & vbCrLf
-                            If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 2 And PoolVolume_dec < 25 Then
-                                CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume_dec, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)
+                            CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & CStr(PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbCrLf &
+                                Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name & vbCrLf
+                            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolVolume_dec < 25 Then
+                                CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume_dec, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                             Else
-                                CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume_dec, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.VolumeKind.Volume_Main)
+                                CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume_dec, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                             End If
                             CustEquipString = CustEquipString & vbCrLf & vbCrLf
                         End If
@@ -1351,7 +1351,7 @@ Partial Public Class AcidDemandForm
 
                 Else
                     Try
-                        If PoolSettings.SecondaryProfile.VolumeKind.Volume_Main = 2 And CSng(txtPoolVolume.Text) < 25 Then
+                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And CSng(txtPoolVolume.Text) < 25 Then
                             CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(txtPoolVolume.Text), "#,##0.00") & " " & lblVolumeUnit.Text
                         Else
                             CustEquipString = CustEquipString & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(txtPoolVolume.Text), "#,##0") & " " & lblVolumeUnit.Text
@@ -1367,15 +1367,15 @@ Partial Public Class AcidDemandForm
             CustEquipString = CustEquipString & vbCrLf & vbCrLf & vbCrLf
 
             If PoolSettings.LastSaveTicks > 1 Then
-                VerticalOffset = PoolSettings.CurrentOptions.MarginTop
+                VerticalOffset = PoolSettings.CurrentOptions.PrefixWidth
             End If
 
             StringFmt = New System.Drawing.StringFormat(StringFormatFlags.LineLimit)
 
-            If PoolSettings.CurrentOptions.BodyFontBold = False Then
-                Note_Font = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Regular)
+            If PoolSettings.CurrentOptions.ShowSubtitle = False Then
+                Note_Font = New Font(PoolSettings.CurrentOptions.Subtitle, PoolSettings.CurrentOptions.SubtitleSize, FontStyle.Regular)
             Else
-                Note_Font = New Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyFontSize, FontStyle.Bold)
+                Note_Font = New Font(PoolSettings.CurrentOptions.Subtitle, PoolSettings.CurrentOptions.SubtitleSize, FontStyle.Bold)
             End If
 
             With PrintDocument1.DefaultPageSettings

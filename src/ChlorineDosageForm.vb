@@ -38,15 +38,15 @@ Public Class ChlorineDosageForm
     Private Sub EnableDisableICA(ByVal IsLiquid As Boolean, ByVal IsScin As Boolean)
         If IsLiquid = False Then
             InitialFreeClLabel.Text = Utilities.GetLocalizedString("T0351")
-            InitialFreeClUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)
+            InitialFreeClUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             If IsScin = False Then
-                If PoolSettings.CurrentOptions.IsDifferenceMode = True Then
+                If PoolSettings.CurrentOptions.ShowDates = True Then
                     IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0352")
                 Else
                     IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0353")
                 End If
             ElseIf IsScin = True Then
-                If PoolSettings.CurrentOptions.IsDifferenceMode = True Then
+                If PoolSettings.CurrentOptions.ShowDates = True Then
                     IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0354")
                 Else
                     IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0355")
@@ -54,9 +54,9 @@ Public Class ChlorineDosageForm
             End If
         ElseIf IsLiquid = True Then
             InitialFreeClLabel.Text = Utilities.GetLocalizedString("T0356")
-            InitialFreeClUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)
+            InitialFreeClUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
 
-            If PoolSettings.CurrentOptions.IsDifferenceMode = True Then
+            If PoolSettings.CurrentOptions.ShowDates = True Then
                 IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0354")
             Else
                 IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0355")
@@ -71,25 +71,25 @@ Public Class ChlorineDosageForm
         ClickHereLabel.Text = Utilities.GetLocalizedString("T0357")
         VolumeLabel.Text = Utilities.GetLocalizedString("T0358")
         InitialFreeClLabel.Text = Utilities.GetLocalizedString("T0351")
-        InitialFreeClUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)
+        InitialFreeClUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
 
-        If PoolSettings.CurrentOptions.IsDifferenceMode = True Then
+        If PoolSettings.CurrentOptions.ShowDates = True Then
             IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0352")
         Else
             IncreaseOrTargetLabel.Text = Utilities.GetLocalizedString("T0353")
         End If
 
-        IncreaseOrTargetUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)
-        VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)
+        IncreaseOrTargetUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
+        VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
         BrandNameLabel.Text = Utilities.GetLocalizedString("T0370")
         DescriptionLabel.Text = Utilities.GetLocalizedString("T0371")
         ConcentrationLabel.Text = Utilities.GetLocalizedString("T0372")
         ChemicalNameLabel.Text = Utilities.GetLocalizedString("T0373")
         PhysicalAppearanceLabel.Text = Utilities.GetLocalizedString("T0374")
         NoteLabel.Text = Utilities.GetLocalizedString("T0375")
-        If PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.gram_1 Then
+        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
             WeightLabel.Text = Utilities.GetLocalizedString("T0376") & vbNewLine & Utilities.GetLocalizedString("T0377")
-        ElseIf PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.ounce_2 Then
+        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
             WeightLabel.Text = Utilities.GetLocalizedString("T0376") & vbNewLine & Utilities.GetLocalizedString("T0378")
         End If
         AddProductButton.ToolTipText = Utilities.GetLocalizedString("T0379")
@@ -106,7 +106,7 @@ Public Class ChlorineDosageForm
         IncreaseRadio.Text = Utilities.GetLocalizedString("T0385")
         IncludeIcaCheck.Text = Utilities.GetLocalizedString("T0386")
         IncludeIcaLabel.Text = Utilities.GetLocalizedString("T0387")
-        IcaConcUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)
+        IcaConcUnitLabel.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
         ShowDosageButton.Text = Utilities.GetLocalizedString("T0388")
 
         ConcentrationUpDown.BackColor = Color.White
@@ -136,7 +136,7 @@ Public Class ChlorineDosageForm
 
         For i = 1 To PoolSettings.SummaryCount
             If PoolSettings.ProductSummaries(CInt(i)).IsFeatured = True Then
-                ChemicalNameCombo.Items.Add(PoolSettings.ProductSummaries(CInt(i)).Barcode)
+                ChemicalNameCombo.Items.Add(PoolSettings.ProductSummaries(CInt(i)).Code)
             End If
         Next
 
@@ -145,31 +145,31 @@ Public Class ChlorineDosageForm
 
     Public Sub UpdateSummaryLabels()
         If Utilities.HasAnyRegistrationValue() = True Then
-            CustomerLabel.Text = PoolSettings.ActiveCustomer.Company & vbCr & PoolSettings.ActiveCustomer.FirstName & " " & PoolSettings.ActiveCustomer.LastName & vbCr & PoolSettings.ActiveCustomer.Street & " " & PoolSettings.ActiveCustomer.City
+            CustomerLabel.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Email & " " & PoolSettings.ActiveCustomer.Company2
         Else
             CustomerLabel.Text = ""
         End If
         PoolLabel.Text = ""
-        If PoolSettings.ActiveCustomer.PoolId > 0 Then
-            If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).TotalVolume > 0 Then
-                PoolLabel.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).PoolName) & vbNewLine & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).PoolTypeName)
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
+                PoolLabel.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbNewLine & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name)
                 ' Unit 2 volumes under 25 are shown to two places, for example 12.35; all others
                 ' as whole numbers, for example 31.
-                If PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main = 2 And PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).TotalVolume < 25 Then
-                    PoolVolumeBox.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).TotalVolume, "0.00")
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance < 25 Then
+                    PoolVolumeBox.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0.00")
                 Else
-                    PoolVolumeBox.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).TotalVolume, "0")
+                    PoolVolumeBox.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0")
                 End If
-                VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)
+                VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
             Else
                 PoolLabel.Text = ""
                 PoolVolumeBox.Text = ""
-                VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)
+                VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
             End If
         Else
             PoolLabel.Text = ""
             PoolVolumeBox.Text = ""
-            VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)
+            VolumeUnitLabel.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
         End If
     End Sub
 
@@ -182,9 +182,9 @@ Public Class ChlorineDosageForm
         ProductGrid.Columns.Add("ChemicalName", Utilities.GetLocalizedString("T0373"))
         ProductGrid.Columns.Add("AvActCl", Utilities.GetLocalizedString("T0390"))
         ProductGrid.Columns.Add("Appearance", Utilities.GetLocalizedString("T0374"))
-        If PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.gram_1 Then
+        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
             ProductGrid.Columns.Add("Weight", Utilities.GetLocalizedString("T0391"))
-        ElseIf PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.ounce_2 Then
+        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
             ProductGrid.Columns.Add("Weight", Utilities.GetLocalizedString("T0392"))
         End If
         ProductGrid.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders
@@ -249,9 +249,9 @@ Public Class ChlorineDosageForm
         j = CSng(tmpS1)
         PoolSettings.DefaultPackage.Rating = j
         For i As Integer = 1 To PoolSettings.SummaryCount
-            If PoolSettings.ProductSummaries(i).Barcode = PoolSettings.DefaultPackage.Barcode Then
-                PoolSettings.DefaultPackage.Note = PoolSettings.ProductSummaries(i).OtherNames
-                PoolSettings.DefaultPackage.Units = PoolSettings.ProductSummaries(i).MolarMass
+            If PoolSettings.ProductSummaries(i).Code = PoolSettings.DefaultPackage.Barcode Then
+                PoolSettings.DefaultPackage.Note = PoolSettings.ProductSummaries(i).Sku
+                PoolSettings.DefaultPackage.Units = PoolSettings.ProductSummaries(i).Quantity
                 PoolSettings.DefaultPackage.IsFeatured = PoolSettings.ProductSummaries(i).IsFeatured
                 PoolSettings.DefaultPackage.InStock = PoolSettings.ProductSummaries(i).InStock
                 ' Volume stays 0 unless the condition below sets it. CalculateDosage adds its
@@ -291,11 +291,11 @@ Public Class ChlorineDosageForm
         ' chosen.
         PoolSettings.DefaultPackage.LotNumber = PhysicalAppearanceCombo.SelectedItem.ToString
         If WeightBox.Visible = True Then
-            If PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.gram_1 Then
+            If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
                 PoolSettings.DefaultPackage.PackWeight = CDec(WeightBox.Text)
-            ElseIf PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.ounce_2 Then
+            ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                 ' Weights are stored in grams. Ounces are converted on the way in.
-                PoolSettings.DefaultPackage.PackWeight = CDec(CDec(WeightBox.Text) * PoolSettings.CurrentAlkalinity.OunceToGramFactor)
+                PoolSettings.DefaultPackage.PackWeight = CDec(CDec(WeightBox.Text) * PoolSettings.CurrentAlkalinity.Target)
             End If
         Else
             PoolSettings.DefaultPackage.PackWeight = 0
@@ -305,8 +305,8 @@ Public Class ChlorineDosageForm
     Private Sub SaveDosageToFile()
         ' The new record goes at number ProductCount after the increment, then the counters are
         ' written to record 1 of file 1.
-        PoolSettings.CurrentCounters.ProductCount = PoolSettings.CurrentCounters.ProductCount + 1
-        FilePut(10, PoolSettings.DefaultPackage, PoolSettings.CurrentCounters.ProductCount)
+        PoolSettings.CurrentCounters.DoseCount14 = PoolSettings.CurrentCounters.DoseCount14 + 1
+        FilePut(10, PoolSettings.DefaultPackage, PoolSettings.CurrentCounters.DoseCount14)
         FilePut(1, PoolSettings.CurrentCounters, 1)
     End Sub
 
@@ -320,7 +320,7 @@ Public Class ChlorineDosageForm
         ProductGrid.Rows.Clear()
         Dim s1 As String
         Dim intCtr1 As Integer
-        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ProductCount)
+        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
             ' The row is added first so that row intCtr1 − 1 exists for the cells below.
             ProductGrid.Rows.Add()
             FileGet(10, PoolSettings.DefaultPackage, intCtr1)
@@ -332,11 +332,11 @@ Public Class ChlorineDosageForm
             ProductGrid(3, intCtr1 - 1).Value = s1 & "%"
             ProductGrid(4, intCtr1 - 1).Value = PoolSettings.DefaultPackage.LotNumber
             If PoolSettings.DefaultPackage.PackWeight > 0 Then
-                If PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.gram_1 Then
+                If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
                     ProductGrid(5, intCtr1 - 1).Value = Math.Round(PoolSettings.DefaultPackage.PackWeight, 2)
-                ElseIf PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.ounce_2 Then
+                ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                     ' Stored grams are shown back in ounces, and "0.######" drops trailing zeros.
-                    ProductGrid(5, intCtr1 - 1).Value = Format(CSng(PoolSettings.DefaultPackage.PackWeight / PoolSettings.CurrentAlkalinity.OunceToGramFactor), "0.######")
+                    ProductGrid(5, intCtr1 - 1).Value = Format(CSng(PoolSettings.DefaultPackage.PackWeight / PoolSettings.CurrentAlkalinity.Target), "0.######")
                 End If
             End If
         Next
@@ -367,7 +367,7 @@ Public Class ChlorineDosageForm
 
         ' The match is by brand name. This sets the second argument for EnableDisableICA from the
         ' record's IsActive flag.
-        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ProductCount)
+        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
             FileGet(10, PoolSettings.DefaultPackage, intCtr1)
             If PoolSettings.DefaultPackage.Code = ProductGrid(0, RowToEdit).Value.ToString Then
                 If PoolSettings.DefaultPackage.IsActive = True Then
@@ -398,7 +398,7 @@ Public Class ChlorineDosageForm
         'Test to see if any letters included in brand name
         If BrandNameBox.Text.Trim <> "" Then
             'Tests the brand names already saved to make sure the new one is distinctive
-            For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ProductCount)
+            For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
                 ' This scan overwrites PoolSettings.DefaultPackage. SaveDosageToArray must
                 ' therefore run after this check, not before.
                 FileGet(10, PoolSettings.DefaultPackage, intCtr1)
@@ -433,10 +433,10 @@ Public Class ChlorineDosageForm
                 If WeightBox.Text = "" Then
                     Dim msgTitle As String = ""
                     Dim msgAddText As String = ""
-                    If PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.gram_1 Then
+                    If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
                         msgAddText = PoolSettings.ReadingGrid(1, 0)
-                    ElseIf PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.ounce_2 Then
-                        msgAddText = PoolSettings.CurrentAlkalinity.LiquidUnitAlt
+                    ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
+                        msgAddText = PoolSettings.CurrentAlkalinity.TargetNote
                     End If
                     Utilities.CloseOpenForms()
                     ' Item n is label n + 2, so label 6–8 gives ReadingGrid row 3–5, the same row
@@ -539,7 +539,7 @@ Public Class ChlorineDosageForm
         ' FileGet reuses PoolSettings.DefaultPackage as its buffer. After this loop, the rest of
         ' the method reads Rating, PackWeight, Volume and the pack texts from whichever record
         ' matched the selected brand name.
-        For intRow = 1 To CInt(PoolSettings.CurrentCounters.ProductCount)
+        For intRow = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
             FileGet(10, PoolSettings.DefaultPackage, intRow)
             If PoolSettings.DefaultPackage.Code = ProductGrid(0, RowToEdit).Value.ToString Then
                 If PoolSettings.DefaultPackage.IsActive Then
@@ -563,15 +563,15 @@ Public Class ChlorineDosageForm
                 decEnteredVolume = CDec(PoolVolumeBox.Text)
                 ' Limits are checked in unit 2, from 4 to 25000. The messages show the limit
                 ' converted back to the user's unit.
-                If Utilities.ConvertVolumeUnits(decEnteredVolume, PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main, 2) > 25000 Then
+                If Utilities.ConvertVolumeUnits(decEnteredVolume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) > 25000 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(CLng(Utilities.ConvertVolumeUnits(25000D, 2, PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)), "#,###"), "|2", VolumeUnitLabel.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(CLng(Utilities.ConvertVolumeUnits(25000D, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", VolumeUnitLabel.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
                     PoolVolumeBox.Text = ""
                     Exit Sub
                 End If
-                If Utilities.ConvertVolumeUnits(decEnteredVolume, PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main, 2) < 4 Then
+                If Utilities.ConvertVolumeUnits(decEnteredVolume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) < 4 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(CLng(Utilities.ConvertVolumeUnits(4D, 2, PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)), "#,###"), "|2", VolumeUnitLabel.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(CLng(Utilities.ConvertVolumeUnits(4D, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", VolumeUnitLabel.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
                     PoolVolumeBox.Text = ""
                     Exit Sub
                 End If
@@ -587,7 +587,7 @@ Public Class ChlorineDosageForm
             Exit Sub
         End If
 
-        If PoolSettings.CurrentOptions.IsDifferenceMode Then
+        If PoolSettings.CurrentOptions.ShowDates Then
             If InitialFreeClBox.Text <> "" Then
                 InitialFreeClBox.Text = Utilities.ReplaceConfiguredSeparator(InitialFreeClBox.Text)
                 Try
@@ -596,7 +596,7 @@ Public Class ChlorineDosageForm
                     InitialFreeClBox.Text = Format(CDec(InitialFreeClBox.Text), "0.00")
                     If CDec(InitialFreeClBox.Text) > decMaxFreeCl Then
                         Utilities.CloseOpenForms()
-                        MessageBox.Show(Utilities.GetLocalizedString("M038", "|1", strIcaText, "|2", decMaxFreeCl, "|3", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
+                        MessageBox.Show(Utilities.GetLocalizedString("M038", "|1", strIcaText, "|2", decMaxFreeCl, "|3", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
                         InitialFreeClBox.Text = ""
                         Exit Sub
                     End If
@@ -627,7 +627,7 @@ Public Class ChlorineDosageForm
                 IncreaseOrTargetBox.Text = Format(CDec(IncreaseOrTargetBox.Text), "0.00")
                 If CDec(IncreaseOrTargetBox.Text) > decMaxFreeCl Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M038", "|1", strProductKind, "|2", decMaxFreeCl, "|3", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M038", "|1", strProductKind, "|2", decMaxFreeCl, "|3", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
                     IncreaseOrTargetBox.Text = ""
                     Exit Sub
                 End If
@@ -644,7 +644,7 @@ Public Class ChlorineDosageForm
                 Exit Sub
             End Try
         Else
-            If Not PoolSettings.CurrentOptions.IsDifferenceMode Then
+            If Not PoolSettings.CurrentOptions.ShowDates Then
                 Utilities.CloseOpenForms()
                 MessageBox.Show(Utilities.GetLocalizedString("M043", "|1", strProductKind), Utilities.GetLocalizedString("M008"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -654,12 +654,12 @@ Public Class ChlorineDosageForm
             Exit Sub
         End If
 
-        decVolume = Utilities.ConvertVolumeUnits(CDec(PoolVolumeBox.Text), PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main, 2)
-        If PoolSettings.CurrentOptions.IsDifferenceMode Then
+        decVolume = Utilities.ConvertVolumeUnits(CDec(PoolVolumeBox.Text), PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
+        If PoolSettings.CurrentOptions.ShowDates Then
             decInitial = CDec(InitialFreeClBox.Text)
         End If
         decIncrease = CDec(IncreaseOrTargetBox.Text)
-        If PoolSettings.CurrentOptions.IsDifferenceMode Then
+        If PoolSettings.CurrentOptions.ShowDates Then
             ' In difference mode the box holds the target, so the increase is target minus initial
             ' reading. Both entries lie between 0 and 50, and a target below the initial reading
             ' is refused.
@@ -676,7 +676,7 @@ Public Class ChlorineDosageForm
         ' Rating comes from the concentration list (0.1 to 100), so the divisor is never zero for
         ' products saved through this form.
         decDosage = CDec(decIncrease / (PoolSettings.DefaultPackage.Rating / 100) * decVolume)
-        If PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main = 4 Then
+        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
             strDose = Utilities.FormatImperialWeight(CStr(decDosage))
         Else
             strDose = Utilities.FormatGramWeight(CStr(decDosage))
@@ -684,14 +684,14 @@ Public Class ChlorineDosageForm
         ' Adds a second figure in brackets: the dose divided by the Volume set in
         ' SaveDosageToArray.
         If Not PoolSettings.DefaultPackage.InStock AndAlso PoolSettings.DefaultPackage.Barcode.Contains(Utilities.GetLocalizedString("T0059")) AndAlso PoolSettings.DefaultPackage.Volume > 0 Then
-            If PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main = 4 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                 strIcaDose = Utilities.FormatImperialVolume(CStr(decDosage / PoolSettings.DefaultPackage.Volume))
             Else
                 strIcaDose = Utilities.FormatMillilitres(CStr(decDosage / PoolSettings.DefaultPackage.Volume))
             End If
             strDose = strDose & PoolSettings.SpaceText & "(" & strIcaDose & ")"
         End If
-        strResult = Utilities.GetLocalizedString("T0397", "|1", strProductKind, "|2", decIncrease, "|3", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.SelectedUnits.Concentr_Main)) & vbNewLine & vbNewLine & strDose
+        strResult = Utilities.GetLocalizedString("T0397", "|1", strProductKind, "|2", decIncrease, "|3", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)) & vbNewLine & vbNewLine & strDose
 
         ' Finds which ReadingLabels entry the stored appearance text (LotNumber) is, for the pack
         ' logic below.
@@ -738,7 +738,7 @@ Public Class ChlorineDosageForm
                 strResult = strResult & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0279", "|1", PoolSettings.DefaultPackage.Code)
                 strResult = strResult & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.DefaultPackage.Code, "|2", PoolSettings.DefaultPackage.Supplier)
                 ' The T0274 line is added only when more than one product is on file.
-                If PoolSettings.CurrentCounters.ProductCount > 1 Then
+                If PoolSettings.CurrentCounters.DoseCount14 > 1 Then
                     strResult = strResult & vbNewLine & Utilities.GetLocalizedString("T0274")
                 End If
                 ' A partial pack suppresses the closing T0398–T0400 lines below.
@@ -835,7 +835,7 @@ Public Class ChlorineDosageForm
         ' File 11 uses the same 450-byte record length as file 10, because after the rename it
         ' becomes file 10.
         FileOpen(11, StringFileNameTemp, OpenMode.Random, , , 450)
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.ProductCount)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
             FileGet(10, PoolSettings.DefaultPackage, x)
             If x <> Present_ChlorineProduct_Record_To_Delete + 1 Then
                 ' With no record number, FilePut writes each kept record after the previous one,
@@ -850,7 +850,7 @@ Public Class ChlorineDosageForm
 
         ' The count is lowered only after the copy loop, which needs the old count to read every
         ' record.
-        PoolSettings.CurrentCounters.ProductCount = PoolSettings.CurrentCounters.ProductCount - 1
+        PoolSettings.CurrentCounters.DoseCount14 = PoolSettings.CurrentCounters.DoseCount14 - 1
 
         'Replace ORIGINAL record file with new record file
         Dim boolCrashExit_during_workfile_delete As Boolean = False
@@ -993,12 +993,12 @@ Public Class ChlorineDosageForm
                         tmpSng = CDec(ProductGrid(5, RowToEdit).Value)
 
                         PoolSettings.DefaultPackage.PackWeight = tmpSng
-                        If PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.gram_1 Then
+                        If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
                             PoolSettings.DefaultPackage.PackWeight = tmpSng
-                        ElseIf PoolSettings.CurrentOptions.SelectedWeightUnit = PoolSettings.WeightUnit.ounce_2 Then
+                        ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                             ' PackWeight is always stored in grams. Ounce entries are multiplied
                             ' by OunceToGramFactor, matching the division in LoadProductGrid.
-                            PoolSettings.DefaultPackage.PackWeight = CDec(tmpSng * PoolSettings.CurrentAlkalinity.OunceToGramFactor)
+                            PoolSettings.DefaultPackage.PackWeight = CDec(tmpSng * PoolSettings.CurrentAlkalinity.Target)
                         End If
                     Catch ex As Exception
                     End Try
@@ -1076,7 +1076,7 @@ Public Class ChlorineDosageForm
         ' This handler also runs when DifferenceRadio is unchecked. That makes this line what sets
         ' IsDifferenceMode to False when IncreaseRadio is chosen; the IncreaseRadio handler does
         ' not set it.
-        PoolSettings.CurrentOptions.IsDifferenceMode = DifferenceRadio.Checked
+        PoolSettings.CurrentOptions.ShowDates = DifferenceRadio.Checked
         If DifferenceRadio.Checked = True Then
             ' Positions are fractions of the form size. At 976 × 518 the label lands at y 459, the
             ' box at x 258 and the unit at x 308, one row below the initial-reading row.
@@ -1134,7 +1134,7 @@ Public Class ChlorineDosageForm
         If intCtr1 >= ProductGrid.Rows.Count Or intCtr1 < 0 Then Exit Sub
         RowToEdit = intCtr1
 
-        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ProductCount)
+        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
             FileGet(10, PoolSettings.DefaultPackage, intCtr1)
             ' The match is by brand name, relying on brand names being unique.
             If PoolSettings.DefaultPackage.Code = ProductGrid(0, RowToEdit).Value.ToString Then
@@ -1188,18 +1188,18 @@ Public Class ChlorineDosageForm
         ' Each page call raises LastSaveTicks by one, so the company header is drawn only on the
         ' first page of a job.
         If PoolSettings.LastSaveTicks <= 1 Then
-            If PoolSettings.CurrentOptions.IncludeCompanyDetails = True Then
+            If PoolSettings.CurrentOptions.ShowRowNumbers = True Then
                 Dim intdisIncrementOfLineSpacing As Integer
                 ' The company line is larger than the header size: +3 up to 14 points, +4 up to
                 ' 18, and +6 above that. For example, 12 points becomes 15.
-                If PoolSettings.CurrentOptions.HeaderTextSize <= 14 Then
+                If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
                     intdisIncrementOfLineSpacing = 3
-                ElseIf PoolSettings.CurrentOptions.HeaderTextSize <= 18 Then
+                ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
                     intdisIncrementOfLineSpacing = 4
                 Else
                     intdisIncrementOfLineSpacing = 6
                 End If
-                Dim CompanyFont As New Drawing.Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderTextSize + intdisIncrementOfLineSpacing, FontStyle.Bold)
+                Dim CompanyFont As New Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize + intdisIncrementOfLineSpacing, FontStyle.Bold)
                 Dim LinesPerPage As Integer = CInt((intPaperHeight) / CompanyFont.Height)
                 PrintRect = New RectangleF(leftmargin, intMargin_y, intPaperWidth, intPaperHeight)
 
@@ -1215,175 +1215,175 @@ Public Class ChlorineDosageForm
                 For i As Integer = 1 To 12
                     SolidB(i) = Drawing.Brushes.Black
                 Next
-                Dim Sb_LogocolorBrush As New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.LogoTextColor))
+                Dim Sb_LogocolorBrush As New SolidBrush(Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
 
-                If PoolSettings.CurrentOptions.UseLogoTextColor = True Then
-                    If PoolSettings.CurrentOptions.LogoTextParts.Company = True Then
+                If PoolSettings.CurrentOptions.ShowHeading = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Company = True Then
                         SolidB(1) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.Slogan = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Slogan = True Then
                         SolidB(2) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.Street = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Street = True Then
                         SolidB(3) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.City = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.City = True Then
                         SolidB(4) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.State = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.State = True Then
                         SolidB(5) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.Country = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Country = True Then
                         SolidB(6) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.Phone = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Phone = True Then
                         SolidB(7) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.CellPhone = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.CellPhone = True Then
                         SolidB(8) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.Fax = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Fax = True Then
                         SolidB(9) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.eMail = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.eMail = True Then
                         SolidB(10) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.WebSite = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.WebSite = True Then
                         SolidB(11) = Sb_LogocolorBrush
                     End If
-                    If PoolSettings.CurrentOptions.LogoTextParts.MessageText = True Then
+                    If PoolSettings.CurrentOptions.ColorFlags.MessageText = True Then
                         SolidB(12) = Sb_LogocolorBrush
                     End If
                 End If
 
-                intYPosition = CInt(PoolSettings.CurrentOptions.PrintMarginTop / intIncrementof_engUnitadd)
+                intYPosition = CInt(PoolSettings.CurrentOptions.RemarksWidth / intIncrementof_engUnitadd)
 
                 Try
-                    If PoolSettings.SecondaryProfile.CompanyName.Trim <> "" Then
-                        Dim s1 As String = PoolSettings.SecondaryProfile.CompanyName.Trim
+                    If PoolSettings.SecondaryProfile.PoolName.Trim <> "" Then
+                        Dim s1 As String = PoolSettings.SecondaryProfile.PoolName.Trim
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, CompanyFont, intPaperWidth)
                         ' X is half the full paper width, because intPaperWidth excludes both
                         ' margins. For example, 850 wide with 100 per margin gives (650 + 200) / 2
                         ' = 425.
                         e.Graphics.DrawString(s1, CompanyFont, SolidB(1), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                     End If
-                    Dim CompanyFontSlogan As New Drawing.Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderTextSize, FontStyle.Italic)
-                    If PoolSettings.SecondaryProfile.Slogan.Trim <> "" Then
-                        Dim s1 As String = PoolSettings.SecondaryProfile.Slogan.Trim
+                    Dim CompanyFontSlogan As New Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Italic)
+                    If PoolSettings.SecondaryProfile.OwnerName.Trim <> "" Then
+                        Dim s1 As String = PoolSettings.SecondaryProfile.OwnerName.Trim
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, CompanyFontSlogan, intPaperWidth)
                         intYPosition = intYPosition + CompanyFontSlogan.Height
-                        If PoolSettings.CurrentOptions.UseLogoTextColor = True Then
+                        If PoolSettings.CurrentOptions.ShowHeading = True Then
                             e.Graphics.DrawString(s1, CompanyFontSlogan, SolidB(2), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         Else
                             e.Graphics.DrawString(s1, CompanyFontSlogan, SolidB(2), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         End If
                     End If
 
-                    Dim FontArialReg9 As New Drawing.Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderTextSize)
-                    If PoolSettings.SecondaryProfile.Street.Trim <> "" Then
-                        Dim s1 As String = PoolSettings.SecondaryProfile.Street.Trim
+                    Dim FontArialReg9 As New Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize)
+                    If PoolSettings.SecondaryProfile.Location.Trim <> "" Then
+                        Dim s1 As String = PoolSettings.SecondaryProfile.Location.Trim
                         ' A two-line street gets a larger step before it because centerFormat
                         ' centres text vertically on y. The city line reuses this factor and then
                         ' resets it to 1.
-                        If InStr(PoolSettings.SecondaryProfile.Street, vbNewLine) > 0 Then sng_LineSpaceRed = 1.8 Else sng_LineSpaceRed = 1.4
+                        If InStr(PoolSettings.SecondaryProfile.Location, vbNewLine) > 0 Then sng_LineSpaceRed = 1.8 Else sng_LineSpaceRed = 1.4
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(3), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                     End If
-                    If PoolSettings.SecondaryProfile.City.Trim <> "" Then
-                        Dim s1 As String = PoolSettings.SecondaryProfile.City.Trim
+                    If PoolSettings.SecondaryProfile.Operator.Trim <> "" Then
+                        Dim s1 As String = PoolSettings.SecondaryProfile.Operator.Trim
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(4), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    If PoolSettings.SecondaryProfile.StateProvince.Trim <> "" Or PoolSettings.SecondaryProfile.ZipPostCode.Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Technician.Trim <> "" Or PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
                         Dim s1 As String = Nothing
-                        If PoolSettings.SecondaryProfile.StateProvince.Trim <> "" And PoolSettings.SecondaryProfile.ZipPostCode.Trim <> "" Then
-                            s1 = PoolSettings.SecondaryProfile.StateProvince.Trim & "  -  " & PoolSettings.SecondaryProfile.ZipPostCode.Trim
-                        ElseIf PoolSettings.SecondaryProfile.StateProvince.Trim <> "" Then
-                            s1 = PoolSettings.SecondaryProfile.StateProvince.Trim
-                        ElseIf PoolSettings.SecondaryProfile.ZipPostCode.Trim <> "" Then
-                            s1 = PoolSettings.SecondaryProfile.ZipPostCode.Trim
+                        If PoolSettings.SecondaryProfile.Technician.Trim <> "" And PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            s1 = PoolSettings.SecondaryProfile.Technician.Trim & "  -  " & PoolSettings.SecondaryProfile.Notes.Trim
+                        ElseIf PoolSettings.SecondaryProfile.Technician.Trim <> "" Then
+                            s1 = PoolSettings.SecondaryProfile.Technician.Trim
+                        ElseIf PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            s1 = PoolSettings.SecondaryProfile.Notes.Trim
                         End If
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(5), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    If PoolSettings.SecondaryProfile.PhoneNumbers(0).Trim <> "" Or PoolSettings.SecondaryProfile.PhoneNumbers(1).Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
                         Dim s1 As String = Nothing
-                        If PoolSettings.SecondaryProfile.PhoneNumbers(0).Trim <> "" And PoolSettings.SecondaryProfile.PhoneNumbers(1).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.PhoneNumbers(0).Trim & " / " & PoolSettings.SecondaryProfile.PhoneNumbers(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.PhoneNumbers(0).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.PhoneNumbers(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.PhoneNumbers(1).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.PhoneNumbers(1).Trim
+                        If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim
                         End If
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(7), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    If PoolSettings.SecondaryProfile.CellPhoneNumbers(0).Trim <> "" Or PoolSettings.SecondaryProfile.CellPhoneNumbers(1).Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Models(0).Trim <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
                         Dim s1 As String = Nothing
-                        If PoolSettings.SecondaryProfile.CellPhoneNumbers(0).Trim <> "" And PoolSettings.SecondaryProfile.CellPhoneNumbers(1).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhoneNumbers(0).Trim & " / " & PoolSettings.SecondaryProfile.CellPhoneNumbers(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.CellPhoneNumbers(0).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhoneNumbers(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.CellPhoneNumbers(1).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhoneNumbers(1).Trim
+                        If PoolSettings.SecondaryProfile.Models(0).Trim <> "" And PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim & " / " & PoolSettings.SecondaryProfile.Models(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Models(0).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim
                         End If
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(8), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    If PoolSettings.SecondaryProfile.FaxNumbers(0).Trim <> "" Or PoolSettings.SecondaryProfile.FaxNumbers(1).Trim <> "" Then
+                    If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
                         Dim s1 As String = Nothing
-                        If PoolSettings.SecondaryProfile.FaxNumbers(0).Trim <> "" And PoolSettings.SecondaryProfile.FaxNumbers(1).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.FaxNumbers(0).Trim & " / " & PoolSettings.SecondaryProfile.FaxNumbers(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.FaxNumbers(0).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.FaxNumbers(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.FaxNumbers(1).Trim <> "" Then
-                            s1 = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.FaxNumbers(1).Trim
+                        If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            s1 = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim
                         End If
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(9), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    If PoolSettings.SecondaryProfile.Email.Trim <> "" Then
-                        Dim s1 As String = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Email.Trim
+                    If PoolSettings.SecondaryProfile.Manufacturer.Trim <> "" Then
+                        Dim s1 As String = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(10), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    If PoolSettings.SecondaryProfile.WebSite.Trim <> "" Then
-                        Dim s1 As String = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WebSite.Trim
+                    If PoolSettings.SecondaryProfile.Serial.Trim <> "" Then
+                        Dim s1 As String = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialReg9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialReg9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialReg9, SolidB(11), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
                         sng_LineSpaceRed = 1
                     End If
-                    Dim FontArialUnder9 As New Drawing.Font(PoolSettings.CurrentOptions.HeaderFontName, PoolSettings.CurrentOptions.HeaderTextSize, FontStyle.Bold)
-                    If PoolSettings.SecondaryProfile.MessageText.Trim <> "" Then
+                    Dim FontArialUnder9 As New Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, FontStyle.Bold)
+                    If PoolSettings.SecondaryProfile.Installer.Trim <> "" Then
                         ' The step before the message grows with its line count: 1.3 with no CR,
                         ' 1.9 with one, and 2.6 with two or more. This keeps the vertically
                         ' centred block below the previous line.
-                        Dim intLineNoCount As Integer = InStr(PoolSettings.SecondaryProfile.MessageText.Trim, vbCr)
+                        Dim intLineNoCount As Integer = InStr(PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
                         If intLineNoCount > 0 Then
                             sng_LineSpaceRed = 1.9
                             intLineNoCount = intLineNoCount + 1
-                            intLineNoCount = InStr(intLineNoCount, PoolSettings.SecondaryProfile.MessageText.Trim, vbCr)
+                            intLineNoCount = InStr(intLineNoCount, PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
                             If intLineNoCount > 0 Then
                                 sng_LineSpaceRed = 2.6
                             End If
                         Else
                             sng_LineSpaceRed = 1.3
                         End If
-                        Dim s1 As String = PoolSettings.SecondaryProfile.MessageText.Trim
+                        Dim s1 As String = PoolSettings.SecondaryProfile.Installer.Trim
                         Dim stringSize As SizeF = e.Graphics.MeasureString(s1, FontArialUnder9, intPaperWidth)
                         intYPosition = CInt(intYPosition + (FontArialUnder9.Height * (sng_LineSpaceRed)))
                         e.Graphics.DrawString(s1, FontArialUnder9, SolidB(12), CSng((intPaperWidth + leftmargin + rightmargin) / 2), intYPosition, centerFormat)
@@ -1397,33 +1397,33 @@ Public Class ChlorineDosageForm
         End If
         ' Later pages, or a first page with no company header, start the body at the configured
         ' top margin.
-        If PoolSettings.LastSaveTicks > 1 Or (PoolSettings.LastSaveTicks = 1 And PoolSettings.CurrentOptions.IncludeCompanyDetails = False) Then intYPosition = CInt(PoolSettings.CurrentOptions.PrintMarginTop / intIncrementof_engUnitadd)
+        If PoolSettings.LastSaveTicks > 1 Or (PoolSettings.LastSaveTicks = 1 And PoolSettings.CurrentOptions.ShowRowNumbers = False) Then intYPosition = CInt(PoolSettings.CurrentOptions.RemarksWidth / intIncrementof_engUnitadd)
         Dim strLogoAndLineHeadingText As String = ""
-        If PoolSettings.CurrentOptions.IncludeCustomerName = True Then
+        If PoolSettings.CurrentOptions.ShowUnits = True Then
             If PoolSettings.ActiveCustomer.CustomerId > 0 Then
-                If PoolSettings.ActiveCustomer.Company.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.Company & vbNewLine
-                If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Or PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
-                    If PoolSettings.ActiveCustomer.Title.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.Title.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.Title & " "
-                    If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.FirstName & " "
-                    If PoolSettings.ActiveCustomer.LastName.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.LastName
+                If PoolSettings.ActiveCustomer.Street2.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.Street2 & vbNewLine
+                If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Or PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
+                    If PoolSettings.ActiveCustomer.State2.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.State2.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.State2 & " "
+                    If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.Mobile & " "
+                    If PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.Phone2
                     strLogoAndLineHeadingText = strLogoAndLineHeadingText & vbNewLine
                 End If
-                If PoolSettings.ActiveCustomer.City.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.City & vbNewLine & vbNewLine
+                If PoolSettings.ActiveCustomer.Company2.Trim <> "" Then strLogoAndLineHeadingText = strLogoAndLineHeadingText & PoolSettings.ActiveCustomer.Company2 & vbNewLine & vbNewLine
             End If
         End If
 
-        If PoolSettings.CurrentOptions.IncludePoolDetails = True Then
-            If PoolSettings.ActiveCustomer.PoolId > 0 Then
+        If PoolSettings.CurrentOptions.ShowRemarks = True Then
+            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
                 Try
                     Dim decPoolVolume As Decimal = CDec(PoolVolumeBox.Text)
                     If decPoolVolume > 0 Then
                         strLogoAndLineHeadingText = strLogoAndLineHeadingText & _
-                            Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).PoolName & vbNewLine & _
-                            Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.PoolSelector.Value)).PoolTypeName & vbNewLine
-                        If PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main = 2 And decPoolVolume < 25 Then
-                            strLogoAndLineHeadingText = strLogoAndLineHeadingText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(decPoolVolume, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)
+                            Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number & vbNewLine & _
+                            Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name & vbNewLine
+                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And decPoolVolume < 25 Then
+                            strLogoAndLineHeadingText = strLogoAndLineHeadingText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(decPoolVolume, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                         Else
-                            strLogoAndLineHeadingText = strLogoAndLineHeadingText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(decPoolVolume, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main)
+                            strLogoAndLineHeadingText = strLogoAndLineHeadingText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(decPoolVolume, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                         End If
                         strLogoAndLineHeadingText = strLogoAndLineHeadingText & vbNewLine & vbNewLine
                     End If
@@ -1431,7 +1431,7 @@ Public Class ChlorineDosageForm
                 End Try
             Else
                 Try
-                    If PoolSettings.SecondaryProfile.SelectedUnits.Volume_Main = 2 And CSng(PoolVolumeBox.Text) < 25 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And CSng(PoolVolumeBox.Text) < 25 Then
                         strLogoAndLineHeadingText = strLogoAndLineHeadingText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(PoolVolumeBox.Text), "#,##0.00") & " " & VolumeUnitLabel.Text
                     Else
                         strLogoAndLineHeadingText = strLogoAndLineHeadingText & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(PoolVolumeBox.Text), "#,##0") & " " & VolumeUnitLabel.Text
@@ -1450,14 +1450,14 @@ Public Class ChlorineDosageForm
         End If
         strLogoAndLineHeadingText = strLogoAndLineHeadingText & vbNewLine & vbNewLine & vbNewLine
 
-        If PoolSettings.LastSaveTicks > 1 Then intYPosition = PoolSettings.CurrentOptions.PrintMarginTop
+        If PoolSettings.LastSaveTicks > 1 Then intYPosition = PoolSettings.CurrentOptions.RemarksWidth
         format_rPrint = New StringFormat(StringFormatFlags.LineLimit)
 
         Dim printRest_font As Drawing.Font
-        If PoolSettings.CurrentOptions.BoldBodyText = False Then
-            printRest_font = New Drawing.Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyTextSize, Drawing.FontStyle.Regular)
+        If PoolSettings.CurrentOptions.ShowSuffix = False Then
+            printRest_font = New Drawing.Font(PoolSettings.CurrentOptions.Suffix, PoolSettings.CurrentOptions.SuffixSize, Drawing.FontStyle.Regular)
         Else
-            printRest_font = New Drawing.Font(PoolSettings.CurrentOptions.BodyFontName, PoolSettings.CurrentOptions.BodyTextSize, Drawing.FontStyle.Bold)
+            printRest_font = New Drawing.Font(PoolSettings.CurrentOptions.Suffix, PoolSettings.CurrentOptions.SuffixSize, Drawing.FontStyle.Bold)
         End If
 
         With ReportDocument.DefaultPageSettings
@@ -1534,7 +1534,7 @@ Public Class ChlorineDosageForm
     Private Sub ChlorineDosageForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Options are written to record 1 of file 6 only when the difference/increase choice
         ' differs from its value at load.
-        If blnChangeProduct <> PoolSettings.CurrentOptions.IsDifferenceMode Then
+        If blnChangeProduct <> PoolSettings.CurrentOptions.ShowDates Then
             FilePut(6, PoolSettings.CurrentOptions, 1)
         End If
     End Sub
@@ -1551,11 +1551,11 @@ Public Class ChlorineDosageForm
         PoolSettings.IsSelected = True
         ' The snapshot is taken before the radio buttons are set, because their handlers write
         ' IsDifferenceMode.
-        blnChangeProduct = PoolSettings.CurrentOptions.IsDifferenceMode
+        blnChangeProduct = PoolSettings.CurrentOptions.ShowDates
 
-        If PoolSettings.CurrentOptions.IsDifferenceMode = True Then
-            DifferenceRadio.Checked = PoolSettings.CurrentOptions.IsDifferenceMode
-        ElseIf PoolSettings.CurrentOptions.IsDifferenceMode = False Then
+        If PoolSettings.CurrentOptions.ShowDates = True Then
+            DifferenceRadio.Checked = PoolSettings.CurrentOptions.ShowDates
+        ElseIf PoolSettings.CurrentOptions.ShowDates = False Then
             IncreaseRadio.Checked = True
         End If
         EditSaveButton.Image = IconImages.Images(0)
@@ -1576,10 +1576,10 @@ Public Class ChlorineDosageForm
         End If
         Try
             ' Margins come from saved options. A failure leaves the document's default margins.
-            ReportDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.PrintMarginTop
-            ReportDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.PrintMarginLeft
-            ReportDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.PrintMarginRight
-            ReportDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.PrintMarginBottom
+            ReportDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.RemarksWidth
+            ReportDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.RemarksRows
+            ReportDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.RemarksIndent
+            ReportDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.RemarksSpacing
         Catch ex As Exception
 
         End Try
@@ -1595,8 +1595,8 @@ Public Class ChlorineDosageForm
     Private Sub ChemicalNameCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChemicalNameCombo.SelectedIndexChanged
         If ChemicalNameCombo.SelectedIndex > -1 Then
             For i As Integer = 1 To PoolSettings.SummaryCount
-                If ChemicalNameCombo.SelectedItem.ToString = PoolSettings.ProductSummaries(i).Barcode Then
-                    OtherChemNamesLabel.Text = PoolSettings.ProductSummaries(i).OtherNames
+                If ChemicalNameCombo.SelectedItem.ToString = PoolSettings.ProductSummaries(i).Code Then
+                    OtherChemNamesLabel.Text = PoolSettings.ProductSummaries(i).Sku
                     PhysicalAppearanceCombo.Items.Clear()
                     ' Products not in stock offer only ReadingLabels(1). Others offer
                     ' ReadingLabels(2) up to GridRow, so item n is label n + 2.
@@ -1629,14 +1629,14 @@ Public Class ChlorineDosageForm
                     End If
 
                     If PoolSettings.ProductSummaries(i).InStock = False Then
-                        PhysicalAppearanceCombo.SelectedIndex = (PoolSettings.ProductSummaries(i).AppearanceIndex - 1)
+                        PhysicalAppearanceCombo.SelectedIndex = (PoolSettings.ProductSummaries(i).Stock - 1)
                         WeightLabel.Visible = False
                         WeightBox.Visible = False
                     Else
                         ' AppearanceIndex is a ReadingLabels number, so subtracting 2 gives the
                         ' item index. For example, label 6 gives item 4, which shows the weight
                         ' box.
-                        PhysicalAppearanceCombo.SelectedIndex = (PoolSettings.ProductSummaries(i).AppearanceIndex - 2)
+                        PhysicalAppearanceCombo.SelectedIndex = (PoolSettings.ProductSummaries(i).Stock - 2)
                         If PhysicalAppearanceCombo.SelectedIndex >= 4 Then
                             WeightLabel.Visible = True
                             WeightBox.Visible = True

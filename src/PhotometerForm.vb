@@ -101,7 +101,7 @@ Public Class PhotometerForm
         Dim new_index As Integer = -1
         ' Taken once before parsing. The duplicate check only ever reads this many records from
         ' file 2.
-        nr_of_tests = PoolSettings.CurrentCounters.TestCount
+        nr_of_tests = PoolSettings.CurrentCounters.DoseCount03
         found_stars = False
 
         ' results always has at least one element. last_result_index = -1 is what means no new
@@ -749,7 +749,7 @@ Public Class PhotometerForm
                 has_to_add_0 = True
             End If
 
-            For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.CustomerCount, Integer)
+            For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.DoseCount01, Integer)
                 FileGet(7, Tmp_Customer, i2)
 
                 ' A customer counts as found only when CustomerId matches and IsActive is False.
@@ -772,7 +772,7 @@ Public Class PhotometerForm
             End If
 
             If isOkCust Then
-                For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.PoolCount, Integer)
+                For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.DoseCount02, Integer)
                     FileGet(8, new_pool, i2)
 
                     If new_pool.Id = CType(cust_nr, Integer) And new_pool.Number = CType(pool_nr, Integer) And Not new_pool.IsActive Then
@@ -937,7 +937,7 @@ Public Class PhotometerForm
                     ' Temperature is always stored in Celsius with a dot. With Temperature_Main =
                     ' 1 the grid value is read as Fahrenheit and converted with three decimals;
                     ' otherwise it is kept with one decimal.
-                    If PoolSettings.SecondaryProfile.TemperatureUnit.Temperature_Main = 1 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
                         testVal = Utilities.FahrenheitToCelsius(CType(Utilities.ReplaceConfiguredSeparator(CType(ResultsGrid.Item(13, PoolSettings.SelectedRowIndex).Value, String)), Single))
                         res = Replace(Format(testVal, "0.000"), ",", ".")
                     Else
@@ -954,8 +954,8 @@ Public Class PhotometerForm
 
                 ' Rows are appended after the current SeriesCount. Column 6 is derived and is not
                 ' stored.
-                PoolSettings.CurrentCounters.SeriesCount = PoolSettings.CurrentCounters.SeriesCount + 1
-                FilePut(3, results_from_PC(PoolSettings.SelectedRowIndex), PoolSettings.CurrentCounters.SeriesCount)
+                PoolSettings.CurrentCounters.DoseCount04 = PoolSettings.CurrentCounters.DoseCount04 + 1
+                FilePut(3, results_from_PC(PoolSettings.SelectedRowIndex), PoolSettings.CurrentCounters.DoseCount04)
             End If
         Next
 
@@ -964,7 +964,7 @@ Public Class PhotometerForm
         FilePut(1, PoolSettings.CurrentCounters, 1)
 
         If (ResultsGrid.Rows.Count > 0) AndAlso PoolSettings.IsExporting Then
-            My.Forms.ChemicalListForm.OpenDataAcquisition()
+            My.Forms.PoolChemistryForm.LoadPoolRecords()
         End If
 
     End Sub
@@ -976,8 +976,8 @@ Public Class PhotometerForm
     Private Sub Save_all_results()
 
         For PoolSettings.SelectedRowIndex = 1 To last_result_index + 1
-            PoolSettings.CurrentCounters.TestCount = PoolSettings.CurrentCounters.TestCount + 1
-            FilePut(2, results(PoolSettings.SelectedRowIndex - 1), PoolSettings.CurrentCounters.TestCount)
+            PoolSettings.CurrentCounters.DoseCount03 = PoolSettings.CurrentCounters.DoseCount03 + 1
+            FilePut(2, results(PoolSettings.SelectedRowIndex - 1), PoolSettings.CurrentCounters.DoseCount03)
         Next
 
         FilePut(1, PoolSettings.CurrentCounters, 1)
@@ -1067,8 +1067,8 @@ Public Class PhotometerForm
         PoolSettings.ProductDescriptions(1) = Utilities.GetLocalizedString("X016")
         PoolSettings.ProductDescriptions(2) = Utilities.GetLocalizedString("X017")
         ' Temperature_Main selects entry 1 or 2 for the column header.
-        PoolSettings.SecondaryProfile.TemperatureName.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.TemperatureUnit.Temperature_Main)
-        ResultsGrid.Columns.Add("Temperature_", Utilities.GetLocalizedString("T0323", "|1", PoolSettings.SecondaryProfile.TemperatureName.Temperature_Main))
+        PoolSettings.SecondaryProfile.TextParameters.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Main)
+        ResultsGrid.Columns.Add("Temperature_", Utilities.GetLocalizedString("T0323", "|1", PoolSettings.SecondaryProfile.TextParameters.Temperature_Main))
         ResultsGrid.Columns.Add("AcidDemand_", Utilities.GetLocalizedString("T0325"))
 
         ResultsGrid.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders
@@ -1134,7 +1134,7 @@ Public Class PhotometerForm
         fixedRanges(7, 1) = 80
 
         ' This is the grouping window in minutes used by read_results.
-        PoolSettings.DefaultTimeout = PoolSettings.SecondaryProfile.SeriesMinutes
+        PoolSettings.DefaultTimeout = PoolSettings.SecondaryProfile.PoolNumber
 
 
         ' Index 0 is left empty; the lookups run from 1 to maxHardUnits.
@@ -1189,7 +1189,7 @@ Public Class PhotometerForm
                 ' to it. Setting prt to Nothing only clears the local variable.
                 Dim prt As SerialPort = PoolSettings.ScalePort
                 prt.PortName = sPort
-                prt.BaudRate = PoolSettings.SecondaryProfile.BaudRate
+                prt.BaudRate = PoolSettings.SecondaryProfile.PoolVolume
                 prt.Parity = IO.Ports.Parity.None
                 prt.DataBits = 8
                 prt.StopBits = IO.Ports.StopBits.One
@@ -1217,7 +1217,7 @@ Public Class PhotometerForm
                         ' device time between commands.
                         Do
                         Loop While Now < datestr
-                        prt.Write("AT+IB" & CStr(PoolSettings.SecondaryProfile.BaudRate) & Chr(13))
+                        prt.Write("AT+IB" & CStr(PoolSettings.SecondaryProfile.PoolVolume) & Chr(13))
                         datestr = Now.AddSeconds(1)
                         Do
                             'Nothing, just wait for some conditions
@@ -1243,7 +1243,7 @@ Public Class PhotometerForm
 Step_Out_of_For_Loop:
 
         Me.Cursor = Cursors.Default
-        My.Forms.MainForm5.Cursor = Cursors.Default
+        My.Forms.MainForm3.Cursor = Cursors.Default
 
         If Not connected_to_serial Then
             StatusLabel.ForeColor = Color.Red
@@ -1368,7 +1368,7 @@ Step_Out_of_For_Loop:
         Dim currentRow As Integer = 0
 
 
-        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.TestCount, Integer)
+        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.DoseCount03, Integer)
             FileGet(2, PoolSettings.CurrentSession, PoolSettings.SelectedRowIndex)
             ResultsGrid.Rows.Add()
             Max_Rows = Max_Rows + 1
@@ -1411,7 +1411,7 @@ Step_Out_of_For_Loop:
         ElseIf e.ColumnIndex = 13 Then
             ' With Temperature_Main = 2 temperature keeps one decimal; otherwise it is a whole
             ' number.
-            If PoolSettings.SecondaryProfile.TemperatureUnit.Temperature_Main = 2 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then
                 Try
                     ResultsGrid.Item(e.ColumnIndex, e.RowIndex).Value = Format(CType(ResultsGrid.Item(e.ColumnIndex, e.RowIndex).Value, Single), "0.0")
                     ResultsGrid.Item(e.ColumnIndex, e.RowIndex).Value = Replace(ResultsGrid.Item(e.ColumnIndex, e.RowIndex).Value, ",", ".")
@@ -1447,7 +1447,7 @@ Step_Out_of_For_Loop:
 
         Dim Series_for_use As PoolSettings.TestResults = Nothing
 
-        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.SeriesCount, Integer)
+        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.DoseCount04, Integer)
             FileGet(3, Series_for_use, PoolSettings.SelectedRowIndex)
             ResultsGrid.Rows.Add()
             ResultsGrid.Item(0, PoolSettings.SelectedRowIndex - 1).Value = Series_for_use.Sample
@@ -1462,7 +1462,7 @@ Step_Out_of_For_Loop:
             ResultsGrid.Item(11, PoolSettings.SelectedRowIndex - 1).Value = Series_for_use.Values.ICA
             ResultsGrid.Item(12, PoolSettings.SelectedRowIndex - 1).Value = Series_for_use.Values.TDS
 
-            If PoolSettings.SecondaryProfile.TemperatureUnit.Temperature_Main = 1 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then
                 Try
                     Series_for_use.Values.Temp_C = Utilities.ReplaceConfiguredSeparator(Series_for_use.Values.Temp_C)
                     Series_for_use.Values.Temp_C = Format(Utilities.CelsiusToFahrenheit(CType(Series_for_use.Values.Temp_C, Single)), "0")

@@ -21,7 +21,7 @@ Public Class SaltChlorinationForm
         Grid.Rows.Clear()
         Grid.Columns.Add("Brandname", Utilities.GetLocalizedString("T1201"))
         Grid.Columns.Add("Type", Utilities.GetLocalizedString("T1202"))
-        Grid.Columns.Add("SaltConcentration", Utilities.GetLocalizedString("T1203", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)))
+        Grid.Columns.Add("SaltConcentration", Utilities.GetLocalizedString("T1203", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)))
         Grid.Columns.Add("UniqueNumber", "Number")
         Grid.Columns(3).Visible = False
         Grid.Columns.Add("SortString", "Sort string")
@@ -51,7 +51,7 @@ Public Class SaltChlorinationForm
     ''' </summary>
     Private Sub DGVInsert()
         Dim r As Integer
-        For r = 1 To PoolSettings.CurrentCounters.NrOfElements
+        For r = 1 To PoolSettings.CurrentCounters.DoseCount15
             Grid.Rows.Add()
 
             FileGet(12, PoolSettings.SettingEntry, r)
@@ -66,7 +66,7 @@ Public Class SaltChlorinationForm
             Grid.Rows(r).ReadOnly = True
         Next
         lblClickHere.Text = Utilities.GetLocalizedString("T1204")
-        If PoolSettings.CurrentCounters.NrOfElements > 0 Then
+        If PoolSettings.CurrentCounters.DoseCount15 > 0 Then
             lblSelectDevice.Text = Utilities.GetLocalizedString("T1205")
         Else
             lblSelectDevice.Text = ""
@@ -95,35 +95,35 @@ Public Class SaltChlorinationForm
         Dim r As Integer
         ' Customer details are shown only when HasAnyRegistrationValue is True.
         If Utilities.HasAnyRegistrationValue() Then
-            lblCustomer.Text = PoolSettings.ActiveCustomer.CustomerName & vbCr & PoolSettings.ActiveCustomer.FirstName & " " & PoolSettings.ActiveCustomer.LastName & vbCr & PoolSettings.ActiveCustomer.ZipCode & " " & PoolSettings.ActiveCustomer.City
+            lblCustomer.Text = PoolSettings.ActiveCustomer.Street2 & vbCr & PoolSettings.ActiveCustomer.Mobile & " " & PoolSettings.ActiveCustomer.Phone2 & vbCr & PoolSettings.ActiveCustomer.Website & " " & PoolSettings.ActiveCustomer.Company2
         Else
             lblCustomer.Text = ""
         End If
         lblPool.Text = ""
-        If PoolSettings.ActiveCustomer.CounterPools > 0 Then
-            If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).Volume > 0 Then
-                lblPool.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).PoolName) & vbCrLf & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).VolumeShape)
+        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
+                lblPool.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbCrLf & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name)
                 ' With Volume_Main 2, volumes under 25 keep two decimals, so 12.5 shows as
                 ' "12.50". Otherwise the volume is rounded to a whole number.
-                If PoolSettings.SecondaryProfile.MainSettings.Volume_Main = 2 And PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).Volume < 25 Then
-                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).Volume, "0.00")
+                If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance < 25 Then
+                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0.00")
                 Else
-                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).Volume, "0")
+                    txtPoolVolume.Text = Format(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance, "0")
                 End If
-                lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainSettings.Volume_Main)
-                lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)
+                lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+                lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             Else
                 lblPool.Text = ""
                 txtPoolVolume.Text = ""
-                lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainSettings.Volume_Main)
-                lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)
+                lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+                lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             End If
             SelectionInfo()
         Else
             lblPool.Text = ""
             txtPoolVolume.Text = ""
-            lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainSettings.Volume_Main)
-            lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)
+            lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
+            lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             For r = 0 To Grid.Rows.Count - 1
                 Grid.Rows(r).Selected = False
             Next
@@ -137,14 +137,14 @@ Public Class SaltChlorinationForm
     ''' </summary>
     Private Sub SelectionInfo()
         Dim r As Integer
-        If radSelectFromTable.Checked And PoolSettings.ActiveCustomer.CounterPools > 0 Then
-            If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).SelectionPool = PoolSettings.Sanitizer.SaltChlorination_3 Then
+        If radSelectFromTable.Checked And PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
                 ' A SaltChlorinationSet of 0 means no device is assigned to the pool.
-                If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).SaltChlorinationSet = 0 Then
+                If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Rank = 0 Then
                     lblSelectionInfo.Text = Utilities.GetLocalizedString("T1206")
                 Else
                     For r = 0 To Grid.Rows.Count - 1
-                        If Grid.Item(3, r).Value = PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).SaltChlorinationSet Then
+                        If Grid.Item(3, r).Value = PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Rank Then
                             Grid.Rows(r).Selected = True
                             Grid.FirstDisplayedScrollingRowIndex = r
                             lblSelectionInfo.Text = Utilities.GetLocalizedString("T1207")
@@ -157,7 +157,7 @@ Public Class SaltChlorinationForm
             Else
                 ' The pool uses a different sanitizer, which the message names through
                 ' FilterNames.
-                lblSelectionInfo.Text = Utilities.GetLocalizedString("T1209", "|1", Utilities.GetLocalizedString("X033"), "|2", PoolSettings.FilterNames(CInt(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).SelectionPool)))
+                lblSelectionInfo.Text = Utilities.GetLocalizedString("T1209", "|1", Utilities.GetLocalizedString("X033"), "|2", PoolSettings.FilterNames(CInt(PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).SanitizerKind)))
             End If
         End If
         For r = 0 To Grid.Rows.Count - 1
@@ -209,12 +209,12 @@ Public Class SaltChlorinationForm
         lblPool.Text = ""
         lblCustomer.Text = ""
         lblVolume.Text = Utilities.GetLocalizedString("T0358")
-        lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainSettings.Volume_Main)
+        lblVolUnit.Text = PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
         lblSelectionInfo.Text = ""
         lblSaltConc.Text = Utilities.GetLocalizedString("T1219")
-        lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)
+        lblSaltConcUnit.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
         lblSaltConcNeeded.Text = Utilities.GetLocalizedString("T1220")
-        lblSaltConcUnit2.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)
+        lblSaltConcUnit2.Text = PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
         ' Setting Checked raises CheckedChanged, which hides the manual target-concentration
         ' controls and runs SelectionInfo.
         radSelectFromTable.Checked = True
@@ -222,17 +222,17 @@ Public Class SaltChlorinationForm
         ' Any failure assigning the stored margins is ignored, and the document keeps its default
         ' margins.
         Try
-            PrintDocument1.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.Abstand_oben
-            PrintDocument1.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.Abstand_links
-            PrintDocument1.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.Abstand_rechts
-            PrintDocument1.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.Abstand_unten
+            PrintDocument1.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.CaptionIndent
+            PrintDocument1.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.RowHeight
+            PrintDocument1.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.RowSpacing
+            PrintDocument1.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.ColumnSpacing
         Catch
         End Try
         ' The timer fires once after loading and sets the final form size.
         TimResize.Enabled = True
     End Sub
     ''' <summary>
-    ''' Appends a row carrying the next unique number from CurrentCounters.LastNumber. The counter
+    ''' Appends a row carrying the next unique number from CurrentCounters.DoseCount17. The counter
     ''' is raised in memory at once, even if the row is never saved. This form writes it to file 1
     ''' only in SaveSaltChlorinationData.
     ''' </summary>
@@ -243,8 +243,8 @@ Public Class SaltChlorinationForm
             picClickHereArrow.Visible = False
             timAttention.Enabled = False
             Grid.Rows.Add()
-            PoolSettings.CurrentCounters.LastNumber = PoolSettings.CurrentCounters.LastNumber + 1
-            Grid.Item(3, 0).Value = PoolSettings.CurrentCounters.LastNumber
+            PoolSettings.CurrentCounters.DoseCount17 = PoolSettings.CurrentCounters.DoseCount17 + 1
+            Grid.Item(3, 0).Value = PoolSettings.CurrentCounters.DoseCount17
             tsbSave.Visible = True
             tsSeparator.Visible = True
             tsbRemove.Visible = True
@@ -263,8 +263,8 @@ Public Class SaltChlorinationForm
             ' rather than text.
             If Grid(0, lastIndex).Value <> "" And Grid(1, lastIndex).Value <> "" And CStr(Grid(2, lastIndex).Value) <> "" Then
                 Grid.Rows.Add()
-                PoolSettings.CurrentCounters.LastNumber = PoolSettings.CurrentCounters.LastNumber + 1
-                Grid.Item(3, lastIndex + 1).Value = PoolSettings.CurrentCounters.LastNumber
+                PoolSettings.CurrentCounters.DoseCount17 = PoolSettings.CurrentCounters.DoseCount17 + 1
+                Grid.Item(3, lastIndex + 1).Value = PoolSettings.CurrentCounters.DoseCount17
                 ' EditMode is switched to EditProgrammatically just for BeginEdit and restored
                 ' afterwards. Meanwhile every row except the new last one is locked.
                 Grid.EditMode = DataGridViewEditMode.EditProgrammatically
@@ -320,7 +320,7 @@ Public Class SaltChlorinationForm
                             Exit Function
                         ElseIf valuetocheck > 1000000 Then
                             Utilities.CloseOpenForms()
-                            MessageBox.Show(Utilities.GetLocalizedString("M254", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)), Utilities.GetLocalizedString("M253"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            MessageBox.Show(Utilities.GetLocalizedString("M254", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)), Utilities.GetLocalizedString("M253"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Grid(j, i).Value = ""
                             CheckValues = False
                             Exit Function
@@ -420,14 +420,14 @@ Public Class SaltChlorinationForm
                 Volume = CDec(txtPoolVolume.Text)
                 ' The volume is checked in unit 2 and accepted from 4 to 25000 inclusive. The
                 ' messages convert each limit back into the user's unit so it matches lblVolUnit.
-                If Utilities.ConvertVolumeUnits(Volume, PoolSettings.SecondaryProfile.MainSettings.Volume_Main, 2) > 25000 Then
+                If Utilities.ConvertVolumeUnits(Volume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) > 25000 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(CLng(Utilities.ConvertVolumeUnits(25000, 2, PoolSettings.SecondaryProfile.MainSettings.Volume_Main)), "#,###"), "|2", lblVolUnit.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M001", "|1", Format(CLng(Utilities.ConvertVolumeUnits(25000, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", lblVolUnit.Text), Utilities.GetLocalizedString("M002"), MessageBoxButtons.OK)
                     txtPoolVolume.Text = ""
                     Exit Sub
-                ElseIf Utilities.ConvertVolumeUnits(Volume, PoolSettings.SecondaryProfile.MainSettings.Volume_Main, 2) < 4 Then
+                ElseIf Utilities.ConvertVolumeUnits(Volume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2) < 4 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(CLng(Utilities.ConvertVolumeUnits(4, 2, PoolSettings.SecondaryProfile.MainSettings.Volume_Main)), "#,###"), "|2", lblVolUnit.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
+                    MessageBox.Show(Utilities.GetLocalizedString("M003", "|1", Format(CLng(Utilities.ConvertVolumeUnits(4, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main)), "#,###"), "|2", lblVolUnit.Text), Utilities.GetLocalizedString("M004"), MessageBoxButtons.OK)
                     txtPoolVolume.Text = ""
                     Exit Sub
                 End If
@@ -456,7 +456,7 @@ Public Class SaltChlorinationForm
                     Exit Sub
                 ElseIf Result > 1000000 Then
                     Utilities.CloseOpenForms()
-                    MessageBox.Show(Utilities.GetLocalizedString("M254", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)), Utilities.GetLocalizedString("M253"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(Utilities.GetLocalizedString("M254", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)), Utilities.GetLocalizedString("M253"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtSaltConc.Text = ""
                     Exit Sub
                 End If
@@ -495,7 +495,7 @@ Public Class SaltChlorinationForm
                         Exit Sub
                     ElseIf SaltConcFin > 1000000 Then
                         Utilities.CloseOpenForms()
-                        MessageBox.Show(Utilities.GetLocalizedString("M262", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)), Utilities.GetLocalizedString("M253"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        MessageBox.Show(Utilities.GetLocalizedString("M262", "|1", PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)), Utilities.GetLocalizedString("M253"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         txtSaltConcNeeded.Text = ""
                         Exit Sub
                     End If
@@ -523,22 +523,22 @@ Public Class SaltChlorinationForm
             ' Dosage is the concentration difference times the volume in unit 2, rounded to Long.
             ' Example: target 5000, current 3000 and a volume of 40 give 2000 × 40 = 80000, which
             ' is then formatted.
-            IntMine = CLng(Diff * Utilities.ConvertVolumeUnits(Volume, PoolSettings.SecondaryProfile.MainSettings.Volume_Main, 2)) '***Wie viel Salz wird gebraucht???????
+            IntMine = CLng(Diff * Utilities.ConvertVolumeUnits(Volume, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)) '***Wie viel Salz wird gebraucht???????
             Dim DosageString As String = CStr(IntMine)
             Dim dosagestring2 As String = ""
             Dim dosagestring3 As String = ""
             ' Volume_Main 1 to 3 formats the amount as a gram weight, and 4 as an imperial weight.
             ' Any other value leaves the amount text empty.
-            If PoolSettings.SecondaryProfile.MainSettings.Volume_Main <= 3 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 Then
                 dosagestring2 = Utilities.FormatGramWeight(DosageString)
-            ElseIf PoolSettings.SecondaryProfile.MainSettings.Volume_Main = 4 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                 dosagestring2 = Utilities.FormatImperialWeight(DosageString)
             End If
             ' A second unit is added in parentheses only when it is of the other kind than the
             ' main one. Volume_Second 0 adds nothing.
-            If PoolSettings.SecondaryProfile.MainSettings.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainSettings.Volume_Second = 4 Then
+            If PoolSettings.SecondaryProfile.MainParameters.Volume_Main <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second = 4 Then
                 dosagestring3 = " (" & Utilities.FormatImperialWeight(DosageString) & ")"
-            ElseIf PoolSettings.SecondaryProfile.MainSettings.Volume_Main = 4 And PoolSettings.SecondaryProfile.MainSettings.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainSettings.Volume_Second > 0 Then
+            ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second <= 3 And PoolSettings.SecondaryProfile.MainParameters.Volume_Second > 0 Then
                 dosagestring3 = " (" & Utilities.FormatGramWeight(DosageString) & ")"
             End If
             Dim VolumeString3 As String
@@ -552,8 +552,8 @@ Public Class SaltChlorinationForm
             If radSelectFromTable.Checked Then
                 txtDosage.Text = Utilities.GetLocalizedString("T1221") & PoolSettings.SpaceText & VolumeString & vbCrLf
             End If
-            txtDosage.Text = txtDosage.Text & Utilities.GetLocalizedString("T1222") & PoolSettings.SpaceText & Format(SaltConcFin, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main) & vbCrLf
-            txtDosage.Text = txtDosage.Text & Utilities.GetLocalizedString("T1223") & PoolSettings.SpaceText & Format(Result, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainSettings.Concentr_Main)
+            txtDosage.Text = txtDosage.Text & Utilities.GetLocalizedString("T1222") & PoolSettings.SpaceText & Format(SaltConcFin, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & vbCrLf
+            txtDosage.Text = txtDosage.Text & Utilities.GetLocalizedString("T1223") & PoolSettings.SpaceText & Format(Result, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main)
             txtDosage.Text = txtDosage.Text & vbCrLf & vbCrLf
             txtDosage.Text = txtDosage.Text & Utilities.GetLocalizedString("T1224", "|1", VolumeString3)
         End If
@@ -595,7 +595,7 @@ Public Class SaltChlorinationForm
                 FileOpen(12, x, OpenMode.Random, , , 150)
                 ' Record numbers are the row index + 1. NrOfElements ends as the last record
                 ' number written, or 0 for an empty grid.
-                PoolSettings.CurrentCounters.NrOfElements = 0
+                PoolSettings.CurrentCounters.DoseCount15 = 0
                 PoolSettings.SettingEntry.Value = 0
                 For i = 0 To Grid.Rows.Count - 1
                     If Grid.Item(0, i).Value <> "" And Grid.Item(1, i).Value <> "" And Grid.Item(2, i).Value.ToString <> "" Then
@@ -620,16 +620,16 @@ Public Class SaltChlorinationForm
                 Exit Sub
             End Try
 
-            PoolSettings.CurrentCounters.NrOfElements = PoolSettings.SettingEntry.Value
+            PoolSettings.CurrentCounters.DoseCount15 = PoolSettings.SettingEntry.Value
             ' Record 1 of channel 1 holds the counters, so this also stores LastNumber.
             FilePut(1, PoolSettings.CurrentCounters, 1)
             If PoolSettings.IsPrinting Then
-                App.Forms.MainForm3.RefreshTree()
-                If App.Forms.MainForm3.DeviceTree.Visible Then
-                    App.Forms.MainForm3.RefreshDeviceInformation(CInt(App.Forms.MainForm3.SelectedPool.Value))
+                App.Forms.MainForm.LoadRecordList()
+                If App.Forms.MainForm.PageComboBox.Visible Then
+                    App.Forms.MainForm.SelectMatchingItem(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value))
                 End If
             End If
-            If PoolSettings.CurrentCounters.NrOfElements > 0 Then
+            If PoolSettings.CurrentCounters.DoseCount15 > 0 Then
                 lblSelectDevice.Text = Utilities.GetLocalizedString("T1205")
             Else
                 lblSelectDevice.Text = ""
@@ -652,8 +652,8 @@ Public Class SaltChlorinationForm
             lblSaveStatus.Visible = True
             TimSaveStatus.Enabled = True
             If PoolSettings.IsPrinting Then
-                If App.Forms.MainForm3.BrandSelector.SelectedIndex = 2 Then
-                    App.Forms.MainForm3.RefreshDeviceInformation(CInt(App.Forms.MainForm3.SelectedPool.Value))
+                If App.Forms.MainForm.SeventhComboBox.SelectedIndex = 2 Then
+                    App.Forms.MainForm.SelectMatchingItem(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value))
                 End If
             End If
         Else
@@ -791,17 +791,17 @@ Public Class SaltChlorinationForm
             PrintWidth = Swap
         End If
         If PoolSettings.LastSaveTicks <= 1 Then
-            If PoolSettings.CurrentOptions.PrintHeader Then
+            If PoolSettings.CurrentOptions.ShowSummary Then
                 ' For the company line, up to 14 pt adds 3, up to 18 pt adds 4, and larger sizes
                 ' add 6, so a 12 pt header gives a 15 pt company name.
-                If PoolSettings.CurrentOptions.HeaderFontSize <= 14 Then
+                If PoolSettings.CurrentOptions.HeadingSize <= 14 Then
                     SizeIncrease = 3
-                ElseIf PoolSettings.CurrentOptions.HeaderFontSize <= 18 Then
+                ElseIf PoolSettings.CurrentOptions.HeadingSize <= 18 Then
                     SizeIncrease = 4
                 Else
                     SizeIncrease = 6
                 End If
-                CompanyFont = New System.Drawing.Font(PoolSettings.CurrentOptions.HeaderFont, PoolSettings.CurrentOptions.HeaderFontSize + SizeIncrease, System.Drawing.FontStyle.Bold)
+                CompanyFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize + SizeIncrease, System.Drawing.FontStyle.Bold)
                 LinesPerPage = CInt(PrintHeight / CompanyFont.Height)
                 PrintArea = New System.Drawing.RectangleF(LeftMargin, TopMargin, PrintWidth, PrintHeight)
                 LineFormat = New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.LineLimit)
@@ -816,73 +816,73 @@ Public Class SaltChlorinationForm
                 For i = 1 To 12
                     HeaderBrushes(i) = System.Drawing.Brushes.Black
                 Next
-                ColorBrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(PoolSettings.CurrentOptions.HeaderColor))
-                If PoolSettings.CurrentOptions.UseHeaderColor Then
-                    If PoolSettings.CurrentOptions.ColorItems.Company Then
+                ColorBrush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(PoolSettings.CurrentOptions.HeadingIndent))
+                If PoolSettings.CurrentOptions.ShowHeading Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Company Then
                         HeaderBrushes(1) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.Slogan Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Slogan Then
                         HeaderBrushes(2) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.Street Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Street Then
                         HeaderBrushes(3) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.City Then
+                    If PoolSettings.CurrentOptions.ColorFlags.City Then
                         HeaderBrushes(4) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.State Then
+                    If PoolSettings.CurrentOptions.ColorFlags.State Then
                         HeaderBrushes(5) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.Country Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Country Then
                         HeaderBrushes(6) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.Phone Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Phone Then
                         HeaderBrushes(7) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.CellPhone Then
+                    If PoolSettings.CurrentOptions.ColorFlags.CellPhone Then
                         HeaderBrushes(8) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.Fax Then
+                    If PoolSettings.CurrentOptions.ColorFlags.Fax Then
                         HeaderBrushes(9) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.eMail Then
+                    If PoolSettings.CurrentOptions.ColorFlags.eMail Then
                         HeaderBrushes(10) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.WebSite Then
+                    If PoolSettings.CurrentOptions.ColorFlags.WebSite Then
                         HeaderBrushes(11) = ColorBrush
                     End If
-                    If PoolSettings.CurrentOptions.ColorItems.MessageText Then
+                    If PoolSettings.CurrentOptions.ColorFlags.MessageText Then
                         HeaderBrushes(12) = ColorBrush
                     End If
                 End If
                 ' Divisor is 1, so the header starts at the stored top distance.
-                intTop = CInt(PoolSettings.CurrentOptions.Abstand_oben / Divisor)
+                intTop = CInt(PoolSettings.CurrentOptions.CaptionIndent / Divisor)
                 Try
-                    If PoolSettings.SecondaryProfile.Company.Trim <> "" Then
-                        strHeader = PoolSettings.SecondaryProfile.Company.Trim
+                    If PoolSettings.SecondaryProfile.PoolName.Trim <> "" Then
+                        strHeader = PoolSettings.SecondaryProfile.PoolName.Trim
                         ev.Graphics.MeasureString(strHeader, CompanyFont, PrintWidth)
                         ' With CenterFormat, x is the middle of the full paper width. Example in
                         ' portrait: (627 + 100 + 100) / 2 = 413.5.
                         ev.Graphics.DrawString(strHeader, CompanyFont, HeaderBrushes(1), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                     End If
-                    ItalicFont = New System.Drawing.Font(PoolSettings.CurrentOptions.HeaderFont, PoolSettings.CurrentOptions.HeaderFontSize, System.Drawing.FontStyle.Italic)
-                    If PoolSettings.SecondaryProfile.Slogan.Trim <> "" Then
-                        strHeader = PoolSettings.SecondaryProfile.Slogan.Trim
+                    ItalicFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, System.Drawing.FontStyle.Italic)
+                    If PoolSettings.SecondaryProfile.OwnerName.Trim <> "" Then
+                        strHeader = PoolSettings.SecondaryProfile.OwnerName.Trim
                         ev.Graphics.MeasureString(strHeader, ItalicFont, PrintWidth)
                         intTop = intTop + ItalicFont.Height
-                        If PoolSettings.CurrentOptions.UseHeaderColor Then
+                        If PoolSettings.CurrentOptions.ShowHeading Then
                             ev.Graphics.DrawString(strHeader, ItalicFont, HeaderBrushes(2), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         Else
                             ev.Graphics.DrawString(strHeader, ItalicFont, HeaderBrushes(2), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         End If
                     End If
-                    NormalFont = New System.Drawing.Font(PoolSettings.CurrentOptions.HeaderFont, PoolSettings.CurrentOptions.HeaderFontSize)
-                    If PoolSettings.SecondaryProfile.Street.Trim <> "" Then
-                        strHeader = PoolSettings.SecondaryProfile.Street.Trim
+                    NormalFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize)
+                    If PoolSettings.SecondaryProfile.Location.Trim <> "" Then
+                        strHeader = PoolSettings.SecondaryProfile.Location.Trim
                         ' A street with a line break gets a gap of 1.8 line heights above it
                         ' instead of 1.4. The City line reuses that factor, after which it resets
                         ' to 1.
-                        If InStr(PoolSettings.SecondaryProfile.Street, vbCrLf) > 0 Then
+                        If InStr(PoolSettings.SecondaryProfile.Location, vbCrLf) > 0 Then
                             LineFactor = 1.8F
                         Else
                             LineFactor = 1.4F
@@ -891,95 +891,95 @@ Public Class SaltChlorinationForm
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(3), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                     End If
-                    If PoolSettings.SecondaryProfile.City.Trim <> "" Then
-                        strHeader = PoolSettings.SecondaryProfile.City.Trim
+                    If PoolSettings.SecondaryProfile.Operator.Trim <> "" Then
+                        strHeader = PoolSettings.SecondaryProfile.Operator.Trim
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(4), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.State.Trim <> "" Or PoolSettings.SecondaryProfile.Country.Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.State.Trim <> "" And PoolSettings.SecondaryProfile.Country.Trim <> "" Then
-                            strHeader = PoolSettings.SecondaryProfile.State.Trim & "  -  " & PoolSettings.SecondaryProfile.Country.Trim
-                        ElseIf PoolSettings.SecondaryProfile.State.Trim <> "" Then
-                            strHeader = PoolSettings.SecondaryProfile.State.Trim
-                        ElseIf PoolSettings.SecondaryProfile.Country.Trim <> "" Then
-                            strHeader = PoolSettings.SecondaryProfile.Country.Trim
+                    If PoolSettings.SecondaryProfile.Technician.Trim <> "" Or PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Technician.Trim <> "" And PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            strHeader = PoolSettings.SecondaryProfile.Technician.Trim & "  -  " & PoolSettings.SecondaryProfile.Notes.Trim
+                        ElseIf PoolSettings.SecondaryProfile.Technician.Trim <> "" Then
+                            strHeader = PoolSettings.SecondaryProfile.Technician.Trim
+                        ElseIf PoolSettings.SecondaryProfile.Notes.Trim <> "" Then
+                            strHeader = PoolSettings.SecondaryProfile.Notes.Trim
                         End If
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(5), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.Phone(0).Trim <> "" Or PoolSettings.SecondaryProfile.Phone(1).Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.Phone(0).Trim <> "" And PoolSettings.SecondaryProfile.Phone(1).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(0).Trim & " / " & PoolSettings.SecondaryProfile.Phone(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.Phone(0).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.Phone(1).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Phone(1).Trim
+                    If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Or PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Tags(0).Trim <> "" And PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim & " / " & PoolSettings.SecondaryProfile.Tags(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Tags(0).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Tags(1).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0288") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Tags(1).Trim
                         End If
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(7), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.CellPhone(0).Trim <> "" Or PoolSettings.SecondaryProfile.CellPhone(1).Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.CellPhone(0).Trim <> "" And PoolSettings.SecondaryProfile.CellPhone(1).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(0).Trim & " / " & PoolSettings.SecondaryProfile.CellPhone(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.CellPhone(0).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.CellPhone(1).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.CellPhone(1).Trim
+                    If PoolSettings.SecondaryProfile.Models(0).Trim <> "" Or PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Models(0).Trim <> "" And PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim & " / " & PoolSettings.SecondaryProfile.Models(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Models(0).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Models(1).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0289") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Models(1).Trim
                         End If
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(8), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.Fax(0).Trim <> "" Or PoolSettings.SecondaryProfile.Fax(1).Trim <> "" Then
-                        If PoolSettings.SecondaryProfile.Fax(0).Trim <> "" And PoolSettings.SecondaryProfile.Fax(1).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(0).Trim & " / " & PoolSettings.SecondaryProfile.Fax(1).Trim
-                        ElseIf PoolSettings.SecondaryProfile.Fax(0).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(0).Trim
-                        ElseIf PoolSettings.SecondaryProfile.Fax(1).Trim <> "" Then
-                            strHeader = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Fax(1).Trim
+                    If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Or PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                        If PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" And PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim & " / " & PoolSettings.SecondaryProfile.Equipment(1).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(0).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(0).Trim
+                        ElseIf PoolSettings.SecondaryProfile.Equipment(1).Trim <> "" Then
+                            strHeader = Utilities.GetLocalizedString("T0290") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Equipment(1).Trim
                         End If
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(9), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.EMail.Trim <> "" Then
-                        strHeader = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.EMail.Trim
+                    If PoolSettings.SecondaryProfile.Manufacturer.Trim <> "" Then
+                        strHeader = Utilities.GetLocalizedString("T0291") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Manufacturer.Trim
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(10), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    If PoolSettings.SecondaryProfile.WebSite.Trim <> "" Then
-                        strHeader = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.WebSite.Trim
+                    If PoolSettings.SecondaryProfile.Serial.Trim <> "" Then
+                        strHeader = Utilities.GetLocalizedString("T0292") & PoolSettings.SpaceText & PoolSettings.SecondaryProfile.Serial.Trim
                         ev.Graphics.MeasureString(strHeader, NormalFont, PrintWidth)
                         intTop = CInt(intTop + NormalFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, NormalFont, HeaderBrushes(11), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
                         LineFactor = 1
                     End If
-                    BoldFont = New System.Drawing.Font(PoolSettings.CurrentOptions.HeaderFont, PoolSettings.CurrentOptions.HeaderFontSize, System.Drawing.FontStyle.Bold)
-                    If PoolSettings.SecondaryProfile.MessageText.Trim <> "" Then
+                    BoldFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Heading, PoolSettings.CurrentOptions.HeadingSize, System.Drawing.FontStyle.Bold)
+                    If PoolSettings.SecondaryProfile.Installer.Trim <> "" Then
                         ' The gap above the message grows with its line breaks: none gives 1.3
                         ' line heights, one gives 1.9, and two or more give 2.6.
-                        CrPos = InStr(PoolSettings.SecondaryProfile.MessageText.Trim, vbCr)
+                        CrPos = InStr(PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
                         If CrPos > 0 Then
                             LineFactor = 1.9F
                             CrPos = CrPos + 1
-                            CrPos = InStr(CrPos, PoolSettings.SecondaryProfile.MessageText.Trim, vbCr)
+                            CrPos = InStr(CrPos, PoolSettings.SecondaryProfile.Installer.Trim, vbCr)
                             If CrPos > 0 Then
                                 LineFactor = 2.6F
                             End If
                         Else
                             LineFactor = 1.3F
                         End If
-                        strHeader = PoolSettings.SecondaryProfile.MessageText.Trim
+                        strHeader = PoolSettings.SecondaryProfile.Installer.Trim
                         ev.Graphics.MeasureString(strHeader, BoldFont, PrintWidth)
                         intTop = CInt(intTop + BoldFont.Height * LineFactor)
                         ev.Graphics.DrawString(strHeader, BoldFont, HeaderBrushes(12), (PrintWidth + LeftMargin + RightMargin) / 2, intTop, CenterFormat)
@@ -995,43 +995,43 @@ Public Class SaltChlorinationForm
         End If
         ' And binds tighter than Or. The top distance is therefore added on every later page, and
         ' on the first page when no header is printed.
-        If PoolSettings.LastSaveTicks > 1 Or PoolSettings.LastSaveTicks = 1 And Not PoolSettings.CurrentOptions.PrintHeader Then
-            intTop = CInt(intTop + PoolSettings.CurrentOptions.Abstand_oben / Divisor)
+        If PoolSettings.LastSaveTicks > 1 Or PoolSettings.LastSaveTicks = 1 And Not PoolSettings.CurrentOptions.ShowSummary Then
+            intTop = CInt(intTop + PoolSettings.CurrentOptions.CaptionIndent / Divisor)
         End If
         ' The customer and pool text is rebuilt on every page. It must come out identical each
         ' time, because intPrintPosition indexes into the combined text.
         strHeader = ""
-        If PoolSettings.CurrentOptions.PrintCustomer AndAlso PoolSettings.ActiveCustomer.CustomerId > 0 Then
-            If PoolSettings.ActiveCustomer.CustomerName.Trim <> "" Then
-                strHeader = strHeader & PoolSettings.ActiveCustomer.CustomerName & vbCrLf
+        If PoolSettings.CurrentOptions.ShowCharts AndAlso PoolSettings.ActiveCustomer.CustomerId > 0 Then
+            If PoolSettings.ActiveCustomer.Street2.Trim <> "" Then
+                strHeader = strHeader & PoolSettings.ActiveCustomer.Street2 & vbCrLf
             End If
-            If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Or PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
+            If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Or PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
                 ' The title is skipped when it is empty or equals the bracketed X013 text.
-                If PoolSettings.ActiveCustomer.Title.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.Title.Trim <> "" Then
-                    strHeader = strHeader & PoolSettings.ActiveCustomer.Title & " "
+                If PoolSettings.ActiveCustomer.State2.Trim <> "(" & Utilities.GetLocalizedString("X013") & ")" And PoolSettings.ActiveCustomer.State2.Trim <> "" Then
+                    strHeader = strHeader & PoolSettings.ActiveCustomer.State2 & " "
                 End If
-                If PoolSettings.ActiveCustomer.FirstName.Trim <> "" Then
-                    strHeader = strHeader & PoolSettings.ActiveCustomer.FirstName & " "
+                If PoolSettings.ActiveCustomer.Mobile.Trim <> "" Then
+                    strHeader = strHeader & PoolSettings.ActiveCustomer.Mobile & " "
                 End If
-                If PoolSettings.ActiveCustomer.LastName.Trim <> "" Then
-                    strHeader &= PoolSettings.ActiveCustomer.LastName
+                If PoolSettings.ActiveCustomer.Phone2.Trim <> "" Then
+                    strHeader &= PoolSettings.ActiveCustomer.Phone2
                 End If
                 strHeader &= vbCrLf
             End If
-            If PoolSettings.ActiveCustomer.City.Trim <> "" Then
-                strHeader = strHeader & PoolSettings.ActiveCustomer.City & vbCrLf & vbCrLf
+            If PoolSettings.ActiveCustomer.Company2.Trim <> "" Then
+                strHeader = strHeader & PoolSettings.ActiveCustomer.Company2 & vbCrLf & vbCrLf
             End If
         End If
-        If PoolSettings.CurrentOptions.PrintPoolData Then
-            If PoolSettings.ActiveCustomer.CounterPools > 0 Then
+        If PoolSettings.CurrentOptions.ShowGrid Then
+            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
                 Try
                     PoolVolume = CDec(txtPoolVolume.Text)
                     If PoolVolume > 0 Then
-                        strHeader = strHeader & Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).PoolName & vbCrLf & Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).VolumeShape & vbCrLf
-                        If PoolSettings.SecondaryProfile.MainSettings.Volume_Main = 2 And PoolVolume < 25 Then
-                            strHeader = strHeader & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainSettings.Volume_Main)
+                        strHeader = strHeader & Utilities.GetLocalizedString("T0294") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number & vbCrLf & Utilities.GetLocalizedString("T0295") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name & vbCrLf
+                        If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolVolume < 25 Then
+                            strHeader = strHeader & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume, "#,##0.00") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                         Else
-                            strHeader = strHeader & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainSettings.Volume_Main)
+                            strHeader = strHeader & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(PoolVolume, "#,##0") & " " & PoolSettings.ChemicalFormulas(PoolSettings.SecondaryProfile.MainParameters.Volume_Main)
                         End If
                         strHeader &= vbCrLf & vbCrLf
                     End If
@@ -1041,7 +1041,7 @@ Public Class SaltChlorinationForm
                 Try
                     ' Without pool profiles, the volume comes from the box with lblVolUnit as its
                     ' unit. Unparsable text leaves the volume line out.
-                    If PoolSettings.SecondaryProfile.MainSettings.Volume_Main = 2 And CSng(txtPoolVolume.Text) < 25 Then
+                    If PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And CSng(txtPoolVolume.Text) < 25 Then
                         strHeader = strHeader & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(txtPoolVolume.Text), "#,##0.00") & " " & lblVolUnit.Text
                     Else
                         strHeader = strHeader & Utilities.GetLocalizedString("T0296") & PoolSettings.SpaceText & Format(CDec(txtPoolVolume.Text), "#,##0") & " " & lblVolUnit.Text
@@ -1054,13 +1054,13 @@ Public Class SaltChlorinationForm
         strHeader &= vbCrLf
         ' Later pages start at the stored top distance instead of below a header.
         If PoolSettings.LastSaveTicks > 1 Then
-            intTop = PoolSettings.CurrentOptions.Abstand_oben
+            intTop = PoolSettings.CurrentOptions.CaptionIndent
         End If
         LineFormat = New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.LineLimit)
-        If Not PoolSettings.CurrentOptions.FontSize_Main_Bold Then
-            BodyFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Font_Main, PoolSettings.CurrentOptions.FontSize_Main, System.Drawing.FontStyle.Regular)
+        If Not PoolSettings.CurrentOptions.ShowFooter Then
+            BodyFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Footer, PoolSettings.CurrentOptions.FooterSize, System.Drawing.FontStyle.Regular)
         Else
-            BodyFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Font_Main, PoolSettings.CurrentOptions.FontSize_Main, System.Drawing.FontStyle.Bold)
+            BodyFont = New System.Drawing.Font(PoolSettings.CurrentOptions.Footer, PoolSettings.CurrentOptions.FooterSize, System.Drawing.FontStyle.Bold)
         End If
         With PrintDocument1.DefaultPageSettings
             If Not .Landscape Then
@@ -1116,7 +1116,7 @@ Public Class SaltChlorinationForm
             For i = 0 To Grid.Rows.Count - 1
                 Try
                     If Grid.Rows(i).Selected = True Then
-                        If Grid.Item(3, i).Value <> PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm3.SelectedPool.Value)).SaltChlorinationSet Then
+                        If Grid.Item(3, i).Value <> PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Rank Then
                             lblSelectionInfo.Text = ""
                         Else
                             lblSelectionInfo.Text = Utilities.GetLocalizedString("T1227")

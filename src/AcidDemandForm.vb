@@ -1,6 +1,13 @@
 Partial Public Class AcidDemandForm
 
     Private savedUnitsMode As Integer
+    ' The count of characters already printed across the pages of one job. It returns to 0 after
+    ' the last page, and ClearReportMemory resets it when the print options change.
+    Private printedChars As Integer
+
+    Public Sub ClearReportMemory()
+        printedChars = 0
+    End Sub
 
     ''' <summary>
     ''' ApplyLocalizedText refreshes every caption from the localized strings. It rebuilds the acid
@@ -958,9 +965,6 @@ Partial Public Class AcidDemandForm
     ''' through printedChars and HasMorePages.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        ' Static keeps the count of characters already printed across the pages of one job. It
-        ' returns to 0 after the last page.
-        Static printedChars As Integer
         Dim rect As RectangleF
         Dim PozX As Object
         Dim Note_Font As Object

@@ -1541,6 +1541,14 @@ Public Class ChlorineDosageForm
 #End Region
 
 #Region "FrameLoadStarts"
+    Public Sub ConfigurationPrintOptionsChlorineDosageRadioButtons()
+        If PoolSettings.CurrentOptions.ShowDates = True Then
+            DifferenceRadio.Checked = PoolSettings.CurrentOptions.ShowDates
+        ElseIf PoolSettings.CurrentOptions.ShowDates = False Then
+            IncreaseRadio.Checked = True
+        End If
+    End Sub
+
     Private Sub ChlorineDosageForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If PoolSettings.IsDirty Then
             Me.AutoScaleMode = Windows.Forms.AutoScaleMode.Font
@@ -1553,11 +1561,7 @@ Public Class ChlorineDosageForm
         ' IsDifferenceMode.
         blnChangeProduct = PoolSettings.CurrentOptions.ShowDates
 
-        If PoolSettings.CurrentOptions.ShowDates = True Then
-            DifferenceRadio.Checked = PoolSettings.CurrentOptions.ShowDates
-        ElseIf PoolSettings.CurrentOptions.ShowDates = False Then
-            IncreaseRadio.Checked = True
-        End If
+        ConfigurationPrintOptionsChlorineDosageRadioButtons()
         EditSaveButton.Image = IconImages.Images(0)
         ' Runs after the radio buttons are set, so these label texts replace the ones their
         ' handlers set.

@@ -743,13 +743,18 @@ Public Class SaltChlorinationForm
 
     End Sub
     ''' <summary>
-    ''' Prints one page per call. intPrintPosition is Static, so it survives between pages and print
-    ''' jobs, and it is reset to 0 only after the last page. The header is drawn only while
+    ''' Prints one page per call. intPrintPosition survives between pages and print jobs, and it is
+    ''' reset to 0 after the last page and by PrintWCFilter. The header is drawn only while
     ''' LastSaveTicks is at most 1 after the increment, so if the counter is 0 when printing starts,
     ''' the header appears on the first page only.
     ''' </summary>
+    Private intPrintPosition As Integer
+
+    Public Sub PrintWCFilter()
+        intPrintPosition = 0
+    End Sub
+
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Static intPrintPosition As Integer
         Dim intTop As Integer
         Dim strHeader As String
         ' Without a dosage nothing is drawn, LastSaveTicks is not advanced and HasMorePages stays

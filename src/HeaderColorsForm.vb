@@ -77,17 +77,17 @@ Public Class HeaderColorsForm
 
         ' SelectAllCheckBox starts unchecked whatever is loaded here, so its first click checks
         ' every box.
-        CompanyCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.Company
-        SloganCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.Slogan
-        StreetCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.Street
-        CityCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.City
-        StateCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.State
-        PhoneCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.Phone
-        CellPhoneCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.CellPhone
-        FaxCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.Fax
-        EMailCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.eMail
-        WebSiteCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.WebSite
-        MessageTextCheckBox.Checked = PoolSettings.CurrentOptions.ColorFlags.MessageText
+        CompanyCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.Company
+        SloganCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.Slogan
+        StreetCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.Street
+        CityCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.City
+        StateCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.State
+        PhoneCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.Phone
+        CellPhoneCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.CellPhone
+        FaxCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.Fax
+        EMailCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.eMail
+        WebSiteCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.WebSite
+        MessageTextCheckBox.Checked = PoolSettings.CurrentOptions.HeaderInfo.MessageText
 
     End Sub
 
@@ -99,17 +99,17 @@ Public Class HeaderColorsForm
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        PoolSettings.CurrentOptions.ColorFlags.Company = CompanyCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.Slogan = SloganCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.Street = StreetCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.City = CityCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.State = StateCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.Phone = PhoneCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.CellPhone = CellPhoneCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.Fax = FaxCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.eMail = EMailCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.WebSite = WebSiteCheckBox.Checked
-        PoolSettings.CurrentOptions.ColorFlags.MessageText = MessageTextCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.Company = CompanyCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.Slogan = SloganCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.Street = StreetCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.City = CityCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.State = StateCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.Phone = PhoneCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.CellPhone = CellPhoneCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.Fax = FaxCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.eMail = EMailCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.WebSite = WebSiteCheckBox.Checked
+        PoolSettings.CurrentOptions.HeaderInfo.MessageText = MessageTextCheckBox.Checked
 
         ' File number 6 must already be open for record access. This overwrites record 1 with the
         ' whole options structure.

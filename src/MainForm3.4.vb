@@ -59,9 +59,9 @@ Partial Public Class MainForm3
     Private Sub ShowFishSampleToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         If My.Forms.PhotometerForm.Visible = False Then
             ' The lot-sample dialog opens instead of the search window in two cases: when
-            ' Lot_Sample_Click is False, or when it is True and ReportYear is 3 or more. Both
+            ' ShowHeaderRow is False, or when it is True and ReportYear is 3 or more. Both
             ' branches exit without opening the search window.
-            If PoolSettings.CurrentOptions.ShowBorders = False Then
+            If PoolSettings.CurrentOptions.ShowHeaderRow = False Then
                 My.Forms.WarningForm.TopMost = True
                 My.Forms.WarningForm.Text = Utilities.GetLocalizedString("T0150")
                 ' Centring example: Left 100, Width 800 and dialog Width 301 give 100 + 400 -
@@ -73,7 +73,7 @@ Partial Public Class MainForm3
                 PoolSettings.ReportYear = 0
                 My.Forms.WarningForm.Show()
                 Exit Sub
-            ElseIf PoolSettings.CurrentOptions.ShowBorders = True AndAlso PoolSettings.ReportYear >= 3 Then
+            ElseIf PoolSettings.CurrentOptions.ShowHeaderRow = True AndAlso PoolSettings.ReportYear >= 3 Then
                 My.Forms.WarningForm.TopMost = True
                 My.Forms.WarningForm.Text = Utilities.GetLocalizedString("T0150")
                 My.Forms.WarningForm.Left = CInt(Me.Left + Me.Width / 2 - My.Forms.WarningForm.Width / 2)
@@ -85,7 +85,7 @@ Partial Public Class MainForm3
             End If
         End If
         ' This point is reached when the search window is already visible, or when
-        ' Lot_Sample_Click is True with ReportYear below 3.
+        ' ShowHeaderRow is True with ReportYear below 3.
         My.Forms.PhotometerForm.MdiParent = Me
         My.Forms.PhotometerForm.Show()
         My.Forms.PhotometerForm.WindowState = System.Windows.Forms.FormWindowState.Normal

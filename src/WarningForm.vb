@@ -63,13 +63,13 @@ Public Class WarningForm
         ' Status    checked (language support), 09.10.
 
         If DoNotShowCheckBox.Checked Then
-            ' Either branch sets FishIDConnectWarning to the checkbox state and writes the options
+            ' Either branch sets ShowHeaderRow to the checkbox state and writes the options
             ' as record 1 of file number 6, which must already be open or FilePut throws.
-            PoolSettings.CurrentOptions.ShowBorders = True
+            PoolSettings.CurrentOptions.ShowHeaderRow = True
             FilePut(6, PoolSettings.CurrentOptions, 1)
         Else
             If Not DoNotShowCheckBox.Checked Then
-                PoolSettings.CurrentOptions.ShowBorders = False
+                PoolSettings.CurrentOptions.ShowHeaderRow = False
                 FilePut(6, PoolSettings.CurrentOptions, 1)
             End If
         End If

@@ -302,8 +302,10 @@ Partial Public Class MainForm3
 
     Private Sub MDI_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' If the pool is not connected, this ends the whole application instead of closing just
-        ' this form.
+        ' this form. The flag is set first, as the exit button does, so that the closing events
+        ' that Application.Exit raises on this form don't call it again (Mono has no guard).
         If PoolSettings.IsConnected = False Then
+            PoolSettings.IsConnected = True
             Application.Exit()
         End If
     End Sub

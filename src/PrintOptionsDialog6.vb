@@ -40,7 +40,7 @@ Public Class PrintOptionsDialog6
             If Answer = DialogResult.Yes Then
                 Me.Hide()
                 App.Forms.DosingForm.WaitLabel.Visible = False
-                App.Forms.DosingForm.btnRefresh.Enabled = True
+                App.Forms.DosingForm.RefreshButton.Enabled = True
                 Call Dispose()
                 Exit Sub
             End If

@@ -615,7 +615,7 @@ Partial Public Class DosingForm
 
                 ' The first value line comes from CalculatePhCorrected over the readings in
                 ' PoolShape; the target column does the same with BackupGeometry.
-                initialPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.PhCorrection, _
+                initialPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, _
                                                            PoolSettings.PoolShape.Length, _
                                                            PoolSettings.PoolShape.Width, _
                                                            PoolSettings.PoolShape.Depth, _
@@ -636,7 +636,7 @@ Partial Public Class DosingForm
                                 Utilities.GetLocalizedString("T1394") & vbCrLf & _
                                 Utilities.GetLocalizedString("T1395")
 
-                currentPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.PhCorrection, _
+                currentPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, _
                                                            PoolSettings.BackupGeometry.Length, _
                                                            PoolSettings.BackupGeometry.Width, _
                                                            PoolSettings.BackupGeometry.Depth, _

@@ -376,7 +376,7 @@ Partial Public Class DosingForm
 
             ' The sign of the corrected value picks the strategy. Below zero, pH plus, alkalinity
             ' plus and hardness are tried. Above zero, acid and alkalinity minus are tried first.
-            MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+            MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
             sTARGETpH = PoolSettings.PoolShape.Length
             mTARGETpH = MBOTobject
             bolusCount = 0
@@ -392,10 +392,10 @@ Partial Public Class DosingForm
             If MBOTobject = 0 Then
                 If PoolSettings.PoolShape.Length < PoolSettings.Limits.MinPh Then
                     PoolSettings.PoolShape.Length = CSng(PoolSettings.PoolShape.Length - 0.001)
-                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ElseIf PoolSettings.PoolShape.Length > PoolSettings.Limits.MaxPh Then
                     PoolSettings.PoolShape.Length = CSng(PoolSettings.PoolShape.Length + 0.001)
-                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 End If
             End If
 
@@ -416,9 +416,9 @@ Partial Public Class DosingForm
                 End If
 
                 If PoolSettings.PoolShape.Shape < PoolSettings.Limits.MinAlkalinity And CanApplyAlkalinityChange(100, 110, rowCount) Then
-                    ' The amount asked for is the gap to IdealAlkalinity + 10. Example: ideal 100
-                    ' and measured 60 ask for 50.
-                    taPlan = PlanBufferIncrease(startTA, CInt(PoolSettings.Limits.IdealAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
+                    ' The amount asked for is the gap to the lower alkalinity limit + 10. Example:
+                    ' limit 100 and measured 60 ask for 50.
+                    taPlan = PlanBufferIncrease(startTA, CInt(PoolSettings.Limits.MinAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(taPlan, 1))
                     e = CDec(GetPipeField(taPlan, 2))
                     alkSubtract = CInt(GetPipeField(taPlan, 3))
@@ -451,7 +451,7 @@ Partial Public Class DosingForm
                             ' MaxHardness.
                             Do
                                 PoolSettings.PoolShape.Depth = PoolSettings.PoolShape.Depth + 1
-                                loopPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                                loopPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                                 targetPH = CSng(sTARGETpH + 0.1)
                                 If PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                                     fullPlan = BuildFullPlan(loopPH, recBlendDepth, ExVolCaDis1)
@@ -620,7 +620,7 @@ Partial Public Class DosingForm
                                 newHardness = PoolSettings.PoolShape.Depth
                                 Do
                                     PoolSettings.PoolShape.Depth = PoolSettings.PoolShape.Depth + 1
-                                    stepPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                                    stepPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                                     targetPH = CSng(sTARGETpH + 0.1)
                                     If PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                                         If Not CBool(GetPipeField(directedPlan, 2)) Then
@@ -718,7 +718,7 @@ Partial Public Class DosingForm
                 End If
 
                 If PoolSettings.PoolShape.Shape < PoolSettings.Limits.MinAlkalinity And CanApplyAlkalinityChange(100, 110, rowCount) Then
-                    taPlan = PlanBufferIncrease(startTA, CInt(PoolSettings.Limits.IdealAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
+                    taPlan = PlanBufferIncrease(startTA, CInt(PoolSettings.Limits.MinAlkalinity + 10 - startTA), recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(taPlan, 1))
                     e = CDec(GetPipeField(taPlan, 2))
                     alkSubtract = CInt(GetPipeField(taPlan, 3))
@@ -811,10 +811,10 @@ Partial Public Class DosingForm
                 hardnessShifted = False
                 combinedFailed = False
                 ' This path is tried only when the acid plans left pH above MaxPh and hardness is
-                ' below IdealHardness. It also needs both a pH-lowering and a hardness-raising
+                ' below MinHardness. It also needs both a pH-lowering and a hardness-raising
                 ' product.
-                If iai = 0 AndAlso (targetPH > PoolSettings.Limits.MaxPh And PoolSettings.PoolShape.Depth < PoolSettings.Limits.IdealHardness And (CanApplyPhChange(7D, 6.9D, rowCount) And CanApplyIntegerAgent(100, 110, rowCount))) Then
-                    hardnessPlan = PlanCalciumIncrease(PoolSettings.Limits.IdealHardness, x, recBlendDepth, ExVolCaDis1)
+                If iai = 0 AndAlso (targetPH > PoolSettings.Limits.MaxPh And PoolSettings.PoolShape.Depth < PoolSettings.Limits.MinHardness And (CanApplyPhChange(7D, 6.9D, rowCount) And CanApplyIntegerAgent(100, 110, rowCount))) Then
+                    hardnessPlan = PlanCalciumIncrease(PoolSettings.Limits.MinHardness, x, recBlendDepth, ExVolCaDis1)
                     planIndex = CInt(GetPipeField(hardnessPlan, 1))
                     hardnessFailed = CBool(GetPipeField(hardnessPlan, 2))
                     mTARGETpH = CDec(GetPipeField(hardnessPlan, 3))
@@ -945,7 +945,7 @@ Partial Public Class DosingForm
                         ' Alkalinity is estimated at MaxPh. A negative corrected value there
                         ' allows one acid plan straight to that point.
                         alkalinityAtMax = CalculateAcidAlkalinity(PoolSettings.PoolShape.Length, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Shape, ExVolCaDis1, recBlendDepth)
-                        phAtMax = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, alkalinityAtMax, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                        phAtMax = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, alkalinityAtMax, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         If phAtMax < 0 Then
                             stepwisePlan = CalculateAcidDoses(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, 0D, False, True)
                             planIndex = CInt(GetPipeField(stepwisePlan, 1))
@@ -1033,7 +1033,7 @@ Partial Public Class DosingForm
                 dosageUnit = Utilities.GetLocalizedString("T1373")
                 correctionMode = Utilities.GetLocalizedString("T1373")
             ElseIf iai = 2 Then
-                correctionMode = Utilities.GetLocalizedString("T1374", "|1", Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.UseCorrection, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners), "0.00"))
+                correctionMode = Utilities.GetLocalizedString("T1374", "|1", Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners), "0.00"))
                 dosageUnit = correctionMode & vbLf & vbLf
             ElseIf iai = 3 Then
                 If PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape And PoolSettings.BackupGeometry.Length > PoolSettings.Limits.MaxPh Then

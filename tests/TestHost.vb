@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 ''' <summary>
 ''' Where the tests begin: behind the licence gate, at the MDI, as AccessKeyForm's Continue shows it during the
 ''' trial (no registration is made or faked). Data files live in the program's folder, as in a run.
@@ -23,12 +25,41 @@ Friend Module TestHost
         Return mdi
     End Function
 
-    ''' <summary>Closes the windows and the data files that a test left open.</summary>
+    ''' <summary>
+    ''' Closes the windows and the program's data files. The VB runtime keeps the file numbers of each assembly
+    ''' apart, so the program's files are closed as the program's own FileClose() would close them.
+    ''' </summary>
     Friend Sub CloseAll()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             f.Dispose()
         Next
-        FileClose()
+        GetType(FileSystem).GetMethod("CloseAllFiles", BindingFlags.NonPublic Or BindingFlags.Static, Nothing,
+                                       New Type() {GetType(Assembly)}, Nothing).Invoke(Nothing, New Object() {GetType(MainForm3).Assembly})
         Application.DoEvents()
     End Sub
+
+    ''' <summary>
+    ''' Runs an action that shows message boxes and answers each with the next of the answers (OK past their end).
+    ''' Returns the texts of the boxes shown.
+    ''' </summary>
+    Friend Function Answering(answers As DialogResult(), action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim ticker As New Timer With {.Interval = 100}
+        AddHandler ticker.Tick,
+            Sub()
+                For Each box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                    If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible AndAlso box.DialogResult = DialogResult.None Then
+                        texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                        box.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
+                    End If
+                Next
+            End Sub
+        ticker.Start()
+        Try
+            action()
+        Finally
+            ticker.Dispose()
+        End Try
+        Return texts
+    End Function
 End Module

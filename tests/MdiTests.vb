@@ -1,0 +1,183 @@
+''' <summary>
+''' The MDI main window's jobs, started past the licence gate: Load, the toolbar, the calculators, print and help
+''' menus, the photometer warning and the exit.
+''' </summary>
+Public Class MdiTests
+
+    ''' <summary>Runs an action while a timer presses OK in each modal window it opens; returns their type names.</summary>
+    Private Shared Function Confirming(action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim ticker As New Timer With {.Interval = 300}
+        AddHandler ticker.Tick,
+            Sub()
+                Dim dialog As Object = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                If dialog Is Nothing Then Exit Sub
+                seen.Add(dialog.GetType().Name)
+                If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.ApplyButton.PerformClick()
+            End Sub
+        ticker.Start()
+        Try
+            action()
+        Finally
+            ticker.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Shared Function Children(mdi As MainForm3) As String()
+        Return mdi.MdiChildren.Select(Function(f) f.GetType().Name).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LoadCreatesTheDataFilesAndSetsTitleAndTooltips()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+
+        Assert.True(mdi.Visible)
+        Assert.Equal("T0000", mdi.Text)
+        Assert.Equal("T0002", mdi.FirstButton.ToolTipText)
+        For Each name As String In {PoolSettings.ResourceName01, PoolSettings.ResourceName02, PoolSettings.ResourceName03, PoolSettings.ResourceName04,
+                                    PoolSettings.ResourceName05, PoolSettings.ResourceName09, PoolSettings.ResourceName14, PoolSettings.ResourceName15,
+                                    PoolSettings.ResourceName16, PoolSettings.ResourceName17, PoolSettings.ResourceName18, PoolSettings.ResourceName19}
+            Assert.True(IO.File.Exists(Application.StartupPath & "/" & name), name)
+        Next
+        Assert.Equal(1.198!, PoolSettings.ChlorineDoseTable(40))
+        Assert.Equal("Arial", PoolSettings.CurrentOptions.Heading)
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarButtonsOpenTheirWindowsInsideTheMdi()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+
+        mdi.SixthButton.PerformClick()
+        mdi.SecondButton.PerformClick()
+        mdi.ThirdButton.PerformClick()
+        mdi.FourthButton.PerformClick()
+        Application.DoEvents()
+
+        Assert.Equal({"MainForm2", "PoolChemistryForm", "MainForm4", "MainForm"}, Children(mdi))
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorsMenuOpensTheFourCalculators()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+
+        mdi.DropDownTwo.ShowDropDown()
+        For Each item As ToolStripItem In mdi.DropDownTwo.DropDownItems.Cast(Of ToolStripItem)().ToArray()
+            item.PerformClick()
+        Next
+        Application.DoEvents()
+
+        Assert.Equal({"ChlorineDosageForm", "AcidDemandForm", "SaltChlorinationForm", "MainForm4"}, Children(mdi))
+    End Sub
+
+    <Fact>
+    Public Sub PrintMenuPrintsTheActiveCalculatorThroughItsOptionsDialog()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        mdi.DropDownTwo.ShowDropDown()
+        For Each item As ToolStripItem In mdi.DropDownTwo.DropDownItems.Cast(Of ToolStripItem)().ToArray()
+            item.PerformClick()
+        Next
+        My.Forms.ChlorineDosageForm.ResultBox.Text = "1 kg"
+        My.Forms.AcidDemandForm.txtDosageResult.Text = "2 l"
+        My.Forms.SaltChlorinationForm.txtDosage.Text = "3 kg"
+        My.Forms.MainForm4.HeaderTextBox.Text = "4 g"
+
+        Dim dialogs As New List(Of String)
+        For Each calculator As Form In {CType(My.Forms.ChlorineDosageForm, Form), My.Forms.AcidDemandForm, My.Forms.SaltChlorinationForm, My.Forms.MainForm4}
+            calculator.Activate()
+            Application.DoEvents()
+            mdi.DropDownThree.ShowDropDown()
+            Dim item As ToolStripItem = mdi.DropDownThree.DropDownItems(0)
+            Assert.True(item.Enabled)
+            dialogs.AddRange(Confirming(Sub() item.PerformClick()).Where(Function(name) name.StartsWith("PrintOptionsDialog")))
+        Next
+
+        Assert.Equal({"PrintOptionsDialog3", "PrintOptionsDialog2", "PrintOptionsDialog", "PrintOptionsDialog4"}, dialogs)
+        Dim queue As String = New Drawing.Printing.PrinterSettings().PrinterName
+        Assert.Equal({queue, queue, queue, queue}, {PoolSettings.CurrentOptions.Remarks, PoolSettings.CurrentOptions.Prefix, PoolSettings.CurrentOptions.Caption, PoolSettings.CurrentOptions.Author})
+    End Sub
+
+    <Fact>
+    Public Sub HelpMenuShowsAboutAndTheLicenceTextWhichIsSaved()
+        TestHost.FreshStart()
+        Dim rtf As String = "{\rtf1\ansi Licence text\par}"
+        Dim licencePath As String = Application.StartupPath & "/" & PoolSettings.ResourceName22
+        IO.File.WriteAllText(licencePath, Convert.ToBase64String(System.Text.Encoding.Unicode.GetBytes(rtf)))
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+
+        mdi.DropDownOne.ShowDropDown()
+        mdi.DropDownOne.DropDownItems(0).PerformClick()
+        mdi.DropDownOne.DropDownItems(1).PerformClick()
+        Application.DoEvents()
+        Assert.True(My.Forms.AboutForm.Visible)
+        Assert.Equal("Licence text", My.Forms.LicenseForm.LicenseText.Text.Trim())
+
+        For Each old As String In IO.Directory.GetFiles(Environment.CurrentDirectory, "* EULA.rtf")
+            IO.File.Delete(old)
+        Next
+        Confirming(Sub() My.Forms.LicenseForm.SaveButton.PerformClick())
+        Dim saved As String = My.Forms.LicenseForm.SaveDialog.FileName
+        Assert.Equal(rtf, IO.File.ReadAllText(saved))
+        IO.File.Delete(saved)
+        IO.File.Delete(licencePath)
+    End Sub
+
+    <Fact>
+    Public Sub PhotometerWarningOpensThePhotometerAndASecondStartRemembersDontShowAgain()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        mdi.FifthButton.PerformClick()
+        Assert.True(My.Forms.WarningForm.Visible)
+        Assert.Empty(mdi.MdiChildren)
+
+        My.Forms.WarningForm.DoNotShowCheckBox.Checked = True
+        My.Forms.WarningForm.ContinueButton.PerformClick()
+        Assert.Equal({"PhotometerForm"}, Children(mdi))
+
+        ' A second start reads the flag back from the options file: the button goes straight to the photometer.
+        TestHost.CloseAll()
+        PoolSettings.CurrentOptions = New PoolSettings.ReportOptions
+        mdi = TestHost.OpenMdi()
+        mdi.FifthButton.PerformClick()
+        Assert.Equal({"PhotometerForm"}, Children(mdi))
+        Assert.False(My.Forms.WarningForm.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ExitButtonClosesTheWindowsAndEndsTheProgram()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        mdi.SixthButton.PerformClick()
+        mdi.SecondButton.PerformClick()
+        Try
+            mdi.FirstButton.PerformClick()
+            Application.DoEvents()
+            Assert.True(mdi.IsDisposed)
+            Assert.Empty(Application.OpenForms.Cast(Of Form)())
+        Finally
+            PoolSettings.IsEditing = False
+            PoolSettings.IsMetric = False
+            PoolSettings.ShowHelp = False
+            PoolSettings.IsConnected = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheMainWindowEndsTheProgramOnce()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        mdi.SixthButton.PerformClick()
+        Try
+            mdi.Close()
+            Application.DoEvents()
+            Assert.True(mdi.IsDisposed)
+            Assert.Empty(Application.OpenForms.Cast(Of Form)())
+        Finally
+            PoolSettings.IsConnected = False
+        End Try
+    End Sub
+End Class

@@ -395,6 +395,8 @@ MessageBoxDefaultButton.Button1)
         ' delete handler rely on grid row k matching ExposureHours(k).
         For PoolSettings.SelectedRowIndex = 0 To (DataGrid.Columns.Count - 1)
             Me.DataGrid.Columns(PoolSettings.SelectedRowIndex).SortMode = DataGridViewColumnSortMode.Programmatic
+            ' The column style carries the grid's font, which printing measures the headers with.
+            Me.DataGrid.Columns(PoolSettings.SelectedRowIndex).DefaultCellStyle.Font = fnt
         Next
 
     End Sub

@@ -23,6 +23,13 @@ Partial Public Class MainForm
         TenthTextBox.Text = PoolSettings.ActiveCustomer.Company2
         EleventhTextBox.Text = PoolSettings.ActiveCustomer.Contact
         TwelfthTextBox.Text = PoolSettings.ActiveCustomer.Notes
+        ' The spinners go back to slot 1, the slot shown below; the boxes' TextChanged handlers
+        ' write into the slot a spinner shows.
+        FirstNumericUpDown.Value = 1
+        FirstNumericUpDown2.Value = 1
+        SecondNumericUpDown.Value = 1
+        ThirdNumericUpDown.Value = 1
+        FourthNumericUpDown.Value = 1
         ' Setting Maximum below the current Value lowers Value to the new maximum, so the labels
         ' below never show a number above 5, or above 3 for the fourth spinner.
         FirstNumericUpDown.Maximum = 5

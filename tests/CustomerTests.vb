@@ -170,8 +170,9 @@ Public Class CustomerTests
         Assert.Equal({"Acme - Brown [4]"}, search.CustomerComboBox.Items.Cast(Of String))
         search.ShowPrivateRadio.Checked = True
         search.CustomerComboBox.SelectedIndex = 0
+        w.FirstNumericUpDown2.Value = 2
         search.SearchButton.PerformClick()
-        Assert.Equal({"3", "", "X021"}, {w.FirstInputBox.Text, w.MainTextBox.Text, w.SelectionComboBox.Text})
+        Assert.Equal({"3", "", "X021", "1"}, {w.FirstInputBox.Text, w.MainTextBox.Text, w.SelectionComboBox.Text, CStr(w.FirstNumericUpDown2.Value)})
         Assert.Equal(fields().Select(Function(b) If(b.Name = "txtName", "Zeta", b.Name)), fields().Select(Function(b) b.Text))
         Assert.Equal({"Garden", "60"}, {w.ThirdTextBox2.Text, w.FourthTextBox.Text})
     End Sub

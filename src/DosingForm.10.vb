@@ -812,11 +812,10 @@ Partial Public Class DosingForm
                                 Else
                                     printText &= vbCrLf
                                 End If
-                                ' The safety note comes from row rowCount and is appended whenever
-                                ' that row is marked in rowSelected, whichever row is being
-                                ' printed.
-                                If rowSelected(rowCount) Then
-                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Signal
+                                ' The row's own unrealistic-dose note is appended when the row is
+                                ' marked in rowSelected.
+                                If rowSelected(rowIndex) Then
+                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowIndex).Signal
                                 End If
                             End If
                         ElseIf CInt(PoolSettings.ProductDetailList(rowIndex).Usage) > 5 Then
@@ -824,8 +823,8 @@ Partial Public Class DosingForm
                             If Not pageFlags(rowIndex) Then
                                 printText = printText & PoolSettings.ProductDetailList(rowIndex).Warning & vbCrLf
                                 printText = printText & PoolSettings.ProductDetailList(rowIndex).Statement & vbCrLf
-                                If rowSelected(rowCount) Then
-                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Signal
+                                If rowSelected(rowIndex) Then
+                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowIndex).Signal
                                 End If
                             End If
                         End If

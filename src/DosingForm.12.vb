@@ -1138,10 +1138,9 @@ Partial Public Class DosingForm
                                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1363") & _
                                                 PoolSettings.SpaceText & PoolSettings.ProductDetailList(index).Disposal & vbCrLf
 
-                                    ' This note is taken from the last row, rowCount, and follows
-                                    ' the interval line.
-                                    If rowSelected(rowCount) Then
-                                        printText = printText & vbCrLf & PoolSettings.ProductDetailList(rowCount).Signal
+                                    ' The row's own unrealistic-dose note follows the interval line.
+                                    If rowSelected(index) Then
+                                        printText = printText & vbCrLf & PoolSettings.ProductDetailList(index).Signal
                                     End If
 
                                 Else

@@ -192,9 +192,11 @@ Partial Public Class DosingForm
         message = Utilities.GetLocalizedString("T1383") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M342", "|1", Application.ProductName) & PoolSettings.SpaceText & Utilities.GetLocalizedString("M343") & PoolSettings.SpaceText & Utilities.GetLocalizedString("M344") & PoolSettings.SpaceText & Utilities.GetLocalizedString("M345", "|1", Application.ProductName) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M346")
 
         ' correctionMode is compared with the localized text, so it must hold that same localized
-        ' string for the warning to show.
+        ' string for the warning to show. The message waits until the preview has its pages: shown
+        ' while they are being made, its message loop repaints the preview, which (under Mono) makes
+        ' them again and shows the message again.
         If correctionMode = Utilities.GetLocalizedString("T1383") Then
-            MessageBox.Show(message, "No balance correction")
+            Me.BeginInvoke(New MethodInvoker(Sub() MessageBox.Show(message, "No balance correction")))
         End If
 
     End Sub

@@ -1,0 +1,174 @@
+Imports System.Reflection
+
+''' <summary>
+''' The treatment plan (DosingForm), reached as a user reaches it: the MDI's water-balance button, the start
+''' parameters, then the start of the correction.
+''' </summary>
+Public Class DosingTests
+
+    ''' <summary>
+    ''' A loaded customer with one 50 m³ pool, one available product in each of the six categories (as the product
+    ''' editor stores them), and the water-balance window opened from the MDI.
+    ''' </summary>
+    Private Shared Function OpenWaterBalance() As PoolChemistryForm
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        With PoolSettings.CatalogStore
+            ReDim .PhIncreasers(1), .PhReducers(1), .AlkalinityIncreasers(1), .AlkalinityReducers(1), .CalciumIncreasers(1), .CyanuricIncreasers(1)
+            .PhIncreasers(1) = New PoolSettings.ProductCatalog.pHplusStruct With {.BrandName = "Soda", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(3).Code, .EquivRatio = 1}
+            .PhReducers(1) = New PoolSettings.ProductCatalog.pHminusStruct With {.BrandName = "Bisulfate", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(10).Code, .EquivRatio = 1}
+            .AlkalinityIncreasers(1) = New PoolSettings.ProductCatalog.TAplusStruct With {.BrandName = "Bicarbonate", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(30).Code, .EquivRatio = 1, .Dosage = 1.68}
+            .AlkalinityReducers(1) = New PoolSettings.ProductCatalog.TAminusStruct With {.BrandName = "Acid", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(20).Code, .EquivRatio = 1, .Dosage = 2.4}
+            .CalciumIncreasers(1) = New PoolSettings.ProductCatalog.CHplusStruct With {.BrandName = "Chloride", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(35).Code, .EquivRatio = 1, .Dosage = 1.11}
+            .CyanuricIncreasers(1) = New PoolSettings.ProductCatalog.ICAplusStruct With {.BrandName = "Stabiliser", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(40).Code, .EquivRatio = 1, .Dosage = 1}
+        End With
+        With PoolSettings.CurrentCounters
+            .DoseCount08 = 1 : .DoseCount09 = 1 : .DoseCount10 = 1 : .DoseCount11 = 1 : .DoseCount12 = 1 : .DoseCount13 = 1
+        End With
+        PoolSettings.ActiveCustomer.ZipCode = 1
+        PoolSettings.CustomerProfiles = {New PoolSettings.CustomerProfile, New PoolSettings.CustomerProfile With {.Number = 1, .Name = "Pool", .Balance = 50,
+            .Usage = PoolSettings.PoolUsage.Family_1, .Surface = PoolSettings.PoolSurface.PCVliner_1, .SanitizerKind = PoolSettings.Sanitizer.Chlorine_1}}
+        My.Forms.MainForm.SecondNumericUpDown2.Value = 1
+        PoolSettings.IsPrinting = True
+        mdi.SecondButton.PerformClick()
+        Application.DoEvents()
+        Return My.Forms.PoolChemistryForm
+    End Function
+
+    ''' <summary>Types pH, temperature, calcium hardness, alkalinity, TDS and CyA into the water-balance inputs.</summary>
+    Private Shared Sub Enter(w As PoolChemistryForm, ParamArray values() As String)
+        Dim boxes() As TextBox = {w.txtpH, w.txtTempMain, w.txtCaHardMain, w.txtTotAlkMain, w.txtTDS, w.txtICA}
+        For i = 0 To 5
+            boxes(i).Text = values(i)
+        Next
+    End Sub
+
+    ''' <summary>Starts the correction and waits until the plan window has rendered its pages.</summary>
+    Private Shared Function StartCorrection(w As PoolChemistryForm) As DosingForm
+        w.tsbStartCorrection.PerformClick()
+        Dim plan As DosingForm = My.Forms.DosingForm
+        Dim deadline As Date = Now.AddSeconds(30)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop Until (plan.Visible AndAlso Not plan.WaitLabel.Visible AndAlso plan.LabelRight.Text.Contains("/")) OrElse Now > deadline
+        Return plan
+    End Function
+
+    ''' <summary>A manual plan from pH 7.8, CaH 150, TA 60, CyA 0 to pH 7.2, CaH 300, TA 120, CyA 30.</summary>
+    Private Shared Function ManualPlan() As DosingForm
+        Dim w As PoolChemistryForm = OpenWaterBalance()
+        w.radManual.Checked = True
+        Enter(w, "7.8", "26", "150", "60", "1000", "0")
+        w.tsbStartParameters.PerformClick()
+        Enter(w, "7.2", "26", "300", "120", "1000", "30")
+        Return StartCorrection(w)
+    End Function
+
+    Private Shared Function Row(key As String) As PoolSettings.ProductDetails
+        Return PoolSettings.ProductDetailList.Single(Function(r) r.Name = key)
+    End Function
+
+    <Fact>
+    Public Sub ManualPlanDosesEachProductInCappedAdditionsOnPagesToLeaf()
+        Dim plan As DosingForm = ManualPlan()
+
+        ' Stabiliser 50 m³ x 30 = 1.5 kg at once; calcium chloride 8.3 kg in additions of 30 g/m³ x 1.11;
+        ' bicarbonate 5 kg as 3 additions of 1.5 kg (30 g/m³) and 500 g; bisulfate for pH 7.8 -> 7.2.
+        Assert.Equal("1.50 kg", Row("T1313").Description2.Trim())
+        Assert.Equal("5", Row("T1302").Usage)
+        Assert.Equal("1.65 kg", Row("T1302").Storage.Trim())
+        Assert.Equal({"3", "1.50 kg", "500 g"}, {Row("T1327").Usage, Row("T1327").Storage.Trim(), Row("T1327").Disposal.Trim()})
+        Dim acid As String = Row("T1344").Description2
+        Assert.Equal("825 g", acid)
+
+        Assert.Equal("1 / 2", plan.LabelRight.Text)
+        plan.ButtonSecond.PerformClick()
+        Assert.Equal("2 / 2", plan.LabelRight.Text)
+        plan.ButtonThird.PerformClick()
+        Assert.Equal("1 / 2", plan.LabelRight.Text)
+        plan.UnitUpDown.SelectedItem = "100%"
+        Assert.Equal(1.0, plan.PrintPreview.Zoom)
+
+        ' A smaller pH step asks for less acid.
+        Dim w As PoolChemistryForm = My.Forms.PoolChemistryForm
+        Enter(w, "7.5", "26", "150", "60", "1000", "0")
+        StartCorrection(w)
+        Assert.True(Utilities.ParseMetricWeight(Row("T1344").Description2) < Utilities.ParseMetricWeight(acid))
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticPlanLowersAHighIndexOrSaysThatNothingCanBeCorrected()
+        Dim w As PoolChemistryForm = OpenWaterBalance()
+        w.radAutomatic.Checked = True
+        Enter(w, "7.9", "26", "300", "120", "1000", "20")
+        TestHost.Answering({}, Sub() StartCorrection(w))
+        Assert.Equal({"Bisulfate"}, PoolSettings.ProductDetailList.Skip(1).Select(Function(r) r.Category))
+
+        ' Nothing can raise a low index when no raising product is available.
+        PoolSettings.CatalogStore.PhIncreasers(1).IsAvailable = False
+        PoolSettings.CatalogStore.AlkalinityIncreasers(1).IsAvailable = False
+        PoolSettings.CatalogStore.CalciumIncreasers(1).IsAvailable = False
+        Enter(w, "7.0", "26", "300", "80", "1000", "20")
+        Dim shown As List(Of String) = TestHost.Answering({}, Sub() StartCorrection(w))
+        Assert.Equal(1, shown.Where(Function(text) text.StartsWith("T1383")).Count())
+    End Sub
+
+    <Fact>
+    Public Sub PrintingThePlanWritesItToThePrintQueue()
+        Dim plan As DosingForm = ManualPlan()
+        Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before As Integer = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder).Length, 0)
+        ' The options dialog is applied as it stands, then the printer dialog is confirmed.
+        Dim confirm As New Timer With {.Interval = 200}
+        AddHandler confirm.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                If dialog Is Nothing Then Return
+                Dim ok As IButtonControl = If(TypeOf dialog Is PrintOptionsDialog6, CType(dialog, PrintOptionsDialog6).ApplyButton, dialog.AcceptButton)
+                confirm.Stop()
+                dialog.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        ok.PerformClick()
+                        confirm.Start()
+                    End Sub))
+            End Sub
+        confirm.Start()
+        plan.ButtonFourth.PerformClick()
+        confirm.Dispose()
+
+        Assert.Equal(New Drawing.Printing.PrinterSettings().PrinterName, PoolSettings.CurrentOptions.Comparison)
+        Dim deadline As Date = Now.AddSeconds(20)
+        Do While (Not IO.Directory.Exists(folder) OrElse IO.Directory.GetFiles(folder).Length = before) AndAlso Now < deadline
+            Threading.Thread.Sleep(200)
+        Loop
+        Assert.Equal(before + 1, IO.Directory.GetFiles(folder).Length)
+    End Sub
+
+    <Fact>
+    Public Sub HelpAndWarningPanelsOpenAndClose()
+        Dim plan As DosingForm = ManualPlan()
+        Dim click As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+        click.Invoke(plan.PictureLogo, {EventArgs.Empty})
+        Assert.True(plan.PanelDetail.Visible)
+        Assert.Equal("H201", plan.LabelCaption.Text)
+        click.Invoke(plan.PictureIcon, {EventArgs.Empty})
+        Assert.False(plan.PanelDetail.Visible)
+
+        plan.WarningPanel.Visible = True
+        plan.WarningButton.PerformClick()
+        Assert.False(plan.WarningPanel.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PhRiseOfAnAlkalinityProductStopsAtItsLimit()
+        Dim plan As DosingForm = ManualPlan()
+        Dim limitDose As MethodInfo = GetType(DosingForm).GetMethod("LimitDose", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+        ' The plan chose the bicarbonate, whose chemical caps the pH at 8.3: a rise of 0.5 from 8.0 is cut to 0.3,
+        ' while one from 7.0 stays whole.
+        Assert.Equal(0.3F, CSng(limitDose.Invoke(plan, {"TAp", 0.5D, 8.0F})), 4)
+        Assert.Equal(0.5F, CSng(limitDose.Invoke(plan, {"TAp", 0.5D, 7.0F})), 4)
+    End Sub
+End Class

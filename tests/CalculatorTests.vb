@@ -1,0 +1,224 @@
+''' <summary>
+''' Acid demand, chlorine dosage, salt chlorination and the photometer download, each reached from the MDI as the
+''' program opens them. Texts are the string keys, so results are read as keys and the numbers the code writes itself.
+''' </summary>
+Public Class CalculatorTests
+
+    Private Shared Function OpenFromMdi(mdi As MainForm3, item As Integer) As Form
+        mdi.DropDownTwo.ShowDropDown()
+        mdi.DropDownTwo.DropDownItems(item).PerformClick()
+        Return mdi.ActiveMdiChild
+    End Function
+
+    ''' <summary>Prints the active calculator's report as the MDI's print menu does: options dialog, print dialog, printer.</summary>
+    Private Shared Sub PrintFromMdi(mdi As MainForm3)
+        mdi.DropDownThree.ShowDropDown()
+        TestHost.Accepting(Sub() mdi.DropDownThree.DropDownItems(0).PerformClick())
+    End Sub
+
+    Private Shared Sub EditCell(grid As DataGridView, column As Integer, row As Integer, text As String)
+        grid.CurrentCell = grid(column, row)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+    End Sub
+
+    Private Shared Function OpenAcidDemand(mdi As MainForm3) As AcidDemandForm
+        ' One pH- product as the product editor keeps it (file 5 section 1): 1.5 g per g of acid demand, at most 50 g/m3.
+        ReDim PoolSettings.CatalogStore.PhReducers(1)
+        PoolSettings.CatalogStore.PhReducers(1).BrandName = "Acid A"
+        PoolSettings.CatalogStore.PhReducers(1).EquivRatio = 1.5
+        PoolSettings.CatalogStore.PhReducers(1).MaxDosage = 50
+        PoolSettings.CatalogStore.PhReducers(1).IsSolid = True
+        PoolSettings.CurrentCounters.DoseCount08 = 1
+        Dim f As AcidDemandForm = CType(OpenFromMdi(mdi, 1), AcidDemandForm)
+        f.txtPoolVolume.Text = "50"
+        f.cboAcids.SelectedIndex = 0
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub AcidDemandGivesTheDoseOfTheChosenAcidAndPrintsIt()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        Dim f As AcidDemandForm = OpenAcidDemand(mdi)
+
+        f.txtDropCount.Text = "5"
+        f.btnCalculate.PerformClick()
+        Assert.Equal("T0276 T0279", f.txtDosageResult.Text)
+
+        ' 30 drops need 9,000 g: more than 1.1 x the acid's 2,500 g maximum, so the dose is split.
+        f.txtDropCount.Text = "30"
+        f.btnCalculate.PerformClick()
+        Assert.Contains("T0280", f.txtDosageResult.Text)
+
+        PrintFromMdi(mdi)
+        Assert.Equal(1, PoolSettings.LastSaveTicks)
+    End Sub
+
+    <Fact>
+    Public Sub AcidDemandRefusesADropCountOutside1To30()
+        TestHost.FreshStart()
+        Dim f As AcidDemandForm = OpenAcidDemand(TestHost.OpenMdi())
+
+        For Each drops As String() In {New String() {"31", "M009"}, New String() {"0", "M010"}}
+            f.txtDropCount.Text = drops(0)
+            Assert.Equal({drops(1)}, TestHost.Answering({DialogResult.OK}, Sub() f.btnCalculate.PerformClick()))
+            Assert.Equal("", f.txtDropCount.Text)
+            Assert.Equal("", f.txtDosageResult.Text)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ChlorineDosageKeepsItsProductsAndGivesTheDose()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        Dim f As ChlorineDosageForm = CType(OpenFromMdi(mdi, 0), ChlorineDosageForm)
+
+        f.AddProductButton.PerformClick()
+        f.BrandNameBox.Text = "Chlor A"
+        f.ChemicalNameCombo.SelectedIndex = 0
+        f.SaveProductButton.PerformClick()
+        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount14)
+
+        ' Raise free chlorine by 2 mg/L in 50 m3 with the 20 % product: 2 / 0.2 x 50 = 500 g.
+        f.ProductGrid.Rows(0).Selected = True
+        f.NoRadio.Checked = True
+        f.PoolVolumeBox.Text = "50"
+        f.IncreaseOrTargetBox.Text = "2"
+        f.ShowDosageButton.PerformClick()
+        Assert.Contains("500 g", f.ResultBox.Text)
+        PrintFromMdi(mdi)
+        Assert.Equal(1, PoolSettings.LastSaveTicks)
+
+        f.ProductGrid.Rows(0).Selected = True
+        f.EditSaveButton.PerformClick()
+        ' Mono opens no cell editor in a row that is read-only as a whole (the form unlocks single cells): the typed name is set.
+        f.ProductGrid(0, 0).Value = "Chlor B"
+        f.EditSaveButton.PerformClick()
+        Assert.Equal("Chlor B", f.ProductGrid(0, 0).Value)
+
+        f.ProductGrid.Rows(0).Selected = True
+        TestHost.Answering({DialogResult.Yes}, Sub() f.DeleteProductButton.PerformClick())
+        Assert.Equal(0, f.ProductGrid.RowCount)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount14)
+    End Sub
+
+    <Fact>
+    Public Sub SaltChlorinationKeepsItsChlorinatorsAndGivesTheSaltDose()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        Dim f As SaltChlorinationForm = CType(OpenFromMdi(mdi, 2), SaltChlorinationForm)
+
+        f.tsbAdd.PerformClick()
+        EditCell(f.Grid, 0, 0, "Salt A")
+        EditCell(f.Grid, 1, 0, "Cell 1")
+        EditCell(f.Grid, 2, 0, "3000")
+        f.tsbSave.PerformClick()
+        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount15)
+
+        f.Grid.Rows(0).Selected = True
+        f.txtPoolVolume.Text = "50"
+        f.txtSaltConc.Text = "2000"
+        f.btnDisplay.PerformClick()
+        Assert.StartsWith("T1221 Salt A / Cell 1" & vbCrLf & "T1222 3,000", f.txtDosage.Text)
+        PrintFromMdi(mdi)
+        Assert.Equal(1, PoolSettings.LastSaveTicks)
+
+        ' More salt than the chlorinator needs: no dose.
+        f.txtSaltConc.Text = "4000"
+        f.btnDisplay.PerformClick()
+        Assert.Equal("T1228", f.txtDosage.Text)
+
+        TestHost.Answering({DialogResult.Yes}, Sub() f.tsbRemove.PerformClick())
+        f.tsbSave.PerformClick()
+        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount15)
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorsFollowThePoolChosenInTheCustomerWindow()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        Dim acid As AcidDemandForm = OpenAcidDemand(mdi)
+        Dim chlorine As ChlorineDosageForm = CType(OpenFromMdi(mdi, 0), ChlorineDosageForm)
+        Dim salt As SaltChlorinationForm = CType(OpenFromMdi(mdi, 2), SaltChlorinationForm)
+        mdi.FourthButton.PerformClick()
+
+        ' Customer 12 with two pools of 40 and 60 m3, as the customer search loads them.
+        PoolSettings.ActiveCustomer.CustomerId = 12
+        PoolSettings.ActiveCustomer.ZipCode = 2
+        ReDim PoolSettings.CustomerProfiles(2)
+        PoolSettings.CustomerProfiles(1).Number = 1
+        PoolSettings.CustomerProfiles(1).Balance = 40
+        PoolSettings.CustomerProfiles(2).Number = 2
+        PoolSettings.CustomerProfiles(2).Balance = 60
+        My.Forms.MainForm.SecondNumericUpDown2.Maximum = 2
+        My.Forms.MainForm.SecondNumericUpDown2.Value = 2
+
+        Assert.Equal("60", acid.txtPoolVolume.Text)
+        Assert.Equal("60", chlorine.PoolVolumeBox.Text)
+        Assert.Equal("60", salt.txtPoolVolume.Text)
+    End Sub
+
+    Private Shared Function OpenPhotometer(mdi As MainForm3) As PhotometerForm
+        mdi.FifthButton.PerformClick()
+        My.Forms.WarningForm.ContinueButton.PerformClick()
+        Return My.Forms.PhotometerForm
+    End Function
+
+    <Fact>
+    Public Sub PhotometerSearchEndsWithNoDeviceFound()
+        TestHost.FreshStart()
+        Dim f As PhotometerForm = OpenPhotometer(TestHost.OpenMdi())
+
+        Dim until As Date = Now.AddSeconds(10)
+        While Now < until AndAlso f.StatusLabel.Text <> "T0752"
+            Application.DoEvents()
+        End While
+        Assert.Equal("T0752", f.StatusLabel.Text)
+        Assert.True(f.DisconnectedPicture.Visible)
+    End Sub
+
+    ''' <summary>One record of the photometer's memory dump: code, two text lines, date, test number, series, value lines.</summary>
+    Private Shared Function DumpRecord(code As String, stamp As String, ParamArray values() As String) As String
+        Return code.PadRight(7) & vbCrLf & "Chlorine" & vbCrLf & "DPD" & vbCrLf & "  " & stamp & vbCrLf & "Test No. 0001" & vbCrLf &
+            "S 1203" & vbCrLf & String.Join(vbCrLf, values) & vbCrLf & vbCrLf & vbLf & vbCrLf & vbLf
+    End Function
+
+    <Fact>
+    Public Sub PhotometerDumpIsGroupedBySeriesAndSaved()
+        TestHost.FreshStart()
+        ' Customer 12 with pool 3 in the files, so series 1203 belongs to them.
+        Dim folder As String = Application.StartupPath & "\"
+        FileOpen(1, folder & PoolSettings.ResourceName01, OpenMode.Random, , , 160)
+        FilePut(1, New PoolSettings.DosageCounters With {.DoseCount01 = 1, .DoseCount02 = 1}, 1)
+        FileOpen(7, folder & PoolSettings.ResourceName02, OpenMode.Random, , , 2350)
+        FilePut(7, New PoolSettings.CustomerRecord With {.CustomerId = 12}, 1)
+        FileOpen(8, folder & PoolSettings.ResourceName03, OpenMode.Random, , , 175)
+        FilePut(8, New PoolSettings.CustomerProfile With {.Id = 12, .Number = 3}, 1)
+        FileClose()
+        Dim f As PhotometerForm = OpenPhotometer(TestHost.OpenMdi())
+        f.ReconnectTimer.Enabled = False
+
+        ' Chlorine (free, total) and pH within the 120-minute window make one series; a pH four hours later another.
+        Dim dump As String = "MEMORY" & vbCrLf & vbLf & DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l", "--", "  0.60 mg/l") &
+            DumpRecord("330", "24-05-01 10:04", "  7.20 pH") & DumpRecord("330", "24-05-01 14:00", "  7.50 pH")
+        Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(PhotometerForm).GetField("RECEIVE_DATA", hidden).SetValue(f, dump)
+        GetType(PhotometerForm).GetMethod("analyze_data_and_save", hidden).Invoke(f, Nothing)
+
+        Assert.Equal(2, f.ResultsGrid.RowCount)
+        Assert.Equal({12, 3}, {f.ResultsGrid(0, 0).Value, f.ResultsGrid(1, 0).Value})
+        Assert.Equal({"0.45", "0.60", "0.15", "7.20"}, {f.ResultsGrid(4, 0).Value, f.ResultsGrid(5, 0).Value, f.ResultsGrid(6, 0).Value, f.ResultsGrid(8, 0).Value})
+        Assert.Equal("7.50", f.ResultsGrid(8, 1).Value)
+
+        f.SaveButton.PerformClick()
+        Assert.Equal({3L, 2L}, {PoolSettings.CurrentCounters.DoseCount03, PoolSettings.CurrentCounters.DoseCount04})
+        TestHost.CloseAll()
+        Dim series As New PoolSettings.TestResults
+        FileOpen(3, folder & PoolSettings.ResourceName04, OpenMode.Random, , , 210)
+        FileGet(3, series, 2)
+        FileClose()
+        Assert.Equal({1203, "7.50"}, {series.Sample, series.Values.pH})
+    End Sub
+End Class

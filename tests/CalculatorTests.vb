@@ -13,7 +13,7 @@ Public Class CalculatorTests
     ''' <summary>Prints the active calculator's report as the MDI's print menu does: options dialog, print dialog, printer.</summary>
     Private Shared Sub PrintFromMdi(mdi As MainForm3)
         mdi.DropDownThree.ShowDropDown()
-        TestHost.Accepting(Sub() mdi.DropDownThree.DropDownItems(0).PerformClick())
+        TestHost.Answering({}, Sub() mdi.DropDownThree.DropDownItems(0).PerformClick())
     End Sub
 
     Private Shared Sub EditCell(grid As DataGridView, column As Integer, row As Integer, text As String)

@@ -6,7 +6,7 @@ Imports System.Reflection
 ''' </summary>
 Friend Module TestHost
 
-    ''' <summary>Closes every window and data file, and deletes the data files, so that the next start is a first one.</summary>
+    ''' <summary>Closes everything and deletes the data files: the next start is a first one, in a new process.</summary>
     Friend Sub FreshStart()
         CloseAll()
         For Each pattern As String In New String() {"*.daf", "*.ini"}
@@ -20,9 +20,15 @@ Friend Module TestHost
         Using stored As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(key.Substring(key.IndexOf("\"c) + 1), True)
             If stored IsNot Nothing Then stored.DeleteValue(PoolSettings.ResourceName47, False)
         End Using
-        ' The language SplashForm's Load takes on a first start where the culture names none of its tables.
-        PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK
+        NewProcess()
     End Sub
+
+    ''' <summary>Closes everything and starts again on the files the last run left: the MDI of a new process.</summary>
+    Friend Function Restart() As MainForm3
+        CloseAll()
+        NewProcess()
+        Return OpenMdi()
+    End Function
 
     ''' <summary>Shows the MDI main window (its Load reads or creates the data files) and returns it.</summary>
     Friend Function OpenMdi() As MainForm3
@@ -30,6 +36,29 @@ Friend Module TestHost
         mdi.Show()
         Application.DoEvents()
         Return mdi
+    End Function
+
+    ''' <summary>
+    ''' Opens the customer window from the MDI's customer button, saves customer 1 with one pool of the volume
+    ''' given (fill adds to the pool's fields first) and leaves it loaded as the active customer.
+    ''' </summary>
+    Friend Function SaveCustomerWithPool(volume As String, Optional fill As Action(Of MainForm) = Nothing) As MainForm
+        OpenMdi().FourthButton.PerformClick()
+        Dim window As MainForm = My.Forms.MainForm
+        For i As Integer = 1 To 50
+            If Not window.RefreshTimer.Enabled Then Exit For
+            Threading.Thread.Sleep(10)
+            Application.DoEvents()
+        Next
+        window.FirstInputBox.Text = "1"
+        window.MainTextBox.Text = "Acme"
+        window.ThirdTextBox2.Text = "Garden"
+        window.FourthTextBox.Focus()
+        window.FourthTextBox.Text = volume
+        window.FirstComboBox.Focus()
+        If fill IsNot Nothing Then fill(window)
+        Answering({DialogResult.OK}, Sub() window.FirstToolButton.PerformClick())
+        Return window
     End Function
 
     ''' <summary>
@@ -46,18 +75,24 @@ Friend Module TestHost
     End Sub
 
     ''' <summary>
-    ''' Runs an action that shows message boxes and answers each with the next of the answers (OK past their end).
-    ''' Returns the texts of the boxes shown.
+    ''' Runs an action and answers each modal window it shows (message boxes, the print, page and font dialogs, the
+    ''' program's own dialogs) with the next of the answers, OK past their end: OK presses the window's accept (or
+    ''' Apply) button, so that its handler runs. Returns the texts of the message boxes and the titles of the others.
     ''' </summary>
     Friend Function Answering(answers As DialogResult(), action As Action) As List(Of String)
         Dim texts As New List(Of String)
+        Dim answered As New HashSet(Of Form)
         Dim ticker As New Timer With {.Interval = 100}
         AddHandler ticker.Tick,
             Sub()
                 For Each box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                    If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible AndAlso box.DialogResult = DialogResult.None Then
-                        texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                        box.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
+                    If box.Modal AndAlso box.Visible AndAlso answered.Add(box) Then
+                        Dim message As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        texts.Add(If(message Is Nothing, box.Text, CStr(message.GetValue(box))))
+                        Dim answer As DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
+                        Dim accept As IButtonControl = box.AcceptButton
+                        If accept Is Nothing AndAlso box.GetType().GetProperty("ApplyButton") IsNot Nothing Then accept = CallByName(box, "ApplyButton", CallType.Get)
+                        If answer = DialogResult.OK AndAlso accept IsNot Nothing Then accept.PerformClick() Else box.DialogResult = answer
                     End If
                 Next
             End Sub
@@ -69,4 +104,13 @@ Friend Module TestHost
         End Try
         Return texts
     End Function
+
+    ''' <summary>Module state as a new process has it, and the language SplashForm's Load takes on a first start.</summary>
+    Private Sub NewProcess()
+        For Each field As FieldInfo In GetType(PoolSettings).GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If Not field.IsLiteral Then field.SetValue(Nothing, Nothing)
+        Next
+        GetType(PoolSettings).TypeInitializer.Invoke(Nothing, Nothing)
+        PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK
+    End Sub
 End Module

@@ -13,18 +13,12 @@ Public Class CustomerTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        CloseProgram()
-    End Sub
-
-    ''' <summary>Closes the windows and the program's own data files (the runtime keeps open files per assembly).</summary>
-    Private Shared Sub CloseProgram()
         TestHost.CloseAll()
-        GetType(FileSystem).GetMethod("CloseAllFiles", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static, Nothing, {GetType(Reflection.Assembly)}, Nothing).Invoke(Nothing, {GetType(MainForm).Assembly})
     End Sub
 
     ''' <summary>Closes everything and starts again as a new process would: fresh module state, the MDI, its customer button.</summary>
     Private Function Restart() As MainForm
-        CloseProgram()
+        TestHost.CloseAll()
         For Each f In GetType(PoolSettings).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
             If Not f.IsLiteral Then f.SetValue(Nothing, Nothing)
         Next
@@ -59,7 +53,7 @@ Public Class CustomerTests
 
     ''' <summary>Presses a tool button; the message boxes it shows get the answers (No by default); returns their texts.</summary>
     Private Function Click(button As ToolStripItem, ParamArray answers() As DialogResult) As List(Of String)
-        Return Answering(If(answers.Length = 0, {DialogResult.No}, answers), Sub() button.PerformClick())
+        Return TestHost.Answering(If(answers.Length = 0, {DialogResult.No}, answers), Sub() button.PerformClick())
     End Function
 
     ''' <summary>Opens the search from the Find button, picks the entry at the index and loads it.</summary>
@@ -71,28 +65,21 @@ Public Class CustomerTests
         Return search
     End Function
 
-    ''' <summary>Runs an action while a timer answers each message box or dialog it shows; returns their texts.</summary>
-    Private Shared Function Answering(answers() As DialogResult, action As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.Modal AndAlso f.Visible AndAlso f.GetType().Namespace = "System.Windows.Forms" Then
-                                       Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       texts.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
-                                       Dim answer = answers(Math.Min(texts.Count, answers.Length) - 1)
-                                       If answer = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = answer
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
+    ''' <summary>Runs a print action, pressing OK in the print dialog it shows (TestHost.Answering answers message boxes only).</summary>
+    Private Shared Sub Printing(action As Action)
+        Dim ticker As New Timer With {.Interval = 100}
+        AddHandler ticker.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                        If f.Modal AndAlso f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick()
+                                    Next
+                                End Sub
+        ticker.Start()
         Try
             action()
         Finally
-            t.Stop()
+            ticker.Dispose()
         End Try
-        Return texts
-    End Function
+    End Sub
 
     <Fact>
     Public Sub LoadShowsListsAndTheNextFreeNumber()
@@ -282,7 +269,7 @@ Public Class CustomerTests
         Assert.Contains("T0310", table.SavedLabel.Text)
         Dim pages As Integer
         AddHandler table.TablePrintDocument.PrintPage, Sub() pages += 1
-        Answering({DialogResult.OK}, Sub() table.PrintTableButton.PerformClick())
+        Printing(Sub() table.PrintTableButton.PerformClick())
         Assert.Equal(1, pages)
         w = Restart()
         Find(0)
@@ -308,7 +295,7 @@ Public Class CustomerTests
         options.SelectAllCheckBox.Checked = True
         Dim pages As Integer
         AddHandler options.CustomerPrintDocument.PrintPage, Sub() pages += 1
-        Answering({DialogResult.OK}, Sub() options.ApplyButton.PerformClick())
+        Printing(Sub() options.ApplyButton.PerformClick())
         Assert.Equal(1, pages)
         Assert.Contains("Acme", CStr(GetType(CustomerPrintOptionsDialog).GetField("sPrintTrace", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(options)))
         mdi.DropDownThree.ShowDropDown()
@@ -327,7 +314,7 @@ Public Class CustomerTests
         My.Forms.PoolMemoForm.Close()
         Click(w.CloseButton)
         w.MainTextBox.Text = "Other"
-        Assert.Equal({"M096"}, Answering({DialogResult.No}, Sub() w.Close()))
+        Assert.Equal({"M096"}, TestHost.Answering({DialogResult.No}, Sub() w.Close()))
         Assert.False(w.Visible)
         Assert.True(IO.File.Exists(Application.StartupPath & PoolSettings.ResourceName31 & "\PM001201.txt"))
         w = Restart()

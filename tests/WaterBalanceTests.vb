@@ -1,0 +1,199 @@
+''' <summary>
+''' The water balance window (PoolChemistryForm), opened from the MDI's water-balance button: the saturation index,
+''' the stored test series, product availability, the start parameters and the correction (the brand choice comes
+''' first when a category offers more than one brand), and the series list printed from the MDI's print menu.
+''' </summary>
+Public Class WaterBalanceTests
+
+    ''' <summary>Writes records into a data file before the MDI opens it (record length as the MDI opens the file).</summary>
+    Private Sub WriteRecords(fileName As String, recordLength As Integer, ParamArray records As ValueType())
+        FileOpen(99, Application.StartupPath & "/" & fileName, OpenMode.Random, , , recordLength)
+        For i As Integer = 0 To records.Length - 1
+            FilePut(99, records(i), i + 1)
+        Next
+        FileClose(99)
+    End Sub
+
+    ''' <summary>One pH- product and the given pH+ products, all available.</summary>
+    Private Sub WriteProducts(ParamArray phPlusBrands As String())
+        Dim records As New List(Of ValueType) From {New PoolSettings.ProductCatalog.pHminusStruct With {.BrandName = "Acid", .IsAvailable = True, .ConcentrPcent = 100, .EquivRatio = 1, .Dosage = 1}}
+        For Each brand As String In phPlusBrands
+            records.Add(New PoolSettings.ProductCatalog.pHplusStruct With {.BrandName = brand, .IsAvailable = True, .ConcentrPcent = 100, .EquivRatio = 1, .Dosage = 1})
+        Next
+        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount08 = 1, .DoseCount09 = phPlusBrands.Length})
+        WriteRecords(PoolSettings.ResourceName09, 400, records.ToArray())
+    End Sub
+
+    Private Function OpenWaterBalance() As PoolChemistryForm
+        TestHost.OpenMdi().SecondButton.PerformClick()
+        Application.DoEvents()
+        Return My.Forms.PoolChemistryForm
+    End Function
+
+    ''' <summary>Customer 12 with pool 1 (50 m3, family pool, tiled, chlorine), as the customer window holds them after a load.</summary>
+    Private Sub LoadCustomer()
+        My.Forms.MainForm3.FourthButton.PerformClick()
+        Application.DoEvents()
+        PoolSettings.ActiveCustomer.CustomerId = 12
+        PoolSettings.ActiveCustomer.ZipCode = 1
+        ReDim Preserve PoolSettings.CustomerProfiles(1)
+        PoolSettings.CustomerProfiles(1) = New PoolSettings.CustomerProfile With {.Number = 1, .Name = "Main pool", .Balance = 50D, .Usage = PoolSettings.PoolUsage.Family_1, .Surface = PoolSettings.PoolSurface.Tiled_3, .SanitizerKind = PoolSettings.Sanitizer.Chlorine_1}
+    End Sub
+
+    ''' <summary>Moves the sliders: pH x 100, temperature in tenths of a degree C, hardness and alkalinity in ppm, TDS 1000.</summary>
+    Private Sub SetReadings(wb As PoolChemistryForm, pH As Integer, tenthsC As Integer, hardness As Integer, alkalinity As Integer)
+        wb.hscpH.Value = pH
+        wb.hscTemp.Value = tenthsC
+        wb.hscCaHard.Value = hardness
+        wb.hscTotAlk.Value = alkalinity
+        wb.hscTDS.Value = 1000
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub SaturationIndexFlagsBalancedAndCorrosiveWater()
+        TestHost.FreshStart()
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+
+        SetReadings(wb, 740, 260, 250, 100)
+        Assert.Equal(Format(-0.06, "0.00"), wb.lblSIvalue.Text)
+        Assert.True(wb.FlagGreen.Visible)
+        Assert.Equal(Utilities.GetLocalizedString("T1031"), wb.lblInterpretation.Text)
+
+        ' Acid, soft water: corrosive beyond -1, the warning flag on a red comment.
+        SetReadings(wb, 680, 260, 50, 100)
+        Assert.Equal(Format(-1.36, "0.00"), wb.lblSIvalue.Text)
+        Assert.True(wb.FlagWarning.Visible)
+        Assert.False(wb.FlagGreen.Visible)
+        Assert.Equal(Color.Red, wb.lblInterpretation.BackColor)
+        TestHost.CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub StoredSeriesListsItsIndexAndLoadsIntoTheInputs()
+        TestHost.FreshStart()
+        Dim series As New PoolSettings.TestResults With {.Sample = 1201, .TestedOn = #5/6/2024 10:30:00 AM#}
+        series.Values.pH = "7.2" : series.Values.Tot_Alk = "80" : series.Values.Ca_Hard = "200" : series.Values.TDS = "1500" : series.Values.Temp_C = "25"
+        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount04 = 1})
+        WriteRecords(PoolSettings.ResourceName04, 210, series)
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+        LoadCustomer()
+        wb.LoadPoolRecords()   ' the customer window's refresh of this list
+
+        Assert.Equal(1, wb.DGV1.RowCount)
+        Assert.Equal(Format(-0.51, "0.00"), wb.DGV1(12, 0).Value)
+        wb.DGV1.Rows(0).Selected = True
+        wb.btnDisplaySeries.PerformClick()
+        Assert.Equal(Format(7.2, "0.00"), wb.txtpH.Text)
+        Assert.Equal("1500", wb.txtTDS.Text)
+        Assert.Equal(wb.DGV1(12, 0).Value, wb.lblSIvalue.Text)
+        TestHost.CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub ProductAvailabilityIsSavedToTheProductFile()
+        TestHost.FreshStart()
+        WriteProducts("Soda")
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+        wb.TabCtrl1.SelectedTab = wb.TabProducts
+
+        wb.ChkListpHPlus.SetItemChecked(0, False)
+        Assert.True(wb.btnSaveAvailableProducts.Enabled)
+        wb.btnSaveAvailableProducts.PerformClick()
+        Assert.False(wb.btnSaveAvailableProducts.Enabled)
+
+        TestHost.CloseAll()
+        Dim acid As New PoolSettings.ProductCatalog.pHminusStruct, soda As New PoolSettings.ProductCatalog.pHplusStruct
+        FileOpen(99, Application.StartupPath & "/" & PoolSettings.ResourceName09, OpenMode.Random, , , 400)
+        FileGet(99, acid, 1)
+        FileGet(99, soda, 2)
+        FileClose(99)
+        Assert.True(acid.IsAvailable)
+        Assert.Equal("Soda", soda.BrandName)
+        Assert.False(soda.IsAvailable)
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticCorrectionShowsStartAndEndAndOpensThePlan()
+        TestHost.FreshStart()
+        WriteProducts("Soda")
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+        LoadCustomer()
+        SetReadings(wb, 780, 260, 250, 100)
+
+        wb.radAutomatic.Checked = True
+        wb.tsbStartCorrection.PerformClick()
+        Application.DoEvents()
+        Assert.True(wb.grpStartParams.Visible)
+        Assert.Equal(Format(7.8, "0.00"), wb.lblpHStartVal.Text)
+        Assert.True(wb.grpEndParams.Visible)
+        Assert.Equal("Soda", PoolSettings.LabelSet.Label1)
+        Assert.False(My.Forms.ProductSelectionForm.Visible)
+        Assert.True(My.Forms.DosingForm.Visible)
+        TestHost.CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub ManualCorrectionWithTwoBrandsAsksForTheBrandFirst()
+        TestHost.FreshStart()
+        WriteProducts("Soda A", "Soda B")
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+        LoadCustomer()
+        SetReadings(wb, 780, 260, 250, 100)
+        wb.radManual.Checked = True
+        wb.tsbStartParameters.PerformClick()
+        wb.hscpH.Value = 740   ' the target
+
+        wb.tsbStartCorrection.PerformClick()
+        Application.DoEvents()
+        Dim choice As ProductSelectionForm = My.Forms.ProductSelectionForm
+        Assert.True(choice.Visible)
+        Assert.Equal(New Object() {"Soda A", "Soda B"}, choice.CategoryList1.Items.Cast(Of Object)().ToArray())
+        Assert.False(My.Forms.DosingForm.Visible)
+        Assert.Equal(7.4!, PoolSettings.BackupGeometry.Length)
+
+        choice.CategoryList1.SetItemChecked(1, True)
+        choice.OkButton.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Soda B", PoolSettings.LabelSet.Label1)
+        Assert.True(My.Forms.DosingForm.Visible)
+        TestHost.CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub SeriesListPrintsFromTheMdiPrintMenu()
+        TestHost.FreshStart()
+        Dim series As New PoolSettings.TestResults With {.Sample = 1201, .TestedOn = #5/6/2024 10:30:00 AM#}
+        series.Values.pH = "7.2" : series.Values.Temp_C = "25"
+        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount04 = 1})
+        WriteRecords(PoolSettings.ResourceName04, 210, series)
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+        LoadCustomer()
+        wb.LoadPoolRecords()
+        wb.Activate()
+        Dim pdfFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/PDF"
+        Dim pdfsBefore As Integer = If(IO.Directory.Exists(pdfFolder), IO.Directory.GetFiles(pdfFolder).Length, 0)
+
+        ' The print dialog is modal: a timer answers it with OK, as the user would.
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                        f.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        answer.Start()
+        Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownThree
+        menu.ShowDropDown()
+        Assert.Equal(1, menu.DropDownItems.Count)
+        menu.DropDownItems(0).PerformClick()
+        answer.Dispose()
+
+        Dim waited As Integer = 0
+        Do While (Not IO.Directory.Exists(pdfFolder) OrElse IO.Directory.GetFiles(pdfFolder).Length = pdfsBefore) AndAlso waited < 100
+            Threading.Thread.Sleep(100)
+            waited += 1
+        Loop
+        Assert.Equal(pdfsBefore + 1, IO.Directory.GetFiles(pdfFolder).Length)
+        TestHost.CloseAll()
+    End Sub
+End Class

@@ -4,11 +4,10 @@
 ''' </summary>
 Public Class CalculatorTests
 
-    Private Shared Function OpenFromMdi(mdi As MainForm3, item As Integer) As Form
+    Private Shared Sub OpenFromMdi(mdi As MainForm3, item As Integer)
         mdi.DropDownTwo.ShowDropDown()
         mdi.DropDownTwo.DropDownItems(item).PerformClick()
-        Return mdi.ActiveMdiChild
-    End Function
+    End Sub
 
     ''' <summary>Prints the active calculator's report as the MDI's print menu does: options dialog, print dialog, printer.</summary>
     Private Shared Sub PrintFromMdi(mdi As MainForm3)
@@ -31,7 +30,8 @@ Public Class CalculatorTests
         PoolSettings.CatalogStore.PhReducers(1).MaxDosage = 50
         PoolSettings.CatalogStore.PhReducers(1).IsSolid = True
         PoolSettings.CurrentCounters.DoseCount08 = 1
-        Dim f As AcidDemandForm = CType(OpenFromMdi(mdi, 1), AcidDemandForm)
+        OpenFromMdi(mdi, 1)
+        Dim f As AcidDemandForm = My.Forms.AcidDemandForm
         f.txtPoolVolume.Text = "50"
         f.cboAcids.SelectedIndex = 0
         Return f
@@ -73,7 +73,8 @@ Public Class CalculatorTests
     Public Sub ChlorineDosageKeepsItsProductsAndGivesTheDose()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
-        Dim f As ChlorineDosageForm = CType(OpenFromMdi(mdi, 0), ChlorineDosageForm)
+        OpenFromMdi(mdi, 0)
+        Dim f As ChlorineDosageForm = My.Forms.ChlorineDosageForm
 
         f.AddProductButton.PerformClick()
         f.BrandNameBox.Text = "Chlor A"
@@ -108,7 +109,8 @@ Public Class CalculatorTests
     Public Sub SaltChlorinationKeepsItsChlorinatorsAndGivesTheSaltDose()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
-        Dim f As SaltChlorinationForm = CType(OpenFromMdi(mdi, 2), SaltChlorinationForm)
+        OpenFromMdi(mdi, 2)
+        Dim f As SaltChlorinationForm = My.Forms.SaltChlorinationForm
 
         f.tsbAdd.PerformClick()
         EditCell(f.Grid, 0, 0, "Salt A")
@@ -140,8 +142,8 @@ Public Class CalculatorTests
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
         Dim acid As AcidDemandForm = OpenAcidDemand(mdi)
-        Dim chlorine As ChlorineDosageForm = CType(OpenFromMdi(mdi, 0), ChlorineDosageForm)
-        Dim salt As SaltChlorinationForm = CType(OpenFromMdi(mdi, 2), SaltChlorinationForm)
+        OpenFromMdi(mdi, 0)
+        OpenFromMdi(mdi, 2)
         mdi.FourthButton.PerformClick()
 
         ' Customer 12 with two pools of 40 and 60 m3, as the customer search loads them.
@@ -156,8 +158,8 @@ Public Class CalculatorTests
         My.Forms.MainForm.SecondNumericUpDown2.Value = 2
 
         Assert.Equal("60", acid.txtPoolVolume.Text)
-        Assert.Equal("60", chlorine.PoolVolumeBox.Text)
-        Assert.Equal("60", salt.txtPoolVolume.Text)
+        Assert.Equal("60", My.Forms.ChlorineDosageForm.PoolVolumeBox.Text)
+        Assert.Equal("60", My.Forms.SaltChlorinationForm.txtPoolVolume.Text)
     End Sub
 
     Private Shared Function OpenPhotometer(mdi As MainForm3) As PhotometerForm

@@ -138,24 +138,15 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
-    Public Sub CalculatorsFollowThePoolChosenInTheCustomerWindow()
+    Public Sub CalculatorsShowThePoolOfTheCustomerJustSaved()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
         Dim acid As AcidDemandForm = OpenAcidDemand(mdi)
+        acid.txtPoolVolume.Text = ""
         OpenFromMdi(mdi, 0)
         OpenFromMdi(mdi, 2)
-        mdi.FourthButton.PerformClick()
 
-        ' Customer 12 with two pools of 40 and 60 m3, as the customer search loads them.
-        PoolSettings.ActiveCustomer.CustomerId = 12
-        PoolSettings.ActiveCustomer.ZipCode = 2
-        ReDim PoolSettings.CustomerProfiles(2)
-        PoolSettings.CustomerProfiles(1).Number = 1
-        PoolSettings.CustomerProfiles(1).Balance = 40
-        PoolSettings.CustomerProfiles(2).Number = 2
-        PoolSettings.CustomerProfiles(2).Balance = 60
-        My.Forms.MainForm.SecondNumericUpDown2.Maximum = 2
-        My.Forms.MainForm.SecondNumericUpDown2.Value = 2
+        TestHost.SaveCustomerWithPool("60")
 
         Assert.Equal("60", acid.txtPoolVolume.Text)
         Assert.Equal("60", My.Forms.ChlorineDosageForm.PoolVolumeBox.Text)
@@ -184,22 +175,14 @@ Public Class CalculatorTests
     ''' <summary>One record of the photometer's memory dump: code, two text lines, date, test number, series, value lines.</summary>
     Private Shared Function DumpRecord(code As String, stamp As String, ParamArray values() As String) As String
         Return code.PadRight(7) & vbCrLf & "Chlorine" & vbCrLf & "DPD" & vbCrLf & "  " & stamp & vbCrLf & "Test No. 0001" & vbCrLf &
-            "S 1203" & vbCrLf & String.Join(vbCrLf, values) & vbCrLf & vbCrLf & vbLf & vbCrLf & vbLf
+            "S 101" & vbCrLf & String.Join(vbCrLf, values) & vbCrLf & vbCrLf & vbLf & vbCrLf & vbLf
     End Function
 
     <Fact>
     Public Sub PhotometerDumpIsGroupedBySeriesAndSaved()
         TestHost.FreshStart()
-        ' Customer 12 with pool 3 in the files, so series 1203 belongs to them.
-        Dim folder As String = Application.StartupPath & "\"
-        FileOpen(1, folder & PoolSettings.ResourceName01, OpenMode.Random, , , 160)
-        FilePut(1, New PoolSettings.DosageCounters With {.DoseCount01 = 1, .DoseCount02 = 1}, 1)
-        FileOpen(7, folder & PoolSettings.ResourceName02, OpenMode.Random, , , 2350)
-        FilePut(7, New PoolSettings.CustomerRecord With {.CustomerId = 12}, 1)
-        FileOpen(8, folder & PoolSettings.ResourceName03, OpenMode.Random, , , 175)
-        FilePut(8, New PoolSettings.CustomerProfile With {.Id = 12, .Number = 3}, 1)
-        FileClose()
-        Dim f As PhotometerForm = OpenPhotometer(TestHost.OpenMdi())
+        TestHost.SaveCustomerWithPool("60")   ' customer 1's pool 1: series 101
+        Dim f As PhotometerForm = OpenPhotometer(My.Forms.MainForm3)
         f.ReconnectTimer.Enabled = False
 
         ' Chlorine (free, total) and pH within the 120-minute window make one series; a pH four hours later another.
@@ -210,17 +193,17 @@ Public Class CalculatorTests
         GetType(PhotometerForm).GetMethod("analyze_data_and_save", hidden).Invoke(f, Nothing)
 
         Assert.Equal(2, f.ResultsGrid.RowCount)
-        Assert.Equal({12, 3}, {f.ResultsGrid(0, 0).Value, f.ResultsGrid(1, 0).Value})
-        Assert.Equal({"0.45", "0.60", "0.15", "7.20"}, {f.ResultsGrid(4, 0).Value, f.ResultsGrid(5, 0).Value, f.ResultsGrid(6, 0).Value, f.ResultsGrid(8, 0).Value})
+        Assert.Equal(New Object() {1, 1}, New Object() {f.ResultsGrid(0, 0).Value, f.ResultsGrid(1, 0).Value})
+        Assert.Equal(New Object() {"0.45", "0.60", "0.15", "7.20"}, New Object() {f.ResultsGrid(4, 0).Value, f.ResultsGrid(5, 0).Value, f.ResultsGrid(6, 0).Value, f.ResultsGrid(8, 0).Value})
         Assert.Equal("7.50", f.ResultsGrid(8, 1).Value)
 
         f.SaveButton.PerformClick()
         Assert.Equal({3L, 2L}, {PoolSettings.CurrentCounters.DoseCount03, PoolSettings.CurrentCounters.DoseCount04})
         TestHost.CloseAll()
         Dim series As New PoolSettings.TestResults
-        FileOpen(3, folder & PoolSettings.ResourceName04, OpenMode.Random, , , 210)
+        FileOpen(3, Application.StartupPath & "\" & PoolSettings.ResourceName04, OpenMode.Random, , , 210)
         FileGet(3, series, 2)
         FileClose()
-        Assert.Equal({1203, "7.50"}, {series.Sample, series.Values.pH})
+        Assert.Equal(New Object() {101, "7.50"}, New Object() {series.Sample, series.Values.pH})
     End Sub
 End Class

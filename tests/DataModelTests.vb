@@ -10,34 +10,51 @@ Public Class DataModelTests
     Public Sub RecordsRoundTripThroughTheirFiles()
         TestHost.FreshStart()
         TestHost.OpenMdi()
+        TestHost.CloseAll()
 
-        ' A customer with its contact arrays sized as MainForm3.3 sizes them, and one pool.
+        ' The options record as the first start wrote it, changed and written back.
+        Dim options As New PoolSettings.ReportOptions
+        FileOpen(1, DataFile(PoolSettings.ResourceName15), OpenMode.Random, , , 1700)
+        FileGet(1, options, 1)
+        Assert.Equal("Arial", options.Heading)
+        Assert.Equal(1, options.PageMargin)
+        options.Legend = "PDF"
+        options.DetailLevel = PoolSettings.PoolDetailLevel.PoolDetailed_3
+        FilePut(1, options, 1)
+        FileClose(1)
+
+        ' A customer with its contact arrays sized as MainForm3.3 sizes them, its pool, and the counters.
         Dim customer As New PoolSettings.CustomerRecord With {.CustomerId = 17, .Street2 = "Acme", .Phone2 = "Doe", .Mobile = "Jane", .CreatedOn = #5/6/2024#, .ZipCode = 1}
         ReDim customer.Tags(5), customer.Emails(5), customer.Addresses(5), customer.Phones(5), customer.Pools(5), customer.Services(5), customer.Contacts(5), customer.Invoices(5), customer.Payments(3), customer.Receipts(3)
         customer.Tags(2) = "office"
         customer.Receipts(3) = "www.example.org"
-        Dim pool As New PoolSettings.CustomerProfile With {.Number = 1, .Name = "Main pool", .Balance = 48.5D, .SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3}
-        FilePut(7, customer, 1)
-        FilePut(8, pool, 1)
-        PoolSettings.CurrentCounters.DoseCount01 = 1
-        PoolSettings.CurrentCounters.DoseCount02 = 1
-        FilePut(1, PoolSettings.CurrentCounters, 1)
-        PoolSettings.CurrentOptions.Legend = "PDF"
-        PoolSettings.CurrentOptions.DetailLevel = PoolSettings.PoolDetailLevel.PoolDetailed_3
-        FilePut(6, PoolSettings.CurrentOptions, 1)
+        Dim pool As New PoolSettings.CustomerProfile With {.Id = 17, .Number = 1, .Name = "Main pool", .Balance = 48.5D, .SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3}
+        Dim counters As New PoolSettings.DosageCounters With {.DoseCount01 = 1, .DoseCount02 = 1}
+        FileOpen(1, DataFile(PoolSettings.ResourceName02), OpenMode.Random, , , 2350)
+        FilePut(1, customer, 1)
+        FileClose(1)
+        FileOpen(1, DataFile(PoolSettings.ResourceName03), OpenMode.Random, , , 175)
+        FilePut(1, pool, 1)
+        FileClose(1)
+        FileOpen(1, DataFile(PoolSettings.ResourceName01), OpenMode.Random, , , 160)
+        FilePut(1, counters, 1)
+        FileClose(1)
 
-        ' A second start reads the counters and the options back; the customer and pool files are open again.
-        TestHost.CloseAll()
-        PoolSettings.CurrentCounters = New PoolSettings.DosageCounters
-        PoolSettings.CurrentOptions = New PoolSettings.ReportOptions
-        TestHost.OpenMdi()
+        ' A second start reads the counters and the options back.
+        TestHost.Restart()
         Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount02)
         Assert.Equal("PDF", PoolSettings.CurrentOptions.Legend)
         Assert.Equal(PoolSettings.PoolDetailLevel.PoolDetailed_3, PoolSettings.CurrentOptions.DetailLevel)
+        TestHost.CloseAll()
+
         Dim customerRead As New PoolSettings.CustomerRecord
         Dim poolRead As New PoolSettings.CustomerProfile
-        FileGet(7, customerRead, 1)
-        FileGet(8, poolRead, 1)
+        FileOpen(1, DataFile(PoolSettings.ResourceName02), OpenMode.Random, , , 2350)
+        FileGet(1, customerRead, 1)
+        FileClose(1)
+        FileOpen(1, DataFile(PoolSettings.ResourceName03), OpenMode.Random, , , 175)
+        FileGet(1, poolRead, 1)
+        FileClose(1)
         Assert.Equal(17, customerRead.CustomerId)
         Assert.Equal("Doe", customerRead.Phone2)
         Assert.Equal(#5/6/2024#, customerRead.CreatedOn)
@@ -46,7 +63,6 @@ Public Class DataModelTests
         Assert.Equal("Main pool", poolRead.Name)
         Assert.Equal(48.5D, poolRead.Balance)
         Assert.Equal(PoolSettings.Sanitizer.SaltChlorination_3, poolRead.SanitizerKind)
-        TestHost.CloseAll()
     End Sub
 
     <Fact>
@@ -95,6 +111,11 @@ Public Class DataModelTests
             PoolSettings.SecondaryProfile.Language = chosen
         End Try
     End Sub
+
+    ''' <summary>A data file beside the program, named as the program names it.</summary>
+    Private Shared Function DataFile(name As String) As String
+        Return Application.StartupPath & "\" & name
+    End Function
 
     ''' <summary>Puts a table in place of a language's string table (Nothing: the embedded one again).</summary>
     Private Shared Sub UseTable(tableName As String, table As Resources.ResourceManager)

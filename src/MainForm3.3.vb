@@ -245,8 +245,8 @@ Partial Public Class MainForm3
         PoolSettings.Limits.MaxAlkalinity = 175
         PoolSettings.Limits.MinHardness = 200
         PoolSettings.Limits.MaxHardness = 250
-        PoolSettings.Limits.MinTemperature = 30
-        PoolSettings.Limits.MaxTemperature = 150
+        PoolSettings.Limits.MaxTemperature = 30
+        PoolSettings.Limits.MaxCyanuric = 150
         PoolSettings.Limits.MinSalt = 60
         PoolSettings.Limits.MaxSalt = 250
 

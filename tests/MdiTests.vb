@@ -4,26 +4,6 @@
 ''' </summary>
 Public Class MdiTests
 
-    ''' <summary>Runs an action while a timer presses OK in each modal window it opens; returns their type names.</summary>
-    Private Shared Function Confirming(action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim ticker As New Timer With {.Interval = 300}
-        AddHandler ticker.Tick,
-            Sub()
-                Dim dialog As Object = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                If dialog Is Nothing Then Exit Sub
-                seen.Add(dialog.GetType().Name)
-                If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.ApplyButton.PerformClick()
-            End Sub
-        ticker.Start()
-        Try
-            action()
-        Finally
-            ticker.Dispose()
-        End Try
-        Return seen
-    End Function
-
     Private Shared Function Children(mdi As MainForm3) As String()
         Return mdi.MdiChildren.Select(Function(f) f.GetType().Name).ToArray()
     End Function
@@ -86,17 +66,18 @@ Public Class MdiTests
         My.Forms.SaltChlorinationForm.txtDosage.Text = "3 kg"
         My.Forms.MainForm4.HeaderTextBox.Text = "4 g"
 
-        Dim dialogs As New List(Of String)
+        Dim windows As New List(Of String)
         For Each calculator As Form In {CType(My.Forms.ChlorineDosageForm, Form), My.Forms.AcidDemandForm, My.Forms.SaltChlorinationForm, My.Forms.MainForm4}
             calculator.Activate()
             Application.DoEvents()
             mdi.DropDownThree.ShowDropDown()
             Dim item As ToolStripItem = mdi.DropDownThree.DropDownItems(0)
             Assert.True(item.Enabled)
-            dialogs.AddRange(Confirming(Sub() item.PerformClick()).Where(Function(name) name.StartsWith("PrintOptionsDialog")))
+            windows.AddRange(TestHost.Answering({}, Sub() item.PerformClick()))
         Next
 
-        Assert.Equal({"PrintOptionsDialog3", "PrintOptionsDialog2", "PrintOptionsDialog", "PrintOptionsDialog4"}, dialogs)
+        ' Each report's options dialog (by its title key), then the print dialog.
+        Assert.Equal({"T0821", "Print", "T0811", "Print", "T1171", "Print", "T1181", "Print"}, windows)
         Dim queue As String = New Drawing.Printing.PrinterSettings().PrinterName
         Assert.Equal({queue, queue, queue, queue}, {PoolSettings.CurrentOptions.Remarks, PoolSettings.CurrentOptions.Prefix, PoolSettings.CurrentOptions.Caption, PoolSettings.CurrentOptions.Author})
     End Sub
@@ -119,7 +100,7 @@ Public Class MdiTests
         For Each old As String In IO.Directory.GetFiles(Environment.CurrentDirectory, "* EULA.rtf")
             IO.File.Delete(old)
         Next
-        Confirming(Sub() My.Forms.LicenseForm.SaveButton.PerformClick())
+        TestHost.Answering({}, Sub() My.Forms.LicenseForm.SaveButton.PerformClick())
         Dim saved As String = My.Forms.LicenseForm.SaveDialog.FileName
         Assert.Equal(rtf, IO.File.ReadAllText(saved))
         IO.File.Delete(saved)
@@ -139,9 +120,7 @@ Public Class MdiTests
         Assert.Equal({"PhotometerForm"}, Children(mdi))
 
         ' A second start reads the flag back from the options file: the button goes straight to the photometer.
-        TestHost.CloseAll()
-        PoolSettings.CurrentOptions = New PoolSettings.ReportOptions
-        mdi = TestHost.OpenMdi()
+        mdi = TestHost.Restart()
         mdi.FifthButton.PerformClick()
         Assert.Equal({"PhotometerForm"}, Children(mdi))
         Assert.False(My.Forms.WarningForm.Visible)
@@ -153,17 +132,10 @@ Public Class MdiTests
         Dim mdi As MainForm3 = TestHost.OpenMdi()
         mdi.SixthButton.PerformClick()
         mdi.SecondButton.PerformClick()
-        Try
-            mdi.FirstButton.PerformClick()
-            Application.DoEvents()
-            Assert.True(mdi.IsDisposed)
-            Assert.Empty(Application.OpenForms.Cast(Of Form)())
-        Finally
-            PoolSettings.IsEditing = False
-            PoolSettings.IsMetric = False
-            PoolSettings.ShowHelp = False
-            PoolSettings.IsConnected = False
-        End Try
+        mdi.FirstButton.PerformClick()
+        Application.DoEvents()
+        Assert.True(mdi.IsDisposed)
+        Assert.Empty(Application.OpenForms.Cast(Of Form)())
     End Sub
 
     <Fact>
@@ -171,13 +143,9 @@ Public Class MdiTests
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
         mdi.SixthButton.PerformClick()
-        Try
-            mdi.Close()
-            Application.DoEvents()
-            Assert.True(mdi.IsDisposed)
-            Assert.Empty(Application.OpenForms.Cast(Of Form)())
-        Finally
-            PoolSettings.IsConnected = False
-        End Try
+        mdi.Close()
+        Application.DoEvents()
+        Assert.True(mdi.IsDisposed)
+        Assert.Empty(Application.OpenForms.Cast(Of Form)())
     End Sub
 End Class

@@ -181,8 +181,8 @@ Partial Public Class PoolChemistryForm
                         End If
                     End If
 
-                    ' ICA stays 0 when absent unless IcaUnknown is set, which passes -1 instead.
-                    ' Absent TDS stays -1 unless TdsUnknown substitutes 1000.
+                    ' ICA stays 0 when absent unless the TA-correction option (ShowTotals) is set, which passes -1 instead.
+                    ' Absent TDS stays -1 unless the TDS-unknown option (ShowNotes) substitutes 1000.
                     If (Record.Values.ICA <> PoolSettings.CompanyName) And (Record.Values.ICA <> "") Then
                         ICA = CInt(Record.Values.ICA)
                         DGV1(9, nent - 1).Value = Utilities.ReplaceConfiguredSeparator(Record.Values.ICA)

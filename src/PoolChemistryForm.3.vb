@@ -484,7 +484,7 @@ Partial Public Class PoolChemistryForm
 
     Private Sub ShowSideForm()
 
-        ' This form's Top is added to MainForm5's Top. For example, 100 + 50 + 220 places the side
+        ' This form's Top is added to MainForm3's Top. For example, 100 + 50 + 220 places the side
         ' form at 370.
         My.Forms.ProductSelectionForm.Top = My.Forms.MainForm3.Top + Me.Top + 220
         My.Forms.ProductSelectionForm.TopMost = True
@@ -536,7 +536,7 @@ Partial Public Class PoolChemistryForm
         If PoolSettings.ActiveCustomer.ZipCode > 0 Then
 
             ' NumericUpDown throws when Value falls outside Minimum..Maximum, so the pool number
-            ' here must lie between 1 and DescriptionCount.
+            ' here must lie between 1 and ZipCode (the pool count).
             nudPoolDescription.Minimum = 1
             nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
             PoolSettings.IsEnabled = False

@@ -47,7 +47,7 @@ Partial Public Class PoolChemistryForm
         PoolSettings.ProductDescriptions(2) = Utilities.GetLocalizedString("X017")
 
         ' Must follow the two assignments above, since the temperature unit label is read from
-        ' ProductDescriptions at the index VolumeKind.Temperature_Main and the header on the next
+        ' ProductDescriptions at the index MainParameters.Temperature_Main and the header on the next
         ' line uses it.
         PoolSettings.SecondaryProfile.TextParameters.Temperature_Main = PoolSettings.ProductDescriptions(PoolSettings.SecondaryProfile.MainParameters.Temperature_Main)
 
@@ -474,8 +474,8 @@ Partial Public Class PoolChemistryForm
         btnSaveAvailableProducts.Text = Utilities.GetLocalizedString("T1081")
 
         ' Minimum and Maximum are set before Value because a Value outside that range throws
-        ' ArgumentOutOfRangeException. MainForm3's pool index must therefore lie in 1 to
-        ' TotPoolsToStab.
+        ' ArgumentOutOfRangeException. The customer window's pool index must therefore lie in 1 to
+        ' ZipCode (the pool count).
         If PoolSettings.ActiveCustomer.ZipCode > 0 Then
             nudPoolDescription.Minimum = 1
             nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
@@ -510,7 +510,7 @@ Partial Public Class PoolChemistryForm
 
         'save copy of SWCG info and parameters:
         isPrinting = PoolSettings.CurrentOptions.ShowColumns
-        ' Together with isPrinting above, which takes SWCG_enabled and is separate from
+        ' Together with isPrinting above, which takes ShowColumns (SWCG enabled) and is separate from
         ' PoolSettings.IsPrinting, these keep the option values as they stood at load.
         _isSorted = PoolSettings.CurrentOptions.ShowTotals
         _isModified = PoolSettings.CurrentOptions.ShowNotes

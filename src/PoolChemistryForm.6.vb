@@ -283,7 +283,7 @@ Partial Public Class PoolChemistryForm
         
         'Gap handling element
         If PoolSettings.CatalogStore.PhIncreasers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
-            ' pH-plus flags start after the MinPhCount pH-minus entries. With 3 of those, the
+            ' pH-plus flags start after the DoseCount08 pH-minus entries. With 3 of those, the
             ' second pH-plus item (e.Index 1) uses flag 5.
             _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + e.Index + 1) = True
         Else

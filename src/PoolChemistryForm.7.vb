@@ -6,7 +6,7 @@ Partial Public Class PoolChemistryForm
 
 #Region "Treatment Plan Tab"
     ''' <summary>
-    ''' Shows brand, chemical name and description of the selected TAProd entry, plus the unit
+    ''' Shows brand, chemical name and description of the selected AlkalinityIncreasers entry, plus the unit
     ''' weight for solids, then keeps the label up for one timer interval.
     ''' </summary>
     Private Sub ShowTaPlusDescription(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkListTAPlus.SelectedIndexChanged
@@ -62,7 +62,7 @@ Partial Public Class PoolChemistryForm
 #Region "Calcium Hypochlorite"
     ''' <summary>
     ''' ItemCheck fires before the check state changes, so e.NewValue is the pending state. The flag
-    ''' offset skips the TAPlus, TAMinus, TAList and TAProd blocks.
+    ''' offset skips the pH-, pH+, TA- and TA+ blocks.
     ''' </summary>
     Private Sub UpdateTaPlusAvailability(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles ChkListCaHPlus.ItemCheck
         Dim _isAvailable As Boolean
@@ -96,7 +96,7 @@ Partial Public Class PoolChemistryForm
         ChkListCaHPlus.Refresh()
     End Sub
     ''' <summary>
-    ''' Same layout and ounce rounding as ShowTaPlusDescription, for CaHProd.
+    ''' Same layout and ounce rounding as ShowTaPlusDescription, for CalciumIncreasers.
     ''' </summary>
     Private Sub ShowCaHPlusDescription(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkListCaHPlus.SelectedIndexChanged
         If ChkListCaHPlus.SelectedIndex >= 0 Then
@@ -166,7 +166,7 @@ Partial Public Class PoolChemistryForm
         ChkListICAplus.Refresh()
     End Sub
     ''' <summary>
-    ''' Same layout and ounce rounding as ShowTaPlusDescription, for IntCaLProd.
+    ''' Same layout and ounce rounding as ShowTaPlusDescription, for CyanuricIncreasers.
     ''' </summary>
     Private Sub ShowIcaPlusDescription(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkListICAplus.SelectedIndexChanged
         If ChkListICAplus.SelectedIndex >= 0 Then
@@ -253,7 +253,7 @@ Partial Public Class PoolChemistryForm
         Next
 
         ' FilePut with a record number needs file number 5 open in Random mode. Record n is flat
-        ' index n, so the TAMinus records start at wTAPlus + 1.
+        ' index n, so the PhIncreasers records start at DoseCount08 + 1.
         For i = 1 To PoolSettings.CurrentCounters.DoseCount08
             FilePut(5, PoolSettings.CatalogStore.PhReducers(i), i)
         Next
@@ -308,7 +308,7 @@ Partial Public Class PoolChemistryForm
             Me.Cursor = Cursors.Default
         End If
         ' Centres the search form horizontally over this form, in screen terms offset by
-        ' MainForm5. Example: MainForm5.Left 100, Me.Left 50, Me.Width 600, search width 300 gives
+        ' MainForm3. Example: MainForm3.Left 100, Me.Left 50, Me.Width 600, search width 300 gives
         ' 100 + 50 + 300 - 150 = 300.
         My.Forms.CustomerSearchForm.Left = CInt(My.Forms.MainForm3.Left + Me.Left + Me.Width / 2 - My.Forms.CustomerSearchForm.Width / 2)
         My.Forms.CustomerSearchForm.Top = My.Forms.MainForm3.Top + Me.Top + 87

@@ -298,7 +298,7 @@ Partial Public Class PoolChemistryForm
 
             Try
 
-                ' When the CyA box is empty, -1 is passed if SharedTotalAlkalinity is on and 0
+                ' When the CyA box is empty, -1 is passed if the TA-correction option (ShowTotals) is on and 0
                 ' otherwise. CheckInputDataSI uses the same rule.
                 If PoolSettings.CurrentOptions.ShowTotals = True And txtICA.Text = "" Then
                     CyanicAc = -1
@@ -573,9 +573,9 @@ Partial Public Class PoolChemistryForm
     End Function
 
     ''' <summary>
-    ''' Returns True only while printing, with ProposedFlagNumber at least 1 and the selected
-    ''' profile's time, test delay and pool name filled in. When threshold values are entered, the
-    ''' dosing and chlorine delays must also be positive. Anything else returns False.
+    ''' Returns True only once the customer window is loaded (IsPrinting), with the customer's pool count
+    ''' (ZipCode) at least 1 and the selected pool's volume, usage and name filled in. For the automatic
+    ''' correction its surface and sanitizer must also be set. Anything else returns False.
     ''' </summary>
     Private Function isConsistentReadyForcalculation(ByVal boothresholdInOutValuesEntered As Boolean) As Boolean
 

@@ -286,7 +286,7 @@ Public Class ProductSelectionForm
         End If
 
         ' This runs after the resize, so the centring uses the final width. The sum treats
-        ' ChemicalListForm.Left as an offset inside MainForm5. Top is not set here.
+        ' PoolChemistryForm.Left as an offset inside MainForm3. Top is not set here.
         Me.Left = MainForm3.Left + PoolChemistryForm.Left + PoolChemistryForm.Width / 2 - Me.Width / 2
 
         ' The timer is started last, so its one tick runs after Load and measures the form at its

@@ -30,14 +30,13 @@ Public Class WaterBalanceTests
         Return My.Forms.PoolChemistryForm
     End Function
 
-    ''' <summary>Customer 12 with pool 1 (50 m3, family pool, tiled, chlorine), as the customer window holds them after a load.</summary>
+    ''' <summary>Customer 1 saved with its pool (50 m3, family pool, tiled, chlorine) in the customer window.</summary>
     Private Sub LoadCustomer()
-        My.Forms.MainForm3.FourthButton.PerformClick()
-        Application.DoEvents()
-        PoolSettings.ActiveCustomer.CustomerId = 12
-        PoolSettings.ActiveCustomer.ZipCode = 1
-        ReDim Preserve PoolSettings.CustomerProfiles(1)
-        PoolSettings.CustomerProfiles(1) = New PoolSettings.CustomerProfile With {.Number = 1, .Name = "Main pool", .Balance = 50D, .Usage = PoolSettings.PoolUsage.Family_1, .Surface = PoolSettings.PoolSurface.Tiled_3, .SanitizerKind = PoolSettings.Sanitizer.Chlorine_1}
+        TestHost.SaveCustomerWithPool("50", Sub(w)
+                                                  w.FirstComboBox.SelectedIndex = 0
+                                                  w.SecondComboBox.SelectedIndex = 2
+                                                  w.SeventhComboBox.SelectedIndex = 0
+                                              End Sub)
     End Sub
 
     ''' <summary>Moves the sliders: pH x 100, temperature in tenths of a degree C, hardness and alkalinity in ppm, TDS 1000.</summary>
@@ -72,7 +71,7 @@ Public Class WaterBalanceTests
     <Fact>
     Public Sub StoredSeriesListsItsIndexAndLoadsIntoTheInputs()
         TestHost.FreshStart()
-        Dim series As New PoolSettings.TestResults With {.Sample = 1201, .TestedOn = #5/6/2024 10:30:00 AM#}
+        Dim series As New PoolSettings.TestResults With {.Sample = 101, .TestedOn = #5/6/2024 10:30:00 AM#}
         series.Values.pH = "7.2" : series.Values.Tot_Alk = "80" : series.Values.Ca_Hard = "200" : series.Values.TDS = "1500" : series.Values.Temp_C = "25"
         WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount04 = 1})
         WriteRecords(PoolSettings.ResourceName04, 210, series)
@@ -163,7 +162,7 @@ Public Class WaterBalanceTests
     <Fact>
     Public Sub SeriesListPrintsFromTheMdiPrintMenu()
         TestHost.FreshStart()
-        Dim series As New PoolSettings.TestResults With {.Sample = 1201, .TestedOn = #5/6/2024 10:30:00 AM#}
+        Dim series As New PoolSettings.TestResults With {.Sample = 101, .TestedOn = #5/6/2024 10:30:00 AM#}
         series.Values.pH = "7.2" : series.Values.Temp_C = "25"
         WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount04 = 1})
         WriteRecords(PoolSettings.ResourceName04, 210, series)
@@ -174,19 +173,10 @@ Public Class WaterBalanceTests
         Dim pdfFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/PDF"
         Dim pdfsBefore As Integer = If(IO.Directory.Exists(pdfFolder), IO.Directory.GetFiles(pdfFolder).Length, 0)
 
-        ' The print dialog is modal: a timer answers it with OK, as the user would.
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
-                                        f.DialogResult = DialogResult.OK
-                                    Next
-                                End Sub
-        answer.Start()
         Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownThree
         menu.ShowDropDown()
         Assert.Equal(1, menu.DropDownItems.Count)
-        menu.DropDownItems(0).PerformClick()
-        answer.Dispose()
+        Assert.Equal({"Print"}, TestHost.Answering({DialogResult.OK}, Sub() menu.DropDownItems(0).PerformClick()))
 
         Dim waited As Integer = 0
         Do While (Not IO.Directory.Exists(pdfFolder) OrElse IO.Directory.GetFiles(pdfFolder).Length = pdfsBefore) AndAlso waited < 100

@@ -83,6 +83,25 @@ Public Class MdiTests
     End Sub
 
     <Fact>
+    Public Sub PrintMenuOfTheCustomerWindowOpensTheCustomerPrintingForEachChoice()
+        TestHost.FreshStart()
+        Dim window As MainForm = TestHost.SaveCustomerWithPool("48")
+        Dim mdi As MainForm3 = My.Forms.MainForm3
+        Dim opened As New List(Of String)
+        For n As Integer = 0 To 2
+            window.Activate()
+            mdi.DropDownThree.ShowDropDown()
+            mdi.DropDownThree.DropDownItems(n).PerformClick()
+            Application.DoEvents()
+            Dim dialog As Form = Application.OpenForms.Cast(Of Form)().Last()
+            opened.Add(dialog.GetType().Name & " " & PoolSettings.CustomerFilterMode.ToString())
+            dialog.Close()
+        Next
+
+        Assert.Equal({"CustomerPrintOptionsDialog ActiveCustomer_1", "CustomerSelectionForm CustomerSelection_2", "CustomerPrintOptionsDialog AllCustomers_3"}, opened)
+    End Sub
+
+    <Fact>
     Public Sub HelpMenuShowsAboutAndTheLicenceTextWhichIsSaved()
         TestHost.FreshStart()
         Dim rtf As String = "{\rtf1\ansi Licence text\par}"

@@ -146,13 +146,17 @@ Public Class MdiTests
     End Sub
 
     <Fact>
-    Public Sub ExitButtonClosesTheWindowsAndEndsTheProgram()
+    Public Sub ExitButtonAsksToSaveAnEditedCustomerClosesTheWindowsAndEndsTheProgram()
         TestHost.FreshStart()
-        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        Dim window As MainForm = TestHost.SaveCustomerWithPool("48")
+        Dim mdi As MainForm3 = My.Forms.MainForm3
         mdi.SixthButton.PerformClick()
-        mdi.SecondButton.PerformClick()
-        mdi.FirstButton.PerformClick()
+        window.MainTextBox.Text = "Other name"
+
+        Dim asked As List(Of String) = TestHost.Answering({DialogResult.Yes}, Sub() mdi.FirstButton.PerformClick())
         Application.DoEvents()
+
+        Assert.Equal({"M096"}, asked)
         Assert.True(mdi.IsDisposed)
         Assert.Empty(Application.OpenForms.Cast(Of Form)())
     End Sub

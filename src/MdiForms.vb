@@ -17,3 +17,19 @@ End Class
 Public Class WaitForm
     Inherits System.Windows.Forms.Form
 End Class
+
+Public Class frmMsgBoxMultiLanguages
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class DisplayEditProductProperties
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class DisplayChangeTestName
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class frmAllAccessories
+    Inherits System.Windows.Forms.Form
+End Class

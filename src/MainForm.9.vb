@@ -3,8 +3,9 @@ Partial Public Class MainForm
 
     Private Sub SecondNumericUpDown2_ValueChanged(sender As Object, e As EventArgs) Handles SecondNumericUpDown2.ValueChanged
 
-        ' While IsLoaded is set, spinner changes do nothing: no note handling and no reload.
-        If PoolSettings.IsLoaded Then Exit Sub
+        ' While IsLoaded is set, or while the window is still being made (its designer sets the
+        ' spinner's Minimum), spinner changes do nothing: no note handling and no reload.
+        If PoolSettings.IsLoaded Or Not Created Then Exit Sub
 
         Dim frmID As Object
 

@@ -66,7 +66,7 @@ Public Class CustomerTests
     End Function
 
     ''' <summary>Runs a print action, pressing OK in the print dialog it shows (TestHost.Answering answers message boxes only).</summary>
-    Private Shared Sub Printing(action As Action)
+    Private Shared Sub PressingPrintOk(action As Action)
         Dim ticker As New Timer With {.Interval = 100}
         AddHandler ticker.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
@@ -269,7 +269,7 @@ Public Class CustomerTests
         Assert.Contains("T0310", table.SavedLabel.Text)
         Dim pages As Integer
         AddHandler table.TablePrintDocument.PrintPage, Sub() pages += 1
-        Printing(Sub() table.PrintTableButton.PerformClick())
+        PressingPrintOk(Sub() table.PrintTableButton.PerformClick())
         Assert.Equal(1, pages)
         w = Restart()
         Find(0)
@@ -295,7 +295,7 @@ Public Class CustomerTests
         options.SelectAllCheckBox.Checked = True
         Dim pages As Integer
         AddHandler options.CustomerPrintDocument.PrintPage, Sub() pages += 1
-        Printing(Sub() options.ApplyButton.PerformClick())
+        PressingPrintOk(Sub() options.ApplyButton.PerformClick())
         Assert.Equal(1, pages)
         Assert.Contains("Acme", CStr(GetType(CustomerPrintOptionsDialog).GetField("sPrintTrace", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(options)))
         mdi.DropDownThree.ShowDropDown()

@@ -25,13 +25,7 @@ Public Class CustomerTests
         GetType(PoolSettings).TypeInitializer.Invoke(Nothing, Nothing)
         PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK   ' as SplashForm sets it on a first start
         TestHost.OpenMdi().FourthButton.PerformClick()
-        Dim form = My.Forms.MainForm
-        For i = 1 To 50
-            If Not form.RefreshTimer.Enabled Then Exit For
-            Threading.Thread.Sleep(10)
-            Application.DoEvents()
-        Next
-        Return form
+        Return My.Forms.MainForm
     End Function
 
     ''' <summary>Types into a box and leaves it, as the user does (its LostFocus handler runs).</summary>

@@ -25,13 +25,7 @@ Public Class CustomerTests
         GetType(PoolSettings).TypeInitializer.Invoke(Nothing, Nothing)
         PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK   ' as SplashForm sets it on a first start
         TestHost.OpenMdi().FourthButton.PerformClick()
-        Dim form = My.Forms.MainForm
-        For i = 1 To 50
-            If Not form.RefreshTimer.Enabled Then Exit For
-            Threading.Thread.Sleep(10)
-            Application.DoEvents()
-        Next
-        Return form
+        Return My.Forms.MainForm
     End Function
 
     ''' <summary>Types into a box and leaves it, as the user does (its LostFocus handler runs).</summary>
@@ -66,7 +60,7 @@ Public Class CustomerTests
     End Function
 
     ''' <summary>Runs a print action, pressing OK in the print dialog it shows (TestHost.Answering answers message boxes only).</summary>
-    Private Shared Sub Printing(action As Action)
+    Private Shared Sub PressingPrintOk(action As Action)
         Dim ticker As New Timer With {.Interval = 100}
         AddHandler ticker.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
@@ -269,7 +263,7 @@ Public Class CustomerTests
         Assert.Contains("T0310", table.SavedLabel.Text)
         Dim pages As Integer
         AddHandler table.TablePrintDocument.PrintPage, Sub() pages += 1
-        Printing(Sub() table.PrintTableButton.PerformClick())
+        PressingPrintOk(Sub() table.PrintTableButton.PerformClick())
         Assert.Equal(1, pages)
         w = Restart()
         Find(0)
@@ -295,7 +289,7 @@ Public Class CustomerTests
         options.SelectAllCheckBox.Checked = True
         Dim pages As Integer
         AddHandler options.CustomerPrintDocument.PrintPage, Sub() pages += 1
-        Printing(Sub() options.ApplyButton.PerformClick())
+        PressingPrintOk(Sub() options.ApplyButton.PerformClick())
         Assert.Equal(1, pages)
         Assert.Contains("Acme", CStr(GetType(CustomerPrintOptionsDialog).GetField("sPrintTrace", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(options)))
         mdi.DropDownThree.ShowDropDown()

@@ -17,6 +17,15 @@ Public Class ProductTests
         Return My.Forms.MainForm2
     End Function
 
+    ''' <summary>Opens an entry of the MDI's window menu (1 acid demand, 3 phosphate calculator).</summary>
+    Private Sub OpenFromWindowMenu(entry As Integer)
+        Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownTwo
+        menu.ShowDropDown()
+        menu.DropDownItems(entry).PerformClick()
+        menu.HideDropDown()
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>
     ''' Answers each modal window (message box, print dialog, print options) once, while the timer runs; returns
     ''' the captions it answered.
@@ -81,9 +90,8 @@ Public Class ProductTests
         FreshStart()
         Dim editor As MainForm2 = OpenEditor()
         Dim solid As PoolSettings.ProductRecord = FillSolidRow(editor, "Brand A")
+        OpenFromWindowMenu(1)
         Dim acidForm As AcidDemandForm = My.Forms.AcidDemandForm
-        acidForm.MdiParent = My.Forms.MainForm3
-        acidForm.Show()
 
         editor.ToolButton1.PerformClick()
 
@@ -145,6 +153,52 @@ Public Class ProductTests
         Assert.Equal(Math.Round(200 / PoolSettings.CurrentAlkalinity.Target, 6), CDbl(editor.PHMinusBoxes(0).Text), 4)
         editor.FirstOption.Checked = True
         Assert.Equal(200.0, CDbl(editor.PHMinusBoxes(0).Text), 2)
+        TestHost.CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub PhosphateProductsAndDose()
+        FreshStart()
+        TestHost.OpenMdi()
+        OpenFromWindowMenu(3)
+        Dim calculator As MainForm4 = My.Forms.MainForm4
+
+        ' New product: 10 ml per m3 lower phosphate by 100 (reduction mode); saved to PhosRem.daf.
+        calculator.SaveToolButton.PerformClick()
+        calculator.TitleTextBox.Text = "PhosFree"
+        calculator.AuthorTextBox.Text = "10"
+        calculator.SourceComboBox.SelectedIndex = 0
+        calculator.NotesTextBox.Text = "1"
+        calculator.CopiesComboBox.SelectedItem = PoolSettings.ChemicalFormulas(2)
+        calculator.DoubleRadioButton.Checked = True
+        calculator.PathTextBox.Text = "100"
+        calculator.PrintToolButton.PerformClick()
+        Assert.Equal(1, calculator.PagesGrid.RowCount)
+        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount16)
+
+        ' 50 m3 tested at 1000 with a target of 100: (1000 - 100) / 100 x 10 ml x 50 = 4500 ml.
+        calculator.PagesGrid.Rows(0).Selected = True
+        calculator.CountTextBox.Text = CStr(Utilities.ConvertVolumeUnits(50, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main))
+        calculator.PageRangeTextBox.Text = "1000"
+        calculator.MarginTextBox.Text = "100"
+        calculator.ApplyButton.PerformClick()
+        Assert.Contains(Utilities.FormatMillilitresAndLitres("4500"), calculator.HeaderTextBox.Text)
+
+        ' Edit the amount in the grid, then delete the product (answering M051 Yes).
+        calculator.CloseToolButton.PerformClick()
+        calculator.PagesGrid.Item(1, 0).Value = "20 ml"
+        calculator.CloseToolButton.PerformClick()
+        calculator.PagesGrid.Rows(0).Selected = True
+        calculator.MarginTextBox.Text = "100"
+        calculator.ApplyButton.PerformClick()
+        Assert.Contains(Utilities.FormatMillilitresAndLitres("9000"), calculator.HeaderTextBox.Text)
+        Dim timer As Timer = Nothing
+        Answering(Sub(f) f.DialogResult = DialogResult.Yes, timer)
+        calculator.PagesGrid.Rows(0).Selected = True
+        calculator.HelpToolButton.PerformClick()
+        timer.Stop()
+        Assert.Equal(0, calculator.PagesGrid.RowCount)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount16)
         TestHost.CloseAll()
     End Sub
 

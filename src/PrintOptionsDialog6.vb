@@ -35,9 +35,10 @@ Public Class PrintOptionsDialog6
                                    MessageBoxButtons.YesNo, _
                                    MessageBoxIcon.Question, _
                                    MessageBoxDefaultButton.Button2)
-            ' Yes returns to the main form without setting DialogResult to OK, so nothing is
-            ' printed from here.
+            ' Yes returns to the main form with DialogResult Cancel (a reused dialog keeps the OK of
+            ' an earlier Apply otherwise), so nothing is printed from here.
             If Answer = DialogResult.Yes Then
+                Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 Me.Hide()
                 App.Forms.DosingForm.WaitLabel.Visible = False
                 App.Forms.DosingForm.RefreshButton.Enabled = True

@@ -3,22 +3,15 @@
 ''' </summary>
 Public Class ProductTests
 
-    ''' <summary>A first start: no data files, and no counters or catalogue left in memory by an earlier test.</summary>
-    Private Sub FreshStart()
-        TestHost.FreshStart()
-        PoolSettings.CurrentCounters = New PoolSettings.DosageCounters
-        PoolSettings.CatalogStore = New PoolSettings.ProductCatalog
-    End Sub
-
     ''' <summary>Opens the product editor as the MDI's toolbar button does.</summary>
-    Private Function OpenEditor() As MainForm2
+    Private Shared Function OpenEditor() As MainForm2
         TestHost.OpenMdi().SixthButton.PerformClick()
         Application.DoEvents()
         Return My.Forms.MainForm2
     End Function
 
     ''' <summary>Opens an entry of the MDI's window menu (1 acid demand, 3 phosphate calculator).</summary>
-    Private Sub OpenFromWindowMenu(entry As Integer)
+    Private Shared Sub OpenFromWindowMenu(entry As Integer)
         Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownTwo
         menu.ShowDropDown()
         menu.DropDownItems(entry).PerformClick()
@@ -26,25 +19,18 @@ Public Class ProductTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>
-    ''' Answers each modal window (message box, print dialog, print options) once, while the timer runs; returns
-    ''' the captions it answered.
-    ''' </summary>
-    Private Function Answering(answer As Action(Of Form), ByRef timer As Timer) As List(Of String)
-        Dim captions As New List(Of String)
-        Dim answered As New HashSet(Of Form)
-        timer = New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                       If f.Modal AndAlso answered.Add(f) Then captions.Add(f.Text) : answer(f)
-                                   Next
-                               End Sub
-        timer.Start()
-        Return captions
+    ''' <summary>Prints the active window's report from the MDI's print menu, answering its dialogs; returns the pages.</summary>
+    Private Shared Function PrintFromMdi(document As Printing.PrintDocument) As Integer
+        Dim pages As Integer
+        AddHandler document.PrintPage, Sub() pages += 1
+        Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownThree
+        menu.ShowDropDown()
+        TestHost.Answering({}, Sub() menu.DropDownItems(0).PerformClick())
+        Return pages
     End Function
 
     ''' <summary>Fills the first row of section 1 with a solid pH reducer sold by the unit weight.</summary>
-    Private Function FillSolidRow(editor As MainForm2, brand As String) As PoolSettings.ProductRecord
+    Private Shared Function FillSolidRow(editor As MainForm2, brand As String) As PoolSettings.ProductRecord
         Dim solid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Barcode = "pHm" AndAlso p.InStock)
         editor.FirstBoxes(0).Text = brand
         editor.KnobOne(0).Text = solid.Code
@@ -55,7 +41,7 @@ Public Class ProductTests
 
     <Fact>
     Public Sub EditorBuildsSectionsAndRows()
-        FreshStart()
+        TestHost.FreshStart()
         Dim editor As MainForm2 = OpenEditor()
 
         ' Six sections, one empty row each. A liquid acid offers its concentrations; a solid offers its units and
@@ -82,52 +68,48 @@ Public Class ProductTests
         Assert.True(editor.FirstBoxes(1).Visible)
         editor.ToolButton3.PerformClick()
         Assert.False(editor.FirstBoxes(1).Visible)
-        TestHost.CloseAll()
     End Sub
 
     <Fact>
     Public Sub SavedCatalogueIsWhatTheOtherFormsOffer()
-        FreshStart()
+        TestHost.FreshStart()
         Dim editor As MainForm2 = OpenEditor()
         Dim solid As PoolSettings.ProductRecord = FillSolidRow(editor, "Brand A")
         OpenFromWindowMenu(1)
-        Dim acidForm As AcidDemandForm = My.Forms.AcidDemandForm
 
         editor.ToolButton1.PerformClick()
 
         ' The open acid-demand form now offers the new acid, with its dose from the catalogue.
-        Assert.Contains("Brand A", acidForm.cboAcids.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+        Assert.Contains("Brand A", My.Forms.AcidDemandForm.cboAcids.Items.Cast(Of Object).Select(Function(o) o.ToString()))
         Assert.Equal(PoolSettings.FlowCurveSettings.FlowAt0 * solid.Markup, PoolSettings.CatalogStore.PhReducers(1).Dosage)
 
         ' The next start reads the counters and Products.daf back: the editor shows the row.
-        TestHost.CloseAll()
-        PoolSettings.CurrentCounters = New PoolSettings.DosageCounters
-        PoolSettings.CatalogStore = New PoolSettings.ProductCatalog
+        TestHost.Restart()
         editor = OpenEditor()
         Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount08)
         Assert.Equal("Brand A", editor.FirstBoxes(0).Text)
         Assert.Equal(solid.Code, editor.KnobOne(0).Text)
         Assert.Equal("200", editor.PHMinusBoxes(0).Text)
-        TestHost.CloseAll()
     End Sub
 
     <Fact>
     Public Sub IncompleteAndDuplicateRowsAreRefused()
-        FreshStart()
+        TestHost.FreshStart()
         Dim editor As MainForm2 = OpenEditor()
-        Dim timer As Timer = Nothing
-        Dim captions As List(Of String) = Answering(Sub(f) f.DialogResult = DialogResult.No, timer)
 
         ' A brand without a chemical: no row is added (M217 in section 1, M154 elsewhere), and saving warns
         ' (M150) and, answered No, writes nothing.
         editor.FirstBoxes(0).Text = "Brand A"
-        editor.ToolButton2.PerformClick()
         editor.LampTwo(0).Text = "Brand B"
-        editor.ToolButton4.PerformClick()
-        editor.ToolButton1.PerformClick()
+        Dim texts As List(Of String) = TestHost.Answering({DialogResult.OK, DialogResult.OK, DialogResult.No},
+            Sub()
+                editor.ToolButton2.PerformClick()
+                editor.ToolButton4.PerformClick()
+                editor.ToolButton1.PerformClick()
+            End Sub)
         Assert.Equal(1, editor.FirstBoxes.Count)
         Assert.Equal(1, editor.LampTwo.Count)
-        Assert.Equal({Utilities.GetLocalizedString("M218"), Utilities.GetLocalizedString("M155"), Utilities.GetLocalizedString("M152")}, captions.ToArray())
+        Assert.Equal({"M217", "M154", "M150" & vbNewLine & vbNewLine & "M151"}, texts.ToArray())
         Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount08)
 
         ' The same brand twice in a section is refused before anything is saved (M142).
@@ -135,16 +117,14 @@ Public Class ProductTests
         editor.ToolButton2.PerformClick()
         editor.FirstBoxes(1).Text = "Brand A"
         editor.KnobOne(1).Text = editor.KnobOne(0).Text
-        editor.ToolButton1.PerformClick()
-        timer.Stop()
-        Assert.Equal(Utilities.GetLocalizedString("M144"), captions.Last())
+        texts = TestHost.Answering({}, Sub() editor.ToolButton1.PerformClick())
+        Assert.Equal({"M142" & vbCrLf & "M143"}, texts.ToArray())
         Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount08)
-        TestHost.CloseAll()
     End Sub
 
     <Fact>
     Public Sub UnitSwitchConvertsWeights()
-        FreshStart()
+        TestHost.FreshStart()
         Dim editor As MainForm2 = OpenEditor()
         FillSolidRow(editor, "Brand A")
 
@@ -153,12 +133,32 @@ Public Class ProductTests
         Assert.Equal(Math.Round(200 / PoolSettings.CurrentAlkalinity.Target, 6), CDbl(editor.PHMinusBoxes(0).Text), 4)
         editor.FirstOption.Checked = True
         Assert.Equal(200.0, CDbl(editor.PHMinusBoxes(0).Text), 2)
-        TestHost.CloseAll()
     End Sub
 
     <Fact>
-    Public Sub PhosphateProductsAndDose()
-        FreshStart()
+    Public Sub CataloguePrintsToTheQueue()
+        TestHost.FreshStart()
+        Dim editor As MainForm2 = OpenEditor()
+        FillSolidRow(editor, "Brand A")
+        editor.ToolButton1.PerformClick()
+
+        ' The print menu's catalogue entry shows the options; Apply keeps them and prints without the brands.
+        Dim options As PrintOptionsDialog5 = My.Forms.PrintOptionsDialog5
+        Dim pages As Integer
+        AddHandler options.Document.PrintPage, Sub() pages += 1
+        Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownThree
+        menu.ShowDropDown()
+        menu.DropDownItems(0).PerformClick()
+        options.BrandCheck.Checked = False
+        TestHost.Answering({}, Sub() options.ApplyButton.PerformClick())
+        Assert.Equal(1, pages)
+        TestHost.Restart()
+        Assert.False(PoolSettings.CurrentOptions.ShowPoints)
+    End Sub
+
+    <Fact>
+    Public Sub PhosphateProductsDoseAndPrint()
+        TestHost.FreshStart()
         TestHost.OpenMdi()
         OpenFromWindowMenu(3)
         Dim calculator As MainForm4 = My.Forms.MainForm4
@@ -176,13 +176,14 @@ Public Class ProductTests
         Assert.Equal(1, calculator.PagesGrid.RowCount)
         Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount16)
 
-        ' 50 m3 tested at 1000 with a target of 100: (1000 - 100) / 100 x 10 ml x 50 = 4500 ml.
+        ' 50 m3 tested at 1000 with a target of 100: (1000 - 100) / 100 x 10 ml x 50 = 4500 ml; then printed.
         calculator.PagesGrid.Rows(0).Selected = True
         calculator.CountTextBox.Text = CStr(Utilities.ConvertVolumeUnits(50, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main))
         calculator.PageRangeTextBox.Text = "1000"
         calculator.MarginTextBox.Text = "100"
         calculator.ApplyButton.PerformClick()
         Assert.Contains(Utilities.FormatMillilitresAndLitres("4500"), calculator.HeaderTextBox.Text)
+        Assert.Equal(1, PrintFromMdi(calculator.PageDocument))
 
         ' Edit the amount in the grid, then delete the product (answering M051 Yes).
         calculator.CloseToolButton.PerformClick()
@@ -192,14 +193,34 @@ Public Class ProductTests
         calculator.MarginTextBox.Text = "100"
         calculator.ApplyButton.PerformClick()
         Assert.Contains(Utilities.FormatMillilitresAndLitres("9000"), calculator.HeaderTextBox.Text)
-        Dim timer As Timer = Nothing
-        Answering(Sub(f) f.DialogResult = DialogResult.Yes, timer)
-        calculator.PagesGrid.Rows(0).Selected = True
-        calculator.HelpToolButton.PerformClick()
-        timer.Stop()
+        TestHost.Answering({DialogResult.Yes}, Sub() calculator.HelpToolButton.PerformClick())
         Assert.Equal(0, calculator.PagesGrid.RowCount)
         Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount16)
-        TestHost.CloseAll()
+    End Sub
+
+    ''' <summary>Shows a print-options dialog, turns its header box over and applies (answering No to M184).</summary>
+    Private Shared Sub ApplyToggled(header As CheckBox, apply As Button)
+        header.FindForm().Show()
+        header.Checked = Not header.Checked
+        TestHost.Answering({DialogResult.No}, Sub() apply.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub EachPrintOptionsDialogKeepsItsReportsGroup()
+        TestHost.FreshStart()
+        TestHost.OpenMdi()
+
+        ' Salt chlorination, acid demand, chlorine dosage, phosphate, water-balance plan: each dialog's header box
+        ' lands in its own group of the options record, and comes back on the next start.
+        With My.Forms.PrintOptionsDialog : ApplyToggled(.HeaderCheckBox, .ApplyButton) : End With
+        With My.Forms.PrintOptionsDialog2 : ApplyToggled(.HeaderCheckBox, .ApplyButton) : End With
+        With My.Forms.PrintOptionsDialog3 : ApplyToggled(.HeaderCheckBox, .ApplyButton) : End With
+        With My.Forms.PrintOptionsDialog4 : ApplyToggled(.HeaderCheckBox, .ApplyButton) : End With
+        With My.Forms.PrintOptionsDialog6 : ApplyToggled(.HeaderCheck, .ApplyButton) : End With
+        TestHost.Restart()
+        With PoolSettings.CurrentOptions
+            Assert.Equal({True, True, True, True, False}, {.ShowSummary, .ShowRegister, .ShowRowNumbers, .ShowVersion, .ShowIndex})
+        End With
     End Sub
 
 End Class

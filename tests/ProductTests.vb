@@ -142,18 +142,20 @@ Public Class ProductTests
         FillSolidRow(editor, "Brand A")
         editor.ToolButton1.PerformClick()
 
-        ' The print menu's catalogue entry shows the options; Apply keeps them and prints without the brands.
+        ' The print menu's catalogue entry shows the options; Apply keeps them and prints the pH reducers' chemicals.
         Dim options As PrintOptionsDialog5 = My.Forms.PrintOptionsDialog5
         Dim pages As Integer
         AddHandler options.Document.PrintPage, Sub() pages += 1
         Dim menu As ToolStripDropDownButton = My.Forms.MainForm3.DropDownThree
         menu.ShowDropDown()
         menu.DropDownItems(0).PerformClick()
+        options.PhMinCheck.Checked = True
+        options.ChemicalNameCheck.Checked = True
         options.BrandCheck.Checked = False
         TestHost.Answering({}, Sub() options.ApplyButton.PerformClick())
         Assert.Equal(1, pages)
         TestHost.Restart()
-        Assert.False(PoolSettings.CurrentOptions.ShowPoints)
+        Assert.Equal({True, True, False}, {PoolSettings.CurrentOptions.ShowFooters, PoolSettings.CurrentOptions.ShowShading, PoolSettings.CurrentOptions.ShowPoints})
     End Sub
 
     <Fact>

@@ -7,12 +7,17 @@ Imports System.Reflection
 Public Class DosingTests
 
     ''' <summary>
-    ''' A loaded customer with one 50 m³ pool, one available product in each of the six categories (as the product
-    ''' editor stores them), and the water-balance window opened from the MDI.
+    ''' Customer 1 saved with one 50 m³ family pool (liner, chlorine) through the customer window, one available
+    ''' product in each of the six categories (as the product editor leaves them), and the water-balance window
+    ''' opened from the MDI.
     ''' </summary>
     Private Shared Function OpenWaterBalance() As PoolChemistryForm
         TestHost.FreshStart()
-        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        TestHost.SaveCustomerWithPool("50", Sub(c)
+                                                c.FirstComboBox.SelectedIndex = 0
+                                                c.SecondComboBox.SelectedIndex = 0
+                                                c.SeventhComboBox.SelectedIndex = 0
+                                            End Sub)
         With PoolSettings.CatalogStore
             ReDim .PhIncreasers(1), .PhReducers(1), .AlkalinityIncreasers(1), .AlkalinityReducers(1), .CalciumIncreasers(1), .CyanuricIncreasers(1)
             .PhIncreasers(1) = New PoolSettings.ProductCatalog.pHplusStruct With {.BrandName = "Soda", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(3).Code, .EquivRatio = 1}
@@ -25,12 +30,7 @@ Public Class DosingTests
         With PoolSettings.CurrentCounters
             .DoseCount08 = 1 : .DoseCount09 = 1 : .DoseCount10 = 1 : .DoseCount11 = 1 : .DoseCount12 = 1 : .DoseCount13 = 1
         End With
-        PoolSettings.ActiveCustomer.ZipCode = 1
-        PoolSettings.CustomerProfiles = {New PoolSettings.CustomerProfile, New PoolSettings.CustomerProfile With {.Number = 1, .Name = "Pool", .Balance = 50,
-            .Usage = PoolSettings.PoolUsage.Family_1, .Surface = PoolSettings.PoolSurface.PCVliner_1, .SanitizerKind = PoolSettings.Sanitizer.Chlorine_1}}
-        My.Forms.MainForm.SecondNumericUpDown2.Value = 1
-        PoolSettings.IsPrinting = True
-        mdi.SecondButton.PerformClick()
+        My.Forms.MainForm3.SecondButton.PerformClick()
         Application.DoEvents()
         Return My.Forms.PoolChemistryForm
     End Function
@@ -55,9 +55,12 @@ Public Class DosingTests
         Return plan
     End Function
 
-    ''' <summary>A manual plan from pH 7.8, CaH 150, TA 60, CyA 0 to pH 7.2, CaH 300, TA 120, CyA 30.</summary>
-    Private Shared Function ManualPlan() As DosingForm
+    ''' <summary>
+    ''' A manual plan from pH 7.8, CaH 150, TA 60, CyA 0 to pH 7.2, CaH 300, TA 120, CyA 30, in the plan's font size.
+    ''' </summary>
+    Private Shared Function ManualPlan(Optional fontSize As Single = 10) As DosingForm
         Dim w As PoolChemistryForm = OpenWaterBalance()
+        PoolSettings.CurrentOptions.CategorySize = fontSize
         w.radManual.Checked = True
         Enter(w, "7.8", "26", "150", "60", "1000", "0")
         w.tsbStartParameters.PerformClick()
@@ -71,14 +74,13 @@ Public Class DosingTests
 
     <Fact>
     Public Sub ManualPlanDosesEachProductInCappedAdditionsOnPagesToLeaf()
-        Dim plan As DosingForm = ManualPlan()
+        Dim plan As DosingForm = ManualPlan(16)
 
         ' Stabiliser 50 m³ x 30 = 1.5 kg at once; calcium chloride 8.3 kg in additions of 30 g/m³ x 1.11;
         ' bicarbonate 5 kg as 3 additions of 1.5 kg (30 g/m³) and 500 g; bisulfate for pH 7.8 -> 7.2.
-        Assert.Equal("1.50 kg", Row("T1313").Description2.Trim())
-        Assert.Equal("5", Row("T1302").Usage)
-        Assert.Equal("1.65 kg", Row("T1302").Storage.Trim())
-        Assert.Equal({"3", "1.50 kg", "500 g"}, {Row("T1327").Usage, Row("T1327").Storage.Trim(), Row("T1327").Disposal.Trim()})
+        Assert.Equal("1.50 kg", Row("T1313").Description2)
+        Assert.Equal({"5", "1.65 kg"}, {Row("T1302").Usage, Row("T1302").Storage})
+        Assert.Equal({"3", "1.50 kg", "500 g"}, {Row("T1327").Usage, Row("T1327").Storage, Row("T1327").Disposal})
         Dim acid As String = Row("T1344").Description2
         Assert.Equal("825 g", acid)
 
@@ -119,23 +121,9 @@ Public Class DosingTests
         Dim plan As DosingForm = ManualPlan()
         Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim before As Integer = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder).Length, 0)
+
         ' The options dialog is applied as it stands, then the printer dialog is confirmed.
-        Dim confirm As New Timer With {.Interval = 200}
-        AddHandler confirm.Tick,
-            Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
-                If dialog Is Nothing Then Return
-                Dim ok As IButtonControl = If(TypeOf dialog Is PrintOptionsDialog6, CType(dialog, PrintOptionsDialog6).ApplyButton, dialog.AcceptButton)
-                confirm.Stop()
-                dialog.BeginInvoke(New MethodInvoker(
-                    Sub()
-                        ok.PerformClick()
-                        confirm.Start()
-                    End Sub))
-            End Sub
-        confirm.Start()
-        plan.ButtonFourth.PerformClick()
-        confirm.Dispose()
+        Assert.Equal(2, TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick()).Count)
 
         Assert.Equal(New Drawing.Printing.PrinterSettings().PrinterName, PoolSettings.CurrentOptions.Comparison)
         Dim deadline As Date = Now.AddSeconds(20)

@@ -125,6 +125,8 @@ Public Class DosingTests
         ' The options dialog is applied as it stands, then the printer dialog is confirmed.
         Assert.Equal(2, TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick()).Count)
 
+        ' The printed plan starts again at its first page: one page, as in the preview.
+        Assert.Equal(1L, PoolSettings.LastSaveTicks)
         Assert.Equal(New Drawing.Printing.PrinterSettings().PrinterName, PoolSettings.CurrentOptions.Comparison)
         Dim deadline As Date = Now.AddSeconds(20)
         Do While (Not IO.Directory.Exists(folder) OrElse IO.Directory.GetFiles(folder).Length = before) AndAlso Now < deadline

@@ -473,11 +473,15 @@ Friend Module Utilities
     Public Sub CloseOpenForms()
         Try
             If My.Forms.ProductSelectionForm.Created Then My.Forms.ProductSelectionForm.Close()
+            If My.Forms.frmMsgBoxMultiLanguages.Created Then My.Forms.frmMsgBoxMultiLanguages.Close()
             If My.Forms.AnalysesTableForm.Created Then
                 My.Forms.AnalysesTableForm.HasUnsavedChanges = False
                 My.Forms.AnalysesTableForm.Close()
             End If
             If PoolSettings.IsVisible Then My.Forms.DosingForm.Close()
+            If My.Forms.DisplayEditProductProperties.Created Then My.Forms.DisplayEditProductProperties.Close()
+            If My.Forms.DisplayChangeTestName.Created Then My.Forms.DisplayChangeTestName.Close()
+            If My.Forms.frmAllAccessories.Created Then My.Forms.frmAllAccessories.Close()
         Catch ex As Exception
         End Try
     End Sub

@@ -16,15 +16,9 @@ Public Class CustomerTests
         TestHost.CloseAll()
     End Sub
 
-    ''' <summary>Closes everything and starts again as a new process would: fresh module state, the MDI, its customer button.</summary>
+    ''' <summary>Closes everything and starts again as a new process, at the MDI's customer button.</summary>
     Private Function Restart() As MainForm
-        TestHost.CloseAll()
-        For Each f In GetType(PoolSettings).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
-            If Not f.IsLiteral Then f.SetValue(Nothing, Nothing)
-        Next
-        GetType(PoolSettings).TypeInitializer.Invoke(Nothing, Nothing)
-        PoolSettings.SecondaryProfile.Language = PoolSettings.Language.English_UK   ' as SplashForm sets it on a first start
-        TestHost.OpenMdi().FourthButton.PerformClick()
+        TestHost.Restart().FourthButton.PerformClick()
         Return My.Forms.MainForm
     End Function
 
@@ -58,22 +52,6 @@ Public Class CustomerTests
         search.SearchButton.PerformClick()
         Return search
     End Function
-
-    ''' <summary>Runs a print action, pressing OK in the print dialog it shows (TestHost.Answering answers message boxes only).</summary>
-    Private Shared Sub PressingPrintOk(action As Action)
-        Dim ticker As New Timer With {.Interval = 100}
-        AddHandler ticker.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                        If f.Modal AndAlso f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick()
-                                    Next
-                                End Sub
-        ticker.Start()
-        Try
-            action()
-        Finally
-            ticker.Dispose()
-        End Try
-    End Sub
 
     <Fact>
     Public Sub LoadShowsListsAndTheNextFreeNumber()
@@ -263,7 +241,7 @@ Public Class CustomerTests
         Assert.Contains("T0310", table.SavedLabel.Text)
         Dim pages As Integer
         AddHandler table.TablePrintDocument.PrintPage, Sub() pages += 1
-        PressingPrintOk(Sub() table.PrintTableButton.PerformClick())
+        TestHost.Answering({DialogResult.OK}, Sub() table.PrintTableButton.PerformClick())
         Assert.Equal(1, pages)
         w = Restart()
         Find(0)
@@ -289,7 +267,7 @@ Public Class CustomerTests
         options.SelectAllCheckBox.Checked = True
         Dim pages As Integer
         AddHandler options.CustomerPrintDocument.PrintPage, Sub() pages += 1
-        PressingPrintOk(Sub() options.ApplyButton.PerformClick())
+        TestHost.Answering({DialogResult.OK}, Sub() options.ApplyButton.PerformClick())
         Assert.Equal(1, pages)
         Assert.Contains("Acme", CStr(GetType(CustomerPrintOptionsDialog).GetField("sPrintTrace", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(options)))
         mdi.DropDownThree.ShowDropDown()

@@ -91,7 +91,8 @@ Friend Module TestHost
                         texts.Add(If(message Is Nothing, box.Text, CStr(message.GetValue(box))))
                         Dim answer As DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
                         Dim accept As IButtonControl = box.AcceptButton
-                        If accept Is Nothing AndAlso box.GetType().GetProperty("ApplyButton") IsNot Nothing Then accept = CallByName(box, "ApplyButton", CallType.Get)
+                        Dim apply As PropertyInfo = box.GetType().GetProperty("ApplyButton", BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+                        If accept Is Nothing AndAlso apply IsNot Nothing Then accept = CType(apply.GetValue(box), IButtonControl)
                         If answer = DialogResult.OK AndAlso accept IsNot Nothing Then accept.PerformClick() Else box.DialogResult = answer
                     End If
                 Next

@@ -98,9 +98,11 @@ Public Class AnalysesTableForm
 
         Next
 
-        ' With no rows left, only the queued deletions are written. Counters were already put once
-        ' per deletion, and the final counter write and form refreshes below are skipped.
+        ' With no rows left, only the queued deletions are written, and the refill empties their queue.
+        ' Counters were already put once per deletion, and the final counter write and form refreshes
+        ' below are skipped.
         If Me.DataGrid.Rows.Count = 0 Then
+            My.Forms.MainForm.PopulateResultsGrid()
             Me.Cursor = Cursors.Default
             HasUnsavedChanges = False
             Exit Sub
@@ -279,6 +281,9 @@ Public Class AnalysesTableForm
         If PoolSettings.IsSelected = True Then
             My.Forms.ChlorineDosageForm.UpdateSummaryLabels()
         End If
+        ' Refilled from the file last (LoadPoolRecords above shares ReadCount and ExposureHours), so the
+        ' rows just appended count as loaded rows with their record numbers.
+        My.Forms.MainForm.PopulateResultsGrid()
 
 
         HasUnsavedChanges = False

@@ -258,6 +258,30 @@ Public Class CustomerTests
     End Sub
 
     <Fact>
+    Public Sub SavingAgainInTheSameTableStoresNoSeriesTwiceAndADeleteLasts()
+        SaveCustomer("12", "Acme", "")
+        Click(w.SaveButton)
+        Dim table = My.Forms.AnalysesTableForm
+        For Each temperature In {"26", "20"}
+            table.AddSeriesButton.PerformClick()
+            table.OkButton.PerformClick()
+            EditCell(table.DataGrid, 11, temperature)
+            table.SaveAllButton.PerformClick()
+        Next
+        table.EditSeriesButton.PerformClick()
+        EditCell(table.DataGrid, 11, "27")
+        table.DataGrid.Rows(0).Selected = True
+        table.DeleteSeriesButton.PerformClick()
+        table.SaveAllButton.PerformClick()
+        w = Restart()
+        Find(0)
+        Click(w.SaveButton)
+        table = My.Forms.AnalysesTableForm
+        Assert.Equal(1, table.DataGrid.RowCount)
+        Assert.Equal("27", CStr(table.DataGrid(11, 0).Value).Substring(0, 2))
+    End Sub
+
+    <Fact>
     Public Sub PrintsCustomersAllOrSelected()
         SaveCustomer("12", "Acme", "")
         Dim mdi = My.Forms.MainForm3

@@ -51,6 +51,9 @@ Public Class SaltChlorinationForm
     ''' </summary>
     Private Sub DGVInsert()
         Dim r As Integer
+        ' Adding the first row makes it current; with EditOnEnter its cell would open an editor
+        ' while still empty, and that empty text would be written back when the grid loses focus.
+        Grid.EditMode = DataGridViewEditMode.EditProgrammatically
         For r = 1 To PoolSettings.CurrentCounters.DoseCount15
             Grid.Rows.Add()
 
@@ -65,6 +68,7 @@ Public Class SaltChlorinationForm
         For r = 0 To Grid.Rows.Count - 1
             Grid.Rows(r).ReadOnly = True
         Next
+        Grid.EditMode = DataGridViewEditMode.EditOnEnter
         lblClickHere.Text = Utilities.GetLocalizedString("T1204")
         If PoolSettings.CurrentCounters.DoseCount15 > 0 Then
             lblSelectDevice.Text = Utilities.GetLocalizedString("T1205")

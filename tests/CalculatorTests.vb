@@ -119,6 +119,10 @@ Public Class CalculatorTests
         f.tsbSave.PerformClick()
         Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount15)
 
+        ' Opened again in a new run: the loaded first row keeps its brand.
+        mdi = TestHost.Restart()
+        OpenFromMdi(mdi, 2)
+        f = My.Forms.SaltChlorinationForm
         f.Grid.Rows(0).Selected = True
         f.txtPoolVolume.Text = "50"
         f.txtSaltConc.Text = "2000"

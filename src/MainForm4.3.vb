@@ -292,6 +292,9 @@ Partial Public Class MainForm4
 
     Public Sub ReloadRecords()
         PagesGrid.Rows.Clear()
+        ' No cell editor may open on the first row while it is still empty (the edit leaves EditOnEnter on);
+        ' its empty text would be written back when the grid loses focus.
+        PagesGrid.EditMode = DataGridViewEditMode.EditProgrammatically
 
         ' This reads records 1 to the stored count, and record c fills grid row c - 1.
         For c As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount16)

@@ -192,9 +192,11 @@ Public Class ProductTests
         calculator.PagesGrid.Item(1, 0).Value = "20 ml"
         calculator.CloseToolButton.PerformClick()
         calculator.PagesGrid.Rows(0).Selected = True
+        calculator.MarginTextBox.Focus()
         calculator.MarginTextBox.Text = "100"
         calculator.ApplyButton.PerformClick()
         Assert.Contains(Utilities.FormatMillilitresAndLitres("9000"), calculator.HeaderTextBox.Text)
+        Assert.Equal("PhosFree", calculator.PagesGrid(0, 0).Value)
         TestHost.Answering({DialogResult.Yes}, Sub() calculator.HelpToolButton.PerformClick())
         Assert.Equal(0, calculator.PagesGrid.RowCount)
         Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount16)

@@ -318,6 +318,9 @@ Public Class ChlorineDosageForm
         ' same DefaultPackage buffer this loop fills, so it is told to skip.
         blnGridLoading = True
         ProductGrid.Rows.Clear()
+        ' Back to the designed mode after an edit, so no cell editor opens on a row still empty; its empty
+        ' text would be written back when the grid loses focus.
+        ProductGrid.EditMode = DataGridViewEditMode.EditProgrammatically
         Dim s1 As String
         Dim intCtr1 As Integer
         For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)

@@ -97,6 +97,8 @@ Public Class CalculatorTests
         ' Mono opens no cell editor in a row that is read-only as a whole (the form unlocks single cells): the typed name is set.
         f.ProductGrid(0, 0).Value = "Chlor B"
         f.EditSaveButton.PerformClick()
+        f.PoolVolumeBox.Focus()
+        Application.DoEvents()
         Assert.Equal("Chlor B", f.ProductGrid(0, 0).Value)
 
         f.ProductGrid.Rows(0).Selected = True

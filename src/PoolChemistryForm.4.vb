@@ -67,6 +67,7 @@ Partial Public Class PoolChemistryForm
         'declare the new data grid font size
         Dim FontGridTests As New System.Drawing.Font("Arial", 7.0!, System.Drawing.FontStyle.Regular)
         DGV1.Font = FontGridTests
+        DGV1.DefaultCellStyle.Font = FontGridTests
 
         Dim FontHeader As New System.Drawing.Font("Arial Narrow", 8.0!, System.Drawing.FontStyle.Regular)
         DGV1.ColumnHeadersDefaultCellStyle.Font = FontHeader

@@ -81,6 +81,10 @@ Public Class WaterBalanceTests
 
         Assert.Equal(1, wb.DGV1.RowCount)
         Assert.Equal(Format(-0.51, "0.00"), wb.DGV1(12, 0).Value)
+        ' The date fits its cell: the column, and the row less its raised borders and text margins (5 pixels here).
+        Dim dateSize As Size = TextRenderer.MeasureText(CStr(wb.DGV1(0, 0).Value), wb.DGV1(0, 0).InheritedStyle.Font)
+        Assert.InRange(dateSize.Width, 1, wb.DGV1.Columns(0).Width)
+        Assert.InRange(dateSize.Height, 1, wb.DGV1.Rows(0).Height - 5)
         wb.DGV1.Rows(0).Selected = True
         wb.btnDisplaySeries.PerformClick()
         Assert.Equal(Format(7.2, "0.00"), wb.txtpH.Text)

@@ -8,6 +8,14 @@ Public Class MdiTests
         Return mdi.MdiChildren.Select(Function(f) f.GetType().Name).ToArray()
     End Function
 
+    ''' <summary>Opens each calculator of the MDI's calculators menu, in the menu's order.</summary>
+    Private Shared Sub OpenEveryCalculator(mdi As MainForm3)
+        mdi.DropDownTwo.ShowDropDown()
+        For Each item As ToolStripItem In mdi.DropDownTwo.DropDownItems.Cast(Of ToolStripItem)().ToArray()
+            item.PerformClick()
+        Next
+    End Sub
+
     <Fact>
     Public Sub LoadCreatesTheDataFilesAndSetsTitleAndTooltips()
         TestHost.FreshStart()
@@ -44,10 +52,7 @@ Public Class MdiTests
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
 
-        mdi.DropDownTwo.ShowDropDown()
-        For Each item As ToolStripItem In mdi.DropDownTwo.DropDownItems.Cast(Of ToolStripItem)().ToArray()
-            item.PerformClick()
-        Next
+        OpenEveryCalculator(mdi)
         Application.DoEvents()
 
         Assert.Equal({"ChlorineDosageForm", "AcidDemandForm", "SaltChlorinationForm", "MainForm4"}, Children(mdi))
@@ -57,10 +62,7 @@ Public Class MdiTests
     Public Sub PrintMenuPrintsTheActiveCalculatorThroughItsOptionsDialog()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
-        mdi.DropDownTwo.ShowDropDown()
-        For Each item As ToolStripItem In mdi.DropDownTwo.DropDownItems.Cast(Of ToolStripItem)().ToArray()
-            item.PerformClick()
-        Next
+        OpenEveryCalculator(mdi)
         My.Forms.ChlorineDosageForm.ResultBox.Text = "1 kg"
         My.Forms.AcidDemandForm.txtDosageResult.Text = "2 l"
         My.Forms.SaltChlorinationForm.txtDosage.Text = "3 kg"

@@ -9,11 +9,12 @@ Public Class AboutForm
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ''Set background colour with gradient
         With e.Graphics
-            Dim brush As New Drawing2D.LinearGradientBrush _
+            Using brush As New Drawing2D.LinearGradientBrush _
                 (New Point(0, 0), New Point(Width, 0), _
                  Color.Yellow, Color.White)
 
-            .FillRectangle(brush, ClientRectangle)
+                .FillRectangle(brush, ClientRectangle)
+            End Using
 
         End With
 

@@ -365,7 +365,10 @@ Public Class ChlorineDosageForm
             End If
         Next
         ' The For counter ends at Rows.Count when no row is selected.
-        If intCtr1 >= ProductGrid.Rows.Count Or intCtr1 < 0 Then Exit Sub
+        If intCtr1 >= ProductGrid.Rows.Count Or intCtr1 < 0 Then
+            blnGridLoading = False
+            Exit Sub
+        End If
         RowToEdit = intCtr1
 
         ' The match is by brand name. This sets the second argument for EnableDisableICA from the
@@ -875,12 +878,13 @@ Public Class ChlorineDosageForm
         End Try
 
         Try
-            Kill(StringDBfrom)
+            If boolCrashExit_during_workfile_delete = False Then Kill(StringDBfrom)
         Catch ex As Exception
         End Try
 
         If boolCrashExit_during_workfile_delete = True Then
             Application.Exit()
+            Exit Sub
         End If
 
         FileOpen(10, strSavingPath, OpenMode.Random, , , 450)
@@ -1394,8 +1398,15 @@ Public Class ChlorineDosageForm
                     End If
                     ' Leaves a 50-unit gap between the header and the body.
                     intYPosition = CInt(intYPosition + ((FontArialUnder9.Height * (sng_LineSpaceRed)) + 50))
+                    CompanyFontSlogan.Dispose()
+                    FontArialReg9.Dispose()
+                    FontArialUnder9.Dispose()
                 Catch ex As Exception
                 End Try
+                CompanyFont.Dispose()
+                centerFormat.Dispose()
+                Sb_LogocolorBrush.Dispose()
+                format_rPrint.Dispose()
             End If
         End If
         ' Later pages, or a first page with no company header, start the body at the configured
@@ -1513,6 +1524,8 @@ Public Class ChlorineDosageForm
         e.Graphics.DrawString(Mid(strLogoAndLineHeadingText & ResultBox.Text & strAdditionalRecommendations, prevCharFitted + 1, charFitted - i_down), _
                              printRest_font, Drawing.Brushes.Black, PrintRect, format_rPrint)
         prevCharFitted = prevCharFitted + (charFitted - i_down)
+        printRest_font.Dispose()
+        format_rPrint.Dispose()
 
         If prevCharFitted < strLogoAndLineHeadingText.Length + ResultBox.Text.Length + strAdditionalRecommendations.Length Then
             e.HasMorePages = True

@@ -261,6 +261,8 @@ Public Class ComboBoxList
     Public Sub RemoveLast()
         If Count > 0 Then
             HostForm.Controls.Remove(Me(Count - 1))
+            ' The box was reparented into MainForm2.ActivePanel; Dispose takes it off the panel and frees it.
+            Me(Count - 1).Dispose()
             List.RemoveAt(Count - 1)
         End If
     End Sub

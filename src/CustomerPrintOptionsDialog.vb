@@ -708,6 +708,11 @@ Public Class CustomerPrintOptionsDialog
                 PoolSettings.CurrentOptions.TitleSpacing = pgSettings.Margins.Bottom
                 FilePut(6, PoolSettings.CurrentOptions, 1)
                 pgSettings = Nothing
+            Else
+                CustomerPrintDocument.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.TitleWidth
+                CustomerPrintDocument.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.TitleRows
+                CustomerPrintDocument.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.TitleIndent
+                CustomerPrintDocument.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.TitleSpacing
             End If
         Catch Ex As Exception
             Utilities.CloseOpenForms()
@@ -779,14 +784,17 @@ Public Class CustomerPrintOptionsDialog
 
     Private Sub CustomerPrintDocument_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles CustomerPrintDocument.PrintPage
         ' Static keeps TextPointer between PrintPage calls on this form, so the read position
-        ' carries from one page to the next and into the next print job. It returns to 0 only
-        ' after the last page. The LastSaveTicks increment below turns that setting into a page
+        ' carries from one page to the next. It returns to 0 after the last page and on the first
+        ' page of each job. The LastSaveTicks increment below turns that setting into a page
         ' number, 1 on the first page.
         Static TextPointer As Integer
 
         ' in working mode e.Graphics represents the printer ... a line feed takes us to the next page
 
         PoolSettings.LastSaveTicks = PoolSettings.LastSaveTicks + 1
+        If PoolSettings.LastSaveTicks = 1 Then
+            TextPointer = 0
+        End If
 
         Dim nSectText As String
         Dim objFactor As Object = 1
@@ -1044,8 +1052,13 @@ Public Class CustomerPrintOptionsDialog
                     ' After the letterhead, one more line height plus 50 units separate it from
                     ' the body.
                     sngStartY1 = sngStartY1 + (fontnote.Height * sngFactor + 50)
+                    fontheader.Dispose()
+                    fontbody.Dispose()
+                    fontnote.Dispose()
                 Catch
                 End Try
+                fontheader2.Dispose()
+                brushStamp.Dispose()
 
             End If
         End If
@@ -1119,6 +1132,7 @@ Public Class CustomerPrintOptionsDialog
                 stringFmt)
         '-------------------
         ' possibility to continue printing on next page?
+        DirectCast(fntText, Font).Dispose()
         TextPointer = TextPointer + iCharactersInLine
         ' When the whole text has been consumed, the pointer goes back to 0 for the next job. An
         ' empty listing has length 0, so the job ends after one page, which still carries the

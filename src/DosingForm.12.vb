@@ -146,6 +146,7 @@ Partial Public Class DosingForm
         For index = 1 To 12
             lineBrushes(index) = Brushes.Black
         Next
+        index = 0
 
         ' HeaderColor is a packed ARGB integer. The brush is used only for fields ticked in
         ' ColoredFields, and only while UseHeaderColor is on.
@@ -541,7 +542,7 @@ Partial Public Class DosingForm
                     ' to the footer with HasMorePages set, and the framework calls it again for
                     ' the next page. Because each drawn block clears the flag, the last block
                     ' decides whether another page follows.
-                    If currentY + customerHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + customerHeight < pageHeight Then
                         ' Mid is 1-based, so with maximumDose at 0 it starts at the first
                         ' character. charCount limits it to the characters MeasureString laid out.
                         ' maximumDose is set back to 0 after every drawn block.
@@ -564,7 +565,7 @@ Partial Public Class DosingForm
                 poolRect = New RectangleF(rightColumnX + 3, currentY + 20, columnWidth - 3, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + poolHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + poolHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(poolText, maximumDose + 1, fittedChars), customerFont, Brushes.Black, poolRect, customerFormat)
                         e.HasMorePages = False
                         maximumDose = 0
@@ -840,7 +841,7 @@ Partial Public Class DosingForm
                 blockRect = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + neededHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), valueFont, textBrush, blockRect, labelFormat)
                         e.HasMorePages = False
                         maximumDose = 0
@@ -864,7 +865,7 @@ Partial Public Class DosingForm
                 rightBlockRect = New RectangleF(leftMargin + pageWidth / 2, currentY, pageWidth / 2, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + neededHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), valueFont, textBrush, rightBlockRect, labelFormat)
                         e.HasMorePages = False
                         maximumDose = 0
@@ -895,7 +896,7 @@ Partial Public Class DosingForm
                 blockRect = New RectangleF(leftMargin + labelWidth, currentY, valueWidth + 70, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + neededHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), valueFont, textBrush, blockRect, valueFormat)
                         ' If the values wrap onto more lines than there are labels, a two-line
                         ' notice is queued in lastSearchText for the correction text block.
@@ -923,7 +924,7 @@ Partial Public Class DosingForm
                 blockRect = New RectangleF(leftMargin + labelWidth + pageWidth / 2, currentY, valueWidth + 70, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + neededHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), valueFont, textBrush, blockRect, valueFormat)
                         ' Moves below the table by lineCount - 1 label rows.
                         currentY += valueFont.Height * (lineCount - 1)
@@ -976,7 +977,7 @@ Partial Public Class DosingForm
             correctionRect = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
             With PreviewPrintDocument.DefaultPageSettings
-                If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                If currentY + neededHeight < pageHeight Then
                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), correctionFont, textBrush, correctionRect, leftFormat)
                     currentY += correctionFont.Height * lineCount
                     lastSearchText = ""
@@ -1031,7 +1032,7 @@ Partial Public Class DosingForm
                             printRects(1) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                             With PreviewPrintDocument.DefaultPageSettings
-                                If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If currentY + neededHeight < pageHeight Then
                                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), titleFont, textBrush, printRects(1), leftFormat)
                                     currentY += titleFont.Height * lineCount
                                     e.HasMorePages = False
@@ -1061,7 +1062,7 @@ Partial Public Class DosingForm
                             printRects(2) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                             With PreviewPrintDocument.DefaultPageSettings
-                                If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If currentY + neededHeight < pageHeight Then
                                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), brandFont, textBrush, printRects(2), leftFormat)
                                     currentY += brandFont.Height * lineCount
                                     e.HasMorePages = False
@@ -1090,7 +1091,7 @@ Partial Public Class DosingForm
                             printRects(3) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                             With PreviewPrintDocument.DefaultPageSettings
-                                If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If currentY + neededHeight < pageHeight Then
                                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), bodyFont, textBrush, printRects(3), leftFormat)
                                     currentY += bodyFont.Height * lineCount
                                     e.HasMorePages = False
@@ -1174,7 +1175,7 @@ Partial Public Class DosingForm
                             printRects(4) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                             With PreviewPrintDocument.DefaultPageSettings
-                                If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If currentY + neededHeight < pageHeight Then
                                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), bodyFont, textBrush, printRects(4), leftFormat)
                                     currentY += bodyFont.Height * lineCount
                                     e.HasMorePages = False
@@ -1210,7 +1211,7 @@ Partial Public Class DosingForm
                                 printRects(5) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                                 With PreviewPrintDocument.DefaultPageSettings
-                                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                    If currentY + neededHeight < pageHeight Then
                                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), bodyFont, textBrush, printRects(5), leftFormat)
                                         currentY += bodyFont.Height * lineCount
                                         e.HasMorePages = False
@@ -1303,7 +1304,7 @@ Partial Public Class DosingForm
                                 printRects(6) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                                 With PreviewPrintDocument.DefaultPageSettings
-                                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                    If currentY + neededHeight < pageHeight Then
                                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), bodyFont, textBrush, printRects(6), leftFormat)
                                         currentY += bodyFont.Height * lineCount
                                         e.HasMorePages = False
@@ -1374,7 +1375,7 @@ Partial Public Class DosingForm
                 printRects(7) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + neededHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(noteTitle, maximumDose + 1, charCount), noteTitleFont, textBrush, printRects(7), leftFormat)
                         ' Only the title line is drawn here, so currentY advances by one line.
                         currentY += noteTitleFont.Height * 1
@@ -1398,7 +1399,7 @@ Partial Public Class DosingForm
                 printRects(8) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
                 With PreviewPrintDocument.DefaultPageSettings
-                    If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If currentY + neededHeight < pageHeight Then
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), noteFont, textBrush, printRects(8), leftFormat)
                         currentY += noteFont.Height * lineCount
                         e.HasMorePages = False
@@ -1434,7 +1435,7 @@ Partial Public Class DosingForm
             printRects(9) = New RectangleF(leftMargin, currentY, pageWidth, availableHeight)
 
             With PreviewPrintDocument.DefaultPageSettings
-                If currentY + neededHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                If currentY + neededHeight < pageHeight Then
                     e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), noteFont, textBrush, printRects(9), leftFormat)
                     currentY += noteFont.Height * lineCount
                     e.HasMorePages = False
@@ -1486,6 +1487,16 @@ PageFooter:
 
         End If
 
+        DisposePageResources(headerFont, sloganFont, addressFont, messageFont, dateFont, customerFont, _
+                             valueFont, correctionFont, titleFont, brandFont, bodyFont, noteTitleFont, _
+                             noteFont, pageNumberFont, copyrightFont, boxPen, highlightBrush)
+
+    End Sub
+
+    Private Shared Sub DisposePageResources(ByVal ParamArray items() As IDisposable)
+        For Each item As IDisposable In items
+            If item IsNot Nothing Then item.Dispose()
+        Next
     End Sub
 
 End Class

@@ -181,6 +181,7 @@ Public Class PictureBoxCollection
         ' the rest matching their positions.
         If Count > 0 Then ' remove the last PictureBox from the list.
             _form.Controls.Remove(Me(Count - 1))
+            Me(Count - 1).Dispose()
             List.RemoveAt(Count - 1)
         End If
     End Sub
@@ -480,6 +481,9 @@ Public Class DomainUpDownCollection
         ' Does nothing when the collection is empty.
         If Count > 0 Then ' remove the last DomainUpDown from the list.
             _form.Controls.Remove(Me(Count - 1))
+            Dim p As DomainUpDown = Me(Count - 1)
+            RemoveHandler p.TextChanged, AddressOf OnDomainTextChanged
+            p.Dispose()
             List.RemoveAt(Count - 1)
         End If
     End Sub

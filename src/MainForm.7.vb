@@ -86,7 +86,7 @@ Partial Public Class MainForm
         Dim index As Integer
         Dim itemIndex As Integer
 
-        Dim readStream As FileStream
+        Dim readStream As FileStream = Nothing
         Dim reader As StreamReader
 
         Dim writeStream As FileStream
@@ -115,6 +115,7 @@ Partial Public Class MainForm
             reader.Close()
 
         Catch
+            If readStream IsNot Nothing Then readStream.Close()
 
             ' This is reached on any failure, including a missing file. Four defaults are built
             ' with 3 as the highest index. Index 0 is the parenthesized entry that later becomes
@@ -125,6 +126,7 @@ Partial Public Class MainForm
             PoolSettings.ChemicalBrands(1) = Utilities.GetLocalizedString("X021")
             PoolSettings.ChemicalBrands(2) = Utilities.GetLocalizedString("X022")
             PoolSettings.ChemicalBrands(3) = Utilities.GetLocalizedString("X023")
+            SelectionComboBox.Items.Clear()
             For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
                 SelectionComboBox.Items.Add(PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex))
             Next
@@ -132,15 +134,18 @@ Partial Public Class MainForm
 
             ' FileMode.Create replaces the file, so the defaults are written back in the format
             ' the Try block reads: highest index first, then one brand per line.
-            writeStream = New FileStream(Application.StartupPath & "\" & PoolSettings.ResourceName20, FileMode.Create, FileAccess.Write)
-            writer = New StreamWriter(writeStream)
+            Try
+                writeStream = New FileStream(Application.StartupPath & "\" & PoolSettings.ResourceName20, FileMode.Create, FileAccess.Write)
+                writer = New StreamWriter(writeStream)
 
-            writer.WriteLine(PoolSettings.ErrorCode)
-            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
-                writer.WriteLine(PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex))
-            Next
+                writer.WriteLine(PoolSettings.ErrorCode)
+                For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
+                    writer.WriteLine(PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex))
+                Next
 
-            writer.Close()
+                writer.Close()
+            Catch
+            End Try
 
         End Try
 
@@ -340,10 +345,10 @@ Partial Public Class MainForm
                         Dim fileIndex As Integer
                         For fileIndex = 1 To DeletedFileCount
                             Try
-                                ' The restored name is the path with the text "Del" removed, so
+                                ' The restored name is the file name with the text "Del" removed, so
                                 ' "Rec5Del.dat" becomes "Rec5.dat". A failed rename is swallowed
                                 ' so that the remaining files are still tried.
-                                Dim restoredPath As String = DeletedFilePaths(fileIndex).Replace("Del", "")
+                                Dim restoredPath As String = Path.Combine(Path.GetDirectoryName(DeletedFilePaths(fileIndex)), Path.GetFileName(DeletedFilePaths(fileIndex)).Replace("Del", ""))
                                 Rename(DeletedFilePaths(fileIndex), restoredPath)
                             Catch ex As Exception
                                 'Gulp
@@ -405,7 +410,7 @@ Partial Public Class MainForm
                     Dim fileIndex As Integer
                     For fileIndex = 1 To DeletedFileCount
                         Try
-                            Dim restoredPath As String = DeletedFilePaths(fileIndex).Replace("Del", "")
+                            Dim restoredPath As String = Path.Combine(Path.GetDirectoryName(DeletedFilePaths(fileIndex)), Path.GetFileName(DeletedFilePaths(fileIndex)).Replace("Del", ""))
                             Rename(DeletedFilePaths(fileIndex), restoredPath)
                         Catch ex As Exception
                             'Gulp

@@ -347,7 +347,7 @@ Partial Public Class MainForm
                     ' ScrollBar.Value throws if given a value outside its Minimum to Maximum, so
                     ' the Maximums and Minimums bounds must lie inside the slider ranges.
                     PageScrollBar.Value = CInt(CSng(FourthTextBox.Text) * 100)
-                ElseIf (CInt(CLng(FourthTextBox.Text) * 100) <= Minimums(2)) And (CInt(CLng(FourthTextBox.Text) * 100) >= Minimums(1)) Then
+                ElseIf (CSng(FourthTextBox.Text) * 100 <= Minimums(2)) And (CSng(FourthTextBox.Text) * 100 >= Minimums(1)) Then
                     FirstRadioButton.Checked = True
                     ValueScrollBar2.Value = CInt(CSng(FourthTextBox.Text) * 100)
                 End If

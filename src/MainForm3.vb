@@ -292,10 +292,10 @@ Partial Public Class MainForm3
         ' _restartIssued stops a second Restart if this handler runs again while the pool is still
         ' busy. Both conditions are always evaluated, because And does not short-circuit.
         If PoolSettings.IsBusy = True And _restartIssued = False Then
+            _restartIssued = True
             ' Pending window messages are processed before the process restarts.
             Application.DoEvents()
             Application.Restart()
-            _restartIssued = True
         End If
     End Sub
 

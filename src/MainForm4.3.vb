@@ -118,8 +118,8 @@ Partial Public Class MainForm4
         If DoubleRadioButton.Checked = True Then
 
             Try
-                EnteredValue = CDec(Utilities.ReplaceConfiguredSeparator(PathTextBox.Text.Trim))
                 If PathTextBox.Text <> "" Then
+                    EnteredValue = CDec(Utilities.ReplaceConfiguredSeparator(PathTextBox.Text.Trim))
                     If ModeComboBox.SelectedIndex >= 0 Then
                         ' The reduction value is always stored as a whole number and must be above
                         ' zero after rounding.

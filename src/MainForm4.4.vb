@@ -141,7 +141,7 @@ Partial Public Class MainForm4
         End If
 
         ' The default button is No, so pressing Enter cancels the calculation.
-        If maxDose <= 300 Then
+        If maxDose > 100 And maxDose <= 300 Then
             Utilities.CloseOpenForms()
             answer = MessageBox.Show(Utilities.GetLocalizedString("M318") & vbCrLf & vbCrLf & Utilities.GetLocalizedString("M319"), Utilities.GetLocalizedString("M320"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If answer = DialogResult.No Then
@@ -220,7 +220,7 @@ Partial Public Class MainForm4
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatImperialVolume(amount.ToString()) & ")"
                     End If
                 End If
-                resultText = resultText & vbCrLf & vbCrLf & Utilities.GetLocalizedString("1257") & vbCrLf & Utilities.GetLocalizedString("T1259", "|1", CStr(currentDose) & PoolSettings.SpaceText & PreviewLabel.Text)
+                resultText = resultText & vbCrLf & vbCrLf & Utilities.GetLocalizedString("T1257") & vbCrLf & Utilities.GetLocalizedString("T1259", "|1", CStr(currentDose) & PoolSettings.SpaceText & PreviewLabel.Text)
             Case "Single"
                 resultText = Utilities.GetLocalizedString("T1258", "|1", PoolSettings.TreatmentLog.Product) & _
                           vbCrLf & vbCrLf
@@ -244,7 +244,7 @@ Partial Public Class MainForm4
                         resultText = resultText & PoolSettings.SpaceText & "(" & Utilities.FormatImperialVolume(amount.ToString()) & ")"
                     End If
                 End If
-                resultText = resultText & vbCrLf & vbCrLf & Utilities.GetLocalizedString("1257")
+                resultText = resultText & vbCrLf & vbCrLf & Utilities.GetLocalizedString("T1257")
         End Select
 
         HeaderTextBox.Text = resultText

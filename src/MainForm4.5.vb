@@ -151,7 +151,7 @@ Partial Public Class MainForm4
                     ' File number 13 must already be open in Random mode.
                     FileGet(13, PoolSettings.TreatmentLog, selectedRow + 1)
 
-                    If PagesGrid.Item(1, selectedRow).Value IsNot Nothing Then
+                    If PagesGrid.Item(0, selectedRow).Value IsNot Nothing Then
                         PoolSettings.TreatmentLog.Product = PagesGrid.Item(0, selectedRow).Value.ToString.Trim
                     End If
 
@@ -530,11 +530,13 @@ Partial Public Class MainForm4
                     End If
 
                     ' The record is written back to the same record number it was read from. Any
-                    ' exception between the read and this write ends the save with no message; the
-                    ' button and grid are still reset below.
+                    ' exception between the read and this write ends the save with an error message;
+                    ' the button and grid are still reset below.
                     FilePut(13, PoolSettings.TreatmentLog, selectedRow + 1)
 
-                Catch
+                Catch saveError As Exception
+                    Utilities.CloseOpenForms()
+                    MessageBox.Show(saveError.Message, Utilities.GetLocalizedString("T0403"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 CloseToolButton.Image = IconList.Images(0)
@@ -649,7 +651,7 @@ Partial Public Class MainForm4
         End Try
 
         Try
-            Kill(backupPath)
+            If restoreFailed = False Then Kill(backupPath)
 
         Catch fileError
         End Try
@@ -657,6 +659,7 @@ Partial Public Class MainForm4
         If restoreFailed = True Then
 
             Application.Exit()
+            Exit Sub
         End If
 
         ' File number 13 is reopened on the rebuilt data file, since editing reads and writes

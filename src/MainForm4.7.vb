@@ -411,9 +411,16 @@ Partial Public Class MainForm4
                     ' The body starts one bold line plus 50 below the last header line.
                     topPosition = topPosition + ((boldFont.Height * lineSpacing) + 50)
 
+                    boldFont.Dispose()
+                    regularFont.Dispose()
+                    italicFont.Dispose()
+
                 Catch ex As Exception
 
                 End Try
+
+                headerFont.Dispose()
+                highlightBrush.Dispose()
 
             End If
 
@@ -551,7 +558,7 @@ Partial Public Class MainForm4
 
         End If
 
-        Dim currentSettings As System.Drawing.Printing.PageSettings = PageDocument.DefaultPageSettings
+        Dim currentSettings As System.Drawing.Printing.PageSettings = CType(PageDocument.DefaultPageSettings.Clone(), System.Drawing.Printing.PageSettings)
         ' The body's top edge becomes the top margin, so the print area starts below the header
         ' and loses the same amount of height. In landscape, the paper's width serves as the
         ' height.
@@ -597,6 +604,8 @@ Partial Public Class MainForm4
         End If
 
         e.Graphics.DrawString(Mid((lineText & HeaderTextBox.Text & trailingText), printOffset + 1, charsFitted - breakBack), bodyFont, Brushes.Black, printArea, lineFormat)
+        bodyFont.Dispose()
+        lineFormat.Dispose()
         ' The offset advances only by what was actually drawn, so the next page starts right after
         ' the break.
         printOffset = printOffset + (charsFitted - breakBack)

@@ -281,9 +281,9 @@ Public Class PhotometerForm
                 If (temp_results(count_results) = "100" Or temp_results(count_results) = "101" Or temp_results(count_results) = "103" Or temp_results(count_results) = "110" Or temp_results(count_results) = "111") And Not receivedZeros AndAlso i < tot_c.Length + 1 Then
                     Do
                         i = i + 1
-                    Loop While Asc(Mid(tot_c, i, 1)) <> 32 Or i > tot_c.Length + 1
+                    Loop While i <= tot_c.Length AndAlso Asc(Mid(tot_c, i, 1)) <> 32
 
-                    If i < tot_c.Length - 3 AndAlso (Mid(tot_c, i + 1, 3) = "ges" Or Mid(tot_c, i + 1, 3) = "tot") Then
+                    If i <= tot_c.Length - 3 AndAlso (Mid(tot_c, i + 1, 3) = "ges" Or Mid(tot_c, i + 1, 3) = "tot") Then
                         found_stars = True
                     End If
                 End If
@@ -378,6 +378,7 @@ Public Class PhotometerForm
                 ' pointer lands on the last character of the separator, a line feed, which the
                 ' digit filter drops.
                 found_pos = InStr(pointer, RECEIVE_DATA, Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(10) & Chr(13) & Chr(10) & Chr(10))
+                If found_pos = 0 Then Exit Do
                 pointer = found_pos + 7
                 ' Stops once too little text remains after the separator to hold a record.
                 If pointer + 5 >= RECEIVE_DATA.Length Then
@@ -521,9 +522,9 @@ Public Class PhotometerForm
                     If (temp_results(count_results) = "100" Or temp_results(count_results) = "101" Or temp_results(count_results) = "103" Or temp_results(count_results) = "110" Or temp_results(count_results) = "111") And Not receivedZeros AndAlso i < tot_c.Length + 1 Then
                         Do
                             i = i + 1
-                        Loop While Asc(Mid(tot_c, i, 1)) <> 32 Or i > tot_c.Length + 1
+                        Loop While i <= tot_c.Length AndAlso Asc(Mid(tot_c, i, 1)) <> 32
 
-                        If i < tot_c.Length - 3 AndAlso (Mid(tot_c, i + 1, 3) = "ges" Or Mid(tot_c, i + 1, 3) = "tot") Then
+                        If i <= tot_c.Length - 3 AndAlso (Mid(tot_c, i + 1, 3) = "ges" Or Mid(tot_c, i + 1, 3) = "tot") Then
                             found_stars = True
                         End If
                     End If
@@ -1389,6 +1390,7 @@ Step_Out_of_For_Loop:
 
         ' Suppresses the save prompt on close, so rows listed here are never written back.
         changesMade = True
+        SaveButton.Enabled = False
     End Sub
 
     Private Sub ResultsGrid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles ResultsGrid.CellEndEdit
@@ -1485,6 +1487,7 @@ Step_Out_of_For_Loop:
         Next
 
         changesMade = True
+        SaveButton.Enabled = False
 
     End Sub
 
@@ -1557,6 +1560,12 @@ Step_Out_of_For_Loop:
         ' Runs backwards so the indexes of the selected rows not yet removed stay valid. Removed
         ' rows are not written to file 3, but their raw records still go to file 2.
         For PoolSettings.SelectedRowIndex = ResultsGrid.SelectedRows.Count - 1 To 0 Step -1
+            Dim removedIndex As Integer = ResultsGrid.SelectedRows(PoolSettings.SelectedRowIndex).Index
+            If results_from_PC IsNot Nothing AndAlso removedIndex < results_from_PC.Length Then
+                Dim keptResults As New System.Collections.Generic.List(Of PoolSettings.TestResults)(results_from_PC)
+                keptResults.RemoveAt(removedIndex)
+                results_from_PC = keptResults.ToArray()
+            End If
             ResultsGrid.Rows.Remove(ResultsGrid.SelectedRows(PoolSettings.SelectedRowIndex))
         Next
 

@@ -135,9 +135,12 @@ Partial Public Class PoolChemistryForm
                 ' margin width give 70.
                 myHeaderWidthCalculater =
                     Math.Floor(columnWidthTotalDistribution(j) / pageWidth * pageWidth * (myMargin.Width / pageWidth))
-                ' This is overwritten on every pass, so all header and data rows use the height
-                ' measured for the last column's header plus 28.
-                Me.nHeight = e.Graphics.MeasureString(DGV1.Columns(j).HeaderText, myTableHeaderFont, myHeaderWidthCalculater).Height + 28
+                ' All header and data rows use the height measured for the tallest column header
+                ' plus 28.
+                Dim headerHeight As Single = e.Graphics.MeasureString(DGV1.Columns(j).HeaderText, myTableHeaderFont, myHeaderWidthCalculater).Height + 28
+                If j = 0 OrElse headerHeight > Me.nHeight Then
+                    Me.nHeight = headerHeight
+                End If
 
                 oColumnLefts.Add(myCurrenLeft)
                 oColumnWidths.Add(myHeaderWidthCalculater)
@@ -154,22 +157,25 @@ Partial Public Class PoolChemistryForm
 
             ' If the next row would cross the bottom margin, the page ends here. pageHeight is
             ' left at this row, so the next page starts with it and redraws the header first.
-            If myCurrentTop + nHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
+            If myCurrentTop + 2 * nHeight > e.MarginBounds.Height + e.MarginBounds.Top Then
 
                 drawHeader = True
                 ' Next Page!
                 _lineHeight += 1
                 e.HasMorePages = True
+                MyMainHeaderFont.Dispose()
+                myTableHeaderFont.Dispose()
+                myDataGridFont.Dispose()
+                myDataSmallGridFont.Dispose()
                 Return
             End If
 
             If drawHeader = True Then
                 ' The title goes above the top margin, lifted by its own measured height plus 5,
                 ' so the table can start at MarginBounds.Top.
-                e.Graphics.DrawString(currentText, New Font(MyMainHeaderFont,
-                                                                    FontStyle.Bold), Brushes.Black, CType(e.MarginBounds.Left, Single),
+                e.Graphics.DrawString(currentText, MyMainHeaderFont, Brushes.Black, CType(e.MarginBounds.Left, Single),
                                            CType(e.MarginBounds.Top, Single) - e.Graphics.MeasureString(currentText,
-                                                                                                        New Font(MyMainHeaderFont, FontStyle.Bold), e.MarginBounds.Width).Height - 5)
+                                                                                                        MyMainHeaderFont, e.MarginBounds.Width).Height - 5)
 
                 myCurrentTop = e.MarginBounds.Top
                 '
@@ -180,15 +186,17 @@ Partial Public Class PoolChemistryForm
                     ' list indexes keep matching the grid column indexes.
                     If cell_header.Index <> 14 Then 'no width for length column
 
-                        e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray),
+                        e.Graphics.FillRectangle(Brushes.LightGray,
                                                   New Rectangle(CType(oColumnLefts(i), Integer), myCurrentTop, oColumnWidths(i), nHeight))
 
                         e.Graphics.DrawRectangle(Pens.Black,
                                                   New Rectangle(CType(oColumnLefts(i), Integer), myCurrentTop, oColumnWidths(i), nHeight))
 
-                        e.Graphics.DrawString(cell_header.HeaderText, myTableHeaderFont,
-                                              New SolidBrush(cell_header.InheritedStyle.ForeColor),
-                                              New RectangleF(CType(oColumnLefts(i), Single), myCurrentTop, oColumnWidths(i), nHeight), _centerFormat)
+                        Using headerBrush As New SolidBrush(cell_header.InheritedStyle.ForeColor)
+                            e.Graphics.DrawString(cell_header.HeaderText, myTableHeaderFont,
+                                                  headerBrush,
+                                                  New RectangleF(CType(oColumnLefts(i), Single), myCurrentTop, oColumnWidths(i), nHeight), _centerFormat)
+                        End Using
                     End If
                     i = i + 1
                 Next
@@ -209,17 +217,18 @@ Partial Public Class PoolChemistryForm
                         cell_mess.Value = ""
                     End If
 
+                    Dim cellBrush As New SolidBrush(cell_mess.InheritedStyle.ForeColor)
                     Select Case iRow
                         Case 0
                             e.Graphics.DrawString(cell_mess.Value.ToString,
                                                   myDataSmallGridFont,
-                                                  New SolidBrush(cell_mess.InheritedStyle.ForeColor),
+                                                  cellBrush,
                                                   New RectangleF(CType(oColumnLefts(iRow), Single), myCurrentTop, oColumnWidths(iRow), nHeight),
                                                   _centerFormat)
                         Case 1
                             e.Graphics.DrawString(cell_mess.Value.ToString,
                                                   myDataGridFont,
-                                                  New SolidBrush(cell_mess.InheritedStyle.ForeColor),
+                                                  cellBrush,
                                                   New RectangleF(CType(oColumnLefts(iRow), Single), myCurrentTop, oColumnWidths(iRow), nHeight),
                                                   _centerFormat)
                         ' leftStringFormat aligns Far, which puts these cells at the right edge in
@@ -228,10 +237,11 @@ Partial Public Class PoolChemistryForm
                         Case Else
                             e.Graphics.DrawString(cell_mess.Value.ToString,
                                                   myDataGridFont,
-                                                  New SolidBrush(cell_mess.InheritedStyle.ForeColor),
+                                                  cellBrush,
                                                   New RectangleF(CType(oColumnLefts(iRow), Single), myCurrentTop, oColumnWidths(iRow), nHeight),
                                                   leftStringFormat)
                     End Select
+                    cellBrush.Dispose()
 
                     ' Add vertical Lines of each cell data
                     e.Graphics.DrawRectangle(Pens.Black,
@@ -244,6 +254,10 @@ Partial Public Class PoolChemistryForm
             j = j + 1
         Loop
         e.HasMorePages = False
+        MyMainHeaderFont.Dispose()
+        myTableHeaderFont.Dispose()
+        myDataGridFont.Dispose()
+        myDataSmallGridFont.Dispose()
 
 
     End Sub

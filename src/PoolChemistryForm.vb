@@ -170,8 +170,9 @@ Partial Public Class PoolChemistryForm
                    ByVal intTemperatureMainUnit As Integer, _
                    ByVal intTemperatureMainValueScrollbar As Integer)
 
-        ' A value outside a slider's Minimum to Maximum throws here, and the empty Catch then
-        ' skips every remaining step without notice.
+        ' A converted temperature is held within the slider's range. Any other value outside a
+        ' slider's Minimum to Maximum throws here, and the empty Catch then skips every remaining
+        ' step without notice.
         Try
 
             'Scroll Temperature
@@ -183,14 +184,14 @@ Partial Public Class PoolChemistryForm
                     ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then 'farheinheit
                         ' Converts tenths to degrees, then to Fahrenheit: 250 becomes 25.0 °C,
                         ' which is 77 °F.
-                        hscTemp.Value = Utilities.CelsiusToFahrenheit(intTemperatureMainValueScrollbar / 10)
+                        hscTemp.Value = Math.Max(hscTemp.Minimum, Math.Min(hscTemp.Maximum, Utilities.CelsiusToFahrenheit(intTemperatureMainValueScrollbar / 10)))
                     End If
                 ElseIf intTemperatureMainUnit = 1 Then  'change only the slider to Fareinheit position
                     'change the position of the slider
                     If PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 2 Then 'celcius
                         ' Converts Fahrenheit to Celsius, then to tenths: 77 °F becomes 25 °C,
                         ' which is 250.
-                        hscTemp.Value = Utilities.FahrenheitToCelsius(intTemperatureMainValueScrollbar) * 10
+                        hscTemp.Value = Math.Max(hscTemp.Minimum, Math.Min(hscTemp.Maximum, Utilities.FahrenheitToCelsius(intTemperatureMainValueScrollbar) * 10))
                     ElseIf PoolSettings.SecondaryProfile.MainParameters.Temperature_Main = 1 Then 'Farehinheit
                         hscTemp.Value = intTemperatureMainValueScrollbar
                     End If
@@ -319,6 +320,9 @@ Partial Public Class PoolChemistryForm
 
                 lblSIvalue.Text = ""
                 ChangeColorFlag(AlertLevel.Gray)
+                lblInterpretation.Visible = False
+                lblInterpretation.BackColor = Nothing
+                lblInterpretation.Text = ""
                 lblClickForComment.Text = ""
                 lblClickForComment.Visible = False
                 Exit Sub

@@ -121,6 +121,7 @@ Public Class PrintOptionsDialog
             .Document = App.Forms.SaltChlorinationForm.PrintDocument1
         End With
         Dim UnitPage As Single = 1
+        Dim savedSettings As PageSettings = DirectCast(App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings.Clone(), PageSettings)
 
         Try
             With dlg.Document.DefaultPageSettings
@@ -164,6 +165,8 @@ Public Class PrintOptionsDialog
 
                     FilePut(6, PoolSettings.CurrentOptions, 1)
                 End With
+            Else
+                App.Forms.SaltChlorinationForm.PrintDocument1.DefaultPageSettings = savedSettings
             End If
         Catch ex As Exception
             Utilities.CloseOpenForms()
@@ -179,7 +182,9 @@ Public Class PrintOptionsDialog
         If Not PoolSettings.CurrentOptions.ShowFooter Then
             Dim myFont As New Font(PoolSettings.CurrentOptions.Footer, PoolSettings.CurrentOptions.FooterSize, FontStyle.Regular)
             With App.Forms.SaltChlorinationForm.FontDialog1
+                Dim oldFont As Font = .Font
                 .Font = myFont
+                If oldFont IsNot Control.DefaultFont Then oldFont.Dispose()
                 .ShowEffects = False
                 ' This caps the selectable point size at 20.
                 .MaxSize = 20
@@ -190,7 +195,9 @@ Public Class PrintOptionsDialog
         Else
             Dim myFont As New Font(PoolSettings.CurrentOptions.Footer, PoolSettings.CurrentOptions.FooterSize, FontStyle.Bold)
             With App.Forms.SaltChlorinationForm.FontDialog1
+                Dim oldFont As Font = .Font
                 .Font = myFont
+                If oldFont IsNot Control.DefaultFont Then oldFont.Dispose()
                 .ShowEffects = False
                 .MaxSize = 20
                 .AllowVerticalFonts = False
@@ -209,6 +216,8 @@ Public Class PrintOptionsDialog
                 sversion = App.Forms.SaltChlorinationForm.FontDialog1.Font.Size
                 myFontB = New Font(sVariable, sversion, FontStyle.Bold)
                 myFontR = New Font(sVariable, sversion, FontStyle.Regular)
+                myFontB.Dispose()
+                myFontR.Dispose()
 
                 PoolSettings.CurrentOptions.Footer = App.Forms.SaltChlorinationForm.FontDialog1.Font.Name
                 PoolSettings.CurrentOptions.FooterSize = App.Forms.SaltChlorinationForm.FontDialog1.Font.Size

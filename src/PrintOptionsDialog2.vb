@@ -134,6 +134,8 @@ Public Class PrintOptionsDialog2
                 fSize = App.Forms.AcidDemandForm.FontDialog1.Font.Size
                 fBold = New Font(fName, fSize, FontStyle.Bold)
                 fReg = New Font(fName, fSize, FontStyle.Regular)
+                fBold.Dispose()
+                fReg.Dispose()
                 ' Name, size and bold come from the chosen font and are saved at once, before
                 ' Apply or Cancel.
                 PoolSettings.CurrentOptions.Subtitle = App.Forms.AcidDemandForm.FontDialog1.Font.Name
@@ -218,6 +220,13 @@ Public Class PrintOptionsDialog2
                     PoolSettings.CurrentOptions.MinRows = .Margins.Right
                     PoolSettings.CurrentOptions.RowLimit = .Margins.Bottom
                     FilePut(6, PoolSettings.CurrentOptions, 1) 'aktueller Datensatz (Record 1)
+                End With
+            Else
+                With App.Forms.AcidDemandForm.PrintDocument1.DefaultPageSettings.Margins
+                    .Top = CInt(PoolSettings.CurrentOptions.PrefixWidth)
+                    .Left = CInt(PoolSettings.CurrentOptions.MaxRows)
+                    .Right = CInt(PoolSettings.CurrentOptions.MinRows)
+                    .Bottom = CInt(PoolSettings.CurrentOptions.RowLimit)
                 End With
             End If
         Catch ex As Exception

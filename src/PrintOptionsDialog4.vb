@@ -136,6 +136,10 @@ Partial Public Class PrintOptionsDialog4
 
         Dim sngToCM As Single = 1
 
+        Dim savedPageSettings As System.Drawing.Printing.PageSettings = _
+            DirectCast(My.Forms.MainForm4.PageDocument.DefaultPageSettings.Clone(), System.Drawing.Printing.PageSettings)
+        Dim strSavedPrinterName As String = My.Forms.MainForm4.PageDocument.DefaultPageSettings.PrinterSettings.PrinterName
+
         Try
             With PageSetupDialog1.Document.DefaultPageSettings
 
@@ -190,6 +194,9 @@ Partial Public Class PrintOptionsDialog4
                     FilePut(6, PoolSettings.CurrentOptions, 1)
 
                 End With
+            Else
+                My.Forms.MainForm4.PageDocument.DefaultPageSettings = savedPageSettings
+                My.Forms.MainForm4.PageDocument.DefaultPageSettings.PrinterSettings.PrinterName = strSavedPrinterName
             End If
 
         Catch ex As Exception
@@ -249,6 +256,9 @@ Partial Public Class PrintOptionsDialog4
                 fntFontXXXTableHeader = New Font(strFontName, _
                 sngFontSize, _
                 FontStyle.Regular)
+
+                fntFontXXXTableHeaderBold.Dispose()
+                fntFontXXXTableHeader.Dispose()
 
                 PoolSettings.CurrentOptions.Reference = My.Forms.MainForm4.FontChooser.Font.Name
                 ' The Single size is rounded to an Integer. For example, 10.5 becomes 10.

@@ -275,11 +275,11 @@ Public Class ProductSelectionForm
             OkButton.Top = CategoryList1.Top + 50
             CancelButton.Top = CategoryList2.Top + 50
             Me.Height = CancelButton.Top + 60
-        ElseIf selectionCount <= 4 Then
+        ElseIf selectionCount >= 3 AndAlso selectionCount <= 4 Then
             OkButton.Top = CategoryList3.Top + 50
             CancelButton.Top = CategoryList4.Top + 50
             Me.Height = CancelButton.Top + 60
-        ElseIf selectionCount <= 6 Then
+        ElseIf selectionCount >= 5 AndAlso selectionCount <= 6 Then
             OkButton.Top = CategoryList5.Top + 50
             CancelButton.Top = CategoryList6.Top + 50
             Me.Height = CancelButton.Top + 60

@@ -178,6 +178,7 @@ Public Class SaltChlorinationForm
             Dim result As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M022"), Utilities.GetLocalizedString("M246"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If System.Windows.Forms.DialogResult.Yes = result Then
                 SaveSaltChlorinationData()
+                If Me.booSaveSWC Then e.Cancel = True
             ElseIf result = System.Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -593,12 +594,13 @@ Public Class SaltChlorinationForm
             Dim x As String = Application.StartupPath & "\" & PoolSettings.ResourceName18
             Dim y As String = Application.StartupPath & "\" & PoolSettings.ResourceName28
             Rename(x, y)
+            Dim intPreviousCount As Integer = PoolSettings.CurrentCounters.DoseCount15
             Try
                 ' DGVInsert reads these records with FileGet on channel 12, so the record length
                 ' has to stay 150.
                 FileOpen(12, x, OpenMode.Random, , , 150)
-                ' Record numbers are the row index + 1. NrOfElements ends as the last record
-                ' number written, or 0 for an empty grid.
+                ' Record numbers are the row index + 1. DoseCount15 ends as the last record
+                ' number written, or 0 for an empty grid; a failed write puts the old count back.
                 PoolSettings.CurrentCounters.DoseCount15 = 0
                 PoolSettings.SettingEntry.Value = 0
                 For i = 0 To Grid.Rows.Count - 1
@@ -615,6 +617,7 @@ Public Class SaltChlorinationForm
                 ' The backup is deleted only after every record has been written.
                 Kill(y)
             Catch ex As Exception
+                PoolSettings.CurrentCounters.DoseCount15 = intPreviousCount
                 FileClose(12)
                 Kill(x)
                 Rename(y, x)
@@ -651,6 +654,10 @@ Public Class SaltChlorinationForm
         btnDisplay.Focus()
         If Me.booSaveSWC Then
             SaveSaltChlorinationData()
+            If Me.booSaveSWC Then
+                Grid.Focus()
+                Exit Sub
+            End If
             Me.lblSaveStatus.Text = "  " & Utilities.GetLocalizedString("T1225") & "  "
             lblSaveStatus.Left = (Me.Width - lblSaveStatus.Width)
             lblSaveStatus.Visible = True

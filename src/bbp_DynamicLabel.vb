@@ -79,9 +79,9 @@ Public Class LabelCollection
         ' An empty collection is left as is.
         If Me.Count > 0 Then
 
-            ' The control is taken off the form before the list entry is dropped, while Item(Count
+            ' The control is taken off its parent before the list entry is dropped, while Item(Count
             ' - 1) still finds it.
-            ParentForm.Controls.Remove(Item(Me.Count - 1))
+            If Item(Me.Count - 1).Parent IsNot Nothing Then Item(Me.Count - 1).Parent.Controls.Remove(Item(Me.Count - 1))
             Me.List.RemoveAt(Me.Count - 1)
 
         End If
@@ -189,7 +189,8 @@ Public Class TextBoxCollection
 
         If Me.Count > 0 Then
 
-            ParentForm.Controls.Remove(Item(Me.Count - 1))
+            RemoveHandler Item(Me.Count - 1).TextChanged, AddressOf Me.MarkChanged
+            If Item(Me.Count - 1).Parent IsNot Nothing Then Item(Me.Count - 1).Parent.Controls.Remove(Item(Me.Count - 1))
             Me.List.RemoveAt(Me.Count - 1)
 
         End If

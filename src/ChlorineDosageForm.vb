@@ -1474,10 +1474,10 @@ Public Class ChlorineDosageForm
             printRest_font = New Drawing.Font(PoolSettings.CurrentOptions.Suffix, PoolSettings.CurrentOptions.SuffixSize, Drawing.FontStyle.Bold)
         End If
 
-        With ReportDocument.DefaultPageSettings
+        With CType(ReportDocument.DefaultPageSettings.Clone(), System.Drawing.Printing.PageSettings)
             If .Landscape = False Then
-                ' Writes the body start into DefaultPageSettings, so the page rectangle below
-                ' begins under the header.
+                ' Writes the body start into a copy of DefaultPageSettings, so the page rectangle
+                ' below begins under the header and the document keeps its own top margin.
                 .Margins.Top = intYPosition
                 intPaperHeight = .PaperSize.Height - .Margins.Top - .Margins.Bottom
                 intPaperWidth = .PaperSize.Width - .Margins.Left - .Margins.Right

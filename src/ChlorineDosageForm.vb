@@ -1013,6 +1013,8 @@ Public Class ChlorineDosageForm
                 'Save edited record to disk
                 FilePut(10, PoolSettings.DefaultPackage, RowToEdit + 1)
             Catch ex As Exception
+                Utilities.CloseOpenForms()
+                MessageBox.Show(ex.Message, Utilities.GetLocalizedString("T0403"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             'Update datagrid view
             LoadProductGrid()

@@ -421,6 +421,8 @@ Partial Public Class MainForm4
 
                 headerFont.Dispose()
                 highlightBrush.Dispose()
+                centerFormat.Dispose()
+                lineFormat.Dispose()
 
             End If
 

@@ -202,6 +202,34 @@ Public Class ProductTests
         Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount16)
     End Sub
 
+    <Fact>
+    Public Sub PhosphateSingleDoseWarnsOfALowLevelAndEndsWithItsClosingText()
+        TestHost.FreshStart()
+        TestHost.OpenMdi()
+        OpenFromWindowMenu(3)
+        Dim calculator As MainForm4 = My.Forms.MainForm4
+
+        ' A single-dose product (no maximum): 10 ml per m3.
+        calculator.SaveToolButton.PerformClick()
+        calculator.TitleTextBox.Text = "PhosOnce"
+        calculator.AuthorTextBox.Text = "10"
+        calculator.SourceComboBox.SelectedIndex = 0
+        calculator.NotesTextBox.Text = "1"
+        calculator.CopiesComboBox.SelectedItem = PoolSettings.ChemicalFormulas(2)
+        calculator.SingleRadioButton.Checked = True
+        calculator.PrinterComboBox.SelectedIndex = 1
+        calculator.FormatComboBox.SelectedIndex = 0
+        calculator.PrintToolButton.PerformClick()
+
+        ' A level of 50 (up to 100) gets the low-level warning; answered Yes, the dose ends with its closing text.
+        calculator.PagesGrid.Rows(0).Selected = True
+        calculator.CountTextBox.Text = CStr(Utilities.ConvertVolumeUnits(50, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main))
+        calculator.PageRangeTextBox.Text = "50"
+        Dim texts As List(Of String) = TestHost.Answering({DialogResult.Yes}, Sub() calculator.ApplyButton.PerformClick())
+        Assert.StartsWith("M321", texts.Single())
+        Assert.EndsWith(vbCrLf & "T1257", calculator.HeaderTextBox.Text)
+    End Sub
+
     ''' <summary>Shows a print-options dialog, turns its header box over and applies (answering No to M184).</summary>
     Private Shared Sub ApplyToggled(header As CheckBox, apply As Button)
         header.FindForm().Show()

@@ -255,6 +255,13 @@ Public Class PrintOptionsDialog3
                     'Save the settings to file
                     FilePut(6, PoolSettings.CurrentOptions, 1)
                 End With
+            Else
+                With ChlorineDosageForm.ReportDocument.DefaultPageSettings.Margins
+                    .Top = PoolSettings.CurrentOptions.RemarksWidth
+                    .Left = PoolSettings.CurrentOptions.RemarksRows
+                    .Right = PoolSettings.CurrentOptions.RemarksIndent
+                    .Bottom = PoolSettings.CurrentOptions.RemarksSpacing
+                End With
             End If
         Catch ex2
             Call Utilities.CloseOpenForms()

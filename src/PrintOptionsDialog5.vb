@@ -462,6 +462,11 @@ Partial Public Class PrintOptionsDialog5
                     FilePut(6, PoolSettings.CurrentOptions, 1)
 
                 End With
+            Else
+                Document.DefaultPageSettings.Margins.Top = PoolSettings.CurrentOptions.LegendWidth
+                Document.DefaultPageSettings.Margins.Left = PoolSettings.CurrentOptions.LegendRows
+                Document.DefaultPageSettings.Margins.Right = PoolSettings.CurrentOptions.LegendIndent
+                Document.DefaultPageSettings.Margins.Bottom = PoolSettings.CurrentOptions.LegendSpacing
             End If
         Catch ex As Exception
             Utilities.CloseOpenForms()

@@ -255,4 +255,31 @@ Public Class ProductTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub CancelledPageSetupLeavesEachReportsMargins()
+        TestHost.FreshStart()
+        TestHost.OpenMdi()
+        For entry As Integer = 0 To 3 : OpenFromWindowMenu(entry) : Next
+
+        ' Outside en-US each dialog hands the page setup its stored margins x 2.54; Cancel keeps the report's own.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            For Each setup As Tuple(Of ToolStripButton, Printing.PrintDocument) In {
+                    Tuple.Create(My.Forms.PrintOptionsDialog.PageSetupButton, My.Forms.SaltChlorinationForm.PrintDocument1),
+                    Tuple.Create(My.Forms.PrintOptionsDialog2.PageSetupToolButton, My.Forms.AcidDemandForm.PrintDocument1),
+                    Tuple.Create(My.Forms.PrintOptionsDialog3.PageSetupButton, My.Forms.ChlorineDosageForm.ReportDocument),
+                    Tuple.Create(My.Forms.PrintOptionsDialog4.PageSetupButton, My.Forms.MainForm4.PageDocument),
+                    Tuple.Create(My.Forms.PrintOptionsDialog5.PageSetupButton, My.Forms.PrintOptionsDialog5.Document),
+                    Tuple.Create(My.Forms.CustomerPrintOptionsDialog.PageSetupButton, My.Forms.CustomerPrintOptionsDialog.CustomerPrintDocument)}
+                setup.Item1.Owner.FindForm().Show()
+                Dim before As Object = setup.Item2.DefaultPageSettings.Margins.Clone()
+                TestHost.Answering({DialogResult.Cancel}, Sub() setup.Item1.PerformClick())
+                Assert.Equal(before, setup.Item2.DefaultPageSettings.Margins)
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
 End Class

@@ -113,6 +113,7 @@ Partial Public Class DosingForm
         For rowIndex = 1 To 12
             lineBrushes(rowIndex) = Brushes.Black
         Next
+        rowIndex = 0
 
         ' HeaderColor holds an ARGB value. The brush replaces black only for the letterhead lines
         ' chosen in HighlightItems, and only when UseHeaderColor is set.
@@ -388,7 +389,7 @@ Partial Public Class DosingForm
                     ' stay below the paper height minus the top and bottom margins. A failing
                     ' block sets HasMorePages and jumps to PageDone, so nothing after it is drawn
                     ' on this page.
-                    If yPos + customerHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + customerHeight < printHeight Then
                         ' Mid starts at minimumDose + 1 and takes charsFitted characters, so only
                         ' the part MeasureString reported as fitting is drawn. minimumDose is set
                         ' back to 0 after every block drawn, so the next block again starts at its
@@ -409,7 +410,7 @@ Partial Public Class DosingForm
                 poolArea = New RectangleF(poolBoxLeft + 3, yPos + 20, boxWidth - 3, remainingHeight)
 
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + poolHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + poolHeight < printHeight Then
                         e.Graphics.DrawString(Mid(poolText, minimumDose + 1, boxCharsFitted), boxFont, Brushes.Black, poolArea, boxFormat)
                         e.HasMorePages = False
                         minimumDose = 0
@@ -563,7 +564,7 @@ Partial Public Class DosingForm
                 valuesArea = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
 
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), valuesFont, textBrush, valuesArea, labelFormat)
                         e.HasMorePages = False
                         minimumDose = 0
@@ -588,7 +589,7 @@ Partial Public Class DosingForm
                 rightValuesArea = New RectangleF(leftMargin + printWidth / 2, yPos, printWidth / 2, remainingHeight)
 
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), valuesFont, textBrush, rightValuesArea, labelFormat)
                         e.HasMorePages = False
                         minimumDose = 0
@@ -618,7 +619,7 @@ Partial Public Class DosingForm
                 valuesArea = New RectangleF(leftMargin + labelWidth, yPos, valueWidth + 70, remainingHeight)
 
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), valuesFont, textBrush, valuesArea, valueFormat)
                         ' valueLines counts the lines the values actually wrapped to. More than
                         ' the 7 label rows means a value ran past its label, and the notice stored
@@ -646,7 +647,7 @@ Partial Public Class DosingForm
                 valuesArea = New RectangleF(leftMargin + labelWidth + printWidth / 2, yPos, valueWidth + 70, remainingHeight)
 
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), valuesFont, textBrush, valuesArea, valueFormat)
                         yPos = yPos + valuesFont.Height * (linesFilled - 1)
                         e.HasMorePages = False
@@ -691,7 +692,7 @@ Partial Public Class DosingForm
             correctionArea = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
 
             With MainPrintDocument.DefaultPageSettings
-                If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                If yPos + blockHeight < printHeight Then
                     e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), correctionFont, textBrush, correctionArea, leftFormat)
                     yPos = yPos + correctionFont.Height * linesFilled
                     lastSearchText = ""
@@ -737,7 +738,7 @@ Partial Public Class DosingForm
                             blockHeight = productFont.Height * (linesFilled + 1)
                             textAreas(1) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                             With MainPrintDocument.DefaultPageSettings
-                                If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If yPos + blockHeight < printHeight Then
                                     e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), productFont, textBrush, textAreas(1), leftFormat)
                                     yPos = yPos + productFont.Height * linesFilled
                                     e.HasMorePages = False
@@ -757,7 +758,7 @@ Partial Public Class DosingForm
                             blockHeight = brandFont.Height * (linesFilled + 1)
                             textAreas(2) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                             With MainPrintDocument.DefaultPageSettings
-                                If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If yPos + blockHeight < printHeight Then
                                     e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), brandFont, textBrush, textAreas(2), leftFormat)
                                     yPos = yPos + brandFont.Height * linesFilled
                                     e.HasMorePages = False
@@ -777,7 +778,7 @@ Partial Public Class DosingForm
                             blockHeight = detailFont.Height * (linesFilled + 1)
                             textAreas(3) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                             With MainPrintDocument.DefaultPageSettings
-                                If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If yPos + blockHeight < printHeight Then
                                     e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), detailFont, textBrush, textAreas(3), leftFormat)
                                     yPos = yPos + detailFont.Height * linesFilled
                                     e.HasMorePages = False
@@ -835,7 +836,7 @@ Partial Public Class DosingForm
                             blockHeight = detailFont.Height * (linesFilled + 1)
                             textAreas(4) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                             With MainPrintDocument.DefaultPageSettings
-                                If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                If yPos + blockHeight < printHeight Then
                                     e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), detailFont, textBrush, textAreas(4), leftFormat)
                                     yPos = yPos + detailFont.Height * linesFilled
                                     e.HasMorePages = False
@@ -861,7 +862,7 @@ Partial Public Class DosingForm
                                 blockHeight = detailFont.Height * (linesFilled + 1)
                                 textAreas(5) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                                 With MainPrintDocument.DefaultPageSettings
-                                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                    If yPos + blockHeight < printHeight Then
                                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), detailFont, textBrush, textAreas(5), leftFormat)
                                         yPos = yPos + detailFont.Height * linesFilled
                                         e.HasMorePages = False
@@ -919,7 +920,7 @@ Partial Public Class DosingForm
                                 blockHeight = detailFont.Height * (linesFilled + 1)
                                 textAreas(6) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                                 With MainPrintDocument.DefaultPageSettings
-                                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                                    If yPos + blockHeight < printHeight Then
                                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), detailFont, textBrush, textAreas(6), leftFormat)
                                         yPos = yPos + detailFont.Height * linesFilled
                                         e.HasMorePages = False
@@ -981,7 +982,7 @@ Partial Public Class DosingForm
                 blockHeight = noticeTitleFont.Height * (linesFilled + 1)
                 textAreas(7) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(noticeTitle, minimumDose + 1, charsFitted), noticeTitleFont, textBrush, textAreas(7), leftFormat)
                         yPos = yPos + noticeTitleFont.Height * 1
                         e.HasMorePages = False
@@ -998,7 +999,7 @@ Partial Public Class DosingForm
                 blockHeight = noticeFont.Height * (linesFilled + 1)
                 textAreas(8) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
                 With MainPrintDocument.DefaultPageSettings
-                    If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                    If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), noticeFont, textBrush, textAreas(8), leftFormat)
                         yPos = yPos + noticeFont.Height * linesFilled
                         e.HasMorePages = False
@@ -1028,7 +1029,7 @@ Partial Public Class DosingForm
             blockHeight = noticeFont.Height * (linesFilled + 1)
             textAreas(9) = New RectangleF(leftMargin, yPos, printWidth, remainingHeight)
             With MainPrintDocument.DefaultPageSettings
-                If yPos + blockHeight < .PaperSize.Height - .Margins.Top - .Margins.Bottom Then
+                If yPos + blockHeight < printHeight Then
                     e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), noticeFont, textBrush, textAreas(9), leftFormat)
                     yPos = yPos + noticeFont.Height * linesFilled
                     e.HasMorePages = False
@@ -1045,8 +1046,8 @@ PageDone:
         ' Saves the resume point for the next page. After an overflow in the product loop,
         ' rowIndex and itemIndex name the section that did not fit, so the next page starts with
         ' it. When both loops run to the end, For leaves rowIndex at rowCount + 1 and itemIndex at
-        ' 7. A jump taken before the product loop passes on whatever earlier use left in these
-        ' variables, such as 13 from the brush loop.
+        ' 7. A jump taken before the product loop passes on 0, or 1 once the correction block has
+        ' run, so the next page starts with the first product.
         CurrentPage = rowIndex
         FirstPage = itemIndex
 
@@ -1083,6 +1084,10 @@ PageDone:
         End If
 
         App.Forms.MainForm3.Refresh()
+
+        DisposePageResources(headerFont, italicHeaderFont, normalHeaderFont, boldHeaderFont, dateFont, boxFont, valuesFont, _
+                             correctionFont, productFont, brandFont, detailFont, noticeTitleFont, noticeFont, pageNumberFont, _
+                             footerFont, boxPen, accentBrush)
 
     End Sub
 

@@ -136,6 +136,25 @@ Public Class DosingTests
     End Sub
 
     <Fact>
+    Public Sub PlanWhoseWaterValuesFillThePagePrintsItsProductsAfterThem()
+        ' At 48 points the water values fill the first page; the four products follow on the next ones.
+        Dim plan As DosingForm = ManualPlan(48)
+        Assert.Equal("1 / 5", plan.LabelRight.Text)
+        TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick())
+        Assert.Equal(5L, PoolSettings.LastSaveTicks)
+    End Sub
+
+    <Fact>
+    Public Sub LandscapePrintEndsItsPagesAtTheShortSide()
+        ' The plan fills one upright page; printed on its side it takes two.
+        Dim plan As DosingForm = ManualPlan()
+        Assert.Equal("1 / 1", plan.LabelRight.Text)
+        plan.PrintSetupDialog.PrinterSettings.DefaultPageSettings.Landscape = True
+        TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick())
+        Assert.Equal(2L, PoolSettings.LastSaveTicks)
+    End Sub
+
+    <Fact>
     Public Sub HelpAndWarningPanelsOpenAndClose()
         Dim plan As DosingForm = ManualPlan()
         Dim click As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)

@@ -69,6 +69,20 @@ Public Class WaterBalanceTests
     End Sub
 
     <Fact>
+    Public Sub UnreadableReadingLeavesNoVerdictBesideTheGrayFlag()
+        TestHost.FreshStart()
+        Dim wb As PoolChemistryForm = OpenWaterBalance()
+        SetReadings(wb, 680, 260, 50, 100)
+        Assert.True(wb.lblInterpretation.Visible)
+
+        ' Ten digits of TDS are more than a whole number holds: no index, and no verdict either.
+        wb.txtTDS.Text = "9999999999"
+        Assert.True(wb.FlagGray.Visible)
+        Assert.False(wb.lblInterpretation.Visible)
+        TestHost.CloseAll()
+    End Sub
+
+    <Fact>
     Public Sub StoredSeriesListsItsIndexAndLoadsIntoTheInputs()
         TestHost.FreshStart()
         Dim series As New PoolSettings.TestResults With {.Sample = 101, .TestedOn = #5/6/2024 10:30:00 AM#}

@@ -144,6 +144,21 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub SaltChlorinationKeepsAnEditThatTheSaveRefuses()
+        TestHost.FreshStart()
+        OpenFromMdi(TestHost.OpenMdi(), 2)
+        Dim f As SaltChlorinationForm = My.Forms.SaltChlorinationForm
+        f.tsbAdd.PerformClick()
+        EditCell(f.Grid, 0, 0, "Salt A")   ' no type, no salt: the save refuses
+
+        TestHost.Answering({}, Sub() f.tsbSave.PerformClick())
+        Assert.False(f.lblSaveStatus.Visible)
+        TestHost.Answering({DialogResult.Yes}, Sub() f.Close())
+        Assert.False(f.IsDisposed)
+        Assert.Equal("Salt A", f.Grid(0, 0).Value)
+    End Sub
+
+    <Fact>
     Public Sub CalculatorsShowThePoolOfTheCustomerJustSaved()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()
@@ -211,5 +226,58 @@ Public Class CalculatorTests
         FileGet(3, series, 2)
         FileClose()
         Assert.Equal(New Object() {101, "7.50"}, New Object() {series.Sample, series.Values.pH})
+    End Sub
+
+    ''' <summary>Gives a dump to the photometer window's parser, answering its messages, and returns the window.</summary>
+    Private Shared Function Download(dump As String) As PhotometerForm
+        Dim f As PhotometerForm = OpenPhotometer(My.Forms.MainForm3)
+        f.ReconnectTimer.Enabled = False
+        Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(PhotometerForm).GetField("RECEIVE_DATA", hidden).SetValue(f, "MEMORY" & vbCrLf & vbLf & dump)
+        TestHost.Answering({}, Sub() GetType(PhotometerForm).GetMethod("analyze_data_and_save", hidden).Invoke(f, Nothing))
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PhotometerTakesALoneChlorineValueAsFree()
+        TestHost.FreshStart()
+        TestHost.SaveCustomerWithPool("60")
+        Dim f As PhotometerForm = Download(DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l"))
+        Assert.Equal(New Object() {1, "0.45", Nothing}, New Object() {f.ResultsGrid.RowCount, f.ResultsGrid(4, 0).Value, f.ResultsGrid(5, 0).Value})
+    End Sub
+
+    <Fact>
+    Public Sub PhotometerTakesALoneChlorineValueMarkedTotAsTotal()
+        TestHost.FreshStart()
+        TestHost.SaveCustomerWithPool("60")
+        Dim f As PhotometerForm = Download(DumpRecord("101", "24-05-01 10:00", "  0.60 mg/l tot"))
+        Assert.Equal(New Object() {1, Nothing, "0.60"}, New Object() {f.ResultsGrid.RowCount, f.ResultsGrid(4, 0).Value, f.ResultsGrid(5, 0).Value})
+    End Sub
+
+    <Fact>
+    Public Sub PhotometerDumpEndingWithoutSeparatorAddsNoRecordTwice()
+        TestHost.FreshStart()
+        TestHost.SaveCustomerWithPool("60")
+        Dim last As String = DumpRecord("330", "24-05-01 14:00", "  7.50 pH")
+        Dim f As PhotometerForm = Download(DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l", "--", "  0.60 mg/l") & last.Substring(0, last.Length - 6))
+        f.SaveButton.PerformClick()
+        Assert.Equal({2L, 2L}, {PoolSettings.CurrentCounters.DoseCount03, PoolSettings.CurrentCounters.DoseCount04})
+    End Sub
+
+    <Fact>
+    Public Sub PhotometerSavesARemainingSeriesWithoutTheValuesOfADeletedOne()
+        TestHost.FreshStart()
+        TestHost.SaveCustomerWithPool("60")
+        Dim f As PhotometerForm = Download(DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l", "--", "  0.60 mg/l") &
+            DumpRecord("330", "24-05-01 10:04", "  7.20 pH") & DumpRecord("330", "24-05-01 14:00", "  7.50 pH"))
+        f.ResultsGrid.Rows(0).Selected = True
+        TestHost.Answering({DialogResult.Yes}, Sub() f.DeleteButton.PerformClick())
+        f.SaveButton.PerformClick()
+        TestHost.CloseAll()
+        Dim series As New PoolSettings.TestResults
+        FileOpen(3, Application.StartupPath & "\" & PoolSettings.ResourceName04, OpenMode.Random, , , 210)
+        FileGet(3, series, 1)
+        FileClose()
+        Assert.Equal(New Object() {Nothing, "7.50", #5/1/2024 2:00:00 PM#}, New Object() {series.Values.Free_Cl, series.Values.pH, series.Values.pH_DateT})
     End Sub
 End Class

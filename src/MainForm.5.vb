@@ -262,9 +262,9 @@ Partial Public Class MainForm
 
                         Try
 
-                            ' Replace removes every "Del" in the whole path, case-sensitive, not
-                            ' only a marker at the end.
-                            File_Entrance = DeletedFilePaths(Index).Replace("Del", "")
+                            ' Replace removes every "Del" in the file name, case-sensitive, not
+                            ' in the folders above it.
+                            File_Entrance = IO.Path.Combine(IO.Path.GetDirectoryName(DeletedFilePaths(Index)), IO.Path.GetFileName(DeletedFilePaths(Index)).Replace("Del", ""))
 
                             Rename(DeletedFilePaths(Index), File_Entrance)
 

@@ -162,6 +162,16 @@ Public Class CustomerTests
     End Sub
 
     <Fact>
+    Public Sub AVolumeJustBelowTheFirstSliderRangeIsKept()
+        w.FourthTextBox.Text = "4.6"
+        Dim thrown = Record.Exception(Sub() GetType(MainForm).GetMethod("ApplyAmountToGroups", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {w.FourthTextBox, EventArgs.Empty}))
+        Dim shown = w.FourthTextBox.Text
+        TestHost.Answering({DialogResult.No}, Sub() w.Close())
+        Assert.Null(thrown)
+        Assert.Equal("4.60", shown)
+    End Sub
+
+    <Fact>
     Public Sub AddsAndRemovesPools()
         Click(w.NextButton)
         Assert.Equal(1, w.SecondNumericUpDown2.Maximum)

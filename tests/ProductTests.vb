@@ -202,6 +202,34 @@ Public Class ProductTests
         Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount16)
     End Sub
 
+    <Fact>
+    Public Sub PhosphateSingleDoseWarnsOfALowLevelAndEndsWithItsClosingText()
+        TestHost.FreshStart()
+        TestHost.OpenMdi()
+        OpenFromWindowMenu(3)
+        Dim calculator As MainForm4 = My.Forms.MainForm4
+
+        ' A single-dose product (no maximum): 10 ml per m3.
+        calculator.SaveToolButton.PerformClick()
+        calculator.TitleTextBox.Text = "PhosOnce"
+        calculator.AuthorTextBox.Text = "10"
+        calculator.SourceComboBox.SelectedIndex = 0
+        calculator.NotesTextBox.Text = "1"
+        calculator.CopiesComboBox.SelectedItem = PoolSettings.ChemicalFormulas(2)
+        calculator.SingleRadioButton.Checked = True
+        calculator.PrinterComboBox.SelectedIndex = 1
+        calculator.FormatComboBox.SelectedIndex = 0
+        calculator.PrintToolButton.PerformClick()
+
+        ' A level of 50 (up to 100) gets the low-level warning; answered Yes, the dose ends with its closing text.
+        calculator.PagesGrid.Rows(0).Selected = True
+        calculator.CountTextBox.Text = CStr(Utilities.ConvertVolumeUnits(50, 2, PoolSettings.SecondaryProfile.MainParameters.Volume_Main))
+        calculator.PageRangeTextBox.Text = "50"
+        Dim texts As List(Of String) = TestHost.Answering({DialogResult.Yes}, Sub() calculator.ApplyButton.PerformClick())
+        Assert.StartsWith("M321", texts.Single())
+        Assert.EndsWith(vbCrLf & "T1257", calculator.HeaderTextBox.Text)
+    End Sub
+
     ''' <summary>Shows a print-options dialog, turns its header box over and applies (answering No to M184).</summary>
     Private Shared Sub ApplyToggled(header As CheckBox, apply As Button)
         header.FindForm().Show()
@@ -225,6 +253,33 @@ Public Class ProductTests
         With PoolSettings.CurrentOptions
             Assert.Equal({True, True, True, True, False}, {.ShowSummary, .ShowRegister, .ShowRowNumbers, .ShowVersion, .ShowIndex})
         End With
+    End Sub
+
+    <Fact>
+    Public Sub CancelledPageSetupLeavesEachReportsMargins()
+        TestHost.FreshStart()
+        TestHost.OpenMdi()
+        For entry As Integer = 0 To 3 : OpenFromWindowMenu(entry) : Next
+
+        ' Outside en-US each dialog hands the page setup its stored margins x 2.54; Cancel keeps the report's own.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            For Each setup As Tuple(Of ToolStripButton, Printing.PrintDocument) In {
+                    Tuple.Create(My.Forms.PrintOptionsDialog.PageSetupButton, My.Forms.SaltChlorinationForm.PrintDocument1),
+                    Tuple.Create(My.Forms.PrintOptionsDialog2.PageSetupToolButton, My.Forms.AcidDemandForm.PrintDocument1),
+                    Tuple.Create(My.Forms.PrintOptionsDialog3.PageSetupButton, My.Forms.ChlorineDosageForm.ReportDocument),
+                    Tuple.Create(My.Forms.PrintOptionsDialog4.PageSetupButton, My.Forms.MainForm4.PageDocument),
+                    Tuple.Create(My.Forms.PrintOptionsDialog5.PageSetupButton, My.Forms.PrintOptionsDialog5.Document),
+                    Tuple.Create(My.Forms.CustomerPrintOptionsDialog.PageSetupButton, My.Forms.CustomerPrintOptionsDialog.CustomerPrintDocument)}
+                setup.Item1.Owner.FindForm().Show()
+                Dim before As Object = setup.Item2.DefaultPageSettings.Margins.Clone()
+                TestHost.Answering({DialogResult.Cancel}, Sub() setup.Item1.PerformClick())
+                Assert.Equal(before, setup.Item2.DefaultPageSettings.Margins)
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
 End Class

@@ -97,12 +97,12 @@ Partial Public Class MainForm
             readStream = New FileStream(Application.StartupPath & "\" & PoolSettings.ResourceName20, FileMode.Open, FileAccess.Read)
             reader = New StreamReader(readStream)
             reader.BaseStream.Seek(0, SeekOrigin.Begin)
-            PoolSettings.ErrorCode = reader.ReadLine()
+            PoolSettings.LastBrandIndex = reader.ReadLine()
             ' The first line of the brand file holds the highest index, not the count. For
             ' example, "3" is followed by four brand lines, indices 0 to 3. The loop counter is
             ' the shared PoolSettings.SelectedRowIndex, so after the loop it holds that index plus
             ' one.
-            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
+            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.LastBrandIndex
                 ' ReDim Preserve grows the array by one slot per line and keeps the earlier
                 ' entries.
                 ReDim Preserve PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex)
@@ -120,14 +120,14 @@ Partial Public Class MainForm
             ' This is reached on any failure, including a missing file. Four defaults are built
             ' with 3 as the highest index. Index 0 is the parenthesized entry that later becomes
             ' the selected customer's default brand.
-            PoolSettings.ErrorCode = 3
-            ReDim PoolSettings.ChemicalBrands(PoolSettings.ErrorCode)
+            PoolSettings.LastBrandIndex = 3
+            ReDim PoolSettings.ChemicalBrands(PoolSettings.LastBrandIndex)
             PoolSettings.ChemicalBrands(0) = "(" & Utilities.GetLocalizedString("X013") & ")"
             PoolSettings.ChemicalBrands(1) = Utilities.GetLocalizedString("X021")
             PoolSettings.ChemicalBrands(2) = Utilities.GetLocalizedString("X022")
             PoolSettings.ChemicalBrands(3) = Utilities.GetLocalizedString("X023")
             SelectionComboBox.Items.Clear()
-            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
+            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.LastBrandIndex
                 SelectionComboBox.Items.Add(PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex))
             Next
             SelectionComboBox.SelectedIndex = 0
@@ -138,8 +138,8 @@ Partial Public Class MainForm
                 writeStream = New FileStream(Application.StartupPath & "\" & PoolSettings.ResourceName20, FileMode.Create, FileAccess.Write)
                 writer = New StreamWriter(writeStream)
 
-                writer.WriteLine(PoolSettings.ErrorCode)
-                For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
+                writer.WriteLine(PoolSettings.LastBrandIndex)
+                For PoolSettings.SelectedRowIndex = 0 To PoolSettings.LastBrandIndex
                     writer.WriteLine(PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex))
                 Next
 

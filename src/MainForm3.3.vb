@@ -1510,9 +1510,9 @@ Partial Public Class MainForm3
             Dim reader As System.IO.StreamReader
             reader = New System.IO.StreamReader(readStream)
             reader.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
-            PoolSettings.ErrorCode = CInt(reader.ReadLine())
+            PoolSettings.LastBrandIndex = CInt(reader.ReadLine())
 
-            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
+            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.LastBrandIndex
                 ReDim Preserve PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex)
                 PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex) = reader.ReadLine()
             Next
@@ -1521,12 +1521,12 @@ Partial Public Class MainForm3
                                 System.IO.FileAccess.Write)
             Dim writer As System.IO.StreamWriter
             writer = New System.IO.StreamWriter(writeStream)
-            writer.WriteLine(PoolSettings.ErrorCode)
+            writer.WriteLine(PoolSettings.LastBrandIndex)
             PoolSettings.ChemicalBrands(0) = "(" & Utilities.GetLocalizedString("X013") & ")"
             PoolSettings.ChemicalBrands(1) = Utilities.GetLocalizedString("X021")
             PoolSettings.ChemicalBrands(2) = Utilities.GetLocalizedString("X022")
             PoolSettings.ChemicalBrands(3) = Utilities.GetLocalizedString("X023")
-            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.ErrorCode
+            For PoolSettings.SelectedRowIndex = 0 To PoolSettings.LastBrandIndex
                 writer.WriteLine(PoolSettings.ChemicalBrands(PoolSettings.SelectedRowIndex))
             Next
             writer.Close()

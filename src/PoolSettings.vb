@@ -210,7 +210,7 @@ Module PoolSettings
     Public ScalePort As System.IO.Ports.SerialPort = New System.IO.Ports.SerialPort
     Public DefaultTimeout As Double = 120
     Public DefaultRate As Object = 120
-    Public ErrorCode As Integer = 0
+    Public LastBrandIndex As Integer = 0
     Public IsBusy As Boolean = False
     Public IsConnected As Boolean = False
     Public IsSaving As Boolean = False

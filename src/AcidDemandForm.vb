@@ -73,7 +73,7 @@ Partial Public Class AcidDemandForm
             acid_index = cboAcids.SelectedIndex
         End If
         cboAcids.Items.Clear()
-        For i = 0 To PoolSettings.CurrentCounters.DoseCount08 - 1
+        For i = 0 To PoolSettings.CurrentCounters.PhReducerCount - 1
             ' List item i maps to Brands(i + 1), because Brands is read from index 1. Every lookup
             ' in this form uses cboAcids.SelectedIndex + 1 for that reason.
             cboAcids.Items.Add(PoolSettings.CatalogStore.PhReducers(i + 1).BrandName)
@@ -140,7 +140,7 @@ Partial Public Class AcidDemandForm
 
             'отобразим список сохраненных результатов расчета расхода кислоты для
             'выбранного объекта и бассейна (объекта аквакультуры)
-            For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.DoseCount04
+            For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.SeriesCount
                 ' FileGet reads fixed-size records from file number 3 by 1-based record number.
                 ' That file must already be open for random access under that number.
                 FileGet(3, tmp_Acid_Dem_Item, PoolSettings.SelectedRowIndex)
@@ -355,7 +355,7 @@ Partial Public Class AcidDemandForm
             Catch ex As Exception
                 cboAcids.Items.Clear()
                 cboAcids.Text = ""
-                For i = 0 To PoolSettings.CurrentCounters.DoseCount08 - 1
+                For i = 0 To PoolSettings.CurrentCounters.PhReducerCount - 1
                     cboAcids.Items.Add(PoolSettings.CatalogStore.PhReducers(i + 1).BrandName)
                 Next
                 cboAcids.SelectedIndex = -1
@@ -446,7 +446,7 @@ Partial Public Class AcidDemandForm
                         End If
                     ElseIf Rem_Mass_oz / Rslt_Mass > 0.05 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
+                        If PoolSettings.CurrentCounters.PhReducerCount > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         ' This exit skips the final assignment at the end of the method, so the
@@ -504,7 +504,7 @@ Partial Public Class AcidDemandForm
                         End If
                     ElseIf Rem_Mass_g / Rslt_Mass > 0.05 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
+                        If PoolSettings.CurrentCounters.PhReducerCount > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         txtDosageResult.Text = PoolSettings.LastError
@@ -576,7 +576,7 @@ Partial Public Class AcidDemandForm
                         End If
                     ElseIf Rem_MaxMass_g / Rslt_Mass_Rounded > 0.05 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
+                        If PoolSettings.CurrentCounters.PhReducerCount > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         txtDosageResult.Text = PoolSettings.LastError
@@ -702,7 +702,7 @@ Partial Public Class AcidDemandForm
                         End If
                     ElseIf Rem_MaxMass_oz / (CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target) > 0.05 Then
                         PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).BrandName, "|2", PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitPlural)
-                        If PoolSettings.CurrentCounters.DoseCount08 > 1 Then
+                        If PoolSettings.CurrentCounters.PhReducerCount > 1 Then
                             PoolSettings.LastError = PoolSettings.LastError & vbCrLf & Utilities.GetLocalizedString("T0274")
                         End If
                         txtDosageResult.Text = PoolSettings.LastError

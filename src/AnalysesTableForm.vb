@@ -83,7 +83,7 @@ Public Class AnalysesTableForm
 
         ' Writes the deletions queued by DeleteSeriesButton_Click. Each record number in
         ' DaysSinceTest(0 to WriteCount) is read from file 3, set IsValid = True and written back.
-        ' DeletedCount in record 1 of file 1 rises by one per entry. Nothing runs when WriteCount
+        ' DeletedSeriesCount in record 1 of file 1 rises by one per entry. Nothing runs when WriteCount
         ' is below 0.
         For i = 0 To PoolSettings.WriteCount
 
@@ -91,7 +91,7 @@ Public Class AnalysesTableForm
             FileGet(3, rec, PoolSettings.DaysSinceTest(i))
             rec.IsValid = True
 
-            PoolSettings.CurrentCounters.DoseCount07 += 1
+            PoolSettings.CurrentCounters.DeletedSeriesCount += 1
             FilePut(1, PoolSettings.CurrentCounters, 1)
 
             FilePut(3, rec, PoolSettings.DaysSinceTest(i))
@@ -258,16 +258,16 @@ Public Class AnalysesTableForm
 
             ' Rows 0 to ReadCount are the loaded ones, and each overwrites its own record number
             ' from ExposureHours(k). Every later row is appended as a new record after
-            ' RecordCount. This holds only while grid row k matches ExposureHours(k).
+            ' SeriesCount. This holds only while grid row k matches ExposureHours(k).
             If k <= PoolSettings.ReadCount Then
                 FilePut(3, results(k), PoolSettings.ExposureHours(k))
             Else
-                PoolSettings.CurrentCounters.DoseCount04 += 1
-                FilePut(3, results(k), PoolSettings.CurrentCounters.DoseCount04)
+                PoolSettings.CurrentCounters.SeriesCount += 1
+                FilePut(3, results(k), PoolSettings.CurrentCounters.SeriesCount)
             End If
         Next
 
-        ' Written once more so the counters record a RecordCount raised by appended rows.
+        ' Written once more so the counters record a SeriesCount raised by appended rows.
         FilePut(1, PoolSettings.CurrentCounters, 1)
 
         If PoolSettings.IsExporting = True Then

@@ -305,8 +305,8 @@ Public Class ChlorineDosageForm
     Private Sub SaveDosageToFile()
         ' The new record goes at number ProductCount after the increment, then the counters are
         ' written to record 1 of file 1.
-        PoolSettings.CurrentCounters.DoseCount14 = PoolSettings.CurrentCounters.DoseCount14 + 1
-        FilePut(10, PoolSettings.DefaultPackage, PoolSettings.CurrentCounters.DoseCount14)
+        PoolSettings.CurrentCounters.ChlorineDonorCount = PoolSettings.CurrentCounters.ChlorineDonorCount + 1
+        FilePut(10, PoolSettings.DefaultPackage, PoolSettings.CurrentCounters.ChlorineDonorCount)
         FilePut(1, PoolSettings.CurrentCounters, 1)
     End Sub
 
@@ -323,7 +323,7 @@ Public Class ChlorineDosageForm
         ProductGrid.EditMode = DataGridViewEditMode.EditProgrammatically
         Dim s1 As String
         Dim intCtr1 As Integer
-        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
             ' The row is added first so that row intCtr1 − 1 exists for the cells below.
             ProductGrid.Rows.Add()
             FileGet(10, PoolSettings.DefaultPackage, intCtr1)
@@ -373,7 +373,7 @@ Public Class ChlorineDosageForm
 
         ' The match is by brand name. This sets the second argument for EnableDisableICA from the
         ' record's IsActive flag.
-        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
             FileGet(10, PoolSettings.DefaultPackage, intCtr1)
             If PoolSettings.DefaultPackage.Code = ProductGrid(0, RowToEdit).Value.ToString Then
                 If PoolSettings.DefaultPackage.IsActive = True Then
@@ -404,7 +404,7 @@ Public Class ChlorineDosageForm
         'Test to see if any letters included in brand name
         If BrandNameBox.Text.Trim <> "" Then
             'Tests the brand names already saved to make sure the new one is distinctive
-            For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+            For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
                 ' This scan overwrites PoolSettings.DefaultPackage. SaveDosageToArray must
                 ' therefore run after this check, not before.
                 FileGet(10, PoolSettings.DefaultPackage, intCtr1)
@@ -545,7 +545,7 @@ Public Class ChlorineDosageForm
         ' FileGet reuses PoolSettings.DefaultPackage as its buffer. After this loop, the rest of
         ' the method reads Rating, PackWeight, Volume and the pack texts from whichever record
         ' matched the selected brand name.
-        For intRow = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+        For intRow = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
             FileGet(10, PoolSettings.DefaultPackage, intRow)
             If PoolSettings.DefaultPackage.Code = ProductGrid(0, RowToEdit).Value.ToString Then
                 If PoolSettings.DefaultPackage.IsActive Then
@@ -744,7 +744,7 @@ Public Class ChlorineDosageForm
                 strResult = strResult & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0279", "|1", PoolSettings.DefaultPackage.Code)
                 strResult = strResult & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0273", "|1", PoolSettings.DefaultPackage.Code, "|2", PoolSettings.DefaultPackage.Supplier)
                 ' The T0274 line is added only when more than one product is on file.
-                If PoolSettings.CurrentCounters.DoseCount14 > 1 Then
+                If PoolSettings.CurrentCounters.ChlorineDonorCount > 1 Then
                     strResult = strResult & vbNewLine & Utilities.GetLocalizedString("T0274")
                 End If
                 ' A partial pack suppresses the closing T0398–T0400 lines below.
@@ -841,7 +841,7 @@ Public Class ChlorineDosageForm
         ' File 11 uses the same 450-byte record length as file 10, because after the rename it
         ' becomes file 10.
         FileOpen(11, StringFileNameTemp, OpenMode.Random, , , 450)
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
             FileGet(10, PoolSettings.DefaultPackage, x)
             If x <> Present_ChlorineProduct_Record_To_Delete + 1 Then
                 ' With no record number, FilePut writes each kept record after the previous one,
@@ -856,7 +856,7 @@ Public Class ChlorineDosageForm
 
         ' The count is lowered only after the copy loop, which needs the old count to read every
         ' record.
-        PoolSettings.CurrentCounters.DoseCount14 = PoolSettings.CurrentCounters.DoseCount14 - 1
+        PoolSettings.CurrentCounters.ChlorineDonorCount = PoolSettings.CurrentCounters.ChlorineDonorCount - 1
 
         'Replace ORIGINAL record file with new record file
         Dim boolCrashExit_during_workfile_delete As Boolean = False
@@ -1143,7 +1143,7 @@ Public Class ChlorineDosageForm
         If intCtr1 >= ProductGrid.Rows.Count Or intCtr1 < 0 Then Exit Sub
         RowToEdit = intCtr1
 
-        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+        For intCtr1 = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
             FileGet(10, PoolSettings.DefaultPackage, intCtr1)
             ' The match is by brand name, relying on brand names being unique.
             If PoolSettings.DefaultPackage.Code = ProductGrid(0, RowToEdit).Value.ToString Then

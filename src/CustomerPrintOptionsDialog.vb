@@ -49,7 +49,7 @@ Public Class CustomerPrintOptionsDialog
         ReDim gSavedCustomer.Receipts(3)
         bSkipLine = False
 
-        For rctSavedCustomersRecord = 1 To PoolSettings.CurrentCounters.DoseCount01
+        For rctSavedCustomersRecord = 1 To PoolSettings.CurrentCounters.CustomerCount
             FileGet(7, gSavedCustomer, rctSavedCustomersRecord)
 
             ' In active-customer mode, bNewCustomer marks a record to skip. Only the record that
@@ -185,7 +185,7 @@ Public Class CustomerPrintOptionsDialog
                     ' The whole pool file is read once for every printed customer, so the work
                     ' grows with customers times pool records. A pool is listed under a customer
                     ' when its Id equals CustomerId and its IsActive flag is False.
-                    For kPoolRecord = 1 To PoolSettings.CurrentCounters.DoseCount02
+                    For kPoolRecord = 1 To PoolSettings.CurrentCounters.ProfileCount
                         FileGet(8, gSavedPoolRecord, kPoolRecord)
                         With gSavedPoolRecord
                             If Not .IsActive And (.Id = gSavedCustomer.CustomerId) Then
@@ -261,7 +261,7 @@ Public Class CustomerPrintOptionsDialog
                                         If .Rank = 0 Then
                                             sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & Utilities.GetLocalizedString("X057") & vbCrLf
                                         ElseIf .Rank > 0 Then
-                                            For jCount = 1 To PoolSettings.CurrentCounters.DoseCount15
+                                            For jCount = 1 To PoolSettings.CurrentCounters.SaltChlorinatorCount
                                                 FileGet(12, PoolSettings.SettingEntry, jCount)
                                                 If .Rank = PoolSettings.SettingEntry.Index Then
                                                     sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & PoolSettings.SettingEntry.Key & PoolSettings.SpaceText & "/" & PoolSettings.SpaceText & PoolSettings.SettingEntry.Label & PoolSettings.SpaceText & "(" & Format(PoolSettings.SettingEntry.Order, "#,##0") & PoolSettings.SpaceText & PoolSettings.ChemicalNames(PoolSettings.SecondaryProfile.MainParameters.Concentr_Main) & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0854") & ")" & vbCrLf
@@ -270,7 +270,7 @@ Public Class CustomerPrintOptionsDialog
                                             Next jCount
                                             ' jCount passes NumberPoolStrength only when the loop
                                             ' ran out without Exit For.
-                                            If jCount = PoolSettings.CurrentCounters.DoseCount15 + 1 Then
+                                            If jCount = PoolSettings.CurrentCounters.SaltChlorinatorCount + 1 Then
                                                 sPrintText = sPrintText & Utilities.GetLocalizedString("X058") & PoolSettings.SpaceText & Utilities.GetLocalizedString("X057") & vbCrLf
                                             End If
                                         End If

@@ -86,7 +86,7 @@ Partial Public Class CustomerSearchForm
                 Exit Sub
             End Try
 
-            For I = 1 To CInt(PoolSettings.CurrentCounters.DoseCount01)
+            For I = 1 To CInt(PoolSettings.CurrentCounters.CustomerCount)
                 FileGet(7, PoolSettings.ActiveCustomer, I)
                 If PoolSettings.ActiveCustomer.IsActive = False Then
                     If CustKey <> PoolSettings.ActiveCustomer.CustomerId Then
@@ -96,7 +96,7 @@ Partial Public Class CustomerSearchForm
                 End If
             Next I
             ' Record number of the match. If no record matches, the loop ends at
-            ' CustomerRecordCount + 1, and ActiveCustomer still holds the last record read.
+            ' CustomerCount + 1, and ActiveCustomer still holds the last record read.
             PoolSettings.ActiveCustomer.AccountNumber = I
 
             ' Index 0 is never used; pools are stored from 1. ReDim to 1 ensures slot 1 exists
@@ -106,7 +106,7 @@ Partial Public Class CustomerSearchForm
             PoolCount = 0
 
             If PoolSettings.ActiveCustomer.ZipCode > 0 Then
-                For I = 1 To CInt(PoolSettings.CurrentCounters.DoseCount02)    ' each pool in the file
+                For I = 1 To CInt(PoolSettings.CurrentCounters.ProfileCount)    ' each pool in the file
                     FileGet(8, ArrayPool, I)
                     If ArrayPool.IsActive = False Then
                         If ArrayPool.Id = PoolSettings.ActiveCustomer.CustomerId Then
@@ -315,7 +315,7 @@ Partial Public Class CustomerSearchForm
         ' Both places must build it the same way.
         CustomerComboBox.Text = "- - - " & Utilities.GetLocalizedString("T0971") & " - - -"
 
-        For I = 1 To CInt(PoolSettings.CurrentCounters.DoseCount01)
+        For I = 1 To CInt(PoolSettings.CurrentCounters.CustomerCount)
             FileGet(7, ArrayCustomer, I)
 
             'Skip Deleted Tentants

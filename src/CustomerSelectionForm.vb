@@ -7,7 +7,7 @@ Public Class CustomerSelectionForm
 
         CustomerList.Items.Clear()
 
-        CustomerCount = CInt(PoolSettings.CurrentCounters.DoseCount01)
+        CustomerCount = CInt(PoolSettings.CurrentCounters.CustomerCount)
 
         For CurrentCustomerNumber = 1 To CustomerCount
             ' File 7 must already be open, and it is read by record numbers 1 to CustomerCount.

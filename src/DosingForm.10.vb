@@ -884,9 +884,9 @@ Partial Public Class DosingForm
                                 ' row prints its waiting text alone.
                                 If rowCount > rowIndex Then
                                     ' Looks up the next row's brand among catalog brands 1 to
-                                    ' BrandCount. The retest line can only follow the waiting text
+                                    ' CalciumIncreaserCount. The retest line can only follow the waiting text
                                     ' when no match is found.
-                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
                                         If PoolSettings.ProductDetailList(rowIndex + 1).Category = PoolSettings.CatalogStore.CalciumIncreasers(brandIndex).BrandName Then
                                             brandFound = True
                                             Exit For

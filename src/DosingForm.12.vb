@@ -1239,11 +1239,11 @@ Partial Public Class DosingForm
                             If Not pageFlags(index) And Not rowSelected(index) Then
 
                                 ' Every product except the last looks up the next product's brand
-                                ' among catalog brands 1 to BrandCount. This needs index + 1 to
+                                ' among catalog brands 1 to CalciumIncreaserCount. This needs index + 1 to
                                 ' exist, hence the rowCount test.
                                 If rowCount > index Then
 
-                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+                                    For brandIndex = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
                                         If PoolSettings.ProductDetailList(index + 1).Category = PoolSettings.CatalogStore.CalciumIncreasers(brandIndex).BrandName Then
                                             brandFound = True
                                             Exit For

@@ -214,7 +214,7 @@ Partial Public Class DosingForm
     Private Function FindIntegerAgentBrand(current As Integer, target As Integer) As Integer
         Dim index As Integer, lastIndex As Integer, available As Integer
         Dim found As Boolean = False
-        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+        For index = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
             If PoolSettings.CatalogStore.CalciumIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CalciumIncreasers(index).IsAvailable Then
                 available += 1
                 lastIndex = index
@@ -225,7 +225,7 @@ Partial Public Class DosingForm
         If available = 1 Then
             PoolSettings.LabelSet.Label5 = PoolSettings.CatalogStore.CalciumIncreasers(lastIndex).BrandName
         End If
-        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+        For index = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
             If PoolSettings.CatalogStore.CalciumIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CalciumIncreasers(index).BrandName = PoolSettings.LabelSet.Label5 Then
                 found = True
                 Exit For
@@ -242,7 +242,7 @@ Partial Public Class DosingForm
     Private Function FindAlternateAgentBrand(current As Integer, target As Integer) As Integer
         Dim index As Integer, lastIndex As Integer, available As Integer
         Dim found As Boolean = False
-        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+        For index = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
             If PoolSettings.CatalogStore.CyanuricIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CyanuricIncreasers(index).IsAvailable Then
                 available += 1
                 lastIndex = index
@@ -251,7 +251,7 @@ Partial Public Class DosingForm
         If available = 1 Then
             PoolSettings.LabelSet.Label6 = PoolSettings.CatalogStore.CyanuricIncreasers(lastIndex).BrandName
         End If
-        For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+        For index = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
             If PoolSettings.CatalogStore.CyanuricIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.CyanuricIncreasers(index).BrandName = PoolSettings.LabelSet.Label6 Then
                 found = True
                 Exit For
@@ -272,7 +272,7 @@ Partial Public Class DosingForm
         Dim found As Boolean = False
         Dim result As Integer
         If target - current > 0 Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
                 If PoolSettings.CatalogStore.AlkalinityIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityIncreasers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
@@ -281,7 +281,7 @@ Partial Public Class DosingForm
             If available = 1 Then
                 PoolSettings.LabelSet.Label3 = PoolSettings.CatalogStore.AlkalinityIncreasers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
                 If PoolSettings.CatalogStore.AlkalinityIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityIncreasers(index).BrandName = PoolSettings.LabelSet.Label3 Then
                     found = True
                     Exit For
@@ -293,7 +293,7 @@ Partial Public Class DosingForm
             Return index
         End If
         If target - current < 0 Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
                 If PoolSettings.CatalogStore.AlkalinityReducers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityReducers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
@@ -302,7 +302,7 @@ Partial Public Class DosingForm
             If available = 1 Then
                 PoolSettings.LabelSet.Label4 = PoolSettings.CatalogStore.AlkalinityReducers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
                 If PoolSettings.CatalogStore.AlkalinityReducers(index).IsAvailable AndAlso PoolSettings.CatalogStore.AlkalinityReducers(index).BrandName = PoolSettings.LabelSet.Label4 Then
                     found = True
                     Exit For
@@ -324,7 +324,7 @@ Partial Public Class DosingForm
         Dim found As Boolean = False
         Dim result As Integer
         If target - current > 0D Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
                 If PoolSettings.CatalogStore.PhIncreasers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
@@ -333,7 +333,7 @@ Partial Public Class DosingForm
             If available = 1 Then
                 PoolSettings.LabelSet.Label1 = PoolSettings.CatalogStore.PhIncreasers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
                 If PoolSettings.CatalogStore.PhIncreasers(index).IsAvailable AndAlso PoolSettings.CatalogStore.PhIncreasers(index).BrandName = PoolSettings.LabelSet.Label1 Then
                     found = True
                     Exit For
@@ -345,7 +345,7 @@ Partial Public Class DosingForm
             Return index
         End If
         If target - current < 0D Then
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
                 If PoolSettings.CatalogStore.PhReducers(index).IsAvailable Then
                     available += 1
                     lastIndex = index
@@ -354,7 +354,7 @@ Partial Public Class DosingForm
             If available = 1 Then
                 PoolSettings.LabelSet.Label2 = PoolSettings.CatalogStore.PhReducers(lastIndex).BrandName
             End If
-            For index = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+            For index = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
                 If PoolSettings.CatalogStore.PhReducers(index).IsAvailable AndAlso PoolSettings.CatalogStore.PhReducers(index).BrandName = PoolSettings.LabelSet.Label2 Then
                     found = True
                     Exit For

@@ -31,7 +31,7 @@ Partial Public Class DosingForm
                     dosageUnit = dosageUnit & PoolSettings.ProductDetailList(index).Handling & vbCrLf
                     If rowCount > index Then
                         Dim found As Boolean = False
-                        For brand = 1 To PoolSettings.CurrentCounters.DoseCount12
+                        For brand = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
                             ' This looks one row ahead. When the next product's category names a
                             ' calcium brand, this row's hazard gets the T1366 note about that
                             ' category.

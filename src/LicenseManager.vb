@@ -402,8 +402,8 @@ Module LicenseManager
                     FileOpen(1, fllCon, OpenMode.Random, , , 160)
                     ' The license file just written is read back into PoolSettings.CurrentCounters
                     ' with the same 160-byte record. The slot each legacy value was copied into
-                    ' above therefore decides which counter it becomes, and DoseCount08 to
-                    ' DoseCount13 below come from this read.
+                    ' above therefore decides which counter it becomes, and PhReducerCount to
+                    ' CyanuricIncreaserCount below come from this read.
                     FileGet(1, PoolSettings.CurrentCounters, 1)
                     FileClose(1)
                 Else
@@ -418,19 +418,19 @@ Module LicenseManager
                 ' Each array is sized by its count, giving indexes 0 to count. The loops use 1 to
                 ' count and leave element 0 unused. A count of 0 gives one unused element and a
                 ' loop that does not run.
-                RegArray1.LegacyPhMinusProducts = New LegacyProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.DoseCount08) {}
-                RegArray1.LegacyPhPlusProducts = New LegacyProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.DoseCount09) {}
-                RegArray1.LegacyAlkalinityMinusProducts = New LegacyProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.DoseCount10) {}
-                RegArray1.LegacyAlkalinityPlusProducts = New LegacyProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.DoseCount11) {}
-                RegArray1.LegacyCalciumHardnessPlusProducts = New LegacyProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.DoseCount12) {}
-                RegArray1.LegacyIsocyanuricPlusProducts = New LegacyProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.DoseCount13) {}
+                RegArray1.LegacyPhMinusProducts = New LegacyProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.PhReducerCount) {}
+                RegArray1.LegacyPhPlusProducts = New LegacyProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.PhIncreaserCount) {}
+                RegArray1.LegacyAlkalinityMinusProducts = New LegacyProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.AlkalinityReducerCount) {}
+                RegArray1.LegacyAlkalinityPlusProducts = New LegacyProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.AlkalinityIncreaserCount) {}
+                RegArray1.LegacyCalciumHardnessPlusProducts = New LegacyProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.CalciumIncreaserCount) {}
+                RegArray1.LegacyIsocyanuricPlusProducts = New LegacyProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.CyanuricIncreaserCount) {}
 
-                NewRegArray1.PhMinusProducts = New ProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.DoseCount08) {}
-                NewRegArray1.PhPlusProducts = New ProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.DoseCount09) {}
-                NewRegArray1.AlkalinityMinusProducts = New ProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.DoseCount10) {}
-                NewRegArray1.AlkalinityPlusProducts = New ProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.DoseCount11) {}
-                NewRegArray1.CalciumHardnessPlusProducts = New ProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.DoseCount12) {}
-                NewRegArray1.IsocyanuricPlusProducts = New ProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.DoseCount13) {}
+                NewRegArray1.PhMinusProducts = New ProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.PhReducerCount) {}
+                NewRegArray1.PhPlusProducts = New ProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.PhIncreaserCount) {}
+                NewRegArray1.AlkalinityMinusProducts = New ProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.AlkalinityReducerCount) {}
+                NewRegArray1.AlkalinityPlusProducts = New ProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.AlkalinityIncreaserCount) {}
+                NewRegArray1.CalciumHardnessPlusProducts = New ProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.CalciumIncreaserCount) {}
+                NewRegArray1.IsocyanuricPlusProducts = New ProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.CyanuricIncreaserCount) {}
 
                 ' Without the old product file, the function ends with the default False after the
                 ' license file has already been converted.
@@ -441,7 +441,7 @@ Module LicenseManager
                     ' every later record is read into the wrong structure.
                     FileOpen(32, fl1, OpenMode.Random, , , 400)
                     FileOpen(33, fl2, OpenMode.Random, , , 400)
-                    For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
+                    For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
                         FileGet(32, RegArray1.LegacyPhMinusProducts(i))  'read structure
                         NewRegArray1.PhMinusProducts(i).BrandName = RegArray1.LegacyPhMinusProducts(i).BrandName
                         NewRegArray1.PhMinusProducts(i).IsAvailable = RegArray1.LegacyPhMinusProducts(i).IsAvailable
@@ -467,7 +467,7 @@ Module LicenseManager
 
                     Next i
 
-                    For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
+                    For i As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
                         FileGet(32, RegArray1.LegacyPhPlusProducts(i))  'read structure
                         NewRegArray1.PhPlusProducts(i).BrandName = RegArray1.LegacyPhPlusProducts(i).BrandName
                         NewRegArray1.PhPlusProducts(i).IsAvailable = RegArray1.LegacyPhPlusProducts(i).IsAvailable
@@ -490,7 +490,7 @@ Module LicenseManager
                         FilePut(33, NewRegArray1.PhPlusProducts(i))  'load structure with data
                     Next i
 
-                    For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
+                    For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
                         FileGet(32, RegArray1.LegacyAlkalinityMinusProducts(i))  'read structure
                         NewRegArray1.AlkalinityMinusProducts(i).BrandName = RegArray1.LegacyAlkalinityMinusProducts(i).BrandName
                         NewRegArray1.AlkalinityMinusProducts(i).IsAvailable = RegArray1.LegacyAlkalinityMinusProducts(i).IsAvailable
@@ -514,7 +514,7 @@ Module LicenseManager
                         FilePut(33, NewRegArray1.AlkalinityMinusProducts(i))  'load structure with data
                     Next i
 
-                    For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
+                    For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
                         FileGet(32, RegArray1.LegacyAlkalinityPlusProducts(i))  'read structure
                         NewRegArray1.AlkalinityPlusProducts(i).BrandName = RegArray1.LegacyAlkalinityPlusProducts(i).BrandName
                         NewRegArray1.AlkalinityPlusProducts(i).IsAvailable = RegArray1.LegacyAlkalinityPlusProducts(i).IsAvailable
@@ -539,7 +539,7 @@ Module LicenseManager
                     Next i
 
 
-                    For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
+                    For i As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
                         FileGet(32, RegArray1.LegacyCalciumHardnessPlusProducts(i))  'read structure
                         NewRegArray1.CalciumHardnessPlusProducts(i).BrandName = RegArray1.LegacyCalciumHardnessPlusProducts(i).BrandName
                         NewRegArray1.CalciumHardnessPlusProducts(i).IsAvailable = RegArray1.LegacyCalciumHardnessPlusProducts(i).IsAvailable
@@ -563,7 +563,7 @@ Module LicenseManager
                         FilePut(33, NewRegArray1.CalciumHardnessPlusProducts(i))  'load structure with data
                     Next i
 
-                    For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
+                    For i As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
                         FileGet(32, RegArray1.LegacyIsocyanuricPlusProducts(i))  'read structure
                         NewRegArray1.IsocyanuricPlusProducts(i).BrandName = RegArray1.LegacyIsocyanuricPlusProducts(i).BrandName
                         NewRegArray1.IsocyanuricPlusProducts(i).IsAvailable = RegArray1.LegacyIsocyanuricPlusProducts(i).IsAvailable

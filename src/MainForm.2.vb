@@ -105,7 +105,7 @@ Partial Public Class MainForm
 
             ' The duplicate scan covers records 1 to CustomerCount of file 7, and only for new
             ' customers. Only records with IsActive False are compared.
-            For RecordCount = 1 To PoolSettings.CurrentCounters.DoseCount01
+            For RecordCount = 1 To PoolSettings.CurrentCounters.CustomerCount
                 FileGet(7, TestCustomer, RecordCount)
                 If TestCustomer.IsActive = False Then
                     If TestCustomer.CustomerId = PoolSettings.ActiveCustomer.CustomerId Then
@@ -170,7 +170,7 @@ Partial Public Class MainForm
                             PoolSettings.CustomerProfiles(RecordCount).Rate = KeepRate
                             SavedCount = SavedCount + 1
                         Else
-                            PoolSettings.CurrentCounters.DoseCount02 = PoolSettings.CurrentCounters.DoseCount02 + 1
+                            PoolSettings.CurrentCounters.ProfileCount = PoolSettings.CurrentCounters.ProfileCount + 1
                             If PoolSettings.CustomerProfiles(RecordCount).Number <= 0 Then
                                 PoolSettings.CustomerProfiles(RecordCount).Number = CInt(GetNextProfileNumber())
                             End If
@@ -179,11 +179,11 @@ Partial Public Class MainForm
                             PoolSettings.CustomerProfiles(RecordCount).Balance = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(RecordCount).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
                             PoolSettings.CustomerProfiles(RecordCount).Rate = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(RecordCount).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
                             PoolSettings.CustomerProfiles(RecordCount).Id = PoolSettings.ActiveCustomer.CustomerId
-                            FilePut(8, PoolSettings.CustomerProfiles(RecordCount), PoolSettings.CurrentCounters.DoseCount02)
+                            FilePut(8, PoolSettings.CustomerProfiles(RecordCount), PoolSettings.CurrentCounters.ProfileCount)
                             ' The profile is written before Token is set, so the stored copy keeps
                             ' its old Token value. Only the in-memory profile receives the new
                             ' record number.
-                            PoolSettings.CustomerProfiles(RecordCount).Token = PoolSettings.CurrentCounters.DoseCount02
+                            PoolSettings.CustomerProfiles(RecordCount).Token = PoolSettings.CurrentCounters.ProfileCount
                             PoolSettings.CustomerProfiles(RecordCount).Balance = KeepBalance
                             PoolSettings.CustomerProfiles(RecordCount).Rate = KeepRate
                             SavedCount = SavedCount + 1
@@ -197,19 +197,19 @@ Partial Public Class MainForm
                     ' removed pool is kept in file 8 with IsActive set to True.
                     FileGet(8, TestProfile, SelectedRows(RecordCount))
                     TestProfile.IsActive = True
-                    PoolSettings.CurrentCounters.DoseCount06 = PoolSettings.CurrentCounters.DoseCount06 + 1
+                    PoolSettings.CurrentCounters.DeletedProfileCount = PoolSettings.CurrentCounters.DeletedProfileCount + 1
                     ' The counters are saved to record 1 of file 1 after each increment, so the
                     ' stored deleted count follows each marked record.
                     FilePut(1, PoolSettings.CurrentCounters, 1)
                     FilePut(8, TestProfile, SelectedRows(RecordCount))
 
-                    For ResultCount = 1 To PoolSettings.CurrentCounters.DoseCount04
+                    For ResultCount = 1 To PoolSettings.CurrentCounters.SeriesCount
                         FileGet(3, TestResult, ResultCount)
                         ' A test result belongs to a pool when both the customer number and the
                         ' pool number taken from Sample match.
                         If (TestProfile.Id = Utilities.ExtractCustomerNumber(TestResult.Sample)) And (TestProfile.Number = Utilities.ExtractPoolNumber(TestResult.Sample)) Then
                             TestResult.IsValid = True
-                            PoolSettings.CurrentCounters.DoseCount07 = PoolSettings.CurrentCounters.DoseCount07 + 1
+                            PoolSettings.CurrentCounters.DeletedSeriesCount = PoolSettings.CurrentCounters.DeletedSeriesCount + 1
                             FilePut(1, PoolSettings.CurrentCounters, 1)
                             FilePut(3, TestResult, ResultCount)
                         End If
@@ -230,12 +230,12 @@ Partial Public Class MainForm
             Else
                 ' A new customer is appended as record CustomerCount + 1. Its AccountNumber takes
                 ' that record number, so later saves take the update branch.
-                PoolSettings.CurrentCounters.DoseCount01 = PoolSettings.CurrentCounters.DoseCount01 + 1
-                PoolSettings.ActiveCustomer.AccountNumber = PoolSettings.CurrentCounters.DoseCount01
+                PoolSettings.CurrentCounters.CustomerCount = PoolSettings.CurrentCounters.CustomerCount + 1
+                PoolSettings.ActiveCustomer.AccountNumber = PoolSettings.CurrentCounters.CustomerCount
 
                 For RecordCount = 1 To PoolSettings.ActiveCustomer.ZipCode
                     If IsPoolAboveThreshold(RecordCount) Then
-                        PoolSettings.CurrentCounters.DoseCount02 = PoolSettings.CurrentCounters.DoseCount02 + 1
+                        PoolSettings.CurrentCounters.ProfileCount = PoolSettings.CurrentCounters.ProfileCount + 1
                         If PoolSettings.CustomerProfiles(RecordCount).Number <= 0 Then
                             PoolSettings.CustomerProfiles(RecordCount).Number = CInt(GetNextProfileNumber())
                         End If
@@ -245,8 +245,8 @@ Partial Public Class MainForm
                         KeepRate = PoolSettings.CustomerProfiles(RecordCount).Rate
                         PoolSettings.CustomerProfiles(RecordCount).Balance = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(RecordCount).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
                         PoolSettings.CustomerProfiles(RecordCount).Rate = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(RecordCount).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
-                        FilePut(8, PoolSettings.CustomerProfiles(RecordCount), PoolSettings.CurrentCounters.DoseCount02)
-                        PoolSettings.CustomerProfiles(RecordCount).Token = PoolSettings.CurrentCounters.DoseCount02
+                        FilePut(8, PoolSettings.CustomerProfiles(RecordCount), PoolSettings.CurrentCounters.ProfileCount)
+                        PoolSettings.CustomerProfiles(RecordCount).Token = PoolSettings.CurrentCounters.ProfileCount
                         PoolSettings.CustomerProfiles(RecordCount).Balance = KeepBalance
                         PoolSettings.CustomerProfiles(RecordCount).Rate = KeepRate
                         SavedCount = SavedCount + 1
@@ -255,7 +255,7 @@ Partial Public Class MainForm
 
                 PoolSettings.ActiveCustomer.ZipCode = SavedCount
                 ' The record number equals the AccountNumber assigned above.
-                FilePut(7, PoolSettings.ActiveCustomer, PoolSettings.CurrentCounters.DoseCount01)
+                FilePut(7, PoolSettings.ActiveCustomer, PoolSettings.CurrentCounters.CustomerCount)
                 TwentySecondLabel2.Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0603") & PoolSettings.SpaceText
             End If
 
@@ -313,7 +313,7 @@ Partial Public Class MainForm
         Dim RecordCount As Integer
 
         ' With a count of zero, only the fixed entry is listed.
-        For RecordCount = 1 To PoolSettings.CurrentCounters.DoseCount15
+        For RecordCount = 1 To PoolSettings.CurrentCounters.SaltChlorinatorCount
             FileGet(12, PoolSettings.SettingEntry, RecordCount)
 
             PageComboBox.Items.Add(PoolSettings.SettingEntry.Key & PoolSettings.SpaceText & "/" & PoolSettings.SpaceText & PoolSettings.SettingEntry.Label)

@@ -211,7 +211,7 @@ Partial Public Class MainForm
     End Sub
 
     Public Sub SelectMatchingItem(ByVal PoolIndex As Integer)
-        If CurrentCounters.DoseCount15 > 0 Then
+        If CurrentCounters.SaltChlorinatorCount > 0 Then
             ' Only salt chlorination pools get a setting; for other kinds the controls are left
             ' unchanged.
             If CustomerProfiles(PoolIndex).SanitizerKind = Sanitizer.SaltChlorination_3 Then
@@ -227,7 +227,7 @@ Partial Public Class MainForm
 
                 ElseIf CustomerProfiles(PoolIndex).Rank > 0 Then
 
-                    For RecordNumber As Integer = 1 To CurrentCounters.DoseCount15
+                    For RecordNumber As Integer = 1 To CurrentCounters.SaltChlorinatorCount
                         ' File number 12 must already be open for random access, with records in
                         ' SettingEntry's layout.
                         FileGet(12, SettingEntry, RecordNumber)
@@ -271,7 +271,7 @@ Partial Public Class MainForm
                 ' shows as the logo.
                 CustomerProfiles(SecondNumericUpDown2.Value).Rank = 0
             Else
-                For RecordNumber As Integer = 1 To CurrentCounters.DoseCount15
+                For RecordNumber As Integer = 1 To CurrentCounters.SaltChlorinatorCount
                     FileGet(12, SettingEntry, RecordNumber)
                     ' If no record matches, the pool's Rank keeps its previous value.
                     If SettingEntry.Key & SpaceText & "/" & SpaceText & SettingEntry.Label = PageComboBox.Items(PageComboBox.SelectedIndex) Then

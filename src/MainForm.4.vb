@@ -192,11 +192,11 @@ Partial Public Class MainForm
     Private Function GetNextCustomerId()
         ' Sized RecordCount so that slots 1 to RecordCount line up with record numbers; slot 0
         ' stays 0.
-        Dim usedIds(PoolSettings.CurrentCounters.DoseCount01) As Integer
+        Dim usedIds(PoolSettings.CurrentCounters.CustomerCount) As Integer
         Dim id, index As Integer
 
         Dim record As New PoolSettings.CustomerRecord
-        For id = 1 To PoolSettings.CurrentCounters.DoseCount01
+        For id = 1 To PoolSettings.CurrentCounters.CustomerCount
             FileGet(7, record, id)
 
             If record.IsActive = False Then
@@ -209,7 +209,7 @@ Partial Public Class MainForm
         Next
 
         For id = 1 To 9999
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount01
+            For index = 1 To PoolSettings.CurrentCounters.CustomerCount
                 If id = usedIds(index) Then
                     Exit For
                 End If
@@ -218,7 +218,7 @@ Partial Public Class MainForm
             ' The For loop leaves index at RecordCount + 1 only when it ran to the end without a
             ' match, so that value means id is free. With no records the inner loop never runs,
             ' index is 1 and the result is 1.
-            If index = PoolSettings.CurrentCounters.DoseCount01 + 1 Then
+            If index = PoolSettings.CurrentCounters.CustomerCount + 1 Then
                 Exit For
             End If
         Next

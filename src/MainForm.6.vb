@@ -42,7 +42,7 @@ Partial Public Class MainForm
         My.Forms.AnalysesTableForm.PoolIdLabel.Text = (Utilities.GetLocalizedString("T0606") & PoolSettings.SpaceText & PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Number) & l_loc
         chloramine_str = ""
         a = 1
-        m = PoolSettings.CurrentCounters.DoseCount04
+        m = PoolSettings.CurrentCounters.SeriesCount
         ' SelectedRowIndex is shared state and is left at RecordTotal + 1 when the loop ends.
         PoolSettings.SelectedRowIndex = a
         While (PoolSettings.SelectedRowIndex <= m)

@@ -252,7 +252,7 @@ Partial Public Class MainForm
         ' This fixed first entry shifts the list, so settings record n sits at list index n.
         PageComboBox.Items.Add(Utilities.GetLocalizedString("X057"))
 
-        For itemIndex = 1 To PoolSettings.CurrentCounters.DoseCount15
+        For itemIndex = 1 To PoolSettings.CurrentCounters.SaltChlorinatorCount
             ' FileGet needs file number 12 already open for random access, and its record numbers
             ' start at 1.
             FileGet(12, PoolSettings.SettingEntry, itemIndex)

@@ -40,7 +40,7 @@ Partial Public Class MainForm
             If result = Windows.Forms.DialogResult.Yes Then
 
                 'close PM for this start
-                For i = 1 To CurrentCounters.DoseCount02
+                For i = 1 To CurrentCounters.ProfileCount
                     ' Files 8, 3, 1 and 7 are read and written by record number. With a count of 0
                     ' the loop does not run.
                     FileGet(8, profile, i)
@@ -57,7 +57,7 @@ Partial Public Class MainForm
 
                         profile.IsActive = True ' Close PMEngs
 
-                        CurrentCounters.DoseCount06 += 1
+                        CurrentCounters.DeletedProfileCount += 1
                         FilePut(1, CurrentCounters, 1)
                         FilePut(8, profile, i)
 
@@ -65,13 +65,13 @@ Partial Public Class MainForm
                 Next i
 
                 'close CM for this start
-                For i = 1 To CurrentCounters.DoseCount04
+                For i = 1 To CurrentCounters.SeriesCount
                     ' Results are matched by the customer number taken from the sample text, not
                     ' by a stored id.
                     FileGet(3, testResult, i)
                     If ExtractCustomerNumber(testResult.Sample) = ActiveCustomer.CustomerId Then
                         testResult.IsValid = True ' Close CMEngs
-                        CurrentCounters.DoseCount07 += 1
+                        CurrentCounters.DeletedSeriesCount += 1
                         FilePut(1, CurrentCounters, 1)
                         FilePut(3, testResult, i)
                     End If
@@ -86,7 +86,7 @@ Partial Public Class MainForm
                 End Try
 
                 ActiveCustomer.IsActive = True ' close it
-                CurrentCounters.DoseCount05 += 1
+                CurrentCounters.DeletedCustomerCount += 1
                 FilePut(1, CurrentCounters, 1)
                 ' The customer is written back at its own record number, after all of its profiles
                 ' and results.

@@ -444,11 +444,11 @@ Partial Public Class MainForm
     Private Sub LogoPictureBox_Click(sender As Object, e As EventArgs) Handles LogoPictureBox.Click
 
         ' A negative Total matches neither branch and changes nothing.
-        If PoolSettings.CurrentCounters.DoseCount15 >= 1 Then
+        If PoolSettings.CurrentCounters.SaltChlorinatorCount >= 1 Then
             LogoPictureBox.Visible = False
             PageLabel.Visible = True
             PageComboBox.Visible = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount15 = 0 Then
+        ElseIf PoolSettings.CurrentCounters.SaltChlorinatorCount = 0 Then
             PageLabel.Visible = False
             PageComboBox.Visible = False
             Dim pt As New Point(686, 529)

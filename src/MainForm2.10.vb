@@ -350,7 +350,7 @@ Partial Class MainForm2
         ' stops an extra empty row from being added. A count of 3 fills row 0, adds row 1, fills
         ' it, adds row 2, fills it and stops. A count of 0 skips the loop and leaves the one empty
         ' row. The five loops below follow the same pattern.
-        For NNN = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For NNN = 1 To PoolSettings.CurrentCounters.PhReducerCount
             FirstBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).BrandName
             LampSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Description
             KnobOne(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).ChemName
@@ -383,12 +383,12 @@ Partial Class MainForm2
                     PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
-            If NNN = PoolSettings.CurrentCounters.DoseCount08 Then Exit For
+            If NNN = PoolSettings.CurrentCounters.PhReducerCount Then Exit For
             ' The new row must exist before the next pass writes to index NNN.
             AddStep1Row()
         Next
 
-        For NNN = 1 To PoolSettings.CurrentCounters.DoseCount09
+        For NNN = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             LampTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).BrandName
             LampEight(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Description
             KnobTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).ChemName
@@ -410,11 +410,11 @@ Partial Class MainForm2
                     PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
-            If NNN = PoolSettings.CurrentCounters.DoseCount09 Then Exit For
+            If NNN = PoolSettings.CurrentCounters.PhIncreaserCount Then Exit For
             AddStep2Row()
         Next
 
-        For NNN = 1 To PoolSettings.CurrentCounters.DoseCount10
+        For NNN = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             LampThree(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).BrandName
             LampNine(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Description
             KnobThree(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ChemName
@@ -436,11 +436,11 @@ Partial Class MainForm2
                     Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
-            If NNN = PoolSettings.CurrentCounters.DoseCount10 Then Exit For
+            If NNN = PoolSettings.CurrentCounters.AlkalinityReducerCount Then Exit For
             AddStep3Row()
         Next
 
-        For NNN = 1 To PoolSettings.CurrentCounters.DoseCount11
+        For NNN = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             FourthBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).BrandName
             LampTen(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Description
             KnobFour(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ChemName
@@ -462,11 +462,11 @@ Partial Class MainForm2
                     QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
-            If NNN = PoolSettings.CurrentCounters.DoseCount11 Then Exit For
+            If NNN = PoolSettings.CurrentCounters.AlkalinityIncreaserCount Then Exit For
             AddStep4Row()
         Next
 
-        For NNN = 1 To PoolSettings.CurrentCounters.DoseCount12
+        For NNN = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             LampFive(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).BrandName
             LampEleven(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Description
             KnobFive(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ChemName
@@ -488,11 +488,11 @@ Partial Class MainForm2
                     CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
-            If NNN = PoolSettings.CurrentCounters.DoseCount12 Then Exit For
+            If NNN = PoolSettings.CurrentCounters.CalciumIncreaserCount Then Exit For
             AddStep5Row()
         Next
 
-        For NNN = 1 To PoolSettings.CurrentCounters.DoseCount13
+        For NNN = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             LampSix(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).BrandName
             LampTwelve(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Description
             KnobSix(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ChemName
@@ -514,7 +514,7 @@ Partial Class MainForm2
                     ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
-            If NNN = PoolSettings.CurrentCounters.DoseCount13 Then Exit For
+            If NNN = PoolSettings.CurrentCounters.CyanuricIncreaserCount Then Exit For
             AddStepSixRow()
         Next
 

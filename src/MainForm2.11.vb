@@ -417,71 +417,71 @@ Partial Public Class MainForm2
 
             ' Row counts come from PoolSettings.CurrentCounters, not RowCounts. A zero count skips
             ' the loop, and index - 1 maps the 1-based loop to 0-based rows.
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount08
+            For index = 1 To PoolSettings.CurrentCounters.PhReducerCount
                 KnobOne(index - 1).Focus()
                 KnobSeven(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount09
+            For index = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
                 KnobTwo(index - 1).Focus()
                 KnobEight(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount10
+            For index = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
                 KnobThree(index - 1).Focus()
                 KnobNine(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount11
+            For index = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
                 KnobFour(index - 1).Focus()
                 KnobTen(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount12
+            For index = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
                 KnobFive(index - 1).Focus()
                 KnobEleven(index - 1).Focus()
             Next
 
-            For index = 1 To PoolSettings.CurrentCounters.DoseCount13
+            For index = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
                 KnobSix(index - 1).Focus()
                 KnobTwelve(index - 1).Focus()
             Next
 
             ' Each section's first box is focused in turn, sections 2 to 6. Only the last Focus
             ' call decides where focus ends.
-            If PoolSettings.CurrentCounters.DoseCount09 > 0 Then
+            If PoolSettings.CurrentCounters.PhIncreaserCount > 0 Then
                 LampTwo(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.DoseCount10 > 0 Then
+            If PoolSettings.CurrentCounters.AlkalinityReducerCount > 0 Then
                 LampThree(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.DoseCount11 > 0 Then
+            If PoolSettings.CurrentCounters.AlkalinityIncreaserCount > 0 Then
                 FourthBoxes(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.DoseCount12 > 0 Then
+            If PoolSettings.CurrentCounters.CalciumIncreaserCount > 0 Then
                 LampFive(0).Focus()
             End If
 
-            If PoolSettings.CurrentCounters.DoseCount13 > 0 Then
+            If PoolSettings.CurrentCounters.CyanuricIncreaserCount > 0 Then
                 LampSix(0).Focus()
             End If
 
             ' Focus ends on the first box of the lowest-numbered section that has rows. Section 1
             ' is handled last so it takes priority over the section 2 to 6 calls above.
-            If PoolSettings.CurrentCounters.DoseCount08 > 0 Then
+            If PoolSettings.CurrentCounters.PhReducerCount > 0 Then
                 FirstBoxes(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.DoseCount09 > 0 Then
+            ElseIf PoolSettings.CurrentCounters.PhIncreaserCount > 0 Then
                 LampTwo(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.DoseCount10 > 0 Then
+            ElseIf PoolSettings.CurrentCounters.AlkalinityReducerCount > 0 Then
                 LampThree(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.DoseCount11 > 0 Then
+            ElseIf PoolSettings.CurrentCounters.AlkalinityIncreaserCount > 0 Then
                 FourthBoxes(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.DoseCount12 > 0 Then
+            ElseIf PoolSettings.CurrentCounters.CalciumIncreaserCount > 0 Then
                 LampFive(0).Focus()
-            ElseIf PoolSettings.CurrentCounters.DoseCount13 > 0 Then
+            ElseIf PoolSettings.CurrentCounters.CyanuricIncreaserCount > 0 Then
                 LampSix(0).Focus()
             End If
 

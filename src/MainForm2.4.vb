@@ -37,31 +37,31 @@ Partial Public Class MainForm2
         FilePut(6, PoolSettings.CurrentOptions, 1)
 
         'Store existing availability state of chems
-        ReDim PhReducersAvailable(PoolSettings.CurrentCounters.DoseCount08)
+        ReDim PhReducersAvailable(PoolSettings.CurrentCounters.PhReducerCount)
         ' Availability flags are not shown in the rows, so they are copied out before the arrays
         ' are cut down and put back after the rebuild. Each copy is sized to the old count and
         ' filled from index 1. Index 0 is unused.
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
             PhReducersAvailable(i) = PoolSettings.CatalogStore.PhReducers(i).IsAvailable
         Next
-        ReDim PhIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount09)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
+        ReDim PhIncreasersAvailable(PoolSettings.CurrentCounters.PhIncreaserCount)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             PhIncreasersAvailable(i) = PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable
         Next
-        ReDim AlkalinityReducersAvailable(PoolSettings.CurrentCounters.DoseCount10)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
+        ReDim AlkalinityReducersAvailable(PoolSettings.CurrentCounters.AlkalinityReducerCount)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             AlkalinityReducersAvailable(i) = PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable
         Next
-        ReDim AlkalinityIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount11)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
+        ReDim AlkalinityIncreasersAvailable(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             AlkalinityIncreasersAvailable(i) = PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable
         Next
-        ReDim CalciumIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount12)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
+        ReDim CalciumIncreasersAvailable(PoolSettings.CurrentCounters.CalciumIncreaserCount)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             CalciumIncreasersAvailable(i) = PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable
         Next
-        ReDim CyanuricIncreasersAvailable(PoolSettings.CurrentCounters.DoseCount13)
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
+        ReDim CyanuricIncreasersAvailable(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
+        For i As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             CyanuricIncreasersAvailable(i) = PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable
         Next
 
@@ -80,12 +80,12 @@ Partial Public Class MainForm2
 
         ' sChems only receives the old records read back from file 5. Each array is sized to the
         ' old count, so slot c + 1 exists for every row that has a stored record.
-        sChems.PhReducers = New PoolSettings.ProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.DoseCount08) {}
-        sChems.PhIncreasers = New PoolSettings.ProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.DoseCount09) {}
-        sChems.AlkalinityReducers = New PoolSettings.ProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.DoseCount10) {}
-        sChems.AlkalinityIncreasers = New PoolSettings.ProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.DoseCount11) {}
-        sChems.CalciumIncreasers = New PoolSettings.ProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.DoseCount12) {}
-        sChems.CyanuricIncreasers = New PoolSettings.ProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.DoseCount13) {}
+        sChems.PhReducers = New PoolSettings.ProductCatalog.pHminusStruct(PoolSettings.CurrentCounters.PhReducerCount) {}
+        sChems.PhIncreasers = New PoolSettings.ProductCatalog.pHplusStruct(PoolSettings.CurrentCounters.PhIncreaserCount) {}
+        sChems.AlkalinityReducers = New PoolSettings.ProductCatalog.TAminusStruct(PoolSettings.CurrentCounters.AlkalinityReducerCount) {}
+        sChems.AlkalinityIncreasers = New PoolSettings.ProductCatalog.TAplusStruct(PoolSettings.CurrentCounters.AlkalinityIncreaserCount) {}
+        sChems.CalciumIncreasers = New PoolSettings.ProductCatalog.CHplusStruct(PoolSettings.CurrentCounters.CalciumIncreaserCount) {}
+        sChems.CyanuricIncreasers = New PoolSettings.ProductCatalog.ICAplusStruct(PoolSettings.CurrentCounters.CyanuricIncreaserCount) {}
 
         'reset counters
         Dim ChemsUsed(6) As Integer
@@ -203,7 +203,7 @@ Partial Public Class MainForm2
                     ' beyond it were added on this screen and go to the isRunning branches at the
                     ' bottom, which take the typed value as is. This assumes row c still shows the
                     ' product that was stored as record c + 1.
-                    If c <= PoolSettings.CurrentCounters.DoseCount08 - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.PhReducerCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Stored record c + 1 is read from file 5, not from CatalogStore, because
                         ' CatalogStore was cut back to slot 0 above. pH reducers are written
                         ' first, so their records start at 1 and need no offset. The read fills
@@ -383,11 +383,11 @@ Partial Public Class MainForm2
                 Next
 
                 If PHPlusBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.DoseCount09 - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' pH increasers sit right after the pH reducers in the file, so the old
                         ' PhReducerCount is added to the record number. Example: with 3 reducers
                         ' on file, row 0 here reads record 4.
-                        FileGet(5, sChems.PhIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08)
+                        FileGet(5, sChems.PhIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount)
 
                         'store into chem array
                         StoredWeight = sChems.PhIncreasers(c + 1).Weight
@@ -530,11 +530,11 @@ Partial Public Class MainForm2
                 Next
 
                 If Row3Values(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.DoseCount10 - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Alkalinity reducers follow both pH blocks, so both old counts are added.
                         ' Example: 3 pH reducers and 2 pH increasers put row 0 at record 6 and row
                         ' 2 at record 8.
-                        FileGet(5, sChems.AlkalinityReducers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09)
+                        FileGet(5, sChems.AlkalinityReducers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount)
 
                         'store into chem array
                         StoredWeight = sChems.AlkalinityReducers(c + 1).Weight
@@ -677,10 +677,10 @@ Partial Public Class MainForm2
                 Next
 
                 If QuaternaryBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.DoseCount11 - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' The offset is the sum of the three earlier old counts. Example: counts
                         ' 3, 2 and 1 put row 0 at record 7.
-                        FileGet(5, sChems.AlkalinityIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10)
+                        FileGet(5, sChems.AlkalinityIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount)
 
                         'store into chem array
                         StoredWeight = sChems.AlkalinityIncreasers(c + 1).Weight
@@ -817,10 +817,10 @@ Partial Public Class MainForm2
                 Next
 
                 If CHPlusBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.DoseCount12 - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' The offset is the sum of the four earlier old counts. Example: counts 3,
                         ' 2, 1 and 2 put row 0 at record 9.
-                        FileGet(5, sChems.CalciumIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11)
+                        FileGet(5, sChems.CalciumIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
 
                         'store into chem array
                         StoredWeight = sChems.CalciumIncreasers(c + 1).Weight
@@ -956,11 +956,11 @@ Partial Public Class MainForm2
                 Next
 
                 If ICAPlusBoxes(c).Visible = True Then
-                    If c <= PoolSettings.CurrentCounters.DoseCount13 - 1 Then 'handle transition from metric to U.S. on existing file
+                    If c <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Cyanuric records come last, after all five earlier blocks. Every old
                         ' count is needed here, so CurrentCounters must not be updated before this
                         ' loop has run.
-                        FileGet(5, sChems.CyanuricIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12)
+                        FileGet(5, sChems.CyanuricIncreasers(c + 1), c + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount)
 
                         'store into chem array
                         StoredWeight = sChems.CyanuricIncreasers(c + 1).Weight
@@ -1071,37 +1071,37 @@ Partial Public Class MainForm2
             ' flag that old entry i had. If fewer rows were kept than before, the first index past
             ' the new array end throws. The empty Catch then ends this category only, after the
             ' earlier entries are restored. A category with no rows kept throws at i = 1.
-            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
+            For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
                 PoolSettings.CatalogStore.PhReducers(i).IsAvailable = PhReducersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
+            For i As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
                 PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable = PhIncreasersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
+            For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
                 PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable = AlkalinityReducersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
+            For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
                 PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable = AlkalinityIncreasersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
+            For i As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
                 PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable = CalciumIncreasersAvailable(i)
             Next
         Catch
         End Try
         Try
-            For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
+            For i As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
                 PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable = CyanuricIncreasersAvailable(i)
             Next
         Catch
@@ -1142,16 +1142,16 @@ Partial Public Class MainForm2
         Next
 
         'reset record counect for each chemical type array
-        PoolSettings.CurrentCounters.DoseCount08 = ChemsUsed(1)
+        PoolSettings.CurrentCounters.PhReducerCount = ChemsUsed(1)
         ' Counts are replaced only after the records are written, because the restore loops and
         ' the FileGet offsets above must use the old counts. Each new count is the number of rows
         ' kept. For example, 4 pH reducer rows with one hidden gives 3. The counts are then
         ' written to record 1 of file 1 so the next save's offsets line up with the rebuilt file.
-        PoolSettings.CurrentCounters.DoseCount09 = ChemsUsed(2)
-        PoolSettings.CurrentCounters.DoseCount10 = ChemsUsed(3)
-        PoolSettings.CurrentCounters.DoseCount11 = ChemsUsed(4)
-        PoolSettings.CurrentCounters.DoseCount12 = ChemsUsed(5)
-        PoolSettings.CurrentCounters.DoseCount13 = ChemsUsed(6)
+        PoolSettings.CurrentCounters.PhIncreaserCount = ChemsUsed(2)
+        PoolSettings.CurrentCounters.AlkalinityReducerCount = ChemsUsed(3)
+        PoolSettings.CurrentCounters.AlkalinityIncreaserCount = ChemsUsed(4)
+        PoolSettings.CurrentCounters.CalciumIncreaserCount = ChemsUsed(5)
+        PoolSettings.CurrentCounters.CyanuricIncreaserCount = ChemsUsed(6)
 
         'write record counts to file
         FilePut(1, PoolSettings.CurrentCounters, 1)

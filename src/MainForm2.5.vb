@@ -11,12 +11,12 @@ Partial Public Class MainForm2
 
         ' ReDim to a count gives indexes 0 through that count, so each record k can sit at index
         ' k, matching the i + 1 used below. Index 0 is never filled.
-        ReDim catalog.PhReducers(PoolSettings.CurrentCounters.DoseCount08)
-        ReDim catalog.PhIncreasers(PoolSettings.CurrentCounters.DoseCount09)
-        ReDim catalog.AlkalinityReducers(PoolSettings.CurrentCounters.DoseCount10)
-        ReDim catalog.AlkalinityIncreasers(PoolSettings.CurrentCounters.DoseCount11)
-        ReDim catalog.CalciumIncreasers(PoolSettings.CurrentCounters.DoseCount12)
-        ReDim catalog.CyanuricIncreasers(PoolSettings.CurrentCounters.DoseCount13)
+        ReDim catalog.PhReducers(PoolSettings.CurrentCounters.PhReducerCount)
+        ReDim catalog.PhIncreasers(PoolSettings.CurrentCounters.PhIncreaserCount)
+        ReDim catalog.AlkalinityReducers(PoolSettings.CurrentCounters.AlkalinityReducerCount)
+        ReDim catalog.AlkalinityIncreasers(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
+        ReDim catalog.CalciumIncreasers(PoolSettings.CurrentCounters.CalciumIncreaserCount)
+        ReDim catalog.CyanuricIncreasers(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
 
         ' If reading the first pH-minus box throws, the method returns before any file read or box
         ' change.
@@ -39,7 +39,7 @@ Partial Public Class MainForm2
             If PHMinusBoxes(i).Visible Then
                 ' Only the first pHminus_Factor boxes have a stored record. Boxes past that are
                 ' converted without one in the Else branch.
-                If i <= PoolSettings.CurrentCounters.DoseCount08 - 1 Then
+                If i <= PoolSettings.CurrentCounters.PhReducerCount - 1 Then
                     ' Record numbers start at 1, so box i reads record i + 1.
                     FileGet(5, catalog.PhReducers(i + 1), (i + 1))
                     ' The unit stored with the product picks the branch. A unit outside these
@@ -102,10 +102,10 @@ Partial Public Class MainForm2
         For i = Start_no To rowLimits(2)
 
             If PHPlusBoxes(i).Visible Then
-                If i <= PoolSettings.CurrentCounters.DoseCount09 - 1 Then
+                If i <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then
                     ' pH-plus records follow the pH-minus block. For example, with pHminus_Factor
                     ' = 3, box 0 reads record 4.
-                    FileGet(5, catalog.PhIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08)
+                    FileGet(5, catalog.PhIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount)
                     If catalog.PhIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
@@ -148,9 +148,9 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(3)
             If Row3Values(i).Visible Then
-                If i <= PoolSettings.CurrentCounters.DoseCount10 - 1 Then
+                If i <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then
                     ' Alkalinity-reducer records follow both pH blocks.
-                    FileGet(5, catalog.AlkalinityReducers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09)
+                    FileGet(5, catalog.AlkalinityReducers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount)
                     If catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
@@ -193,10 +193,10 @@ Partial Public Class MainForm2
         For i = Start_no To rowLimits(4)
             If QuaternaryBoxes(i).Visible Then
                 ' The row bound here uses TAplus_Factor.
-                If i <= PoolSettings.CurrentCounters.DoseCount11 - 1 Then
+                If i <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then
                     ' Alkalinity-increaser records follow the pH-minus, pH-plus and
                     ' alkalinity-reducer blocks.
-                    FileGet(5, catalog.AlkalinityIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10)
+                    FileGet(5, catalog.AlkalinityIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount)
                     If catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
@@ -237,10 +237,10 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(5)
             If CHPlusBoxes(i).Visible Then
-                If i <= PoolSettings.CurrentCounters.DoseCount12 - 1 Then
+                If i <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then
                     ' Calcium records follow the four earlier blocks. Their offset is the sum of
                     ' those four counts.
-                    FileGet(5, catalog.CalciumIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11)
+                    FileGet(5, catalog.CalciumIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
                     If catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
@@ -281,10 +281,10 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(6)
             If ICAPlusBoxes(i).Visible Then
-                If i <= PoolSettings.CurrentCounters.DoseCount13 - 1 Then
+                If i <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then
                     ' Cyanuric records come last. Their offset is the sum of all five earlier
                     ' counts, so a change to any count moves this block.
-                    FileGet(5, catalog.CyanuricIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12)
+                    FileGet(5, catalog.CyanuricIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount)
                     If catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
                             Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)

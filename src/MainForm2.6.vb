@@ -15,12 +15,12 @@ Partial Public Class MainForm2
         Dim buffer As New PoolSettings.ProductCatalog
         ' Sizing by the product count gives count + 1 slots. Slot 0 is never filled, because
         ' records are read into Element + 1 to match 1-based record numbers.
-        ReDim buffer.PhReducers(PoolSettings.CurrentCounters.DoseCount08)
-        ReDim buffer.PhIncreasers(PoolSettings.CurrentCounters.DoseCount09)
-        ReDim buffer.AlkalinityReducers(PoolSettings.CurrentCounters.DoseCount10)
-        ReDim buffer.AlkalinityIncreasers(PoolSettings.CurrentCounters.DoseCount11)
-        ReDim buffer.CalciumIncreasers(PoolSettings.CurrentCounters.DoseCount12)
-        ReDim buffer.CyanuricIncreasers(PoolSettings.CurrentCounters.DoseCount13)
+        ReDim buffer.PhReducers(PoolSettings.CurrentCounters.PhReducerCount)
+        ReDim buffer.PhIncreasers(PoolSettings.CurrentCounters.PhIncreaserCount)
+        ReDim buffer.AlkalinityReducers(PoolSettings.CurrentCounters.AlkalinityReducerCount)
+        ReDim buffer.AlkalinityIncreasers(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
+        ReDim buffer.CalciumIncreasers(PoolSettings.CurrentCounters.CalciumIncreaserCount)
+        ReDim buffer.CyanuricIncreasers(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
 
         Try
 
@@ -36,7 +36,7 @@ Partial Public Class MainForm2
             If Me.PHMinusBoxes(Element).Visible Then
                 ' Only boxes that line up with a stored product read a record; later visible boxes
                 ' go to the Else branch.
-                If Element <= PoolSettings.CurrentCounters.DoseCount08 - 1 Then
+                If Element <= PoolSettings.CurrentCounters.PhReducerCount - 1 Then
                     ' Records are stored back to back by group, so the record number is the
                     ' position in the group plus the counts of all earlier groups. This read is
                     ' outside any Try, so a failed read ends the whole method with earlier boxes
@@ -125,11 +125,11 @@ Partial Public Class MainForm2
         ' Same steps as the pH-minus row. Record numbers start after all pH-minus records.
         For Element = 0 To rowLimits(2)
             If Me.PHPlusBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.DoseCount09 - 1 Then
+                If Element <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then
                     ' With 3 pH-minus products, the first pH-plus box (Element 0) reads record 1 +
                     ' 3 = 4.
                     FileGet(5, buffer.PhIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08)
+                            Element + 1 + PoolSettings.CurrentCounters.PhReducerCount)
 
                     If buffer.PhIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
@@ -198,11 +198,11 @@ Partial Public Class MainForm2
         ' Third group: its records follow both pH groups.
         For Element = 0 To rowLimits(3)
             If Me.Row3Values(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.DoseCount10 - 1 Then
+                If Element <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then
                     ' With 3 pH-minus and 2 pH-plus products, Element 0 reads record 1 + 3 + 2 =
                     ' 6.
                     FileGet(5, buffer.AlkalinityReducers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09)
+                            Element + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount)
 
                     If buffer.AlkalinityReducers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
@@ -269,10 +269,10 @@ Partial Public Class MainForm2
         ' Fourth group: the offset also adds the TA-minus count.
         For Element = 0 To rowLimits(4)
             If Me.QuaternaryBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.DoseCount11 - 1 Then
+                If Element <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then
                     ' With counts 3, 2 and 1 before it, Element 0 reads record 1 + 6 = 7.
                     FileGet(5, buffer.AlkalinityIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10)
+                            Element + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount)
 
                     If buffer.AlkalinityIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
@@ -339,10 +339,10 @@ Partial Public Class MainForm2
         ' Fifth group: the offset also adds the TA-plus count.
         For Element = 0 To rowLimits(5)
             If Me.CHPlusBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.DoseCount12 - 1 Then
+                If Element <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then
                     FileGet(5, buffer.CalciumIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 _
-                                   + PoolSettings.CurrentCounters.DoseCount11)
+                            Element + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount _
+                                   + PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
 
                     If buffer.CalciumIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
@@ -409,13 +409,13 @@ Partial Public Class MainForm2
         ' Last group: the offset is the sum of all five earlier counts.
         For Element = 0 To rowLimits(6)
             If Me.ICAPlusBoxes(Element).Visible Then
-                If Element <= PoolSettings.CurrentCounters.DoseCount13 - 1 Then
+                If Element <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then
                     ' With earlier counts 3, 2, 1, 1 and 2, Element 0 reads record 1 + 9 = 10. The
                     ' record file must hold the groups in exactly this order, or each box reads
                     ' another product's unit.
                     FileGet(5, buffer.CyanuricIncreasers(Element + 1), _
-                            Element + 1 + PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 _
-                                   + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12)
+                            Element + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount _
+                                   + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount)
 
                     If buffer.CyanuricIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single

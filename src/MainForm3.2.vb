@@ -41,46 +41,46 @@ Partial Public Class MainForm3
         Dim testPath As String = Application.StartupPath & "\" & PoolSettings.ResourceName04
         FileOpen(3, testPath, OpenMode.Random, , , 210)
 
-        Dim activeCustomers As Integer = CInt(PoolSettings.CurrentCounters.DoseCount05)
-        Dim activeProfiles As Integer = CInt(PoolSettings.CurrentCounters.DoseCount06)
-        Dim validTests As Integer = CInt(PoolSettings.CurrentCounters.DoseCount07)
+        Dim activeCustomers As Integer = CInt(PoolSettings.CurrentCounters.DeletedCustomerCount)
+        Dim activeProfiles As Integer = CInt(PoolSettings.CurrentCounters.DeletedProfileCount)
+        Dim validTests As Integer = CInt(PoolSettings.CurrentCounters.DeletedSeriesCount)
 
         ' The tiers pair the total record count with the active count. For example, 300 records
         ' with 120 active meets the third tier. With a total of 0, no tier applies, and the count
         ' loops below do nothing.
-        If PoolSettings.CurrentCounters.DoseCount01 > 750 And PoolSettings.CurrentCounters.DoseCount05 > 200 Then
+        If PoolSettings.CurrentCounters.CustomerCount > 750 And PoolSettings.CurrentCounters.DeletedCustomerCount > 200 Then
             compactCustomers = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount01 > 500 And PoolSettings.CurrentCounters.DoseCount05 > 150 Then
+        ElseIf PoolSettings.CurrentCounters.CustomerCount > 500 And PoolSettings.CurrentCounters.DeletedCustomerCount > 150 Then
             compactCustomers = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount01 > 250 And PoolSettings.CurrentCounters.DoseCount05 > 100 Then
+        ElseIf PoolSettings.CurrentCounters.CustomerCount > 250 And PoolSettings.CurrentCounters.DeletedCustomerCount > 100 Then
             compactCustomers = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount01 >= 1 And PoolSettings.CurrentCounters.DoseCount01 <= 250 And PoolSettings.CurrentCounters.DoseCount05 > 50 Then
+        ElseIf PoolSettings.CurrentCounters.CustomerCount >= 1 And PoolSettings.CurrentCounters.CustomerCount <= 250 And PoolSettings.CurrentCounters.DeletedCustomerCount > 50 Then
             compactCustomers = True
         End If
 
         ' Profiles and tests have an extra top tier where the limit is a tenth of the total. For
         ' example, 2000 profiles with 201 active triggers compaction.
-        If PoolSettings.CurrentCounters.DoseCount02 > 1000 And PoolSettings.CurrentCounters.DoseCount06 > PoolSettings.CurrentCounters.DoseCount02 / 10 Then
+        If PoolSettings.CurrentCounters.ProfileCount > 1000 And PoolSettings.CurrentCounters.DeletedProfileCount > PoolSettings.CurrentCounters.ProfileCount / 10 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 > 750 And PoolSettings.CurrentCounters.DoseCount06 > 200 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount > 750 And PoolSettings.CurrentCounters.DeletedProfileCount > 200 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 > 500 And PoolSettings.CurrentCounters.DoseCount06 > 150 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount > 500 And PoolSettings.CurrentCounters.DeletedProfileCount > 150 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 > 250 And PoolSettings.CurrentCounters.DoseCount06 > 100 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount > 250 And PoolSettings.CurrentCounters.DeletedProfileCount > 100 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 >= 1 And PoolSettings.CurrentCounters.DoseCount02 <= 250 And PoolSettings.CurrentCounters.DoseCount06 > 50 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount >= 1 And PoolSettings.CurrentCounters.ProfileCount <= 250 And PoolSettings.CurrentCounters.DeletedProfileCount > 50 Then
             compactProfiles = True
         End If
 
-        If PoolSettings.CurrentCounters.DoseCount04 > 1000 And PoolSettings.CurrentCounters.DoseCount07 > PoolSettings.CurrentCounters.DoseCount04 / 10 Then
+        If PoolSettings.CurrentCounters.SeriesCount > 1000 And PoolSettings.CurrentCounters.DeletedSeriesCount > PoolSettings.CurrentCounters.SeriesCount / 10 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 > 750 And PoolSettings.CurrentCounters.DoseCount07 > 200 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount > 750 And PoolSettings.CurrentCounters.DeletedSeriesCount > 200 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 > 500 And PoolSettings.CurrentCounters.DoseCount07 > 150 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount > 500 And PoolSettings.CurrentCounters.DeletedSeriesCount > 150 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 > 250 And PoolSettings.CurrentCounters.DoseCount07 > 100 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount > 250 And PoolSettings.CurrentCounters.DeletedSeriesCount > 100 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 >= 1 And PoolSettings.CurrentCounters.DoseCount04 <= 250 And PoolSettings.CurrentCounters.DoseCount07 > 50 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount >= 1 And PoolSettings.CurrentCounters.SeriesCount <= 250 And PoolSettings.CurrentCounters.DeletedSeriesCount > 50 Then
             compactTests = True
         End If
 
@@ -93,39 +93,39 @@ Partial Public Class MainForm3
 
         ' A negative stored count forces a recount even when no threshold was met. The recount
         ' replaces the header value with what the file actually holds.
-        If PoolSettings.CurrentCounters.DoseCount05 < 0 Or compactCustomers Then
-            For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount01)
+        If PoolSettings.CurrentCounters.DeletedCustomerCount < 0 Or compactCustomers Then
+            For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.CustomerCount)
                 Dim customer As PoolSettings.CustomerRecord
                 FileGet(7, customer, i)
                 If CBool(customer.IsActive) = True Then
                     activeCustomers = activeCustomers + 1
                 End If
             Next
-            PoolSettings.CurrentCounters.DoseCount05 = activeCustomers
+            PoolSettings.CurrentCounters.DeletedCustomerCount = activeCustomers
         End If
         ' Each data file is closed here because the compaction routines reopen it under the same
         ' file number. Opening a number that is already open would fail.
         FileClose(7)
-        If PoolSettings.CurrentCounters.DoseCount06 < 0 Or compactProfiles Then
-            For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount02)
+        If PoolSettings.CurrentCounters.DeletedProfileCount < 0 Or compactProfiles Then
+            For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.ProfileCount)
                 Dim profile As PoolSettings.CustomerProfile
                 FileGet(8, profile, i)
                 If CBool(profile.IsActive) = True Then
                     activeProfiles = activeProfiles + 1
                 End If
             Next
-            PoolSettings.CurrentCounters.DoseCount06 = activeProfiles
+            PoolSettings.CurrentCounters.DeletedProfileCount = activeProfiles
         End If
         FileClose(8)
-        If PoolSettings.CurrentCounters.DoseCount07 < 0 Or compactTests Then
-            For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount04)
+        If PoolSettings.CurrentCounters.DeletedSeriesCount < 0 Or compactTests Then
+            For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.SeriesCount)
                 Dim test As PoolSettings.TestResults
                 FileGet(3, test, i)
                 If CBool(test.IsValid) = True Then
                     validTests = validTests + 1
                 End If
             Next
-            PoolSettings.CurrentCounters.DoseCount07 = validTests
+            PoolSettings.CurrentCounters.DeletedSeriesCount = validTests
         End If
         FileClose(3)
 
@@ -134,37 +134,37 @@ Partial Public Class MainForm3
         compactProfiles = False
         compactTests = False
 
-        If PoolSettings.CurrentCounters.DoseCount01 > 750 And PoolSettings.CurrentCounters.DoseCount05 > 200 Then
+        If PoolSettings.CurrentCounters.CustomerCount > 750 And PoolSettings.CurrentCounters.DeletedCustomerCount > 200 Then
             compactCustomers = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount01 > 500 And PoolSettings.CurrentCounters.DoseCount05 > 150 Then
+        ElseIf PoolSettings.CurrentCounters.CustomerCount > 500 And PoolSettings.CurrentCounters.DeletedCustomerCount > 150 Then
             compactCustomers = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount01 > 250 And PoolSettings.CurrentCounters.DoseCount05 > 100 Then
+        ElseIf PoolSettings.CurrentCounters.CustomerCount > 250 And PoolSettings.CurrentCounters.DeletedCustomerCount > 100 Then
             compactCustomers = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount01 >= 1 And PoolSettings.CurrentCounters.DoseCount01 <= 250 And PoolSettings.CurrentCounters.DoseCount05 > 50 Then
+        ElseIf PoolSettings.CurrentCounters.CustomerCount >= 1 And PoolSettings.CurrentCounters.CustomerCount <= 250 And PoolSettings.CurrentCounters.DeletedCustomerCount > 50 Then
             compactCustomers = True
         End If
 
-        If PoolSettings.CurrentCounters.DoseCount02 > 1000 And PoolSettings.CurrentCounters.DoseCount06 > PoolSettings.CurrentCounters.DoseCount02 / 10 Then
+        If PoolSettings.CurrentCounters.ProfileCount > 1000 And PoolSettings.CurrentCounters.DeletedProfileCount > PoolSettings.CurrentCounters.ProfileCount / 10 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 > 750 And PoolSettings.CurrentCounters.DoseCount06 > 200 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount > 750 And PoolSettings.CurrentCounters.DeletedProfileCount > 200 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 > 500 And PoolSettings.CurrentCounters.DoseCount06 > 150 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount > 500 And PoolSettings.CurrentCounters.DeletedProfileCount > 150 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 > 250 And PoolSettings.CurrentCounters.DoseCount06 > 100 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount > 250 And PoolSettings.CurrentCounters.DeletedProfileCount > 100 Then
             compactProfiles = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount02 >= 1 And PoolSettings.CurrentCounters.DoseCount02 <= 250 And PoolSettings.CurrentCounters.DoseCount06 > 50 Then
+        ElseIf PoolSettings.CurrentCounters.ProfileCount >= 1 And PoolSettings.CurrentCounters.ProfileCount <= 250 And PoolSettings.CurrentCounters.DeletedProfileCount > 50 Then
             compactProfiles = True
         End If
 
-        If PoolSettings.CurrentCounters.DoseCount04 > 1000 And PoolSettings.CurrentCounters.DoseCount07 > PoolSettings.CurrentCounters.DoseCount04 / 10 Then
+        If PoolSettings.CurrentCounters.SeriesCount > 1000 And PoolSettings.CurrentCounters.DeletedSeriesCount > PoolSettings.CurrentCounters.SeriesCount / 10 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 > 750 And PoolSettings.CurrentCounters.DoseCount07 > 200 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount > 750 And PoolSettings.CurrentCounters.DeletedSeriesCount > 200 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 > 500 And PoolSettings.CurrentCounters.DoseCount07 > 150 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount > 500 And PoolSettings.CurrentCounters.DeletedSeriesCount > 150 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 > 250 And PoolSettings.CurrentCounters.DoseCount07 > 100 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount > 250 And PoolSettings.CurrentCounters.DeletedSeriesCount > 100 Then
             compactTests = True
-        ElseIf PoolSettings.CurrentCounters.DoseCount04 >= 1 And PoolSettings.CurrentCounters.DoseCount04 <= 250 And PoolSettings.CurrentCounters.DoseCount07 > 50 Then
+        ElseIf PoolSettings.CurrentCounters.SeriesCount >= 1 And PoolSettings.CurrentCounters.SeriesCount <= 250 And PoolSettings.CurrentCounters.DeletedSeriesCount > 50 Then
             compactTests = True
         End If
 
@@ -238,7 +238,7 @@ Partial Public Class MainForm3
 
     ''' <summary>
     ''' Customer records are copied to a temporary file, keeping inactive ones and renumbering them,
-    ''' and then the temporary file replaces the original. The total in DoseCount01 becomes the kept
+    ''' and then the temporary file replaces the original. The total in CustomerCount becomes the kept
     ''' count.
     ''' </summary>
     Private Sub CompactCustomerRecords()
@@ -256,10 +256,10 @@ Partial Public Class MainForm3
 
         Dim customer As New PoolSettings.CustomerRecord
 
-        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount01)
+        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.CustomerCount)
             FileGet(7, customer, i)
             ' Only records whose IsActive is false are kept. Records counted as active in
-            ' DoseCount05 are dropped, which is why that counter is reset to zero below.
+            ' DeletedCustomerCount are dropped, which is why that counter is reset to zero below.
             If CBool(customer.IsActive) = False Then
                 recordCount = recordCount + 1
                 ' Records are renumbered densely from 1, and each AccountNumber is rewritten to
@@ -270,8 +270,8 @@ Partial Public Class MainForm3
             End If
         Next
 
-        PoolSettings.CurrentCounters.DoseCount01 = recordCount
-        PoolSettings.CurrentCounters.DoseCount05 = 0
+        PoolSettings.CurrentCounters.CustomerCount = recordCount
+        PoolSettings.CurrentCounters.DeletedCustomerCount = 0
 
         FileClose(7)
         FileClose(20)
@@ -296,7 +296,7 @@ Partial Public Class MainForm3
 
         Dim profile As New PoolSettings.CustomerProfile
 
-        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount02)
+        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.ProfileCount)
             FileGet(8, profile, i)
             If CBool(profile.IsActive) = False Then
                 recordCount = recordCount + 1
@@ -305,8 +305,8 @@ Partial Public Class MainForm3
             End If
         Next
 
-        PoolSettings.CurrentCounters.DoseCount02 = recordCount
-        PoolSettings.CurrentCounters.DoseCount06 = 0
+        PoolSettings.CurrentCounters.ProfileCount = recordCount
+        PoolSettings.CurrentCounters.DeletedProfileCount = 0
 
         FileClose(8)
         FileClose(20)
@@ -329,7 +329,7 @@ Partial Public Class MainForm3
 
         Dim test As New PoolSettings.TestResults
 
-        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount04)
+        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.SeriesCount)
             FileGet(3, test, i)
             If CBool(test.IsValid) = False Then
                 recordCount = recordCount + 1
@@ -339,8 +339,8 @@ Partial Public Class MainForm3
             End If
         Next
 
-        PoolSettings.CurrentCounters.DoseCount04 = recordCount
-        PoolSettings.CurrentCounters.DoseCount07 = 0
+        PoolSettings.CurrentCounters.SeriesCount = recordCount
+        PoolSettings.CurrentCounters.DeletedSeriesCount = 0
 
         FileClose(3)
         FileClose(20)

@@ -1125,32 +1125,32 @@ Partial Public Class MainForm3
 
         Dim path04 As String = Application.StartupPath & "\" & PoolSettings.ResourceName04
         FileOpen(3, path04, OpenMode.Random, , , 210)
-        ReDim PoolSettings.CatalogStore.PhReducers(PoolSettings.CurrentCounters.DoseCount08)
-        ReDim PoolSettings.CatalogStore.PhIncreasers(PoolSettings.CurrentCounters.DoseCount09)
-        ReDim PoolSettings.CatalogStore.AlkalinityReducers(PoolSettings.CurrentCounters.DoseCount10)
-        ReDim PoolSettings.CatalogStore.AlkalinityIncreasers(PoolSettings.CurrentCounters.DoseCount11)
-        ReDim PoolSettings.CatalogStore.CalciumIncreasers(PoolSettings.CurrentCounters.DoseCount12)
-        ReDim PoolSettings.CatalogStore.CyanuricIncreasers(PoolSettings.CurrentCounters.DoseCount13)
+        ReDim PoolSettings.CatalogStore.PhReducers(PoolSettings.CurrentCounters.PhReducerCount)
+        ReDim PoolSettings.CatalogStore.PhIncreasers(PoolSettings.CurrentCounters.PhIncreaserCount)
+        ReDim PoolSettings.CatalogStore.AlkalinityReducers(PoolSettings.CurrentCounters.AlkalinityReducerCount)
+        ReDim PoolSettings.CatalogStore.AlkalinityIncreasers(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
+        ReDim PoolSettings.CatalogStore.CalciumIncreasers(PoolSettings.CurrentCounters.CalciumIncreaserCount)
+        ReDim PoolSettings.CatalogStore.CyanuricIncreasers(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
 
         Dim catalogPath As String = Application.StartupPath & "\" & PoolSettings.ResourceName09
         Try
             FileOpen(5, catalogPath, OpenMode.Random, , , 400)
-            For intpHm As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
+            For intpHm As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
                 FileGet(5, PoolSettings.CatalogStore.PhReducers(intpHm), -1)
             Next intpHm
-            For intpHp As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
+            For intpHp As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
                 FileGet(5, PoolSettings.CatalogStore.PhIncreasers(intpHp), -1)
             Next intpHp
-            For intTAm As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
+            For intTAm As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
                 FileGet(5, PoolSettings.CatalogStore.AlkalinityReducers(intTAm), -1)
             Next intTAm
-            For intTAp As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
+            For intTAp As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
                 FileGet(5, PoolSettings.CatalogStore.AlkalinityIncreasers(intTAp), -1)
             Next intTAp
-            For intCHp As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
+            For intCHp As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
                 FileGet(5, PoolSettings.CatalogStore.CalciumIncreasers(intCHp), -1)
             Next intCHp
-            For intICA As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
+            For intICA As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
                 FileGet(5, PoolSettings.CatalogStore.CyanuricIncreasers(intICA), -1)
             Next intICA
         Catch

@@ -111,7 +111,7 @@ Partial Public Class MainForm3
 
 
                 ' With no customers counted, the second and third entries have nothing to act on.
-                If PoolSettings.CurrentCounters.DoseCount01 = 0 Then
+                If PoolSettings.CurrentCounters.CustomerCount = 0 Then
                     customerItem2.Enabled = False
                     customerItem3.Enabled = False
                 End If
@@ -142,7 +142,7 @@ Partial Public Class MainForm3
 
                 ' Enabled when any of the six product group counters is above zero, e.g.
                 ' 0,0,3,0,0,0 enables it.
-                If PoolSettings.CurrentCounters.DoseCount08 > 0 Or PoolSettings.CurrentCounters.DoseCount09 > 0 Or PoolSettings.CurrentCounters.DoseCount10 > 0 Or PoolSettings.CurrentCounters.DoseCount11 > 0 Or PoolSettings.CurrentCounters.DoseCount12 > 0 Or PoolSettings.CurrentCounters.DoseCount13 > 0 Then
+                If PoolSettings.CurrentCounters.PhReducerCount > 0 Or PoolSettings.CurrentCounters.PhIncreaserCount > 0 Or PoolSettings.CurrentCounters.AlkalinityReducerCount > 0 Or PoolSettings.CurrentCounters.AlkalinityIncreaserCount > 0 Or PoolSettings.CurrentCounters.CalciumIncreaserCount > 0 Or PoolSettings.CurrentCounters.CyanuricIncreaserCount > 0 Then
                     productsItem.Enabled = True
                 Else
                     productsItem.Enabled = False
@@ -293,7 +293,7 @@ Partial Public Class MainForm3
             ' FileGet record numbers start at 1, so the loop covers records 1 through the counter.
             ' A counter of zero skips it. File number 7 must already be open for random access
             ' with records of this structure.
-            For idx As Integer = 1 To PoolSettings.CurrentCounters.DoseCount01
+            For idx As Integer = 1 To PoolSettings.CurrentCounters.CustomerCount
                 FileGet(7, customer, idx)
                 If customer.IsActive Then
                     deletedCustomers += 1
@@ -301,7 +301,7 @@ Partial Public Class MainForm3
             Next
             Dim deletedPools As Integer
             Dim profile As New PoolSettings.CustomerProfile
-            For idx As Integer = 1 To PoolSettings.CurrentCounters.DoseCount02
+            For idx As Integer = 1 To PoolSettings.CurrentCounters.ProfileCount
                 ' File number 8 must be open with CustomerProfile records.
                 FileGet(8, profile, idx)
                 If profile.IsActive Then
@@ -312,7 +312,7 @@ Partial Public Class MainForm3
             ' Deleted Series
             Dim deletedSeries As Integer
             Dim testResult As New PoolSettings.TestResults
-            For idx As Integer = 1 To PoolSettings.CurrentCounters.DoseCount04
+            For idx As Integer = 1 To PoolSettings.CurrentCounters.SeriesCount
                 ' File number 3 must be open with TestResults records.
                 FileGet(3, testResult, idx)
                 If testResult.IsValid Then
@@ -349,28 +349,28 @@ Partial Public Class MainForm3
             CodeTextBox.Text &= "Startup Path: " & Application.StartupPath & vbNewLine & vbNewLine
 
             CodeTextBox.Text &= "ini values" & vbNewLine
-            CodeTextBox.Text &= "Customers: " & PoolSettings.CurrentCounters.DoseCount01 & vbNewLine
+            CodeTextBox.Text &= "Customers: " & PoolSettings.CurrentCounters.CustomerCount & vbNewLine
             CodeTextBox.Text &= "Deleted customers: " & deletedCustomers & vbNewLine
-            CodeTextBox.Text &= "Deleted customers (Recs): " & PoolSettings.CurrentCounters.DoseCount05 & vbNewLine
+            CodeTextBox.Text &= "Deleted customers (Recs): " & PoolSettings.CurrentCounters.DeletedCustomerCount & vbNewLine
             ' In VB, - binds tighter than &, so the difference is computed first: 10 customers
             ' with 3 counted shows 7.
-            CodeTextBox.Text &= "Remaining customers: " & PoolSettings.CurrentCounters.DoseCount01 - deletedCustomers & vbNewLine
-            CodeTextBox.Text &= "Pools: " & PoolSettings.CurrentCounters.DoseCount02 & vbNewLine
+            CodeTextBox.Text &= "Remaining customers: " & PoolSettings.CurrentCounters.CustomerCount - deletedCustomers & vbNewLine
+            CodeTextBox.Text &= "Pools: " & PoolSettings.CurrentCounters.ProfileCount & vbNewLine
             CodeTextBox.Text &= "Deleted pools: " & deletedPools & vbNewLine
-            CodeTextBox.Text &= "Deleted pools (Recs): " & PoolSettings.CurrentCounters.DoseCount06 & vbNewLine
-            CodeTextBox.Text &= "Remaining pools: " & PoolSettings.CurrentCounters.DoseCount02 - deletedPools & vbNewLine
-            CodeTextBox.Text &= "Tests: " & PoolSettings.CurrentCounters.DoseCount03 & vbNewLine
-            CodeTextBox.Text &= "Series: " & PoolSettings.CurrentCounters.DoseCount04 & vbNewLine
+            CodeTextBox.Text &= "Deleted pools (Recs): " & PoolSettings.CurrentCounters.DeletedProfileCount & vbNewLine
+            CodeTextBox.Text &= "Remaining pools: " & PoolSettings.CurrentCounters.ProfileCount - deletedPools & vbNewLine
+            CodeTextBox.Text &= "Tests: " & PoolSettings.CurrentCounters.TestCount & vbNewLine
+            CodeTextBox.Text &= "Series: " & PoolSettings.CurrentCounters.SeriesCount & vbNewLine
             CodeTextBox.Text &= "Deleted series: " & deletedSeries & vbNewLine
-            CodeTextBox.Text &= "Deleted series (Recs): " & PoolSettings.CurrentCounters.DoseCount07 & vbNewLine
-            CodeTextBox.Text &= "Remaining series: " & PoolSettings.CurrentCounters.DoseCount04 - deletedSeries & vbNewLine
+            CodeTextBox.Text &= "Deleted series (Recs): " & PoolSettings.CurrentCounters.DeletedSeriesCount & vbNewLine
+            CodeTextBox.Text &= "Remaining series: " & PoolSettings.CurrentCounters.SeriesCount - deletedSeries & vbNewLine
             ' + binds tighter than &, so the six group counters are summed before concatenation:
             ' 4+0+2+0+1+0 shows 7.
-            CodeTextBox.Text &= "Products: " & PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + PoolSettings.CurrentCounters.DoseCount13 & vbNewLine
-            CodeTextBox.Text &= "Chlorine donors: " & PoolSettings.CurrentCounters.DoseCount14 & vbNewLine
-            CodeTextBox.Text &= "SWC devices: " & PoolSettings.CurrentCounters.DoseCount15 & vbNewLine
-            CodeTextBox.Text &= "SWC unique #: " & PoolSettings.CurrentCounters.DoseCount17 & vbNewLine
-            CodeTextBox.Text &= "Phosphate removers: " & PoolSettings.CurrentCounters.DoseCount16 & vbNewLine
+            CodeTextBox.Text &= "Products: " & PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + PoolSettings.CurrentCounters.CyanuricIncreaserCount & vbNewLine
+            CodeTextBox.Text &= "Chlorine donors: " & PoolSettings.CurrentCounters.ChlorineDonorCount & vbNewLine
+            CodeTextBox.Text &= "SWC devices: " & PoolSettings.CurrentCounters.SaltChlorinatorCount & vbNewLine
+            CodeTextBox.Text &= "SWC unique #: " & PoolSettings.CurrentCounters.LastSaltChlorinatorNumber & vbNewLine
+            CodeTextBox.Text &= "Phosphate removers: " & PoolSettings.CurrentCounters.PhosphateRemoverCount & vbNewLine
 
 
         End If

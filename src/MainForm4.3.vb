@@ -282,9 +282,9 @@ Partial Public Class MainForm4
     Private Sub PersistRecord()
         ' The counter is both the record count and the 1-based record number. It is incremented
         ' before the write so that the new record gets the next free slot.
-        PoolSettings.CurrentCounters.DoseCount16 = PoolSettings.CurrentCounters.DoseCount16 + 1
+        PoolSettings.CurrentCounters.PhosphateRemoverCount = PoolSettings.CurrentCounters.PhosphateRemoverCount + 1
         ' File 13 must be open for random access with a record layout matching TreatmentLog.
-        FilePut(13, PoolSettings.TreatmentLog, PoolSettings.CurrentCounters.DoseCount16)
+        FilePut(13, PoolSettings.TreatmentLog, PoolSettings.CurrentCounters.PhosphateRemoverCount)
         ' Writing the counters to record 1 of file 1 makes the new count visible to ReloadRecords.
         FilePut(1, PoolSettings.CurrentCounters, _
                1)
@@ -297,7 +297,7 @@ Partial Public Class MainForm4
         PagesGrid.EditMode = DataGridViewEditMode.EditProgrammatically
 
         ' This reads records 1 to the stored count, and record c fills grid row c - 1.
-        For c As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount16)
+        For c As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhosphateRemoverCount)
             ' The row is added before its cells are written so that index c - 1 exists.
             PagesGrid.Rows.Add()
             FileGet(13, PoolSettings.TreatmentLog, CInt(c))

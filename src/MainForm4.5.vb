@@ -620,7 +620,7 @@ Partial Public Class MainForm4
 
         ' FilePut with -1 writes at the current position, so the kept records are packed in order.
         ' Deleting record 2 of 5 leaves records 1, 3, 4 and 5 as records 1 to 4.
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount16
+        For i = 1 To PoolSettings.CurrentCounters.PhosphateRemoverCount
 
             FileGet(13, PoolSettings.TreatmentLog, i)
             ' Skip the record being deleted
@@ -631,7 +631,7 @@ Partial Public Class MainForm4
         FileClose(14)
         ' The in-memory count is lowered before the swap. It is saved to file number 1 only after
         ' the rename succeeds.
-        PoolSettings.CurrentCounters.DoseCount16 = PoolSettings.CurrentCounters.DoseCount16 - 1
+        PoolSettings.CurrentCounters.PhosphateRemoverCount = PoolSettings.CurrentCounters.PhosphateRemoverCount - 1
         restoreFailed = False
 
         ' Delete, rename and saving the counter run as one step. A failure in any of them reports

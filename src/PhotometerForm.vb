@@ -101,7 +101,7 @@ Public Class PhotometerForm
         Dim new_index As Integer = -1
         ' Taken once before parsing. The duplicate check only ever reads this many records from
         ' file 2.
-        nr_of_tests = PoolSettings.CurrentCounters.DoseCount03
+        nr_of_tests = PoolSettings.CurrentCounters.TestCount
         found_stars = False
 
         ' results always has at least one element. last_result_index = -1 is what means no new
@@ -750,7 +750,7 @@ Public Class PhotometerForm
                 has_to_add_0 = True
             End If
 
-            For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.DoseCount01, Integer)
+            For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.CustomerCount, Integer)
                 FileGet(7, Tmp_Customer, i2)
 
                 ' A customer counts as found only when CustomerId matches and IsActive is False.
@@ -773,7 +773,7 @@ Public Class PhotometerForm
             End If
 
             If isOkCust Then
-                For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.DoseCount02, Integer)
+                For i2 As Integer = 1 To CType(PoolSettings.CurrentCounters.ProfileCount, Integer)
                     FileGet(8, new_pool, i2)
 
                     If new_pool.Id = CType(cust_nr, Integer) And new_pool.Number = CType(pool_nr, Integer) And Not new_pool.IsActive Then
@@ -955,8 +955,8 @@ Public Class PhotometerForm
 
                 ' Rows are appended after the current SeriesCount. Column 6 is derived and is not
                 ' stored.
-                PoolSettings.CurrentCounters.DoseCount04 = PoolSettings.CurrentCounters.DoseCount04 + 1
-                FilePut(3, results_from_PC(PoolSettings.SelectedRowIndex), PoolSettings.CurrentCounters.DoseCount04)
+                PoolSettings.CurrentCounters.SeriesCount = PoolSettings.CurrentCounters.SeriesCount + 1
+                FilePut(3, results_from_PC(PoolSettings.SelectedRowIndex), PoolSettings.CurrentCounters.SeriesCount)
             End If
         Next
 
@@ -977,8 +977,8 @@ Public Class PhotometerForm
     Private Sub Save_all_results()
 
         For PoolSettings.SelectedRowIndex = 1 To last_result_index + 1
-            PoolSettings.CurrentCounters.DoseCount03 = PoolSettings.CurrentCounters.DoseCount03 + 1
-            FilePut(2, results(PoolSettings.SelectedRowIndex - 1), PoolSettings.CurrentCounters.DoseCount03)
+            PoolSettings.CurrentCounters.TestCount = PoolSettings.CurrentCounters.TestCount + 1
+            FilePut(2, results(PoolSettings.SelectedRowIndex - 1), PoolSettings.CurrentCounters.TestCount)
         Next
 
         FilePut(1, PoolSettings.CurrentCounters, 1)
@@ -1369,7 +1369,7 @@ Step_Out_of_For_Loop:
         Dim currentRow As Integer = 0
 
 
-        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.DoseCount03, Integer)
+        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.TestCount, Integer)
             FileGet(2, PoolSettings.CurrentSession, PoolSettings.SelectedRowIndex)
             ResultsGrid.Rows.Add()
             Max_Rows = Max_Rows + 1
@@ -1449,7 +1449,7 @@ Step_Out_of_For_Loop:
 
         Dim Series_for_use As PoolSettings.TestResults = Nothing
 
-        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.DoseCount04, Integer)
+        For PoolSettings.SelectedRowIndex = 1 To CType(PoolSettings.CurrentCounters.SeriesCount, Integer)
             FileGet(3, Series_for_use, PoolSettings.SelectedRowIndex)
             ResultsGrid.Rows.Add()
             ResultsGrid.Item(0, PoolSettings.SelectedRowIndex - 1).Value = Series_for_use.Sample

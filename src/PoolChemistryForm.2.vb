@@ -12,32 +12,32 @@ Partial Public Class PoolChemistryForm
         Dim FirstPoint As Integer = 0
         Dim PhMinusAvailable, PhPlusAvailable, TaMinusAvailable, TaPlusAvailable As Long
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+        For i = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             If PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable Then PhPlusAvailable += 1
         Next
         If (PhPlusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For i = 1 To PoolSettings.CurrentCounters.PhReducerCount
             If PoolSettings.CatalogStore.PhReducers(i).IsAvailable Then PhMinusAvailable += 1
         Next
         If (PhMinusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             If PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable Then TaPlusAvailable += 1
         Next
         If (TaPlusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             If PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable Then TaMinusAvailable += 1
         Next
         If (TaMinusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+        For i = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             If PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable Then CaHardPlusAvailable += 1
         Next
         If (CaHardPlusAvailable > 1) Then FirstPoint += 1
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+        For i = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             If PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable Then IcaPlusAvailable += 1
         Next
         If (IcaPlusAvailable > 1) Then FirstPoint += 1
@@ -86,7 +86,7 @@ Partial Public Class PoolChemistryForm
 
         ' The shared PoolSettings.SelectedRowIndex is itself the loop variable, so after the loop
         ' it holds RecordCount + 1, not a selected row.
-        For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.DoseCount04
+        For PoolSettings.SelectedRowIndex = 1 To PoolSettings.CurrentCounters.SeriesCount
             pH = -1.0
             pTemp = -1.0
             Ca_Hard = -1
@@ -352,26 +352,26 @@ Partial Public Class PoolChemistryForm
         ChkListCaHPlus.Items.Clear()
         ChkListICAplus.Items.Clear()
 
-        _brandCount = (PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + PoolSettings.CurrentCounters.DoseCount13)
+        _brandCount = (PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + PoolSettings.CurrentCounters.CyanuricIncreaserCount)
         ' The flags array has _brandCount + 1 slots, all False after each ReDim.
         ReDim _availableFlags(0 To _brandCount)
 
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount
             ChkListpHMin.Items.Add(PoolSettings.CatalogStore.PhReducers(i).BrandName, PoolSettings.CatalogStore.PhReducers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount09
+        For i As Integer = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             ChkListpHPlus.Items.Add(PoolSettings.CatalogStore.PhIncreasers(i).BrandName, PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount10
+        For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             ChkListTAMin.Items.Add(PoolSettings.CatalogStore.AlkalinityReducers(i).BrandName, PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount11
+        For i As Integer = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             ChkListTAPlus.Items.Add(PoolSettings.CatalogStore.AlkalinityIncreasers(i).BrandName, PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount12
+        For i As Integer = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             ChkListCaHPlus.Items.Add(PoolSettings.CatalogStore.CalciumIncreasers(i).BrandName, PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable)
         Next
-        For i As Integer = 1 To PoolSettings.CurrentCounters.DoseCount13
+        For i As Integer = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             ChkListICAplus.Items.Add(PoolSettings.CatalogStore.CyanuricIncreasers(i).BrandName, PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable)
         Next
 

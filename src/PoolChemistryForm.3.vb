@@ -23,7 +23,7 @@ Partial Public Class PoolChemistryForm
 
         ' Catalog arrays are read from index 1 up to the counter inclusive, so index 0 is never
         ' read. A counter of 0 skips the loop.
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For i = 1 To PoolSettings.CurrentCounters.PhReducerCount
             If PoolSettings.CatalogStore.PhReducers(i).IsAvailable = True Then
                 hasProduct1 = True
 
@@ -33,7 +33,7 @@ Partial Public Class PoolChemistryForm
 
         Next i
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+        For i = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             If PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable = True Then
                 hasProduct2 = True
 
@@ -44,7 +44,7 @@ Partial Public Class PoolChemistryForm
         Next i
 
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             If PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable = True Then
                 hasProduct3 = True
 
@@ -54,7 +54,7 @@ Partial Public Class PoolChemistryForm
 
         Next i
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             If PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable = True Then
                 hasProduct4 = True
 
@@ -66,7 +66,7 @@ Partial Public Class PoolChemistryForm
 
         ' An available hardness product decides whether calcium hardness is raised to the minimum
         ' below.
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+        For i = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             If PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable = True Then
                 hasHardnessProduct = True
 
@@ -77,7 +77,7 @@ Partial Public Class PoolChemistryForm
         Next i
 
         ' An available stabilizer product is the precondition for every ICA prompt below.
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+        For i = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             If PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable = True Then
 
                 hasStabilizer = True

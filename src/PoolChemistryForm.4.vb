@@ -419,32 +419,32 @@ Partial Public Class PoolChemistryForm
         lblCHincreaser.Text = Utilities.GetLocalizedString("T0889")
         lblICAincreaser.Text = Utilities.GetLocalizedString("T0890")
         ' Total number of products across the six lists below.
-        _brandCount = PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + PoolSettings.CurrentCounters.DoseCount13
+        _brandCount = PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + PoolSettings.CurrentCounters.CyanuricIncreaserCount
         ReDim _availableFlags(_brandCount)
 
         ' Catalog entries are read from index 1 up to each counter; a counter of zero leaves its
         ' list empty. Each item starts checked when its IsAvailable is True.
-        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For nSeries = 1 To PoolSettings.CurrentCounters.PhReducerCount
             ChkListpHMin.Items.Add(PoolSettings.CatalogStore.PhReducers(nSeries).BrandName, PoolSettings.CatalogStore.PhReducers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount09
+        For nSeries = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             ChkListpHPlus.Items.Add(PoolSettings.CatalogStore.PhIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.PhIncreasers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount10
+        For nSeries = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             ChkListTAMin.Items.Add(PoolSettings.CatalogStore.AlkalinityReducers(nSeries).BrandName, PoolSettings.CatalogStore.AlkalinityReducers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount11
+        For nSeries = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             ChkListTAPlus.Items.Add(PoolSettings.CatalogStore.AlkalinityIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.AlkalinityIncreasers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount12
+        For nSeries = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             ChkListCaHPlus.Items.Add(PoolSettings.CatalogStore.CalciumIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.CalciumIncreasers(nSeries).IsAvailable)
         Next nSeries
 
-        For nSeries = 1 To PoolSettings.CurrentCounters.DoseCount13
+        For nSeries = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             ChkListICAplus.Items.Add(PoolSettings.CatalogStore.CyanuricIncreasers(nSeries).BrandName, PoolSettings.CatalogStore.CyanuricIncreasers(nSeries).IsAvailable)
         Next nSeries
 

@@ -283,12 +283,12 @@ Partial Public Class PoolChemistryForm
         
         'Gap handling element
         If PoolSettings.CatalogStore.PhIncreasers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
-            ' pH-plus flags start after the DoseCount08 pH-minus entries. With 3 of those, the
+            ' pH-plus flags start after the PhReducerCount pH-minus entries. With 3 of those, the
             ' second pH-plus item (e.Index 1) uses flag 5.
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + e.Index + 1) = True
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + e.Index + 1) = True
         Else
             If PoolSettings.CatalogStore.PhIncreasers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
-                _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + e.Index + 1) = False
+                _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + e.Index + 1) = False
             End If
         End If
         
@@ -364,10 +364,10 @@ Partial Public Class PoolChemistryForm
         'Gap handling element
         If PoolSettings.CatalogStore.AlkalinityReducers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
             ' TA-minus flags follow the pH-minus and pH-plus blocks.
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + e.Index + 1) = True
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + e.Index + 1) = True
         Else
             If PoolSettings.CatalogStore.AlkalinityReducers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
-                _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + e.Index + 1) = False
+                _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + e.Index + 1) = False
             End If
         End If
         
@@ -440,10 +440,10 @@ Partial Public Class PoolChemistryForm
         'Gap handling element
         If PoolSettings.CatalogStore.AlkalinityIncreasers(e.Index + 1).IsAvailable <> blnBrandIsAvailable Then
             ' TA-plus flags form the last block, after pH-minus, pH-plus and TA-minus.
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + e.Index + 1) = True
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + e.Index + 1) = True
         Else
             If PoolSettings.CatalogStore.AlkalinityIncreasers(e.Index + 1).IsAvailable = blnBrandIsAvailable Then
-                _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + e.Index + 1) = False
+                _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + e.Index + 1) = False
             End If
         End If
         

@@ -74,9 +74,9 @@ Partial Public Class PoolChemistryForm
         ' Comparing against the stored value means that checking an item back to its saved state
         ' clears the flag again, instead of queuing a second toggle.
         If PoolSettings.CatalogStore.CalciumIncreasers(e.Index + 1).IsAvailable <> _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + e.Index + 1) = True 'Turn flag for rotation on
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + e.Index + 1) = True 'Turn flag for rotation on
         ElseIf PoolSettings.CatalogStore.CalciumIncreasers(e.Index + 1).IsAvailable = _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + e.Index + 1) = False 'Turn flag for rotation off
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + e.Index + 1) = False 'Turn flag for rotation off
         End If
         Dim _isAvailablePrevious As Boolean
         ' The loop counter is PoolSettings.SelectedRowIndex. This scan leaves that field at the
@@ -147,9 +147,9 @@ Partial Public Class PoolChemistryForm
             _isAvailable = False
         End If
         If PoolSettings.CatalogStore.CyanuricIncreasers(e.Index + 1).IsAvailable <> _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + e.Index + 1) = True 'Turn flag for rotation on
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + e.Index + 1) = True 'Turn flag for rotation on
         ElseIf PoolSettings.CatalogStore.CyanuricIncreasers(e.Index + 1).IsAvailable = _isAvailable Then
-            _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + e.Index + 1) = False 'Turn flag for rotation off
+            _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + e.Index + 1) = False 'Turn flag for rotation off
         End If
         Dim _isAvailablePrevious As Boolean
         For PoolSettings.SelectedRowIndex = 1 To _brandCount
@@ -221,56 +221,56 @@ Partial Public Class PoolChemistryForm
     ''' </summary>
     Private Sub ApplyAvailabilityChanges(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveAvailableProducts.Click
         Dim i As Integer
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For i = 1 To PoolSettings.CurrentCounters.PhReducerCount
             If _availableFlags(i) Then
                 PoolSettings.CatalogStore.PhReducers(i).IsAvailable = Not PoolSettings.CatalogStore.PhReducers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
-            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + i) Then
+        For i = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
+            If _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + i) Then
                 PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
-            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + i) Then
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
+            If _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + i) Then
                 PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable = Not PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
-            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + i) Then
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
+            If _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + i) Then
                 PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
-            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + i) Then
+        For i = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
+            If _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + i) Then
                 PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable
             End If
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
-            If _availableFlags(PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + i) Then
+        For i = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
+            If _availableFlags(PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + i) Then
                 PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable = Not PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable
             End If
         Next
 
         ' FilePut with a record number needs file number 5 open in Random mode. Record n is flat
-        ' index n, so the PhIncreasers records start at DoseCount08 + 1.
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+        ' index n, so the PhIncreasers records start at PhReducerCount + 1.
+        For i = 1 To PoolSettings.CurrentCounters.PhReducerCount
             FilePut(5, PoolSettings.CatalogStore.PhReducers(i), i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
-            FilePut(5, PoolSettings.CatalogStore.PhIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + i)
+        For i = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
+            FilePut(5, PoolSettings.CatalogStore.PhIncreasers(i), PoolSettings.CurrentCounters.PhReducerCount + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
-            FilePut(5, PoolSettings.CatalogStore.AlkalinityReducers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + i)
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
+            FilePut(5, PoolSettings.CatalogStore.AlkalinityReducers(i), PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
-            FilePut(5, PoolSettings.CatalogStore.AlkalinityIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + i)
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
+            FilePut(5, PoolSettings.CatalogStore.AlkalinityIncreasers(i), PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
-            FilePut(5, PoolSettings.CatalogStore.CalciumIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + i)
+        For i = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
+            FilePut(5, PoolSettings.CatalogStore.CalciumIncreasers(i), PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + i)
         Next
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
-            FilePut(5, PoolSettings.CatalogStore.CyanuricIncreasers(i), PoolSettings.CurrentCounters.DoseCount08 + PoolSettings.CurrentCounters.DoseCount09 + PoolSettings.CurrentCounters.DoseCount10 + PoolSettings.CurrentCounters.DoseCount11 + PoolSettings.CurrentCounters.DoseCount12 + i)
+        For i = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
+            FilePut(5, PoolSettings.CatalogStore.CyanuricIncreasers(i), PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount + i)
         Next
         ' ReDim without Preserve resets every flag to False, so the stored values and the
         ' checkboxes agree again.

@@ -456,37 +456,37 @@ Partial Public Class PoolChemistryForm
 
         Dim intCounter As Integer
 
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
             If PoolSettings.CatalogStore.PhIncreasers(intCounter).IsAvailable Then
                 PoolSettings.LabelSet.Label1 = PoolSettings.CatalogStore.PhIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
             If PoolSettings.CatalogStore.PhReducers(intCounter).IsAvailable Then
                 PoolSettings.LabelSet.Label2 = PoolSettings.CatalogStore.PhReducers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
             If PoolSettings.CatalogStore.AlkalinityIncreasers(intCounter).IsAvailable Then
                 PoolSettings.LabelSet.Label3 = PoolSettings.CatalogStore.AlkalinityIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
             If PoolSettings.CatalogStore.AlkalinityReducers(intCounter).IsAvailable Then
                 PoolSettings.LabelSet.Label4 = PoolSettings.CatalogStore.AlkalinityReducers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
             If PoolSettings.CatalogStore.CalciumIncreasers(intCounter).IsAvailable Then
                 PoolSettings.LabelSet.Label5 = PoolSettings.CatalogStore.CalciumIncreasers(intCounter).BrandName
                 Exit For
             End If
         Next
-        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+        For intCounter = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
             If PoolSettings.CatalogStore.CyanuricIncreasers(intCounter).IsAvailable Then
                 PoolSettings.LabelSet.Label6 = PoolSettings.CatalogStore.CyanuricIncreasers(intCounter).BrandName
                 Exit For

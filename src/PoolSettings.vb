@@ -797,23 +797,23 @@ Module PoolSettings
     End Structure
 
     Public Structure DosageCounters
-        Public DoseCount01 As Long
-        Public DoseCount02 As Long
-        Public DoseCount03 As Long
-        Public DoseCount04 As Long
-        Public DoseCount05 As Long
-        Public DoseCount06 As Long
-        Public DoseCount07 As Long
-        Public DoseCount08 As Long
-        Public DoseCount09 As Long
-        Public DoseCount10 As Long
-        Public DoseCount11 As Long
-        Public DoseCount12 As Long
-        Public DoseCount13 As Long
-        Public DoseCount14 As Long
-        Public DoseCount15 As Long
-        Public DoseCount16 As Long
-        Public DoseCount17 As Long
+        Public CustomerCount As Long
+        Public ProfileCount As Long
+        Public TestCount As Long
+        Public SeriesCount As Long
+        Public DeletedCustomerCount As Long
+        Public DeletedProfileCount As Long
+        Public DeletedSeriesCount As Long
+        Public PhReducerCount As Long
+        Public PhIncreaserCount As Long
+        Public AlkalinityReducerCount As Long
+        Public AlkalinityIncreaserCount As Long
+        Public CalciumIncreaserCount As Long
+        Public CyanuricIncreaserCount As Long
+        Public ChlorineDonorCount As Long
+        Public SaltChlorinatorCount As Long
+        Public PhosphateRemoverCount As Long
+        Public LastSaltChlorinatorNumber As Long
     End Structure
 
     Public Structure TreatmentRecord

@@ -1178,7 +1178,7 @@ Partial Public Class PrintOptionsDialog5
                 ' the next page starts with that same product. After a full run it stays at
                 ' PhMinCount + 1, so on later pages this group's body never runs again. With a
                 ' count of 0 the body never runs at all.
-                For _phMinIndex = _phMinIndex To PoolSettings.CurrentCounters.DoseCount08
+                For _phMinIndex = _phMinIndex To PoolSettings.CurrentCounters.PhReducerCount
 
                     ' yPos is the top of the last thing drawn (letterhead end, header row or data
                     ' row) and _rowHeight is that thing's height, so their sum is where the next
@@ -1480,7 +1480,7 @@ Partial Public Class PrintOptionsDialog5
 
                 ' This is the same resumable loop as the pH-minus group. It uses its own index
                 ' field, so it resumes on the page where pH-minus finished.
-                For _phPlusIndex = _phPlusIndex To PoolSettings.CurrentCounters.DoseCount09
+                For _phPlusIndex = _phPlusIndex To PoolSettings.CurrentCounters.PhIncreaserCount
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -1733,7 +1733,7 @@ Partial Public Class PrintOptionsDialog5
 
                 ' This is the same resumable loop. Its index only moves once the groups before it
                 ' have finished or are switched off.
-                For _taMinIndex = _taMinIndex To PoolSettings.CurrentCounters.DoseCount10
+                For _taMinIndex = _taMinIndex To PoolSettings.CurrentCounters.AlkalinityReducerCount
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -1982,7 +1982,7 @@ Partial Public Class PrintOptionsDialog5
 
                 ' This is the same resumable loop. It starts printing on whatever page the
                 ' previous group ended on, under that page's existing header.
-                For _taPlusIndex = _taPlusIndex To PoolSettings.CurrentCounters.DoseCount11
+                For _taPlusIndex = _taPlusIndex To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -2231,7 +2231,7 @@ Partial Public Class PrintOptionsDialog5
 
                 ' This is the same resumable loop. Its index persists between pages in its own
                 ' class field.
-                For _chPlusIndex = _chPlusIndex To PoolSettings.CurrentCounters.DoseCount12
+                For _chPlusIndex = _chPlusIndex To PoolSettings.CurrentCounters.CalciumIncreaserCount
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
@@ -2480,7 +2480,7 @@ Partial Public Class PrintOptionsDialog5
 
                 ' This is the last group, so when it completes the job ends at the HasMorePages =
                 ' False below.
-                For _caPlusIndex = _caPlusIndex To PoolSettings.CurrentCounters.DoseCount13
+                For _caPlusIndex = _caPlusIndex To PoolSettings.CurrentCounters.CyanuricIncreaserCount
 
                     If yPos + _rowHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 

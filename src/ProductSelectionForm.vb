@@ -33,7 +33,7 @@ Public Class ProductSelectionForm
 
         '==== determine which Elements have more than one product
 
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount09
+        For i = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
             ' Brand arrays are read from 1 to the matching counter. Only available brands are
             ' counted.
             If PoolSettings.CatalogStore.PhIncreasers(i).IsAvailable Then
@@ -49,7 +49,7 @@ Public Class ProductSelectionForm
             ' OkButton_Click. Otherwise the list shows empty and its choice is never saved.
             elementKeys(selectionCount) = "pHp"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount08
+        For i = 1 To PoolSettings.CurrentCounters.PhReducerCount
             If PoolSettings.CatalogStore.PhReducers(i).IsAvailable Then
                 bconhaz = True
                 phaz = phaz + 1
@@ -59,7 +59,7 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "pHm"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount11
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
             If PoolSettings.CatalogStore.AlkalinityIncreasers(i).IsAvailable Then
                 btahaz = True
                 tahaz = tahaz + 1
@@ -69,7 +69,7 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "TAp"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount10
+        For i = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
             If PoolSettings.CatalogStore.AlkalinityReducers(i).IsAvailable Then
                 btaexp = True
                 taexp = taexp + 1
@@ -79,7 +79,7 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "TAm"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount12
+        For i = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
             If PoolSettings.CatalogStore.CalciumIncreasers(i).IsAvailable Then
                 bchexp = True
                 chexp = chexp + 1
@@ -89,7 +89,7 @@ Public Class ProductSelectionForm
             selectionCount = selectionCount + 1
             elementKeys(selectionCount) = "CHp"
         End If
-        For i = 1 To PoolSettings.CurrentCounters.DoseCount13
+        For i = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
             If PoolSettings.CatalogStore.CyanuricIncreasers(i).IsAvailable Then
                 bcahaz = True
                 cahaz = cahaz + 1
@@ -164,7 +164,7 @@ Public Class ProductSelectionForm
                     ' the list scrolls to the top.
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0886")
-                    For j = 1 To PoolSettings.CurrentCounters.DoseCount09
+                    For j = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
                         If PoolSettings.CatalogStore.PhIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             ' If several brands share the saved name, all of them are ticked and
@@ -181,7 +181,7 @@ Public Class ProductSelectionForm
                 Case "pHm"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0885")
-                    For j = 1 To PoolSettings.CurrentCounters.DoseCount08
+                    For j = 1 To PoolSettings.CurrentCounters.PhReducerCount
                         If PoolSettings.CatalogStore.PhReducers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             If PoolSettings.CatalogStore.PhReducers(j).BrandName = PoolSettings.LabelSet.Label2 Then
@@ -196,7 +196,7 @@ Public Class ProductSelectionForm
                 Case "TAp"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0954")
-                    For j = 1 To PoolSettings.CurrentCounters.DoseCount11
+                    For j = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
                         If PoolSettings.CatalogStore.AlkalinityIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             If PoolSettings.CatalogStore.AlkalinityIncreasers(j).BrandName = PoolSettings.LabelSet.Label3 Then
@@ -211,7 +211,7 @@ Public Class ProductSelectionForm
                 Case "TAm"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0955")
-                    For j = 1 To PoolSettings.CurrentCounters.DoseCount10
+                    For j = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
                         If PoolSettings.CatalogStore.AlkalinityReducers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             If PoolSettings.CatalogStore.AlkalinityReducers(j).BrandName = PoolSettings.LabelSet.Label4 Then
@@ -226,7 +226,7 @@ Public Class ProductSelectionForm
                 Case "CHp"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0889")
-                    For j = 1 To PoolSettings.CurrentCounters.DoseCount12
+                    For j = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
                         If PoolSettings.CatalogStore.CalciumIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             If PoolSettings.CatalogStore.CalciumIncreasers(j).BrandName = PoolSettings.LabelSet.Label5 Then
@@ -241,7 +241,7 @@ Public Class ProductSelectionForm
                 Case "CAp"
                     itemIndex = -1 : topIndex = 0
                     lbl1.Text = Utilities.GetLocalizedString("T0956")
-                    For j = 1 To PoolSettings.CurrentCounters.DoseCount13
+                    For j = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
                         If PoolSettings.CatalogStore.CyanuricIncreasers(j).IsAvailable Then
                             itemIndex = itemIndex + 1
                             If PoolSettings.CatalogStore.CyanuricIncreasers(j).BrandName = PoolSettings.LabelSet.Label6 Then

@@ -46,7 +46,7 @@ Public Class SaltChlorinationForm
         Next
     End Sub
     ''' <summary>
-    ''' Fills the grid from records 1 to NrOfElements, with record r going to row r - 1. With no
+    ''' Fills the grid from records 1 to SaltChlorinatorCount, with record r going to row r - 1. With no
     ''' records the loop does not run and the grid stays empty.
     ''' </summary>
     Private Sub DGVInsert()
@@ -54,7 +54,7 @@ Public Class SaltChlorinationForm
         ' Adding the first row makes it current; with EditOnEnter its cell would open an editor
         ' while still empty, and that empty text would be written back when the grid loses focus.
         Grid.EditMode = DataGridViewEditMode.EditProgrammatically
-        For r = 1 To PoolSettings.CurrentCounters.DoseCount15
+        For r = 1 To PoolSettings.CurrentCounters.SaltChlorinatorCount
             Grid.Rows.Add()
 
             FileGet(12, PoolSettings.SettingEntry, r)
@@ -70,7 +70,7 @@ Public Class SaltChlorinationForm
         Next
         Grid.EditMode = DataGridViewEditMode.EditOnEnter
         lblClickHere.Text = Utilities.GetLocalizedString("T1204")
-        If PoolSettings.CurrentCounters.DoseCount15 > 0 Then
+        If PoolSettings.CurrentCounters.SaltChlorinatorCount > 0 Then
             lblSelectDevice.Text = Utilities.GetLocalizedString("T1205")
         Else
             lblSelectDevice.Text = ""
@@ -237,7 +237,7 @@ Public Class SaltChlorinationForm
         TimResize.Enabled = True
     End Sub
     ''' <summary>
-    ''' Appends a row carrying the next unique number from CurrentCounters.DoseCount17. The counter
+    ''' Appends a row carrying the next unique number from CurrentCounters.LastSaltChlorinatorNumber. The counter
     ''' is raised in memory at once, even if the row is never saved. This form writes it to file 1
     ''' only in SaveSaltChlorinationData.
     ''' </summary>
@@ -248,8 +248,8 @@ Public Class SaltChlorinationForm
             picClickHereArrow.Visible = False
             timAttention.Enabled = False
             Grid.Rows.Add()
-            PoolSettings.CurrentCounters.DoseCount17 = PoolSettings.CurrentCounters.DoseCount17 + 1
-            Grid.Item(3, 0).Value = PoolSettings.CurrentCounters.DoseCount17
+            PoolSettings.CurrentCounters.LastSaltChlorinatorNumber = PoolSettings.CurrentCounters.LastSaltChlorinatorNumber + 1
+            Grid.Item(3, 0).Value = PoolSettings.CurrentCounters.LastSaltChlorinatorNumber
             tsbSave.Visible = True
             tsSeparator.Visible = True
             tsbRemove.Visible = True
@@ -268,8 +268,8 @@ Public Class SaltChlorinationForm
             ' rather than text.
             If Grid(0, lastIndex).Value <> "" And Grid(1, lastIndex).Value <> "" And CStr(Grid(2, lastIndex).Value) <> "" Then
                 Grid.Rows.Add()
-                PoolSettings.CurrentCounters.DoseCount17 = PoolSettings.CurrentCounters.DoseCount17 + 1
-                Grid.Item(3, lastIndex + 1).Value = PoolSettings.CurrentCounters.DoseCount17
+                PoolSettings.CurrentCounters.LastSaltChlorinatorNumber = PoolSettings.CurrentCounters.LastSaltChlorinatorNumber + 1
+                Grid.Item(3, lastIndex + 1).Value = PoolSettings.CurrentCounters.LastSaltChlorinatorNumber
                 ' EditMode is switched to EditProgrammatically just for BeginEdit and restored
                 ' afterwards. Meanwhile every row except the new last one is locked.
                 Grid.EditMode = DataGridViewEditMode.EditProgrammatically
@@ -594,14 +594,14 @@ Public Class SaltChlorinationForm
             Dim x As String = Application.StartupPath & "\" & PoolSettings.ResourceName18
             Dim y As String = Application.StartupPath & "\" & PoolSettings.ResourceName28
             Rename(x, y)
-            Dim intPreviousCount As Integer = PoolSettings.CurrentCounters.DoseCount15
+            Dim intPreviousCount As Integer = PoolSettings.CurrentCounters.SaltChlorinatorCount
             Try
                 ' DGVInsert reads these records with FileGet on channel 12, so the record length
                 ' has to stay 150.
                 FileOpen(12, x, OpenMode.Random, , , 150)
-                ' Record numbers are the row index + 1. DoseCount15 ends as the last record
+                ' Record numbers are the row index + 1. SaltChlorinatorCount ends as the last record
                 ' number written, or 0 for an empty grid; a failed write puts the old count back.
-                PoolSettings.CurrentCounters.DoseCount15 = 0
+                PoolSettings.CurrentCounters.SaltChlorinatorCount = 0
                 PoolSettings.SettingEntry.Value = 0
                 For i = 0 To Grid.Rows.Count - 1
                     If Grid.Item(0, i).Value <> "" And Grid.Item(1, i).Value <> "" And Grid.Item(2, i).Value.ToString <> "" Then
@@ -617,7 +617,7 @@ Public Class SaltChlorinationForm
                 ' The backup is deleted only after every record has been written.
                 Kill(y)
             Catch ex As Exception
-                PoolSettings.CurrentCounters.DoseCount15 = intPreviousCount
+                PoolSettings.CurrentCounters.SaltChlorinatorCount = intPreviousCount
                 FileClose(12)
                 Kill(x)
                 Rename(y, x)
@@ -627,7 +627,7 @@ Public Class SaltChlorinationForm
                 Exit Sub
             End Try
 
-            PoolSettings.CurrentCounters.DoseCount15 = PoolSettings.SettingEntry.Value
+            PoolSettings.CurrentCounters.SaltChlorinatorCount = PoolSettings.SettingEntry.Value
             ' Record 1 of channel 1 holds the counters, so this also stores LastNumber.
             FilePut(1, PoolSettings.CurrentCounters, 1)
             If PoolSettings.IsPrinting Then
@@ -636,7 +636,7 @@ Public Class SaltChlorinationForm
                     App.Forms.MainForm.SelectMatchingItem(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value))
                 End If
             End If
-            If PoolSettings.CurrentCounters.DoseCount15 > 0 Then
+            If PoolSettings.CurrentCounters.SaltChlorinatorCount > 0 Then
                 lblSelectDevice.Text = Utilities.GetLocalizedString("T1205")
             Else
                 lblSelectDevice.Text = ""

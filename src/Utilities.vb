@@ -1970,7 +1970,7 @@ Friend Module Utilities
         ArraUpDwnChemNewLang(40).Sku = GetLocalizedString("T0055")
 
         'replace database language
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
                 If PoolSettings.CatalogStore.PhReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.PhReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
@@ -2000,7 +2000,7 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
                 If PoolSettings.CatalogStore.PhIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.PhIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
@@ -2030,7 +2030,7 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
                 If PoolSettings.CatalogStore.AlkalinityReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.AlkalinityReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
@@ -2060,7 +2060,7 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
                 If PoolSettings.CatalogStore.AlkalinityIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.AlkalinityIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
@@ -2090,7 +2090,7 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
                 If PoolSettings.CatalogStore.CalciumIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.CalciumIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
@@ -2120,7 +2120,7 @@ Friend Module Utilities
             Next
         Next
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
             For y As Integer = 1 To PoolSettings.SelectedProductIndex
                 If PoolSettings.CatalogStore.CyanuricIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.CyanuricIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
@@ -2163,22 +2163,22 @@ Friend Module Utilities
         PathToSaveProjectFile = Application.StartupPath & "\" & PoolSettings.ResourceName09
         FileOpen(5, PathToSaveProjectFile, OpenMode.Random, , , 400)
 
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount08)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
             FilePut(5, PoolSettings.CatalogStore.PhReducers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount09)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
             FilePut(5, PoolSettings.CatalogStore.PhIncreasers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount10)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
             FilePut(5, PoolSettings.CatalogStore.AlkalinityReducers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount11)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
             FilePut(5, PoolSettings.CatalogStore.AlkalinityIncreasers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount12)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
             FilePut(5, PoolSettings.CatalogStore.CalciumIncreasers(x))
         Next
-        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount13)
+        For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
             FilePut(5, PoolSettings.CatalogStore.CyanuricIncreasers(x))
         Next
 
@@ -2380,7 +2380,7 @@ Friend Module Utilities
         ArraUpDwnChemNewLang(15).Sku = GetLocalizedString("T0094") & PoolSettings.SpaceText & GetLocalizedString("T0095")
 
         'replace database language
-        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.DoseCount14)
+        For i As Integer = 1 To CInt(PoolSettings.CurrentCounters.ChlorineDonorCount)
             FileGet(10, PoolSettings.DefaultPackage, i)
 
             For u As Integer = 1 To PoolSettings.SummaryCount

@@ -29,7 +29,7 @@ Public Class CalculatorTests
         PoolSettings.CatalogStore.PhReducers(1).EquivRatio = 1.5
         PoolSettings.CatalogStore.PhReducers(1).MaxDosage = 50
         PoolSettings.CatalogStore.PhReducers(1).IsSolid = True
-        PoolSettings.CurrentCounters.DoseCount08 = 1
+        PoolSettings.CurrentCounters.PhReducerCount = 1
         OpenFromMdi(mdi, 1)
         Dim f As AcidDemandForm = My.Forms.AcidDemandForm
         f.txtPoolVolume.Text = "50"
@@ -80,7 +80,7 @@ Public Class CalculatorTests
         f.BrandNameBox.Text = "Chlor A"
         f.ChemicalNameCombo.SelectedIndex = 0
         f.SaveProductButton.PerformClick()
-        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount14)
+        Assert.Equal(1L, PoolSettings.CurrentCounters.ChlorineDonorCount)
 
         ' Raise free chlorine by 2 mg/L in 50 m3 with the 20 % product: 2 / 0.2 x 50 = 500 g.
         f.ProductGrid.Rows(0).Selected = True
@@ -104,7 +104,7 @@ Public Class CalculatorTests
         f.ProductGrid.Rows(0).Selected = True
         TestHost.Answering({DialogResult.Yes}, Sub() f.DeleteProductButton.PerformClick())
         Assert.Equal(0, f.ProductGrid.RowCount)
-        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount14)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.ChlorineDonorCount)
     End Sub
 
     <Fact>
@@ -119,7 +119,7 @@ Public Class CalculatorTests
         EditCell(f.Grid, 1, 0, "Cell 1")
         EditCell(f.Grid, 2, 0, "3000")
         f.tsbSave.PerformClick()
-        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount15)
+        Assert.Equal(1L, PoolSettings.CurrentCounters.SaltChlorinatorCount)
 
         ' Opened again in a new run: the loaded first row keeps its brand.
         mdi = TestHost.Restart()
@@ -140,7 +140,7 @@ Public Class CalculatorTests
 
         TestHost.Answering({DialogResult.Yes}, Sub() f.tsbRemove.PerformClick())
         f.tsbSave.PerformClick()
-        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount15)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.SaltChlorinatorCount)
     End Sub
 
     <Fact>
@@ -219,7 +219,7 @@ Public Class CalculatorTests
         Assert.Equal("7.50", f.ResultsGrid(8, 1).Value)
 
         f.SaveButton.PerformClick()
-        Assert.Equal({3L, 2L}, {PoolSettings.CurrentCounters.DoseCount03, PoolSettings.CurrentCounters.DoseCount04})
+        Assert.Equal({3L, 2L}, {PoolSettings.CurrentCounters.TestCount, PoolSettings.CurrentCounters.SeriesCount})
         TestHost.CloseAll()
         Dim series As New PoolSettings.TestResults
         FileOpen(3, Application.StartupPath & "\" & PoolSettings.ResourceName04, OpenMode.Random, , , 210)
@@ -261,7 +261,7 @@ Public Class CalculatorTests
         Dim last As String = DumpRecord("330", "24-05-01 14:00", "  7.50 pH")
         Dim f As PhotometerForm = Download(DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l", "--", "  0.60 mg/l") & last.Substring(0, last.Length - 6))
         f.SaveButton.PerformClick()
-        Assert.Equal({2L, 2L}, {PoolSettings.CurrentCounters.DoseCount03, PoolSettings.CurrentCounters.DoseCount04})
+        Assert.Equal({2L, 2L}, {PoolSettings.CurrentCounters.TestCount, PoolSettings.CurrentCounters.SeriesCount})
     End Sub
 
     <Fact>

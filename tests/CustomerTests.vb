@@ -97,7 +97,7 @@ Public Class CustomerTests
         Find(0)
         Assert.Contains("M080", SaveCustomer("6", "Acme Ltd", "")(0))
         Assert.Equal("5", w.FirstInputBox.Text)
-        Assert.Equal(1, PoolSettings.CurrentCounters.DoseCount01)
+        Assert.Equal(1, PoolSettings.CurrentCounters.CustomerCount)
     End Sub
 
     <Fact>

@@ -29,7 +29,7 @@ Public Class DataModelTests
         customer.Tags(2) = "office"
         customer.Receipts(3) = "www.example.org"
         Dim pool As New PoolSettings.CustomerProfile With {.Id = 17, .Number = 1, .Name = "Main pool", .Balance = 48.5D, .SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3}
-        Dim counters As New PoolSettings.DosageCounters With {.DoseCount01 = 1, .DoseCount02 = 1}
+        Dim counters As New PoolSettings.DosageCounters With {.CustomerCount = 1, .ProfileCount = 1}
         FileOpen(1, DataFile(PoolSettings.ResourceName02), OpenMode.Random, , , 2350)
         FilePut(1, customer, 1)
         FileClose(1)
@@ -42,7 +42,7 @@ Public Class DataModelTests
 
         ' A second start reads the counters and the options back.
         TestHost.Restart()
-        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount02)
+        Assert.Equal(1L, PoolSettings.CurrentCounters.ProfileCount)
         Assert.Equal("PDF", PoolSettings.CurrentOptions.Legend)
         Assert.Equal(PoolSettings.PoolDetailLevel.PoolDetailed_3, PoolSettings.CurrentOptions.DetailLevel)
         TestHost.CloseAll()

@@ -28,7 +28,7 @@ Public Class DosingTests
             .CyanuricIncreasers(1) = New PoolSettings.ProductCatalog.ICAplusStruct With {.BrandName = "Stabiliser", .IsAvailable = True, .ChemName = PoolSettings.ChemicalProducts(40).Code, .EquivRatio = 1, .Dosage = 1}
         End With
         With PoolSettings.CurrentCounters
-            .DoseCount08 = 1 : .DoseCount09 = 1 : .DoseCount10 = 1 : .DoseCount11 = 1 : .DoseCount12 = 1 : .DoseCount13 = 1
+            .PhReducerCount = 1 : .PhIncreaserCount = 1 : .AlkalinityReducerCount = 1 : .AlkalinityIncreaserCount = 1 : .CalciumIncreaserCount = 1 : .CyanuricIncreaserCount = 1
         End With
         My.Forms.MainForm3.SecondButton.PerformClick()
         Application.DoEvents()

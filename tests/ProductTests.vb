@@ -86,7 +86,7 @@ Public Class ProductTests
         ' The next start reads the counters and Products.daf back: the editor shows the row.
         TestHost.Restart()
         editor = OpenEditor()
-        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount08)
+        Assert.Equal(1L, PoolSettings.CurrentCounters.PhReducerCount)
         Assert.Equal("Brand A", editor.FirstBoxes(0).Text)
         Assert.Equal(solid.Code, editor.KnobOne(0).Text)
         Assert.Equal("200", editor.PHMinusBoxes(0).Text)
@@ -110,7 +110,7 @@ Public Class ProductTests
         Assert.Equal(1, editor.FirstBoxes.Count)
         Assert.Equal(1, editor.LampTwo.Count)
         Assert.Equal({"M217", "M154", "M150" & vbNewLine & vbNewLine & "M151"}, texts.ToArray())
-        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount08)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.PhReducerCount)
 
         ' The same brand twice in a section is refused before anything is saved (M142).
         FillSolidRow(editor, "Brand A")
@@ -119,7 +119,7 @@ Public Class ProductTests
         editor.KnobOne(1).Text = editor.KnobOne(0).Text
         texts = TestHost.Answering({}, Sub() editor.ToolButton1.PerformClick())
         Assert.Equal({"M142" & vbCrLf & "M143"}, texts.ToArray())
-        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount08)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.PhReducerCount)
     End Sub
 
     <Fact>
@@ -176,7 +176,7 @@ Public Class ProductTests
         calculator.PathTextBox.Text = "100"
         calculator.PrintToolButton.PerformClick()
         Assert.Equal(1, calculator.PagesGrid.RowCount)
-        Assert.Equal(1L, PoolSettings.CurrentCounters.DoseCount16)
+        Assert.Equal(1L, PoolSettings.CurrentCounters.PhosphateRemoverCount)
 
         ' 50 m3 tested at 1000 with a target of 100: (1000 - 100) / 100 x 10 ml x 50 = 4500 ml; then printed.
         calculator.PagesGrid.Rows(0).Selected = True
@@ -199,7 +199,7 @@ Public Class ProductTests
         Assert.Equal("PhosFree", calculator.PagesGrid(0, 0).Value)
         TestHost.Answering({DialogResult.Yes}, Sub() calculator.HelpToolButton.PerformClick())
         Assert.Equal(0, calculator.PagesGrid.RowCount)
-        Assert.Equal(0L, PoolSettings.CurrentCounters.DoseCount16)
+        Assert.Equal(0L, PoolSettings.CurrentCounters.PhosphateRemoverCount)
     End Sub
 
     <Fact>

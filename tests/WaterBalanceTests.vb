@@ -20,7 +20,7 @@ Public Class WaterBalanceTests
         For Each brand As String In phPlusBrands
             records.Add(New PoolSettings.ProductCatalog.pHplusStruct With {.BrandName = brand, .IsAvailable = True, .ConcentrPcent = 100, .EquivRatio = 1, .Dosage = 1})
         Next
-        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount08 = 1, .DoseCount09 = phPlusBrands.Length})
+        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.PhReducerCount = 1, .PhIncreaserCount = phPlusBrands.Length})
         WriteRecords(PoolSettings.ResourceName09, 400, records.ToArray())
     End Sub
 
@@ -87,7 +87,7 @@ Public Class WaterBalanceTests
         TestHost.FreshStart()
         Dim series As New PoolSettings.TestResults With {.Sample = 101, .TestedOn = #5/6/2024 10:30:00 AM#}
         series.Values.pH = "7.2" : series.Values.Tot_Alk = "80" : series.Values.Ca_Hard = "200" : series.Values.TDS = "1500" : series.Values.Temp_C = "25"
-        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount04 = 1})
+        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.SeriesCount = 1})
         WriteRecords(PoolSettings.ResourceName04, 210, series)
         Dim wb As PoolChemistryForm = OpenWaterBalance()
         LoadCustomer()
@@ -182,7 +182,7 @@ Public Class WaterBalanceTests
         TestHost.FreshStart()
         Dim series As New PoolSettings.TestResults With {.Sample = 101, .TestedOn = #5/6/2024 10:30:00 AM#}
         series.Values.pH = "7.2" : series.Values.Temp_C = "25"
-        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.DoseCount04 = 1})
+        WriteRecords(PoolSettings.ResourceName01, 160, New PoolSettings.DosageCounters With {.SeriesCount = 1})
         WriteRecords(PoolSettings.ResourceName04, 210, series)
         Dim wb As PoolChemistryForm = OpenWaterBalance()
         LoadCustomer()

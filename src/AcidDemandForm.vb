@@ -88,7 +88,7 @@ Partial Public Class AcidDemandForm
             cboAcids.Text = ""
         End Try
 
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
             ' The pool is the one chosen by PoolNumberSelector on MainForm3. The volume is filled
             ' in only when that pool has a positive WaterVolume.
             If PoolSettings.CustomerProfiles(Convert.ToInt32(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
@@ -1337,7 +1337,7 @@ Partial Public Class AcidDemandForm
             ' volume. Without records, it shows only the volume, with the unit label from the
             ' form. If the volume text is not a number, the volume lines are skipped silently.
             If PoolSettings.CurrentOptions.ShowStamp = True Then
-                If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+                If PoolSettings.ActiveCustomer.PoolCount > 0 Then
                     Try
                         PoolVolume_dec = txtPoolVolume.Text
                         If PoolVolume_dec > 0 Then

@@ -150,7 +150,7 @@ Public Class ChlorineDosageForm
             CustomerLabel.Text = ""
         End If
         PoolLabel.Text = ""
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
             If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
                 PoolLabel.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbNewLine & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name)
                 ' Unit 2 volumes under 25 are shown to two places, for example 12.35; all others
@@ -1429,7 +1429,7 @@ Public Class ChlorineDosageForm
         End If
 
         If PoolSettings.CurrentOptions.ShowRemarks = True Then
-            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.ActiveCustomer.PoolCount > 0 Then
                 Try
                     Dim decPoolVolume As Decimal = CDec(PoolVolumeBox.Text)
                     If decPoolVolume > 0 Then

@@ -105,7 +105,7 @@ Partial Public Class CustomerSearchForm
             ReDim PoolSettings.CustomerProfiles(1)
             PoolCount = 0
 
-            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.ActiveCustomer.PoolCount > 0 Then
                 For I = 1 To CInt(PoolSettings.CurrentCounters.ProfileCount)    ' each pool in the file
                     FileGet(8, ArrayPool, I)
                     If ArrayPool.IsActive = False Then
@@ -140,20 +140,20 @@ Partial Public Class CustomerSearchForm
                 Next I
             End If
 
-            ' From here ZipCode holds the number of pools found, not the value read from the file.
+            ' From here PoolCount holds the number of pools found, not the value read from the file.
             ' A stored value of 0 skips the pool scan entirely.
-            PoolSettings.ActiveCustomer.ZipCode = PoolCount
+            PoolSettings.ActiveCustomer.PoolCount = PoolCount
 
             ' Clear Array Pop Data
             MainForm.ShowCustomerDetails()
 
-            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
-                MainForm.TwentyFourthLabel.Text = "1 / " & PoolSettings.ActiveCustomer.ZipCode
+            If PoolSettings.ActiveCustomer.PoolCount > 0 Then
+                MainForm.TwentyFourthLabel.Text = "1 / " & PoolSettings.ActiveCustomer.PoolCount
                 ' Maximum is set before Value; setting Maximum clamps any larger current value.
-                MainForm.SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                MainForm.SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
                 MainForm.SecondNumericUpDown2.Value = 1
                 If PoolSettings.IsExporting Then
-                    PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                    PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
                     PoolChemistryForm.nudPoolDescription.Value = 1
                 End If
                 MainForm.LoadPoolDetails(1)
@@ -161,11 +161,11 @@ Partial Public Class CustomerSearchForm
                 ' With no pools, slot 1 from the ReDim above is kept as an empty pool. It gets
                 ' today's date and number 1, so the up-down and the later copies still have one
                 ' entry to work on.
-                PoolSettings.ActiveCustomer.ZipCode = 1
-                MainForm.SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                PoolSettings.ActiveCustomer.PoolCount = 1
+                MainForm.SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
                 MainForm.SecondNumericUpDown2.Value = 1
                 If PoolSettings.IsExporting Then
-                    PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                    PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
                     PoolChemistryForm.nudPoolDescription.Value = 1
                 End If
                 MainForm.LoadPoolDetails(1)
@@ -275,11 +275,11 @@ Partial Public Class CustomerSearchForm
             Next I
 
             ' Now Transfer Pool Cust object as well
-            ReDim PoolSettings.BackupProfiles(PoolSettings.ActiveCustomer.ZipCode)
+            ReDim PoolSettings.BackupProfiles(PoolSettings.ActiveCustomer.PoolCount)
 
             ' Only the fields listed are copied; other members of each backup keep their defaults.
-            ' With no pools, ZipCode is 1 here, so the empty placeholder is copied.
-            For I = 1 To PoolSettings.ActiveCustomer.ZipCode
+            ' With no pools, PoolCount is 1 here, so the empty placeholder is copied.
+            For I = 1 To PoolSettings.ActiveCustomer.PoolCount
                 With PoolSettings.BackupProfiles(I)
                     .Balance = PoolSettings.CustomerProfiles(I).Balance
                     .Rate = PoolSettings.CustomerProfiles(I).Rate

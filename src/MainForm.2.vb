@@ -142,10 +142,10 @@ Partial Public Class MainForm
         ' one is non-empty here. An Integer's text is never empty.
         If ((PoolSettings.ActiveCustomer.Phone2 <> "") Or (PoolSettings.ActiveCustomer.Mobile <> "") Or (PoolSettings.ActiveCustomer.Street2 <> "")) And (PoolSettings.ActiveCustomer.CustomerId.ToString.Trim <> "") Then
             SavedCount = 0
-            ' ZipCode is used as this customer's pool count. It is raised to 1 so the loop visits
+            ' PoolCount is this customer's pool count. It is raised to 1 so the loop visits
             ' at least the first pool slot.
-            If PoolSettings.ActiveCustomer.ZipCode = 0 Then
-                PoolSettings.ActiveCustomer.ZipCode = 1
+            If PoolSettings.ActiveCustomer.PoolCount = 0 Then
+                PoolSettings.ActiveCustomer.PoolCount = 1
             End If
             KeepBalance = 0
             KeepRate = 0
@@ -154,7 +154,7 @@ Partial Public Class MainForm
 
                 ' A pool with Token above 0 is rewritten at record Token in file 8. Any other pool
                 ' is appended at record ProfileCount + 1.
-                For RecordCount = 1 To PoolSettings.ActiveCustomer.ZipCode
+                For RecordCount = 1 To PoolSettings.ActiveCustomer.PoolCount
                     If IsPoolAboveThreshold(RecordCount) Then
                         If PoolSettings.CustomerProfiles(RecordCount).Token > 0 Then
                             PoolSettings.CustomerProfiles(RecordCount).Id = PoolSettings.ActiveCustomer.CustomerId
@@ -221,9 +221,9 @@ Partial Public Class MainForm
                 CurrentIndex = 0
                 ReDim SelectedRows(0)
 
-                ' ZipCode becomes the number of pools actually written. With 3 slots of which 2
-                ' pass IsPoolAboveThreshold, ZipCode is saved as 2.
-                PoolSettings.ActiveCustomer.ZipCode = SavedCount
+                ' PoolCount becomes the number of pools actually written. With 3 slots of which 2
+                ' pass IsPoolAboveThreshold, PoolCount is saved as 2.
+                PoolSettings.ActiveCustomer.PoolCount = SavedCount
                 FilePut(7, PoolSettings.ActiveCustomer, PoolSettings.ActiveCustomer.AccountNumber)
                 TwentySecondLabel2.Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0602") & PoolSettings.SpaceText
 
@@ -233,7 +233,7 @@ Partial Public Class MainForm
                 PoolSettings.CurrentCounters.CustomerCount = PoolSettings.CurrentCounters.CustomerCount + 1
                 PoolSettings.ActiveCustomer.AccountNumber = PoolSettings.CurrentCounters.CustomerCount
 
-                For RecordCount = 1 To PoolSettings.ActiveCustomer.ZipCode
+                For RecordCount = 1 To PoolSettings.ActiveCustomer.PoolCount
                     If IsPoolAboveThreshold(RecordCount) Then
                         PoolSettings.CurrentCounters.ProfileCount = PoolSettings.CurrentCounters.ProfileCount + 1
                         If PoolSettings.CustomerProfiles(RecordCount).Number <= 0 Then
@@ -253,7 +253,7 @@ Partial Public Class MainForm
                     End If
                 Next
 
-                PoolSettings.ActiveCustomer.ZipCode = SavedCount
+                PoolSettings.ActiveCustomer.PoolCount = SavedCount
                 ' The record number equals the AccountNumber assigned above.
                 FilePut(7, PoolSettings.ActiveCustomer, PoolSettings.CurrentCounters.CustomerCount)
                 TwentySecondLabel2.Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0603") & PoolSettings.SpaceText

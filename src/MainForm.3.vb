@@ -38,8 +38,8 @@ Partial Public Class MainForm
                 End If
             End If
 
-        ElseIf SelectedCustomer.ZipCode <> ActiveCustomer.ZipCode Then
-            For V As Integer = 1 To ActiveCustomer.ZipCode
+        ElseIf SelectedCustomer.PoolCount <> ActiveCustomer.PoolCount Then
+            For V As Integer = 1 To ActiveCustomer.PoolCount
                 If CustomerProfiles(V).Name <> "" And CustomerProfiles(V).Balance = 0 Then
                     Utilities.CloseOpenForms()
                     Dim Response As DialogResult = MessageBox.Show(Utilities.GetLocalizedString("M091") & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M092", "|1", CustomerProfiles(V).Name) & vbNewLine & vbNewLine & Utilities.GetLocalizedString("M093"), Utilities.GetLocalizedString("M094"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
@@ -99,15 +99,15 @@ Partial Public Class MainForm
         Next
         ' With no pools saved or added, both boxes filled means a new pool has been typed in but
         ' not stored.
-        If SelectedCustomer.ZipCode = 0 And ActiveCustomer.ZipCode = 0 Then
+        If SelectedCustomer.PoolCount = 0 And ActiveCustomer.PoolCount = 0 Then
             If ThirdTextBox2.Text.Trim <> "" And FourthTextBox.Text.Trim <> "" Then
                 Return True
             End If
         Else
-            If ActiveCustomer.ZipCode <> SelectedCustomer.ZipCode Then
+            If ActiveCustomer.PoolCount <> SelectedCustomer.PoolCount Then
                 Dim Marker As Boolean = True
 
-                For i As Integer = 1 To ActiveCustomer.ZipCode
+                For i As Integer = 1 To ActiveCustomer.PoolCount
                     ' Marker stays True only if every pool has both a name and a positive Balance.
                     ' Any half-filled or blank entry means a changed count alone is not reported,
                     ' and the per-pool comparison below decides.
@@ -123,11 +123,11 @@ Partial Public Class MainForm
 
         ' Keeps the saved pool count so every exit below can ReDim BackupProfiles back to its
         ' earlier size.
-        Dim POVC As Object = SelectedCustomer.ZipCode
+        Dim POVC As Object = SelectedCustomer.PoolCount
         ' Resizes BackupProfiles to the active pool count so indexing up to
-        ' ActiveCustomer.ZipCode stays in range; slots added here hold default values.
-        If ActiveCustomer.ZipCode <> SelectedCustomer.ZipCode Then ReDim Preserve BackupProfiles(ActiveCustomer.ZipCode)
-        For V As Integer = 1 To ActiveCustomer.ZipCode
+        ' ActiveCustomer.PoolCount stays in range; slots added here hold default values.
+        If ActiveCustomer.PoolCount <> SelectedCustomer.PoolCount Then ReDim Preserve BackupProfiles(ActiveCustomer.PoolCount)
+        For V As Integer = 1 To ActiveCustomer.PoolCount
             If CustomerProfiles(V).Balance > 0 And CustomerProfiles(V).Name <> "" Then
                 ' With unit setting 2, volumes under 25 are compared at hundredths: 12.344 and
                 ' 12.341 both become 1234 and count as equal, while 12.35 and 12.34 differ.

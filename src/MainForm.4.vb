@@ -170,9 +170,9 @@ Partial Public Class MainForm
         ReDim PoolSettings.CustomerProfiles(1)
         ReDim PoolSettings.BackupProfiles(1)
 
-        ' ZipCode 1 makes GetNextProfileNumber scan no profiles.
-        PoolSettings.ActiveCustomer.ZipCode = 1
-        PoolSettings.SelectedCustomer.ZipCode = 1
+        ' PoolCount 1 makes GetNextProfileNumber scan no profiles.
+        PoolSettings.ActiveCustomer.PoolCount = 1
+        PoolSettings.SelectedCustomer.PoolCount = 1
         PoolSettings.SelectedCustomer.State2 = CStr(SelectionComboBox.Items(0))
 
         ValueTextBox.Text = CStr(DateTime.Now.Date)
@@ -181,7 +181,7 @@ Partial Public Class MainForm
         PoolSettings.CustomerProfiles(1).Created = CDate(ValueTextBox.Text)
         NoteTextBox.Text = "1"
         PoolSettings.CustomerProfiles(1).Number = CInt(NoteTextBox.Text)
-        TwentyFourthLabel.Text = CStr(PoolSettings.ActiveCustomer.ZipCode)
+        TwentyFourthLabel.Text = CStr(PoolSettings.ActiveCustomer.PoolCount)
     End Sub
 
     ''' <summary>
@@ -234,17 +234,17 @@ Partial Public Class MainForm
         For number = 1 To 99
             Dim index As Integer
 
-            ' CustomerProfiles must reach at least index ZipCode - 1.
-            For index = 1 To PoolSettings.ActiveCustomer.ZipCode - 1
+            ' CustomerProfiles must reach at least index PoolCount - 1.
+            For index = 1 To PoolSettings.ActiveCustomer.PoolCount - 1
                 If number = PoolSettings.CustomerProfiles(index).Number Then
                     Exit For
                 End If
             Next
 
-            ' Index equals ZipCode only after a full scan of profiles 1 to ZipCode - 1 with no
-            ' match. ZipCode 1 scans nothing and returns 1. Numbers 1 and 3 with ZipCode 3 give 2.
+            ' Index equals PoolCount only after a full scan of profiles 1 to PoolCount - 1 with no
+            ' match. PoolCount 1 scans nothing and returns 1. Numbers 1 and 3 with PoolCount 3 give 2.
             ' If 1 to 99 are all taken the result is 100.
-            If index = PoolSettings.ActiveCustomer.ZipCode Then
+            If index = PoolSettings.ActiveCustomer.PoolCount Then
                 Exit For
             End If
         Next

@@ -44,7 +44,7 @@ Partial Public Class MainForm
                 App.Forms.PoolChemistryForm.LblPoolIDValue.Text = ""
             End If
             ' This shows as position/total, for example "3/12".
-            App.Forms.PoolChemistryForm.lblPoolCounter.Text = CStr(SecondNumericUpDown2.Value) & "/" & CStr(PoolSettings.ActiveCustomer.ZipCode)
+            App.Forms.PoolChemistryForm.lblPoolCounter.Text = CStr(SecondNumericUpDown2.Value) & "/" & CStr(PoolSettings.ActiveCustomer.PoolCount)
         End If
 
         If PoolSettings.CustomerProfiles(i).Balance > 0 Then

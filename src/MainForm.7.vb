@@ -266,8 +266,8 @@ Partial Public Class MainForm
 
         TwentyFourthLabel.Text = SecondNumericUpDown2.Value
 
-        PoolSettings.ActiveCustomer.ZipCode = 1
-        PoolSettings.SelectedCustomer.ZipCode = 1
+        PoolSettings.ActiveCustomer.PoolCount = 1
+        PoolSettings.SelectedCustomer.PoolCount = 1
         PoolSettings.SelectedCustomer.State2 = SelectionComboBox.Items(0)
 
         ' CStr of a Date with a midnight time gives only the date, in the current culture's short

@@ -74,7 +74,7 @@ Partial Public Class MainForm
         LoadPoolDetails(SecondNumericUpDown2.Value)
 
         ' This shows position over count, for example "3 / 7".
-        TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
+        TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
 
         ' Each dependent window refreshes in its own Try, so one failure does not stop the others.
         Try
@@ -219,11 +219,11 @@ Partial Public Class MainForm
 
     Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
 
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
 
             ' Only pools with a positive Token are recorded in SelectedRows. The list is 1-based
             ' and slot 0 stays unused.
-            If SecondNumericUpDown2.Value <= PoolSettings.ActiveCustomer.ZipCode _
+            If SecondNumericUpDown2.Value <= PoolSettings.ActiveCustomer.PoolCount _
                 AndAlso PoolSettings.CustomerProfiles(SecondNumericUpDown2.Value).Token > 0 Then
 
                 CurrentIndex = CurrentIndex + 1
@@ -254,59 +254,59 @@ Partial Public Class MainForm
 
             ' Deleting a middle pool shifts the later profiles down one slot. Deleting 2 of 4
             ' copies 3 to 2 and 4 to 3, then the count becomes 3.
-            If SecondNumericUpDown2.Value < PoolSettings.ActiveCustomer.ZipCode Then
+            If SecondNumericUpDown2.Value < PoolSettings.ActiveCustomer.PoolCount Then
 
-                For i As Integer = CInt(SecondNumericUpDown2.Value) To PoolSettings.ActiveCustomer.ZipCode - 1
+                For i As Integer = CInt(SecondNumericUpDown2.Value) To PoolSettings.ActiveCustomer.PoolCount - 1
                     PoolSettings.CustomerProfiles(i) = PoolSettings.CustomerProfiles(i + 1)
                 Next
-                PoolSettings.ActiveCustomer.ZipCode = PoolSettings.ActiveCustomer.ZipCode - 1
+                PoolSettings.ActiveCustomer.PoolCount = PoolSettings.ActiveCustomer.PoolCount - 1
 
                 ' ReDim Preserve keeps slots 0 to PoolCount, which drops the now duplicated last
                 ' slot.
-                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
+                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
 
                 ' Value moves to 1 before Maximum shrinks, so it stays inside the range. If Value
                 ' was already 1 no ValueChanged fires, which is why LoadPoolDetails(1) is also
                 ' called directly below.
                 SecondNumericUpDown2.Value = 1
-                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
 
-                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
 
                 ThirdTextBox2.Text = ""
                 FourthTextBox.Text = ""
                 FifthTextBox.Text = ""
                 LoadPoolDetails(1)
-                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
+                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
 
-            ElseIf SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.ZipCode And PoolSettings.ActiveCustomer.ZipCode > 1 Then
+            ElseIf SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.PoolCount And PoolSettings.ActiveCustomer.PoolCount > 1 Then
 
-                PoolSettings.ActiveCustomer.ZipCode = PoolSettings.ActiveCustomer.ZipCode - 1
+                PoolSettings.ActiveCustomer.PoolCount = PoolSettings.ActiveCustomer.PoolCount - 1
 
-                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
+                ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
 
                 SecondNumericUpDown2.Value = 1
-                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
 
-                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
 
                 ThirdTextBox2.Text = ""
                 FourthTextBox.Text = ""
                 FifthTextBox.Text = ""
                 LoadPoolDetails(1)
-                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
+                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
 
             ElseIf SecondNumericUpDown2.Value = 1 Then
 
-                PoolSettings.ActiveCustomer.ZipCode = 1
+                PoolSettings.ActiveCustomer.PoolCount = 1
 
                 ' ReDim without Preserve discards every profile.
-                ReDim PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
+                ReDim PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
 
                 SecondNumericUpDown2.Value = 1
-                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
 
-                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+                If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
 
                 ThirdTextBox2.Text = ""
                 FourthTextBox.Text = ""
@@ -315,7 +315,7 @@ Partial Public Class MainForm
 
                 ReDim PoolSettings.CustomerProfiles(1)
 
-                PoolSettings.ActiveCustomer.ZipCode = 1
+                PoolSettings.ActiveCustomer.PoolCount = 1
 
                 ' Created is parsed back from the box text, so it holds today's date as the box
                 ' shows it.
@@ -325,7 +325,7 @@ Partial Public Class MainForm
                 NoteTextBox.Text = "1"
                 PoolSettings.CustomerProfiles(1).Number = 1
 
-                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.ZipCode
+                TwentyFourthLabel.Text = SecondNumericUpDown2.Value & " / " & PoolSettings.ActiveCustomer.PoolCount
 
             End If
 
@@ -342,14 +342,14 @@ Partial Public Class MainForm
         If FourthTextBox.Focused = True Or FifthTextBox.Focused Then FirstComboBox.Focus()
         If Not ValidatePoolEntry() Then Exit Sub
 
-        PoolSettings.ActiveCustomer.ZipCode = PoolSettings.ActiveCustomer.ZipCode + 1
-        ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode)
-        PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode).Number = CInt(GetNextProfileNumber())
-        PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.ZipCode).Created = DateTime.Now.Date
+        PoolSettings.ActiveCustomer.PoolCount = PoolSettings.ActiveCustomer.PoolCount + 1
+        ReDim Preserve PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount)
+        PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount).Number = CInt(GetNextProfileNumber())
+        PoolSettings.CustomerProfiles(PoolSettings.ActiveCustomer.PoolCount).Created = DateTime.Now.Date
 
-        SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.ZipCode
-        If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
-        SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.ZipCode
+        SecondNumericUpDown2.Maximum = PoolSettings.ActiveCustomer.PoolCount
+        If PoolSettings.IsExporting Then PoolChemistryForm.nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
+        SecondNumericUpDown2.Value = PoolSettings.ActiveCustomer.PoolCount
 
     End Sub
 

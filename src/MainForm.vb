@@ -124,8 +124,8 @@ Partial Public Class MainForm
         Next
         ' The array has ProfileCount + 1 slots, and slot 0 is never filled. With a ProfileCount of
         ' 0 the loop does not run, and a single empty slot remains.
-        PoolSettings.BackupProfiles = New PoolSettings.CustomerProfile(PoolSettings.ActiveCustomer.ZipCode) {}
-        For i = 1 To PoolSettings.ActiveCustomer.ZipCode
+        PoolSettings.BackupProfiles = New PoolSettings.CustomerProfile(PoolSettings.ActiveCustomer.PoolCount) {}
+        For i = 1 To PoolSettings.ActiveCustomer.PoolCount
             PoolSettings.BackupProfiles(i).Balance = PoolSettings.CustomerProfiles(i).Balance
             PoolSettings.BackupProfiles(i).Rate = PoolSettings.CustomerProfiles(i).Rate
             PoolSettings.BackupProfiles(i).Usage = PoolSettings.CustomerProfiles(i).Usage

@@ -462,7 +462,7 @@ Partial Public Class MainForm4
 
         TotalLabel.Text = ""
 
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
             ' The profile is indexed by the spinner value on MainForm3. ProfileCount above zero
             ' guards this lookup.
             If PoolSettings.CustomerProfiles(Convert.ToInt32(My.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then

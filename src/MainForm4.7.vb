@@ -480,7 +480,7 @@ Partial Public Class MainForm4
 
         If PoolSettings.CurrentOptions.ShowDate Then
 
-            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.ActiveCustomer.PoolCount > 0 Then
 
                 Try
 

@@ -533,12 +533,12 @@ Partial Public Class PoolChemistryForm
 
     Public Sub InitPoolDescription()
 
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
 
             ' NumericUpDown throws when Value falls outside Minimum..Maximum, so the pool number
-            ' here must lie between 1 and ZipCode (the pool count).
+            ' here must lie between 1 and PoolCount.
             nudPoolDescription.Minimum = 1
-            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
             PoolSettings.IsEnabled = False
             nudPoolDescription.Value = My.Forms.MainForm.SecondNumericUpDown2.Value
 

@@ -476,10 +476,10 @@ Partial Public Class PoolChemistryForm
 
         ' Minimum and Maximum are set before Value because a Value outside that range throws
         ' ArgumentOutOfRangeException. The customer window's pool index must therefore lie in 1 to
-        ' ZipCode (the pool count).
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        ' PoolCount.
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
             nudPoolDescription.Minimum = 1
-            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.ZipCode
+            nudPoolDescription.Maximum = PoolSettings.ActiveCustomer.PoolCount
             PoolSettings.IsEnabled = False
             nudPoolDescription.Value = My.Forms.MainForm.SecondNumericUpDown2.Value
         Else

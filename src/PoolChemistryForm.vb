@@ -578,14 +578,14 @@ Partial Public Class PoolChemistryForm
 
     ''' <summary>
     ''' Returns True only once the customer window is loaded (IsPrinting), with the customer's pool count
-    ''' (ZipCode) at least 1 and the selected pool's volume, usage and name filled in. For the automatic
+    ''' at least 1 and the selected pool's volume, usage and name filled in. For the automatic
     ''' correction its surface and sanitizer must also be set. Anything else returns False.
     ''' </summary>
     Private Function isConsistentReadyForcalculation(ByVal boothresholdInOutValuesEntered As Boolean) As Boolean
 
         If PoolSettings.IsPrinting Then
 
-            If PoolSettings.ActiveCustomer.ZipCode >= 1 And boothresholdInOutValuesEntered Then
+            If PoolSettings.ActiveCustomer.PoolCount >= 1 And boothresholdInOutValuesEntered Then
 
                 ' The profile index is nudPoolDescription.Value converted by Convert.ToInt32,
                 ' which rounds halves to even. The conditions are joined with And, so every one is
@@ -599,7 +599,7 @@ Partial Public Class PoolChemistryForm
 
                 End If
 
-            ElseIf PoolSettings.ActiveCustomer.ZipCode >= 1 And Not boothresholdInOutValuesEntered Then
+            ElseIf PoolSettings.ActiveCustomer.PoolCount >= 1 And Not boothresholdInOutValuesEntered Then
 
                 If PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Balance > 0D _
                    And PoolSettings.CustomerProfiles(System.Convert.ToInt32(nudPoolDescription.Value)).Usage > 0 _

@@ -527,7 +527,7 @@ Module PoolSettings
         Public AccountNumber As Long
         Public CreatedOn As Date
         Public IsActive As Boolean
-        Public ZipCode As Integer
+        Public PoolCount As Integer
         Public Street2 As String
         Public City2 As String
         Public State2 As String

@@ -104,7 +104,7 @@ Public Class SaltChlorinationForm
             lblCustomer.Text = ""
         End If
         lblPool.Text = ""
-        If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If PoolSettings.ActiveCustomer.PoolCount > 0 Then
             If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Balance > 0 Then
                 lblPool.Text = Utilities.GetLocalizedString("T0263", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Number) & vbCrLf & Utilities.GetLocalizedString("T0264", "|1", PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Name)
                 ' With Volume_Main 2, volumes under 25 keep two decimals, so 12.5 shows as
@@ -141,7 +141,7 @@ Public Class SaltChlorinationForm
     ''' </summary>
     Private Sub SelectionInfo()
         Dim r As Integer
-        If radSelectFromTable.Checked And PoolSettings.ActiveCustomer.ZipCode > 0 Then
+        If radSelectFromTable.Checked And PoolSettings.ActiveCustomer.PoolCount > 0 Then
             If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).SanitizerKind = PoolSettings.Sanitizer.SaltChlorination_3 Then
                 ' A SaltChlorinationSet of 0 means no device is assigned to the pool.
                 If PoolSettings.CustomerProfiles(CInt(App.Forms.MainForm.SecondNumericUpDown2.Value)).Rank = 0 Then
@@ -1039,7 +1039,7 @@ Public Class SaltChlorinationForm
             End If
         End If
         If PoolSettings.CurrentOptions.ShowGrid Then
-            If PoolSettings.ActiveCustomer.ZipCode > 0 Then
+            If PoolSettings.ActiveCustomer.PoolCount > 0 Then
                 Try
                     PoolVolume = CDec(txtPoolVolume.Text)
                     If PoolVolume > 0 Then

@@ -568,9 +568,9 @@ MessageBoxDefaultButton.Button1)
                 ' 1000 is passed as TDS only when UseDefaultTds is on and the cell is empty;
                 ' otherwise the -1 goes through.
                 If PoolSettings.CurrentOptions.ShowNotes = True And PoolSettings.DefaultGeometry.Corners = -1 Then
-                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
+                    stCalcDataBy = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
                 Else
-                    stCalcDataBy = Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
+                    stCalcDataBy = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
                 End If
 
                 ' The comparison converts the formatted text to a number, so a result of -1000

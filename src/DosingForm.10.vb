@@ -452,7 +452,7 @@ Partial Public Class DosingForm
 
             If PoolSettings.LastSaveTicks <= 1 Then
 
-                initialCorrectedPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                initialCorrectedPh = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 initialTitle = Utilities.GetLocalizedString("T1056") & vbCrLf
                 ' Labels and values are built as separate vbCrLf-joined blocks and drawn side by
                 ' side. The label keys here must keep the same order as the value lines built
@@ -460,7 +460,7 @@ Partial Public Class DosingForm
                 ' stabilizer.
                 initialLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & Utilities.GetLocalizedString("T1390") & vbCrLf & Utilities.GetLocalizedString("T1391") & vbCrLf & Utilities.GetLocalizedString("T1392") & vbCrLf & Utilities.GetLocalizedString("T1393") & vbCrLf & Utilities.GetLocalizedString("T1394") & vbCrLf & Utilities.GetLocalizedString("T1395")
 
-                currentCorrectedPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners)
+                currentCorrectedPh = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners)
                 currentTitle = Utilities.GetLocalizedString("T1073") & vbCrLf
                 currentLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & Utilities.GetLocalizedString("T1390") & vbCrLf & Utilities.GetLocalizedString("T1391") & vbCrLf & Utilities.GetLocalizedString("T1392") & vbCrLf & Utilities.GetLocalizedString("T1393") & vbCrLf & Utilities.GetLocalizedString("T1394") & vbCrLf & Utilities.GetLocalizedString("T1395")
 

@@ -614,9 +614,9 @@ Partial Public Class DosingForm
             ' followed by seven label lines.
             If PoolSettings.LastSaveTicks <= 1 Then
 
-                ' The first value line comes from CalculatePhCorrected over the readings in
+                ' The first value line comes from CalculateSaturationIndex over the readings in
                 ' PoolShape; the target column does the same with BackupGeometry.
-                initialPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, _
+                initialPh = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, _
                                                            PoolSettings.PoolShape.Length, _
                                                            PoolSettings.PoolShape.Width, _
                                                            PoolSettings.PoolShape.Depth, _
@@ -627,7 +627,7 @@ Partial Public Class DosingForm
                 initialTitle = Utilities.GetLocalizedString("T1056") & vbCrLf
 
                 ' These seven labels pair line by line with the seven values built below: the
-                ' CalculatePhCorrected result, pH, temperature, calcium hardness, alkalinity,
+                ' CalculateSaturationIndex result, pH, temperature, calcium hardness, alkalinity,
                 ' TDS and stabilizer. Both lists must keep the same order.
                 initialLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & _
                                 Utilities.GetLocalizedString("T1390") & vbCrLf & _
@@ -637,7 +637,7 @@ Partial Public Class DosingForm
                                 Utilities.GetLocalizedString("T1394") & vbCrLf & _
                                 Utilities.GetLocalizedString("T1395")
 
-                currentPh = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, _
+                currentPh = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, _
                                                            PoolSettings.BackupGeometry.Length, _
                                                            PoolSettings.BackupGeometry.Width, _
                                                            PoolSettings.BackupGeometry.Depth, _

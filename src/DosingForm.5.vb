@@ -151,7 +151,7 @@ Partial Public Class DosingForm
                 ' Integer, so the result is rounded.
                 alkalinityDrop = dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volumeFactor
                 newAlkalinity = alkalinity - alkalinityDrop
-                result = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, calcium, newAlkalinity, cyanuric, PoolSettings.PoolShape.Corners)
+                result = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, calcium, newAlkalinity, cyanuric, PoolSettings.PoolShape.Corners)
             Loop While result > 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)
             stepCount = stepIndex
             ReDim Preserve rowOffsets(stepCount)
@@ -257,7 +257,7 @@ Partial Public Class DosingForm
             Do
                 If cancelled Then Exit Do
                 hardness = hardness + 1
-                result = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, hardness, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                result = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, hardness, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             Loop While result < 0 And hardness < PoolSettings.Limits.MaxHardness
         End If
         If cancelled = False Then
@@ -320,7 +320,7 @@ Partial Public Class DosingForm
                     ' last value, which is the starting pool alkalinity if nothing has changed it.
                     newAlkalinity = baseAlkalinity + alkalinityRise
                 End If
-                phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             Loop While phResult < 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
             count = attempt
             ReDim Preserve doseHistory(count)
@@ -370,7 +370,7 @@ Partial Public Class DosingForm
                         Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
                         newAlkalinity = baseAlkalinity + alkalinityRise
                     End If
-                    phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                    phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 Loop While currentPh < PoolSettings.Limits.MinPh And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
                 count = attempt
                 ReDim Preserve doseHistory(count)
@@ -403,7 +403,7 @@ Partial Public Class DosingForm
                             Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
                             newAlkalinity = baseAlkalinity + alkalinityRise
                         End If
-                        phResult = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                        phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                     Loop While phResult < targetValue And currentPh < PoolSettings.Limits.MaxPh And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio)
                     count = attempt
                     ReDim Preserve doseHistory(count)

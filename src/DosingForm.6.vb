@@ -33,7 +33,7 @@ Partial Public Class DosingForm
                 ' pool volume. CInt then rounds this to a whole ppm.
                 alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                 newAlkalinity = CInt(alkalinity - alkalinityDrop)
-                saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' A step is recorded only when saturation has come down to the target, or when the
                 ' dose since the last recorded step has reached the cap of volume * 30 *
                 ' EquivRatio. Until then pH keeps dropping by 0.0001. Each recorded step becomes
@@ -70,7 +70,7 @@ Partial Public Class DosingForm
                     dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                     alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
-                    saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Every step at or below MaxPh is recorded. Once pH is under MaxPh, each
                     ' 0.0001 decrement becomes its own dose entry.
                     If newPh <= PoolSettings.Limits.MaxPh Or dose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
@@ -106,7 +106,7 @@ Partial Public Class DosingForm
                     dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                     alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
-                    saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     If newPh <= PoolSettings.Limits.MinPh Or saturation <= 0 Or dose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                         doseCount = stepNo
                         ReDim Preserve doseHistory(doseCount)
@@ -169,7 +169,7 @@ Partial Public Class DosingForm
             phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
             phChange = CDec(LimitDose("TAp", phChange, currentPh))
             newPh = currentPh + phChange
-            saturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+            saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
             ' A buffer step is recorded once saturation is at least -0.005 or the dose reaches the
             ' cap. The loop stops only when saturation is strictly above -0.005, so a value of
             ' exactly -0.005 records a step and keeps going.
@@ -238,7 +238,7 @@ Partial Public Class DosingForm
                         acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                         alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                         testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
-                        testSaturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                        testSaturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         ' This inner loop tries acid on top of the candidate buffer dose, lowering
                         ' pH by 0.0001 from the buffered pH. A step moves the baseline when
                         ' saturation reaches 0, when pH falls more than 0.1 below MaxPh, or when
@@ -375,7 +375,7 @@ Partial Public Class DosingForm
                     acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                     alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
-                    testSaturation = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    testSaturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Unlike PlanBufferThenAcid, a step here is accepted only when saturation
                     ' reaches 0 or the dose passes the cap. There is no early step at 0.1 below
                     ' MaxPh.

@@ -40,7 +40,7 @@ Partial Public Class DosingForm
                     If blocked = True Then Exit Do
                     level += 1
 
-                    balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, level, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                    balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, level, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 Loop While balance < 0 + (PoolSettings.PoolShape.Length - PoolSettings.Limits.MaxPh) + margin And level < PoolSettings.Limits.MaxHardness
                 If blocked = False Then
                     splitCount = SplitByEquivalence(PoolSettings.PoolShape.Depth, level, volume)
@@ -82,7 +82,7 @@ Partial Public Class DosingForm
             ' an Integer, so level minus drop is rounded to a whole unit.
             drop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
             newLevel = level - drop
-            balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+            balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             ' A step is recorded once the balance index reaches zero or the dose reaches the cap
             ' of 30 times EquivRatio per volume unit. For example, volume 40 and ratio 1 give a
             ' cap of 1200.
@@ -131,12 +131,12 @@ Partial Public Class DosingForm
         If blocked = False Then
             Do
                 level += stepSize
-                balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, level, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, level, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 If blocked = False Then splitCount = SplitByEquivalence(PoolSettings.PoolShape.Depth, level, volume)
                 searchResult = SearchLowerSteps(PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Shape, level, PoolSettings.PoolShape.Capacity, reference, volume)
                 ' Balance is recomputed from the backup pH and alkalinity, and this value, not the
                 ' one above, is the one returned.
-                balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.PoolShape.Width, level, PoolSettings.BackupGeometry.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.PoolShape.Width, level, PoolSettings.BackupGeometry.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             Loop While level < maxLevel And PoolSettings.BackupGeometry.Length > PoolSettings.Limits.MaxPh
         End If
         Return "6|" + blocked.ToString & "|" + balance.ToString + "|" + level.ToString + "|" + splitCount.ToString + "|" + searchResult.ToString
@@ -222,7 +222,7 @@ Partial Public Class DosingForm
                         acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
                         alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
                         acidLevel = stepLevel - alkalinityDrop
-                        balance = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, CSng(acidPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, acidLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                        balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(acidPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, acidLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                         If balance <= 0 Or CDbl(acidPh) < CDbl(PoolSettings.Limits.MaxPh) - 0.1 Or acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                             If acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
                                 ' labelIndexes collects over-cap acid doses and the closing dose.
@@ -310,7 +310,7 @@ samenvoegen:
                 dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).Dosage * amount
                 phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio), ph, reference, startLevel, level) - ph)
                 newPh = ph + phChange
-                balance = CSng(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, level, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                balance = CSng(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, level, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' This search stops at a balance of 0.005 or below, slightly above the zero used
                 ' by the pH and calcium searches.
                 If Not (CDbl(balance) > 0.005 And dose + carriedDose < CSng(volume) * (30 * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)) Then

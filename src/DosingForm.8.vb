@@ -32,7 +32,7 @@ Partial Public Class DosingForm
         ReDim PoolSettings.ProductDetailList(rowCount)
 
         ' These are snapshots of the measured hardness, pH and alkalinity. The automatic searches
-        ' below change PoolShape directly, because CalculatePhCorrected reads its inputs from
+        ' below change PoolShape directly, because CalculateSaturationIndex reads its inputs from
         ' there. The snapshots restore those values at the end, and also when a lowering plan is
         ' rejected.
         x = PoolSettings.PoolShape.Depth
@@ -376,7 +376,7 @@ Partial Public Class DosingForm
 
             ' The sign of the corrected value picks the strategy. Below zero, pH plus, alkalinity
             ' plus and hardness are tried. Above zero, acid and alkalinity minus are tried first.
-            MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+            MBOTobject = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
             sTARGETpH = PoolSettings.PoolShape.Length
             mTARGETpH = MBOTobject
             bolusCount = 0
@@ -392,10 +392,10 @@ Partial Public Class DosingForm
             If MBOTobject = 0 Then
                 If PoolSettings.PoolShape.Length < PoolSettings.Limits.MinPh Then
                     PoolSettings.PoolShape.Length = CSng(PoolSettings.PoolShape.Length - 0.001)
-                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    MBOTobject = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ElseIf PoolSettings.PoolShape.Length > PoolSettings.Limits.MaxPh Then
                     PoolSettings.PoolShape.Length = CSng(PoolSettings.PoolShape.Length + 0.001)
-                    MBOTobject = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                    MBOTobject = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 End If
             End If
 
@@ -446,12 +446,12 @@ Partial Public Class DosingForm
                             newHardness = PoolSettings.PoolShape.Depth
                             savedHardness = PoolSettings.PoolShape.Depth
                             ' PoolShape.CaHardness is raised one unit at a time because
-                            ' CalculatePhCorrected takes hardness from PoolShape. The pH plan is
+                            ' CalculateSaturationIndex takes hardness from PoolShape. The pH plan is
                             ' retried on each pass until one is found or hardness passes
                             ' MaxHardness.
                             Do
                                 PoolSettings.PoolShape.Depth = PoolSettings.PoolShape.Depth + 1
-                                loopPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                                loopPH = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                                 targetPH = CSng(sTARGETpH + 0.1)
                                 If PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                                     fullPlan = BuildFullPlan(loopPH, recBlendDepth, ExVolCaDis1)
@@ -620,7 +620,7 @@ Partial Public Class DosingForm
                                 newHardness = PoolSettings.PoolShape.Depth
                                 Do
                                     PoolSettings.PoolShape.Depth = PoolSettings.PoolShape.Depth + 1
-                                    stepPH = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                                    stepPH = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                                     targetPH = CSng(sTARGETpH + 0.1)
                                     If PoolSettings.PoolShape.Length < PoolSettings.Limits.MaxPh And CanApplyPhChange(CDec(sTARGETpH), CDec(targetPH), rowCount) Then
                                         If Not CBool(GetPipeField(directedPlan, 2)) Then
@@ -945,7 +945,7 @@ Partial Public Class DosingForm
                         ' Alkalinity is estimated at MaxPh. A negative corrected value there
                         ' allows one acid plan straight to that point.
                         alkalinityAtMax = CalculateAcidAlkalinity(PoolSettings.PoolShape.Length, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Shape, ExVolCaDis1, recBlendDepth)
-                        phAtMax = CDec(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, alkalinityAtMax, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
+                        phAtMax = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(PoolSettings.Limits.MaxPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, alkalinityAtMax, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         If phAtMax < 0 Then
                             stepwisePlan = CalculateAcidDoses(CDec(sTARGETpH), startTA, recBlendDepth, ExVolCaDis1, 0D, False, True)
                             planIndex = CInt(GetPipeField(stepwisePlan, 1))
@@ -1033,7 +1033,7 @@ Partial Public Class DosingForm
                 dosageUnit = Utilities.GetLocalizedString("T1373")
                 correctionMode = Utilities.GetLocalizedString("T1373")
             ElseIf iai = 2 Then
-                correctionMode = Utilities.GetLocalizedString("T1374", "|1", Format(Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners), "0.00"))
+                correctionMode = Utilities.GetLocalizedString("T1374", "|1", Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners), "0.00"))
                 dosageUnit = correctionMode & vbLf & vbLf
             ElseIf iai = 3 Then
                 If PoolSettings.BackupGeometry.Shape > PoolSettings.PoolShape.Shape And PoolSettings.BackupGeometry.Length > PoolSettings.Limits.MaxPh Then

@@ -231,7 +231,7 @@ Partial Public Class PoolChemistryForm
                         doTACorr = False
                     End If
 
-                    Dim SI As Single = Utilities.CalculatePhCorrected(doTACorr, pH, pTemp, Ca_Hard, Tot_Alk, ICA, TDS)
+                    Dim SI As Single = Utilities.CalculateSaturationIndex(doTACorr, pH, pTemp, Ca_Hard, Tot_Alk, ICA, TDS)
 
                     ' -1000 is the value that means no index could be computed, and the cell is
                     ' then left blank.
@@ -305,7 +305,7 @@ Partial Public Class PoolChemistryForm
                 doTACorr = False
             End If
 
-            Dim SI As Single = Utilities.CalculatePhCorrected(doTACorr, pH, pTemp, Ca_Hard, Tot_Alk, ICA, TDS)
+            Dim SI As Single = Utilities.CalculateSaturationIndex(doTACorr, pH, pTemp, Ca_Hard, Tot_Alk, ICA, TDS)
 
             If SI <> -1000 Then
                 DGV1(12, i).Value = Format(SI, "0.00")

@@ -89,7 +89,7 @@ Partial Public Class PoolChemistryForm
         ' The saturation value is computed from the measured PoolShape readings before any ICA or
         ' hardness adjustment below. The bands further down therefore judge the water as measured,
         ' while the pH limits follow the adjusted ICA.
-        saturationValue = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+        saturationValue = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
         phValue = PoolSettings.PoolShape.Length
         alkalinity = PoolSettings.PoolShape.Shape
         calciumHardness = PoolSettings.PoolShape.Depth

@@ -360,7 +360,7 @@ Partial Public Class PoolChemistryForm
 
         ' Rounds to two decimals: 0.347 × 100 = 34.7, CInt gives 35, and dividing by 100 gives
         ' 0.35.
-        DecSIvalue = CDec(CInt(100 * Utilities.CalculatePhCorrected(bAnswer, PoolSettings.FillSettings.Width, SngTempMain, PoolSettings.FillSettings.MinSize, PoolSettings.FillSettings.MaxSize, PoolSettings.FillSettings.Count, PoolSettings.FillSettings.StepSize)))
+        DecSIvalue = CDec(CInt(100 * Utilities.CalculateSaturationIndex(bAnswer, PoolSettings.FillSettings.Width, SngTempMain, PoolSettings.FillSettings.MinSize, PoolSettings.FillSettings.MaxSize, PoolSettings.FillSettings.Count, PoolSettings.FillSettings.StepSize)))
 
         DecSIvalue = DecSIvalue / 100
 
@@ -496,7 +496,7 @@ Partial Public Class PoolChemistryForm
     End Sub
 
     ''' <summary>
-    ''' Copies the readings into the PoolGeometry fields passed to CalculatePhCorrected. Length is
+    ''' Copies the readings into the PoolGeometry fields passed to CalculateSaturationIndex. Length is
     ''' pH, Width is the Celsius temperature, Depth is calcium hardness, Shape is total alkalinity,
     ''' Corners is TDS and Capacity is cyanuric acid. Each field is written as it is read, so on
     ''' False the passed geometry may be partly updated.
@@ -527,7 +527,7 @@ Partial Public Class PoolChemistryForm
                 Attributes.Capacity = 0
             End If
             ' The correction flag is always True here, whatever the check box says.
-            Dim sngSItest As Single = Utilities.CalculatePhCorrected(True, Attributes.Length, Attributes.Width, Attributes.Depth, Attributes.Shape, Attributes.Capacity, Attributes.Corners)
+            Dim sngSItest As Single = Utilities.CalculateSaturationIndex(True, Attributes.Length, Attributes.Width, Attributes.Depth, Attributes.Shape, Attributes.Capacity, Attributes.Corners)
 
 
             ' Returns False on the -1000 failure value and, through the Catch, on any unreadable
@@ -553,7 +553,7 @@ Partial Public Class PoolChemistryForm
 
         If CheckInputDataSI(PoolSettings.PoolShape) Then
 
-            Dim decSInew As Single = Utilities.CalculatePhCorrected(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+            Dim decSInew As Single = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
 
             If Flag = 1 Then
 

@@ -635,9 +635,9 @@ Friend Module Utilities
     End Function
 
     ''' <summary>
-    ''' Calculate the corrected pH value, returns -1000 if a value is out of range
+    ''' Calculate the saturation index, returns -1000 if a value is out of range
     ''' </summary>
-    Public Function CalculatePhCorrected(ByVal ApplyTAcorrection As Boolean, ByVal pHvalue As Single, ByVal TempCelsius As Single, ByVal CaHardness As Integer, ByVal TA As Integer, ByVal ICA As Integer, Optional ByVal TDS As Integer = 1000) As Single
+    Public Function CalculateSaturationIndex(ByVal ApplyTAcorrection As Boolean, ByVal pHvalue As Single, ByVal TempCelsius As Single, ByVal CaHardness As Integer, ByVal TA As Integer, ByVal ICA As Integer, Optional ByVal TDS As Integer = 1000) As Single
 
         If pHvalue < 5 Or pHvalue > 9 Or CaHardness < 0 Or CaHardness > 1000 Or TA < 0 Or TA > 800 Or ICA < 0 Or ICA > 300 Or TDS < 0 Or TDS > 12000 Or TempCelsius < 2 Or TempCelsius > 50 Then
             Return -1000

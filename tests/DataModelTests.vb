@@ -72,11 +72,11 @@ Public Class DataModelTests
 
         ' pH, degrees C, calcium hardness, alkalinity, CyA, TDS: the MDI's load fills the factor tables. The
         ' balanced water's alkalinity is corrected for its CyA (without it the index would be -0.02).
-        Dim balanced As Single = Utilities.CalculatePhCorrected(True, 7.4, 28, 250, 100, 30, 1000)
-        Dim corrosive As Single = Utilities.CalculatePhCorrected(False, 6.8, 10, 50, 40, 0, 1000)
+        Dim balanced As Single = Utilities.CalculateSaturationIndex(True, 7.4, 28, 250, 100, 30, 1000)
+        Dim corrosive As Single = Utilities.CalculateSaturationIndex(False, 6.8, 10, 50, 40, 0, 1000)
         Assert.InRange(balanced, -0.07!, -0.04!)
         Assert.InRange(corrosive, -2.3!, -2.0!)
-        Assert.Equal(-1000.0!, Utilities.CalculatePhCorrected(False, 4.5, 28, 250, 100, 0, 1000))
+        Assert.Equal(-1000.0!, Utilities.CalculateSaturationIndex(False, 4.5, 28, 250, 100, 0, 1000))
         TestHost.CloseAll()
     End Sub
 

@@ -290,7 +290,7 @@ Public Class ComboBoxList
             End If
         Next
 
-        ' Text that names no known product leaves every dependent box and SettingsChanged
+        ' Text that names no known product leaves every dependent box and MainForm2.HasChanges
         ' untouched. With SelectedProductIndex at 0 the loop never runs, w stays 1, and the
         ' handler always returns here.
         If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
@@ -352,7 +352,7 @@ Public Class ComboBoxList
 
         ' Set on every accepted product change, including changes made from code, not only by the
         ' user.
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -403,7 +403,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -454,7 +454,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -505,7 +505,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -556,7 +556,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -607,7 +607,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -633,7 +633,7 @@ Public Class ComboBoxList
 
         ' Set even when visibility did not change, for example when the product handler refills
         ' the reading list.
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -652,7 +652,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -671,7 +671,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -690,7 +690,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -709,7 +709,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
@@ -728,7 +728,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = False
         End If
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
     End Sub
 
 End Class

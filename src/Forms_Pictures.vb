@@ -494,11 +494,11 @@ Public Class DomainUpDownCollection
     End Property
 
     ''' <summary>
-    ''' Only raises the flag and never clears it. Clearing is left to whoever reads Change_Flag.
+    ''' Only raises the flag and never clears it. Clearing is left to whoever reads MainForm2.HasChanges.
     ''' </summary>
     Public Sub OnDomainTextChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-        App.Forms.MainForm2.Initialized = True
+        App.Forms.MainForm2.HasChanges = True
 
     End Sub
 

@@ -519,7 +519,7 @@ Partial Class MainForm2
         Next
 
         ' The refresh timer is enabled only after every row has been filled from the catalog.
-        Initialized = False
+        HasChanges = False
         RefreshTimer.Enabled = True
     End Sub
 

@@ -371,11 +371,11 @@ Partial Public Class MainForm2
         End If
         ' Set on any change of this option, checked or not. Until then InputTextBox_LostFocus does
         ' not save.
-        Initialized = True
+        HasChanges = True
     End Sub
 
     Private Sub InputTextBox_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton1.Click
-        If Initialized = False Then Exit Sub
+        If HasChanges = False Then Exit Sub
         ' Nothing is saved while duplicate text is present, so a duplicate entry never reaches
         ' SaveDosageData.
         Dim isDuplicate As Boolean = HasDuplicateText()

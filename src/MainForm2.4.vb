@@ -1168,7 +1168,7 @@ Partial Public Class MainForm2
             My.Forms.ChlorineDosageForm.LoadProductGrid()
         End If
         ' Reached only when every step above finished without throwing.
-        Initialized = False
+        HasChanges = False
 
     End Sub
 

@@ -73,8 +73,8 @@ Partial Class MainForm2
         Dim hasDuplicates As Boolean
         Dim answer As System.Windows.Forms.DialogResult
 
-        ' Before initialization the form closes with no prompts.
-        If Not Initialized Then Exit Sub
+        ' Without changes the form closes with no prompts.
+        If Not HasChanges Then Exit Sub
 
         hasDuplicates = Me.HasDuplicateText()
 

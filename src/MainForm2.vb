@@ -118,7 +118,7 @@ Partial Public Class MainForm2
     ''' <summary>
     ''' This starts as False until set. Because it is Public, any other code can read or change it.
     ''' </summary>
-    Public Initialized As Boolean
+    Public HasChanges As Boolean
 
     'Die Form überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _

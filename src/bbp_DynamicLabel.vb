@@ -201,7 +201,7 @@ Public Class TextBoxCollection
     Public Sub MarkChanged(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Any text change sets the flag, including text set from code, not only typing.
-        My.Forms.MainForm2.Initialized = True
+        My.Forms.MainForm2.HasChanges = True
 
     End Sub
 

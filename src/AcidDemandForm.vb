@@ -406,7 +406,7 @@ Partial Public Class AcidDemandForm
                     PoolSettings.LastError = PoolSettings.LastError & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(Rslt_Mass)))
                 End If
                 If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
-                    For i = 1 To PoolSettings.GridRow
+                    For i = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_oz = i
                             Exit For
@@ -474,7 +474,7 @@ Partial Public Class AcidDemandForm
                 ' text.
                 PoolSettings.LastError = Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatGramWithMeasure(CStr(Rslt_Mass)))
                 If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
-                    For i = 1 To PoolSettings.GridRow
+                    For i = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_g = i
                             Exit For
@@ -547,7 +547,7 @@ Partial Public Class AcidDemandForm
                 End If
                 PoolSettings.LastError = PoolSettings.LastError & Utilities.GetLocalizedString("T0276", "|1", Utilities.FormatGramWithMeasure(CStr(Rslt_Mass_Rounded)))
                 If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
-                    For i = 1 To PoolSettings.GridRow
+                    For i = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_Max_g = i
                             Exit For
@@ -671,7 +671,7 @@ Partial Public Class AcidDemandForm
                         PoolSettings.SpaceText & Utilities.GetLocalizedString("T0271", "|1", Utilities.FormatPoundsAndOunces(CStr(CDbl(Rslt_oz) * PoolSettings.CurrentAlkalinity.Target)))
                 End If
                 If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Weight > 0 Then
-                    For i = 1 To PoolSettings.GridRow
+                    For i = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).UnitShape = PoolSettings.ReadingLabels(i) Then
                             ShapeIndex_Max_oz = i
                             Exit For

@@ -702,7 +702,7 @@ Public Class ChlorineDosageForm
         ' Finds which ReadingLabels entry the stored appearance text (LotNumber) is, for the pack
         ' logic below.
         If PoolSettings.DefaultPackage.PackWeight > 0 Then
-            For intRow = 1 To PoolSettings.GridRow
+            For intRow = 1 To PoolSettings.LastReadingLabelIndex
                 If PoolSettings.DefaultPackage.LotNumber = PoolSettings.ReadingLabels(intRow) Then
                     intAppearance = intRow
                     Exit For
@@ -1621,11 +1621,11 @@ Public Class ChlorineDosageForm
                     OtherChemNamesLabel.Text = PoolSettings.ProductSummaries(i).Sku
                     PhysicalAppearanceCombo.Items.Clear()
                     ' Products not in stock offer only ReadingLabels(1). Others offer
-                    ' ReadingLabels(2) up to GridRow, so item n is label n + 2.
+                    ' ReadingLabels(2) up to LastReadingLabelIndex, so item n is label n + 2.
                     If PoolSettings.ProductSummaries(i).InStock = False Then
                         PhysicalAppearanceCombo.Items.Add(PoolSettings.ReadingLabels(1))
                     Else
-                        For k As Integer = 2 To PoolSettings.GridRow
+                        For k As Integer = 2 To PoolSettings.LastReadingLabelIndex
                             PhysicalAppearanceCombo.Items.Add(PoolSettings.ReadingLabels(k))
                         Next
                     End If

@@ -282,18 +282,18 @@ Public Class ComboBoxList
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
-        ' ChemicalProducts is searched from index 1 up to SelectedProductIndex. When no name
+        ' ChemicalProducts is searched from index 1 up to LastProductIndex. When no name
         ' matches, the For counter ends one past the upper bound, which the next line tests.
-        For w = 1 To PoolSettings.SelectedProductIndex
+        For w = 1 To PoolSettings.LastProductIndex
             If App.Forms.MainForm2.KnobOne(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         ' Text that names no known product leaves every dependent box and MainForm2.HasChanges
-        ' untouched. With SelectedProductIndex at 0 the loop never runs, w stays 1, and the
+        ' untouched. With LastProductIndex at 0 the loop never runs, w stays 1, and the
         ' handler always returns here.
-        If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
+        If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         ' Clearing first keeps the previous product's concentrations out of the list.
         App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.MeterOne(ChannelBoxInt).Text = ""
@@ -329,11 +329,11 @@ Public Class ComboBoxList
         App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Clear()
 
         ' A non-measurable product offers only ReadingLabels(1); a measurable one offers labels 2
-        ' through GridRow.
+        ' through LastReadingLabelIndex.
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            For v = 2 To PoolSettings.GridRow
+            For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
@@ -345,7 +345,7 @@ Public Class ComboBoxList
             App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             ' Label v sits at index v - 2, so a DefaultReading of 2 selects the first entry and 5
-            ' selects the fourth. DefaultReading must not exceed GridRow, or setting SelectedIndex
+            ' selects the fourth. DefaultReading must not exceed LastReadingLabelIndex, or setting SelectedIndex
             ' throws; a value of 1 leaves nothing selected.
             App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
@@ -363,13 +363,13 @@ Public Class ComboBoxList
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
-        For w = 1 To PoolSettings.SelectedProductIndex
+        For w = 1 To PoolSettings.LastProductIndex
             If App.Forms.MainForm2.KnobTwo(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
-        If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
+        If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Text = ""
 
@@ -392,7 +392,7 @@ Public Class ComboBoxList
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            For v = 2 To PoolSettings.GridRow
+            For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
@@ -414,13 +414,13 @@ Public Class ComboBoxList
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
-        For w = 1 To PoolSettings.SelectedProductIndex
+        For w = 1 To PoolSettings.LastProductIndex
             If App.Forms.MainForm2.KnobThree(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
-        If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
+        If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.MeterThree(ChannelBoxInt).Text = ""
 
@@ -443,7 +443,7 @@ Public Class ComboBoxList
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            For v = 2 To PoolSettings.GridRow
+            For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
@@ -465,13 +465,13 @@ Public Class ComboBoxList
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
-        For w = 1 To PoolSettings.SelectedProductIndex
+        For w = 1 To PoolSettings.LastProductIndex
             If App.Forms.MainForm2.KnobFour(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
-        If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
+        If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.MeterFour(ChannelBoxInt).Text = ""
 
@@ -494,7 +494,7 @@ Public Class ComboBoxList
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            For v = 2 To PoolSettings.GridRow
+            For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
@@ -516,13 +516,13 @@ Public Class ComboBoxList
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
-        For w = 1 To PoolSettings.SelectedProductIndex
+        For w = 1 To PoolSettings.LastProductIndex
             If App.Forms.MainForm2.KnobFive(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
-        If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
+        If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.MeterFive(ChannelBoxInt).Text = ""
 
@@ -545,7 +545,7 @@ Public Class ComboBoxList
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            For v = 2 To PoolSettings.GridRow
+            For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
@@ -567,13 +567,13 @@ Public Class ComboBoxList
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
         Dim w, v As Integer
 
-        For w = 1 To PoolSettings.SelectedProductIndex
+        For w = 1 To PoolSettings.LastProductIndex
             If App.Forms.MainForm2.KnobSix(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
-        If w = PoolSettings.SelectedProductIndex + 1 Then Exit Sub
+        If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.MeterSix(ChannelBoxInt).Text = ""
 
@@ -596,7 +596,7 @@ Public Class ComboBoxList
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            For v = 2 To PoolSettings.GridRow
+            For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If

@@ -184,9 +184,9 @@ Partial Class MainForm2
         PHMinusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row1Helps.AddStepPictureOne(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         ' Only the first row's chemical combo gets items here. It lists every product from 1 to
-        ' SelectedProductIndex whose Parameter is "pHm", so ChemicalProducts(0) is never read. The
+        ' LastProductIndex whose Parameter is "pHm", so ChemicalProducts(0) is never read. The
         ' other blocks do the same with "pHp", "TAm", "TAp", "CHp" and "ICA".
-        For NNN = 1 To PoolSettings.SelectedProductIndex
+        For NNN = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(NNN).Barcode = "pHm" Then KnobOne(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row1Helps(0), Utilities.GetLocalizedString("T0879"))
@@ -211,7 +211,7 @@ Partial Class MainForm2
         KnobEight.AddReadingBox2(pendingCount * rowHeight, columnX(7), columnWidths(7))
         PHPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row2Helps.AddStepPictureTwo(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
-        For NNN = 1 To PoolSettings.SelectedProductIndex
+        For NNN = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(NNN).Barcode = "pHp" Then KnobTwo(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row2Helps(0), Utilities.GetLocalizedString("T0879"))
@@ -236,7 +236,7 @@ Partial Class MainForm2
         KnobNine.AddReadingBox3(pendingCount * rowHeight, columnX(7), columnWidths(7))
         Row3Values.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row3Helps.AddStepPictureThree(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
-        For NNN = 1 To PoolSettings.SelectedProductIndex
+        For NNN = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(NNN).Barcode = "TAm" Then KnobThree(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row3Helps(0), Utilities.GetLocalizedString("T0879"))
@@ -261,7 +261,7 @@ Partial Class MainForm2
         KnobTen.AddReadingBox4(pendingCount * rowHeight, columnX(7), columnWidths(7))
         QuaternaryBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row4Helps.AddStepPictureFour(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
-        For NNN = 1 To PoolSettings.SelectedProductIndex
+        For NNN = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(NNN).Barcode = "TAp" Then KnobFour(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row4Helps(0), Utilities.GetLocalizedString("T0879"))
@@ -286,7 +286,7 @@ Partial Class MainForm2
         KnobEleven.AddReadingBox5(pendingCount * rowHeight, columnX(7), columnWidths(7))
         CHPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Row5Helps.AddStepPictureFive(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
-        For NNN = 1 To PoolSettings.SelectedProductIndex
+        For NNN = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(NNN).Barcode = "CHp" Then KnobFive(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Row5Helps(0), Utilities.GetLocalizedString("T0879"))
@@ -311,7 +311,7 @@ Partial Class MainForm2
         KnobTwelve.AddReadingBox6(pendingCount * rowHeight, columnX(7), columnWidths(7))
         ICAPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         Section6Marker.AddStepPictureSix(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
-        For NNN = 1 To PoolSettings.SelectedProductIndex
+        For NNN = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(NNN).Barcode = "ICA" Then KnobSix(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(Section6Marker(0), Utilities.GetLocalizedString("T0879"))

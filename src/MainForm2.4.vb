@@ -129,9 +129,9 @@ Partial Public Class MainForm2
                 End If
 
                 ' Looks up the product by short name and purpose among ChemicalProducts 1 to
-                ' SelectedProductIndex. If nothing matches, AddChemNames, the image name, IsSolid
+                ' LastProductIndex. If nothing matches, AddChemNames, the image name, IsSolid
                 ' and EquivRatio keep their defaults, so Dosage and MaxDosage below come out 0.
-                For j As Integer = 1 To PoolSettings.SelectedProductIndex
+                For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
                     PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
                         PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
@@ -173,7 +173,7 @@ Partial Public Class MainForm2
                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt6 * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
-                For k As Integer = 1 To PoolSettings.GridRow
+                For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     ' The unit names come from ReadingGrid, depending on where the matching label
                     ' sits in ReadingLabels. Up to MonthIndex uses row 2, up to YearIndex uses row
                     ' 1, and up to DayIndex uses row k - (DayIndex - YearIndex). The first test
@@ -336,7 +336,7 @@ Partial Public Class MainForm2
                     PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent = nPcent
                 End If
 
-                For j As Integer = 1 To PoolSettings.SelectedProductIndex
+                For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
                     PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
@@ -365,7 +365,7 @@ Partial Public Class MainForm2
                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt7 * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
-                For k As Integer = 1 To PoolSettings.GridRow
+                For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If KnobEight(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
@@ -483,7 +483,7 @@ Partial Public Class MainForm2
                     PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent = nPcent
                 End If
 
-                For j As Integer = 1 To PoolSettings.SelectedProductIndex
+                For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
                     PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
@@ -512,7 +512,7 @@ Partial Public Class MainForm2
                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt8 * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
-                For k As Integer = 1 To PoolSettings.GridRow
+                For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If KnobNine(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
@@ -630,7 +630,7 @@ Partial Public Class MainForm2
                     PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent = nPcent
                 End If
 
-                For j As Integer = 1 To PoolSettings.SelectedProductIndex
+                For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
                     PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
@@ -659,7 +659,7 @@ Partial Public Class MainForm2
                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt9 * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
-                For k As Integer = 1 To PoolSettings.GridRow
+                For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If KnobTen(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
@@ -776,7 +776,7 @@ Partial Public Class MainForm2
                     PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent = nPcent
                 End If
 
-                For j As Integer = 1 To PoolSettings.SelectedProductIndex
+                For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
                     PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
@@ -799,7 +799,7 @@ Partial Public Class MainForm2
                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt10 * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
-                For k As Integer = 1 To PoolSettings.GridRow
+                For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If KnobEleven(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
@@ -916,7 +916,7 @@ Partial Public Class MainForm2
                     PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent = nPcent
                 End If
 
-                For j As Integer = 1 To PoolSettings.SelectedProductIndex
+                For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
                     PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
@@ -938,7 +938,7 @@ Partial Public Class MainForm2
                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Dosage = PoolSettings.FlowCurveSettings.FlowAt5 * PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
-                For k As Integer = 1 To PoolSettings.GridRow
+                For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If KnobTwelve(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.ReadingGrid(2, 0)

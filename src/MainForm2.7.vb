@@ -52,9 +52,9 @@ Partial Public Class MainForm2
                 End If
                 report = report & newLine & newLine
 
-                ' Products are searched from index 1 up to SelectedProductIndex. A product beyond
+                ' Products are searched from index 1 up to LastProductIndex. A product beyond
                 ' that index is never matched.
-                For i = 1 To PoolSettings.SelectedProductIndex
+                For i = 1 To PoolSettings.LastProductIndex
                     ' A match needs both the shown name and this panel's category code, so a
                     ' product with the same name in another category is skipped. The first match
                     ' wins because of the Exit For below.
@@ -152,7 +152,7 @@ Partial Public Class MainForm2
                 End If
                 report = report & newLine & newLine
 
-                For i = 1 To PoolSettings.SelectedProductIndex
+                For i = 1 To PoolSettings.LastProductIndex
                     If KnobTwo(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
@@ -230,7 +230,7 @@ Partial Public Class MainForm2
                 End If
                 report = report & newLine & newLine
 
-                For i = 1 To PoolSettings.SelectedProductIndex
+                For i = 1 To PoolSettings.LastProductIndex
                     If KnobThree(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
@@ -309,7 +309,7 @@ Partial Public Class MainForm2
                 End If
                 report = report & newLine & newLine
 
-                For i = 1 To PoolSettings.SelectedProductIndex
+                For i = 1 To PoolSettings.LastProductIndex
                     If KnobFour(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
@@ -385,7 +385,7 @@ Partial Public Class MainForm2
                 End If
                 report = report & newLine & newLine
 
-                For i = 1 To PoolSettings.SelectedProductIndex
+                For i = 1 To PoolSettings.LastProductIndex
                     If KnobFive(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
@@ -462,7 +462,7 @@ Partial Public Class MainForm2
                 End If
                 report = report & newLine & newLine
 
-                For i = 1 To PoolSettings.SelectedProductIndex
+                For i = 1 To PoolSettings.LastProductIndex
                     If KnobSix(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength

@@ -261,9 +261,9 @@ Partial Public Class MainForm2
             KnobSeven.AddReadingBox1(rowTop + rowHeight, columnX(7), columnWidths(7))
             PHMinusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row1Helps.AddStepPictureOne(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
-            ' Only products 1 to SelectedProductIndex of type "pHm" are offered. If
-            ' SelectedProductIndex is below 1, the list stays empty.
-            For productIndex = 1 To PoolSettings.SelectedProductIndex
+            ' Only products 1 to LastProductIndex of type "pHm" are offered. If
+            ' LastProductIndex is below 1, the list stays empty.
+            For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHm" Then
                     ' The new combo box is reached at rowLimits(1) + 1, so each Add call above
                     ' must append exactly one control to its collection.
@@ -313,7 +313,7 @@ Partial Public Class MainForm2
             KnobEight.AddReadingBox2(rowTop + rowHeight, columnX(7), columnWidths(7))
             PHPlusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row2Helps.AddStepPictureTwo(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
-            For productIndex = 1 To PoolSettings.SelectedProductIndex
+            For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHp" Then
                     KnobTwo(rowLimits(2) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
@@ -360,7 +360,7 @@ Partial Public Class MainForm2
             KnobNine.AddReadingBox3(rowTop + rowHeight, columnX(7), columnWidths(7))
             Row3Values.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row3Helps.AddStepPictureThree(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
-            For productIndex = 1 To PoolSettings.SelectedProductIndex
+            For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAm" Then
                     KnobThree(rowLimits(3) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
@@ -407,7 +407,7 @@ Partial Public Class MainForm2
             KnobTen.AddReadingBox4(rowTop + rowHeight, columnX(7), columnWidths(7))
             QuaternaryBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row4Helps.AddStepPictureFour(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
-            For productIndex = 1 To PoolSettings.SelectedProductIndex
+            For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAp" Then
                     KnobFour(rowLimits(4) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
@@ -454,7 +454,7 @@ Partial Public Class MainForm2
             KnobEleven.AddReadingBox5(rowTop + rowHeight, columnX(7), columnWidths(7))
             CHPlusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             Row5Helps.AddStepPictureFive(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
-            For productIndex = 1 To PoolSettings.SelectedProductIndex
+            For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "CHp" Then
                     KnobFive(rowLimits(5) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If

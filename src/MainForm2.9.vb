@@ -49,8 +49,8 @@ Partial Class MainForm2
             Section6Marker.AddStepPictureSix(Upper + rowHeight, columnX(9), columnWidths(9), Me.ControlHeight)
 
             ' Only products of type "ICA" go into the new row's list, scanning indexes 1 through
-            ' SelectedProductIndex.
-            For X = 1 To PoolSettings.SelectedProductIndex
+            ' LastProductIndex.
+            For X = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(X).Barcode = "ICA" Then KnobSix(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).Code)
             Next
 

@@ -266,8 +266,8 @@ Partial Public Class MainForm3
         PoolSettings.CurrentReadings.Temperature = PoolSettings.CurrentReadings.Chlorine / 128
         PoolSettings.CurrentReadings.TemperatureNote = "fl.oz"
 
-        PoolSettings.SelectedPoolIndex = 5
-        ReDim PoolSettings.ReadingGrid(PoolSettings.SelectedPoolIndex, 1)
+        PoolSettings.LastUnitIndex = 5
+        ReDim PoolSettings.ReadingGrid(PoolSettings.LastUnitIndex, 1)
         PoolSettings.ReadingGrid(1, 0) = "g"
         PoolSettings.ReadingGrid(1, 1) = "g"
         PoolSettings.ReadingGrid(2, 0) = "ml"
@@ -279,11 +279,11 @@ Partial Public Class MainForm3
         PoolSettings.ReadingGrid(5, 0) = Utilities.GetLocalizedString("T0016")
         PoolSettings.ReadingGrid(5, 1) = Utilities.GetLocalizedString("T0017")
 
-        PoolSettings.GridRow = 8
-        ReDim PoolSettings.ReadingLabels(PoolSettings.GridRow)
+        PoolSettings.LastReadingLabelIndex = 8
+        ReDim PoolSettings.ReadingLabels(PoolSettings.LastReadingLabelIndex)
         PoolSettings.MonthIndex = 1
         PoolSettings.YearIndex = 5
-        PoolSettings.DayIndex = PoolSettings.GridRow
+        PoolSettings.DayIndex = PoolSettings.LastReadingLabelIndex
         PoolSettings.ReadingLabels(1) = Utilities.GetLocalizedString("T0018")
         PoolSettings.ReadingLabels(2) = Utilities.GetLocalizedString("T0019")
         PoolSettings.ReadingLabels(3) = Utilities.GetLocalizedString("T0020")
@@ -317,8 +317,8 @@ Partial Public Class MainForm3
 
         PoolSettings.LogoImage = My.Resources.ResLanguageIndep.Help
 
-        PoolSettings.SelectedProductIndex = 40
-        ReDim PoolSettings.ChemicalProducts(PoolSettings.SelectedProductIndex)
+        PoolSettings.LastProductIndex = 40
+        ReDim PoolSettings.ChemicalProducts(PoolSettings.LastProductIndex)
         PoolSettings.ChemicalProducts(1).Code = Utilities.GetLocalizedString("T0026")
         PoolSettings.ChemicalProducts(1).Position = 3
         PoolSettings.ChemicalProducts(1).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(1).Position, 0)
@@ -493,19 +493,19 @@ Partial Public Class MainForm3
         PoolSettings.CompanyName = Utilities.GetLocalizedString("X013")
 
         Dim i As Integer
-        For i = 1 To PoolSettings.SelectedProductIndex
+        For i = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(i).Code = Utilities.GetLocalizedString("T0056") Then
                 PoolSettings.PageNumber = PoolSettings.ChemicalProducts(i).MaxOrder
                 Exit For
             End If
         Next i
-        For i = 1 To PoolSettings.SelectedProductIndex
+        For i = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(i).Code = Utilities.GetLocalizedString("T0057") Then
                 PoolSettings.ChlorineDoseIndex = PoolSettings.ChemicalProducts(i).MaxOrder
                 Exit For
             End If
         Next i
-        For i = 1 To PoolSettings.SelectedProductIndex
+        For i = 1 To PoolSettings.LastProductIndex
             If PoolSettings.ChemicalProducts(i).Code = Utilities.GetLocalizedString("T0058") Then
                 PoolSettings.PhDoseIndex = PoolSettings.ChemicalProducts(i).MaxOrder
                 Exit For

@@ -67,11 +67,11 @@ Module PoolSettings
     Public PrimaryProfile As PoolSettings.PoolProfile
     Public SecondaryProfile As PoolSettings.PoolProfile
     Public ChemicalProducts() As PoolSettings.ProductRecord
-    Public SelectedProductIndex As Integer
+    Public LastProductIndex As Integer
     Public FlowCurveSettings As PoolSettings.FlowCurve
-    Public SelectedPoolIndex As Integer
+    Public LastUnitIndex As Integer
     Public ReadingGrid(,) As String
-    Public GridRow As Integer
+    Public LastReadingLabelIndex As Integer
     Public ReadingLabels() As String
     Public MonthIndex As Integer
     Public YearIndex As Integer

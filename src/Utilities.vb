@@ -1858,7 +1858,7 @@ Friend Module Utilities
         'prepard old language to replace
         PoolSettings.SecondaryProfile.Language = OldLanguage
 
-        Dim ArrayOldLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
+        Dim ArrayOldLanguage(PoolSettings.LastUnitIndex, 1) As Object
         ArrayOldLanguage(1, 0) = "g"
         ArrayOldLanguage(1, 1) = "g"
         ArrayOldLanguage(2, 0) = "ml"
@@ -1871,7 +1871,7 @@ Friend Module Utilities
         ArrayOldLanguage(5, 1) = GetLocalizedString("T0017")
 
         ' The values for the shape
-        Dim ArrayOldLanguageSingleLines(PoolSettings.GridRow) As Object
+        Dim ArrayOldLanguageSingleLines(PoolSettings.LastReadingLabelIndex) As Object
         ArrayOldLanguageSingleLines(1) = GetLocalizedString("T0018")
         ArrayOldLanguageSingleLines(2) = GetLocalizedString("T0019")
         ArrayOldLanguageSingleLines(3) = GetLocalizedString("T0020")
@@ -1882,7 +1882,7 @@ Friend Module Utilities
         ArrayOldLanguageSingleLines(8) = GetLocalizedString("T0025")
 
         ' The values of the chemical name and purpose
-        Dim ArraUpDwnChemOldLang(PoolSettings.SelectedProductIndex) As PoolSettings.ProductRecord
+        Dim ArraUpDwnChemOldLang(PoolSettings.LastProductIndex) As PoolSettings.ProductRecord
         ArraUpDwnChemOldLang(1).Code = GetLocalizedString("T0026")
         ArraUpDwnChemOldLang(1).Barcode = "pHp"
         ArraUpDwnChemOldLang(2).Code = GetLocalizedString("T0028")
@@ -1915,7 +1915,7 @@ Friend Module Utilities
         ' start to convert to the new language
         PoolSettings.SecondaryProfile.Language = NewLanguage
 
-        Dim ArrayNewLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
+        Dim ArrayNewLanguage(PoolSettings.LastUnitIndex, 1) As Object
         ArrayNewLanguage(1, 0) = "g"
         ArrayNewLanguage(1, 1) = "g"
         ArrayNewLanguage(2, 0) = "ml"
@@ -1928,7 +1928,7 @@ Friend Module Utilities
         ArrayNewLanguage(5, 1) = GetLocalizedString("T0017")
 
         ' The new values for the shape
-        Dim ArrayNewLanguageSingleLines(PoolSettings.GridRow) As Object
+        Dim ArrayNewLanguageSingleLines(PoolSettings.LastReadingLabelIndex) As Object
         ArrayNewLanguageSingleLines(1) = GetLocalizedString("T0018")
         ArrayNewLanguageSingleLines(2) = GetLocalizedString("T0019")
         ArrayNewLanguageSingleLines(3) = GetLocalizedString("T0020")
@@ -1939,7 +1939,7 @@ Friend Module Utilities
         ArrayNewLanguageSingleLines(8) = GetLocalizedString("T0025")
 
         'The values of the chemical name and purpose and unit
-        Dim ArraUpDwnChemNewLang(PoolSettings.SelectedProductIndex) As PoolSettings.ProductRecord
+        Dim ArraUpDwnChemNewLang(PoolSettings.LastProductIndex) As PoolSettings.ProductRecord
         ArraUpDwnChemNewLang(1).Code = GetLocalizedString("T0026")
         ArraUpDwnChemNewLang(1).Sku = GetLocalizedString("T0027")
         ArraUpDwnChemNewLang(2).Code = GetLocalizedString("T0028")
@@ -1971,7 +1971,7 @@ Friend Module Utilities
 
         'replace database language
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
-            For y As Integer = 1 To PoolSettings.SelectedProductIndex
+            For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.PhReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.PhReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
@@ -1979,7 +1979,7 @@ Friend Module Utilities
                     PoolSettings.CatalogStore.PhReducers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
-                    For i As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For i As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.CatalogStore.PhReducers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
                             PoolSettings.CatalogStore.PhReducers(x).UnitSingle = ArrayNewLanguage(i, 0)
                             PoolSettings.CatalogStore.PhReducers(x).UnitPlural = ArrayNewLanguage(i, 1)
@@ -1988,7 +1988,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For i As Integer = 1 To PoolSettings.GridRow
+                    For i As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.PhReducers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
                             PoolSettings.CatalogStore.PhReducers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
@@ -2001,7 +2001,7 @@ Friend Module Utilities
         Next
 
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
-            For y As Integer = 1 To PoolSettings.SelectedProductIndex
+            For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.PhIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.PhIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
@@ -2009,7 +2009,7 @@ Friend Module Utilities
                     PoolSettings.CatalogStore.PhIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
-                    For i As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For i As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.CatalogStore.PhIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
                             PoolSettings.CatalogStore.PhIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
                             PoolSettings.CatalogStore.PhIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
@@ -2018,7 +2018,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For i As Integer = 1 To PoolSettings.GridRow
+                    For i As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.PhIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
                             PoolSettings.CatalogStore.PhIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
@@ -2031,7 +2031,7 @@ Friend Module Utilities
         Next
 
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
-            For y As Integer = 1 To PoolSettings.SelectedProductIndex
+            For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.AlkalinityReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.AlkalinityReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
@@ -2039,7 +2039,7 @@ Friend Module Utilities
                     PoolSettings.CatalogStore.AlkalinityReducers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
-                    For i As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For i As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.CatalogStore.AlkalinityReducers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
                             PoolSettings.CatalogStore.AlkalinityReducers(x).UnitSingle = ArrayNewLanguage(i, 0)
                             PoolSettings.CatalogStore.AlkalinityReducers(x).UnitPlural = ArrayNewLanguage(i, 1)
@@ -2048,7 +2048,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For i As Integer = 1 To PoolSettings.GridRow
+                    For i As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.AlkalinityReducers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
                             PoolSettings.CatalogStore.AlkalinityReducers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
@@ -2061,7 +2061,7 @@ Friend Module Utilities
         Next
 
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
-            For y As Integer = 1 To PoolSettings.SelectedProductIndex
+            For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.AlkalinityIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.AlkalinityIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
@@ -2069,7 +2069,7 @@ Friend Module Utilities
                     PoolSettings.CatalogStore.AlkalinityIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
-                    For i As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For i As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
                             PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
                             PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
@@ -2078,7 +2078,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For i As Integer = 1 To PoolSettings.GridRow
+                    For i As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
                             PoolSettings.CatalogStore.AlkalinityIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
@@ -2091,7 +2091,7 @@ Friend Module Utilities
         Next
 
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
-            For y As Integer = 1 To PoolSettings.SelectedProductIndex
+            For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.CalciumIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.CalciumIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
@@ -2099,7 +2099,7 @@ Friend Module Utilities
                     PoolSettings.CatalogStore.CalciumIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
-                    For i As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For i As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.CatalogStore.CalciumIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
                             PoolSettings.CatalogStore.CalciumIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
                             PoolSettings.CatalogStore.CalciumIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
@@ -2108,7 +2108,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For i As Integer = 1 To PoolSettings.GridRow
+                    For i As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.CalciumIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
                             PoolSettings.CatalogStore.CalciumIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
@@ -2121,7 +2121,7 @@ Friend Module Utilities
         Next
 
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
-            For y As Integer = 1 To PoolSettings.SelectedProductIndex
+            For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.CyanuricIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
                 PoolSettings.CatalogStore.CyanuricIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
 
@@ -2129,7 +2129,7 @@ Friend Module Utilities
                     PoolSettings.CatalogStore.CyanuricIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
 
                     ' convert unit
-                    For i As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For i As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitSingle = ArrayOldLanguage(i, 0) Then
                             PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitSingle = ArrayNewLanguage(i, 0)
                             PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitPlural = ArrayNewLanguage(i, 1)
@@ -2138,7 +2138,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For i As Integer = 1 To PoolSettings.GridRow
+                    For i As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitShape = ArrayOldLanguageSingleLines(i) Then
                             PoolSettings.CatalogStore.CyanuricIncreasers(x).UnitShape = ArrayNewLanguageSingleLines(i)
                             Exit For
@@ -2279,7 +2279,7 @@ Friend Module Utilities
         'prepard old language to replace
         PoolSettings.SecondaryProfile.Language = CType(OldLanguage, PoolSettings.Language)
 
-        Dim ArrayOldLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
+        Dim ArrayOldLanguage(PoolSettings.LastUnitIndex, 1) As Object
         ArrayOldLanguage(1, 0) = "g"
         ArrayOldLanguage(1, 1) = "g"
         ArrayOldLanguage(2, 0) = "ml"
@@ -2292,7 +2292,7 @@ Friend Module Utilities
         ArrayOldLanguage(5, 1) = GetLocalizedString("T0017")
 
         ' The values for the shape
-        Dim ArrayOldLanguageSingleLines(PoolSettings.GridRow) As Object
+        Dim ArrayOldLanguageSingleLines(PoolSettings.LastReadingLabelIndex) As Object
         ArrayOldLanguageSingleLines(1) = GetLocalizedString("T0018")
         ArrayOldLanguageSingleLines(2) = GetLocalizedString("T0019")
         ArrayOldLanguageSingleLines(3) = GetLocalizedString("T0020")
@@ -2323,7 +2323,7 @@ Friend Module Utilities
         ' start to convert to the new language
         PoolSettings.SecondaryProfile.Language = CType(NewLanguage, PoolSettings.Language)
 
-        Dim ArrayNewLanguage(PoolSettings.SelectedPoolIndex, 1) As Object
+        Dim ArrayNewLanguage(PoolSettings.LastUnitIndex, 1) As Object
         ArrayNewLanguage(1, 0) = "g"
         ArrayNewLanguage(1, 1) = "g"
         ArrayNewLanguage(2, 0) = "ml"
@@ -2336,7 +2336,7 @@ Friend Module Utilities
         ArrayNewLanguage(5, 1) = GetLocalizedString("T0017")
 
         ' The new values for the shape
-        Dim ArrayNewLanguageSingleLines(PoolSettings.GridRow) As Object
+        Dim ArrayNewLanguageSingleLines(PoolSettings.LastReadingLabelIndex) As Object
         ArrayNewLanguageSingleLines(1) = GetLocalizedString("T0018")
         ArrayNewLanguageSingleLines(2) = GetLocalizedString("T0019")
         ArrayNewLanguageSingleLines(3) = GetLocalizedString("T0020")
@@ -2390,7 +2390,7 @@ Friend Module Utilities
                     PoolSettings.DefaultPackage.Note = ArraUpDwnChemNewLang(u).Sku
 
                     ' convert unit
-                    For y As Integer = 1 To PoolSettings.SelectedPoolIndex
+                    For y As Integer = 1 To PoolSettings.LastUnitIndex
                         If PoolSettings.DefaultPackage.Formula = ArrayOldLanguage(y, 0) Then
                             PoolSettings.DefaultPackage.Formula = ArrayNewLanguage(y, 0)
                             PoolSettings.DefaultPackage.Supplier = ArrayNewLanguage(y, 1)
@@ -2399,7 +2399,7 @@ Friend Module Utilities
                     Next
 
                     ' convert Shape text
-                    For y As Integer = 1 To PoolSettings.GridRow
+                    For y As Integer = 1 To PoolSettings.LastReadingLabelIndex
                         If PoolSettings.DefaultPackage.LotNumber = ArrayOldLanguageSingleLines(y) Then
                             PoolSettings.DefaultPackage.LotNumber = ArrayNewLanguageSingleLines(y)
                             Exit For

@@ -54,7 +54,7 @@ Public Class ProductTests
         Assert.Equal(acid.MinOrder & "%", editor.MeterOne(0).Text)
         Dim solid As PoolSettings.ProductRecord = FillSolidRow(editor, "Brand A")
         Assert.Same(PoolSettings.ImageCache(solid.Quantity), editor.Row1Buttons(0).Image)
-        Assert.Equal(PoolSettings.GridRow - 1, editor.KnobSeven(0).Items.Count)
+        Assert.Equal(PoolSettings.LastReadingLabelIndex - 1, editor.KnobSeven(0).Items.Count)
         Assert.True(editor.PHMinusBoxes(0).Visible)
 
         ' The help icon shows the row's dose report: base dose x section factor.

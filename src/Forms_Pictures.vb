@@ -49,8 +49,8 @@ Public Class PictureBoxCollection
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
         p.Parent = App.Forms.MainForm2.ActivePanel
-        p.Image = PoolSettings.LogoImage
-        ' Stretches the logo to whatever width and height the caller passes.
+        p.Image = PoolSettings.HelpImage
+        ' Stretches the help image to whatever width and height the caller passes.
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
         p.Top = TopInt
@@ -75,7 +75,7 @@ Public Class PictureBoxCollection
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
         p.Parent = App.Forms.MainForm2.ActivePanel
-        p.Image = PoolSettings.LogoImage
+        p.Image = PoolSettings.HelpImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
         p.Top = TopInt
@@ -96,7 +96,7 @@ Public Class PictureBoxCollection
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
         p.Parent = App.Forms.MainForm2.ActivePanel
-        p.Image = PoolSettings.LogoImage
+        p.Image = PoolSettings.HelpImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
         p.Top = TopInt
@@ -117,7 +117,7 @@ Public Class PictureBoxCollection
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
         p.Parent = App.Forms.MainForm2.ActivePanel
-        p.Image = PoolSettings.LogoImage
+        p.Image = PoolSettings.HelpImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
         p.Top = TopInt
@@ -139,7 +139,7 @@ Public Class PictureBoxCollection
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
         p.Parent = App.Forms.MainForm2.ActivePanel
-        p.Image = PoolSettings.LogoImage
+        p.Image = PoolSettings.HelpImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
         p.Top = TopInt
@@ -161,7 +161,7 @@ Public Class PictureBoxCollection
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
         p.Parent = App.Forms.MainForm2.ActivePanel
-        p.Image = PoolSettings.LogoImage
+        p.Image = PoolSettings.HelpImage
         p.SizeMode = PictureBoxSizeMode.StretchImage
 
         p.Top = TopInt

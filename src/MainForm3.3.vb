@@ -315,7 +315,7 @@ Partial Public Class MainForm3
         PoolSettings.FlowCurveSettings.FlowAt10 = 50
 
 
-        PoolSettings.LogoImage = My.Resources.ResLanguageIndep.Help
+        PoolSettings.HelpImage = My.Resources.ResLanguageIndep.Help
 
         PoolSettings.LastProductIndex = 40
         ReDim PoolSettings.ChemicalProducts(PoolSettings.LastProductIndex)

@@ -76,7 +76,7 @@ Module PoolSettings
     Public MonthIndex As Integer
     Public YearIndex As Integer
     Public DayIndex As Integer
-    Public LogoImage As Image
+    Public HelpImage As Image
     Public CatalogStore As PoolSettings.ProductCatalog
     Public ProductSummaries() As PoolSettings.ProductSummary
     Public SummaryCount As Integer

@@ -369,12 +369,12 @@ Partial Public Class MainForm2
             isRunning = False
             SetChoiceSevenText(False)
         End If
-        ' Set on any change of this option, checked or not. Until then InputTextBox_LostFocus does
+        ' Set on any change of this option, checked or not. Until then ToolButton1_Click does
         ' not save.
         HasChanges = True
     End Sub
 
-    Private Sub InputTextBox_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton1.Click
+    Private Sub ToolButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolButton1.Click
         If HasChanges = False Then Exit Sub
         ' Nothing is saved while duplicate text is present, so a duplicate entry never reaches
         ' SaveDosageData.

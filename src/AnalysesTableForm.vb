@@ -33,15 +33,14 @@ Public Class AnalysesTableForm
         Dim st, st2 As String
         st = PageNumber.ToString
         st2 = Utilities.GetLocalizedString("T0279", New String() {"|1", Math.Ceiling(Me.DataGrid.Rows.Count / ColumnsOnPrinter).ToString})
-        Dim pageText As String = CType(st & PoolSettings.SpaceText & st2 & PoolSettings.SpaceText, String)
+        Dim pageText As String = st & PoolSettings.SpaceText & st2 & PoolSettings.SpaceText
         Dim pageGraphics As Drawing.Graphics = e.Graphics
-        Dim drawText As String = CType(pageText, String)
-        Dim drawFont As Drawing.Font = CType(Me.DataGrid.Font, Drawing.Font)
-        Dim drawBrush As System.Drawing.Brush = CType(Brushes.Black, Drawing.Brush)
+        Dim drawFont As Drawing.Font = Me.DataGrid.Font
+        Dim drawBrush As System.Drawing.Brush = Brushes.Black
         Dim drawX As Single = CType(e.MarginBounds.Left + ((e.MarginBounds.Width - e.Graphics.MeasureString(pageText, Me.DataGrid.Font, e.MarginBounds.Width).Width) / 2), Single)
         Dim marginTop As Integer = e.MarginBounds.Top
         Dim margins As Drawing.Rectangle = e.MarginBounds
-        pageGraphics.DrawString(drawText, drawFont, drawBrush, drawX, CType(marginTop + margins.Height + 31, Single))
+        pageGraphics.DrawString(pageText, drawFont, drawBrush, drawX, CType(marginTop + margins.Height + 31, Single))
     End Sub
 
     ''' <summary>

@@ -338,8 +338,8 @@ Partial Public Class PoolChemistryForm
         ElseIf PoolSettings.CustomerProfiles(poolIndex).SanitizerKind = PoolSettings.Sanitizer.None_5 Then
 
             ' A pool with no sanitizer gets fixed bounds rather than usage-specific ones.
-            PoolSettings.Limits.MinPh = CDec(6.5)
-            PoolSettings.Limits.MaxPh = 8.2
+            PoolSettings.Limits.MinPh = PoolSettings.MinPhValue
+            PoolSettings.Limits.MaxPh = PoolSettings.MaxPhValue
 
         End If
 

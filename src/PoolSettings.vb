@@ -54,7 +54,7 @@ Module PoolSettings
     Public ReportYear As Integer
     Public ProductPrice As Decimal
     Public Const MaxPools As Integer = 5
-    Public Const IdealPhValue As Double = 6.5
+    Public Const MinPhValue As Double = 6.5
     Public Const MaxPhValue As Double = 8.2
     Public Const MinStandardLimit As Integer = 80
     Public Const MinConcreteLimit As Integer = 100

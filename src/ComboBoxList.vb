@@ -37,7 +37,7 @@ Public Class ComboBoxList
         List.Add(ChannelComboBox)
         HostForm.Controls.Add(ChannelComboBox)
 
-        ' Setting Parent moves the box out of HostForm.Controls and into ChannelPanel, so Top and
+        ' Setting Parent moves the box out of HostForm.Controls and into ActivePanel, so Top and
         ' Left below are relative to the panel.
         ChannelComboBox.Parent = App.Forms.MainForm2.ActivePanel
         ChannelComboBox.Top = TopInt

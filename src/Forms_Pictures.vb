@@ -21,7 +21,7 @@ Public Class PictureBoxCollection
         Dim p As New PictureBox 'Add the new PictureBox to our list.
         List.Add(p) ' Add the new PictureBox to our Form.
         _form.Controls.Add(p)
-        ' Setting Parent after the Add moves the box into TableHealthForm's controls, so that form
+        ' Setting Parent after the Add moves the box into ActivePanel's controls, so that panel
         ' shows it.
         p.Parent = App.Forms.MainForm2.ActivePanel
 
@@ -198,9 +198,9 @@ Public Class PictureBoxCollection
     ''' </summary>
     Public Sub OnPictureOneClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
-        ' The Tag holds a 1-based position, so subtracting 1 gives the 0-based row for ObjectType.
+        ' The Tag holds a 1-based position, so subtracting 1 gives the 0-based row for BuildRowReport.
         Index = CInt(CType(sender, PictureBox).Tag) - 1
-        ' This lookup and the WhichButtonLocal call sit outside the Try, so a failure in them does
+        ' This lookup and the PlaceRowPanel call sit outside the Try, so a failure in them does
         ' not become the notice.
         Dim MyText As String = App.Forms.MainForm2.BuildRowReport(Index, 1)
         App.Forms.MainForm2.PlaceRowPanel(1)
@@ -245,7 +245,7 @@ Public Class PictureBoxCollection
     End Sub
 
     ''' <summary>
-    ''' Same split as OnPictureOneClicked, reading column 2 and passing 2 to WhichButtonLocal.
+    ''' Same split as OnPictureOneClicked, reading column 2 and passing 2 to PlaceRowPanel.
     ''' </summary>
     Public Sub OnPictureTwoClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
@@ -284,7 +284,7 @@ Public Class PictureBoxCollection
     End Sub
 
     ''' <summary>
-    ''' Same split as OnPictureOneClicked, reading column 3 and passing 3 to WhichButtonLocal.
+    ''' Same split as OnPictureOneClicked, reading column 3 and passing 3 to PlaceRowPanel.
     ''' </summary>
     Public Sub OnPictureThreeClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
@@ -322,7 +322,7 @@ Public Class PictureBoxCollection
     End Sub
 
     ''' <summary>
-    ''' Same split as OnPictureOneClicked, reading column 4 and passing 4 to WhichButtonLocal.
+    ''' Same split as OnPictureOneClicked, reading column 4 and passing 4 to PlaceRowPanel.
     ''' </summary>
     Public Sub OnPictureFourClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
@@ -360,7 +360,7 @@ Public Class PictureBoxCollection
     End Sub
 
     ''' <summary>
-    ''' Same split as OnPictureOneClicked, reading column 5 and passing 5 to WhichButtonLocal.
+    ''' Same split as OnPictureOneClicked, reading column 5 and passing 5 to PlaceRowPanel.
     ''' </summary>
     Public Sub OnPictureFiveClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
@@ -398,7 +398,7 @@ Public Class PictureBoxCollection
     End Sub
 
     ''' <summary>
-    ''' Same split as OnPictureOneClicked, reading column 6 and passing 6 to WhichButtonLocal.
+    ''' Same split as OnPictureOneClicked, reading column 6 and passing 6 to PlaceRowPanel.
     ''' </summary>
     Public Sub OnPictureSixClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim Index As Integer
@@ -461,7 +461,7 @@ Public Class DomainUpDownCollection
 
         List.Add(p) ' Add the new DomainUpDown to our Form.
         _form.Controls.Add(p)
-        ' As with the picture boxes, TableHealthForm becomes the displayed parent.
+        ' As with the picture boxes, ActivePanel becomes the displayed parent.
         p.Parent = App.Forms.MainForm2.ActivePanel
 
         p.Top = TopInt

@@ -18,7 +18,7 @@ Public Class LabelCollection
 
         ParentForm.Controls.Add(Item)
 
-        ' Assigning Parent moves the label out of ParentForm.Controls and into panel_Body, because
+        ' Assigning Parent moves the label out of ParentForm.Controls and into ActivePanel, because
         ' a control has only one parent.
         Item.Parent = My.Forms.MainForm2.ActivePanel
 

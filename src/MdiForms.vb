@@ -1,6 +1,6 @@
 ''' <summary>
-''' Windows that the code closes or hides when they are open but that the first commit does not
-''' hold: their callers only ask whether they were created, and close or hide them.
+''' Windows that the code closes or hides when they are open but whose own code is not
+''' in this project: their callers only ask whether they were created, and close or hide them.
 ''' </summary>
 Public Class MainMation
     Inherits System.Windows.Forms.Form

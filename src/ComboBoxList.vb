@@ -285,7 +285,7 @@ Public Class ComboBoxList
         ' ChemicalProducts is searched from index 1 up to LastProductIndex. When no name
         ' matches, the For counter ends one past the upper bound, which the next line tests.
         For w = 1 To PoolSettings.LastProductIndex
-            If App.Forms.MainForm2.KnobOne(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
+            If App.Forms.MainForm2.ProductBoxes1(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
@@ -295,59 +295,59 @@ Public Class ComboBoxList
         ' handler always returns here.
         If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
         ' Clearing first keeps the previous product's concentrations out of the list.
-        App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm2.MeterOne(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Text = ""
 
         ' A zero at either end means the product has no concentration range; both must be non-zero
         ' to fill the list.
         If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
-            App.Forms.MainForm2.MeterOne(ChannelBoxInt).Enabled = True
+            App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Enabled = True
 
             ' The loop counter is PoolSettings.SelectedRowIndex itself, so after the loop it holds
             ' MinConcentration - 1 and its earlier value is gone. Items run from the maximum down:
             ' Max 12 and Min 10 give "12%", "11%", "10%".
             For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
-                App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+                App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
             ' The last item is the minimum concentration, so that is the default pick (index 2 in
             ' the 12 to 10 example). If MaxConcentration is below MinConcentration the list is
             ' empty, this sets -1, and nothing is selected.
-            App.Forms.MainForm2.MeterOne(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterOne(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Items.Count - 1
         Else
             ' Instead of a list, the box shows a localized text and is disabled; its Items stay
             ' empty.
-            App.Forms.MainForm2.MeterOne(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm2.MeterOne(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Enabled = False
         End If
 
         ' The picture is replaced on every accepted change, even when the same product is picked
         ' again.
-        App.Forms.MainForm2.Row1Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures1(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
         ' Without clearing, the reading labels of each newly chosen product would pile up behind
         ' the old ones.
-        App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Clear()
 
         ' A non-measurable product offers only ReadingLabels(1); a measurable one offers labels 2
         ' through LastReadingLabelIndex.
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+            App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
-                App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
             ' Items are filled before an index is picked. If this reading box was made by
             ' AddReadingBox1, its TextChanged handler therefore sees the new item count and sets
-            ' ReadingOptions1 to match.
-            App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex = 0
+            ' WeightBoxes1 to match.
+            App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             ' Label v sits at index v - 2, so a DefaultReading of 2 selects the first entry and 5
             ' selects the fourth. DefaultReading must not exceed LastReadingLabelIndex, or setting SelectedIndex
             ' throws; a value of 1 leaves nothing selected.
-            App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         ' Set on every accepted product change, including changes made from code, not only by the
@@ -364,43 +364,43 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.LastProductIndex
-            If App.Forms.MainForm2.KnobTwo(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
+            If App.Forms.MainForm2.ProductBoxes2(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Text = ""
 
         If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
-            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Enabled = True
+            App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Enabled = True
 
             For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
-                App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+                App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm2.MeterTwo(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.Row2Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
-        App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ProductPictures2(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Clear()
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+            App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
-                App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex = 0
+            App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -415,43 +415,43 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.LastProductIndex
-            If App.Forms.MainForm2.KnobThree(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
+            If App.Forms.MainForm2.ProductBoxes3(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm2.MeterThree(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Text = ""
 
         If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
-            App.Forms.MainForm2.MeterThree(ChannelBoxInt).Enabled = True
+            App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Enabled = True
 
             For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
-                App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+                App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm2.MeterThree(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterThree(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm2.MeterThree(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm2.MeterThree(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.Row3Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
-        App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ProductPictures3(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Clear()
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+            App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
-                App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex = 0
+            App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -466,43 +466,43 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.LastProductIndex
-            If App.Forms.MainForm2.KnobFour(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
+            If App.Forms.MainForm2.ProductBoxes4(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm2.MeterFour(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Text = ""
 
         If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
-            App.Forms.MainForm2.MeterFour(ChannelBoxInt).Enabled = True
+            App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Enabled = True
 
             For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
-                App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+                App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm2.MeterFour(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterFour(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm2.MeterFour(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm2.MeterFour(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.Row4Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
-        App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ProductPictures4(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Clear()
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+            App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
-                App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex = 0
+            App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -517,43 +517,43 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.LastProductIndex
-            If App.Forms.MainForm2.KnobFive(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
+            If App.Forms.MainForm2.ProductBoxes5(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm2.MeterFive(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Text = ""
 
         If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
-            App.Forms.MainForm2.MeterFive(ChannelBoxInt).Enabled = True
+            App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Enabled = True
 
             For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
-                App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+                App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm2.MeterFive(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterFive(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm2.MeterFive(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm2.MeterFive(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.Row5Buttons(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
-        App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ProductPictures5(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Clear()
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+            App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
-                App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex = 0
+            App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -568,50 +568,50 @@ Public Class ComboBoxList
         Dim w, v As Integer
 
         For w = 1 To PoolSettings.LastProductIndex
-            If App.Forms.MainForm2.KnobSix(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
+            If App.Forms.MainForm2.ProductBoxes6(ChannelBoxInt).Text = PoolSettings.ChemicalProducts(w).Code Then
                 Exit For
             End If
         Next
 
         If w = PoolSettings.LastProductIndex + 1 Then Exit Sub
-        App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Clear()
-        App.Forms.MainForm2.MeterSix(ChannelBoxInt).Text = ""
+        App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Text = ""
 
         If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
-            App.Forms.MainForm2.MeterSix(ChannelBoxInt).Enabled = True
+            App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Enabled = True
 
             For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
-                App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
+                App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
-            App.Forms.MainForm2.MeterSix(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.MeterSix(ChannelBoxInt).Items.Count - 1
+            App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).SelectedIndex = App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Items.Count - 1
         Else
-            App.Forms.MainForm2.MeterSix(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
-            App.Forms.MainForm2.MeterSix(ChannelBoxInt).Enabled = False
+            App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Text = Utilities.GetLocalizedString("X050")
+            App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.Section6Flag(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
-        App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Clear()
+        App.Forms.MainForm2.ProductPictures6(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Clear()
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
+            App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
-                App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
+                App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
         If PoolSettings.ChemicalProducts(w).InStock = False Then
-            App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex = 0
+            App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).SelectedIndex = 0
         ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
-    ''' Shows ReadingOptions1 for the channel only when a measurable product's list is loaded and
+    ''' Shows WeightBoxes1 for the channel only when a measurable product's list is loaded and
     ''' index 4 or higher is selected; otherwise hides it.
     ''' </summary>
     Public Sub ReadingBox1_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -619,16 +619,16 @@ Public Class ComboBoxList
 
         ' A single item means a non-measurable product offering only ReadingLabels(1). Its options
         ' are always hidden, whatever is selected.
-        If App.Forms.MainForm2.KnobSeven(ChannelBoxInt).Items.Count > 1 Then
+        If App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Count > 1 Then
             ' The measurable list starts at label 2, so index 4 is ReadingLabels(6). That reading
             ' and every later one show the extra settings.
-            If App.Forms.MainForm2.KnobSeven(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm2.PHMinusBoxes(ChannelBoxInt).Visible = True
+            If App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.WeightBoxes1(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm2.PHMinusBoxes(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.WeightBoxes1(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm2.PHMinusBoxes(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.WeightBoxes1(ChannelBoxInt).Visible = False
         End If
 
         ' Set even when visibility did not change, for example when the product handler refills
@@ -637,95 +637,95 @@ Public Class ComboBoxList
     End Sub
 
     ''' <summary>
-    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes2 and ReadingOptions2.
+    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes2 and WeightBoxes2.
     ''' </summary>
     Public Sub ReadingBox2_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm2.KnobEight(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm2.KnobEight(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.WeightBoxes2(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.WeightBoxes2(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm2.PHPlusBoxes(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.WeightBoxes2(ChannelBoxInt).Visible = False
         End If
 
         App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
-    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes3 and ReadingOptions3.
+    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes3 and WeightBoxes3.
     ''' </summary>
     Public Sub ReadingBox3_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm2.KnobNine(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm2.KnobNine(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.WeightBoxes3(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.WeightBoxes3(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm2.Row3Values(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.WeightBoxes3(ChannelBoxInt).Visible = False
         End If
 
         App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
-    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes4 and ReadingOptions4.
+    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes4 and WeightBoxes4.
     ''' </summary>
     Public Sub ReadingBox4_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm2.KnobTen(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm2.KnobTen(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.WeightBoxes4(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.WeightBoxes4(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm2.QuaternaryBoxes(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.WeightBoxes4(ChannelBoxInt).Visible = False
         End If
 
         App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
-    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes5 and ReadingOptions5.
+    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes5 and WeightBoxes5.
     ''' </summary>
     Public Sub ReadingBox5_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm2.KnobEleven(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm2.KnobEleven(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.WeightBoxes5(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.WeightBoxes5(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm2.CHPlusBoxes(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.WeightBoxes5(ChannelBoxInt).Visible = False
         End If
 
         App.Forms.MainForm2.HasChanges = True
     End Sub
 
     ''' <summary>
-    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes6 and ReadingOptions6.
+    ''' Same rule as ReadingBox1_TextChanged, applied to ReadingBoxes6 and WeightBoxes6.
     ''' </summary>
     Public Sub ReadingBox6_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim ChannelBoxInt As Integer = CInt(CType(sender, ComboBox).Tag) - 1
 
-        If App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).Items.Count > 1 Then
-            If App.Forms.MainForm2.KnobTwelve(ChannelBoxInt).SelectedIndex >= 4 Then
-                App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = True
+        If App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Count > 1 Then
+            If App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).SelectedIndex >= 4 Then
+                App.Forms.MainForm2.WeightBoxes6(ChannelBoxInt).Visible = True
             Else
-                App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = False
+                App.Forms.MainForm2.WeightBoxes6(ChannelBoxInt).Visible = False
             End If
         Else
-            App.Forms.MainForm2.ICAPlusBoxes(ChannelBoxInt).Visible = False
+            App.Forms.MainForm2.WeightBoxes6(ChannelBoxInt).Visible = False
         End If
 
         App.Forms.MainForm2.HasChanges = True

@@ -77,7 +77,7 @@ Partial Class MainForm2
 
         ' One collection holds the header labels of all six rows, so its indexes run on from row
         ' to row.
-        ChoiceSeven = New LabelCollection(Me)
+        HeaderLabels = New LabelCollection(Me)
 
         ' SelectedColumnIndex is used as the row number 0 to 5 and is left at 6 when the loop
         ' ends. Every value in that range matches a Case, so PreviewPanel is always assigned
@@ -100,27 +100,27 @@ Partial Class MainForm2
 
             ' First header line, at y 3, with one label for each of columns 2 to 8.
             For PoolSettings.SelectedRowIndex = 2 To 8
-                ChoiceSeven.AddCaptionLabel(3, columnX(PoolSettings.SelectedRowIndex))
+                HeaderLabels.AddCaptionLabel(3, columnX(PoolSettings.SelectedRowIndex))
             Next
             ' Each pass adds 7 + 7 = 14 labels, so a row's labels sit at an offset of row * 14. If
             ' the number of labels per line or the column range changes, every index in this block
             ' has to change with it.
-            ChoiceSeven(3 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0891")
-            ChoiceSeven(4 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0892")
-            ChoiceSeven(5 + PoolSettings.SelectedColumnIndex * 14).Text = ""
-            ChoiceSeven(6 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0893")
+            HeaderLabels(3 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0891")
+            HeaderLabels(4 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0892")
+            HeaderLabels(5 + PoolSettings.SelectedColumnIndex * 14).Text = ""
+            HeaderLabels(6 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0893")
 
             ' Second header line, at y 14, again with one label for each of columns 2 to 8.
             For PoolSettings.SelectedRowIndex = 2 To 8
-                ChoiceSeven.AddCaptionLabel(14, columnX(PoolSettings.SelectedRowIndex))
+                HeaderLabels.AddCaptionLabel(14, columnX(PoolSettings.SelectedRowIndex))
             Next
-            ChoiceSeven(7 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0894")
-            ChoiceSeven(8 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0895")
-            ChoiceSeven(9 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0896")
+            HeaderLabels(7 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0894")
+            HeaderLabels(8 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0895")
+            HeaderLabels(9 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0896")
             ' The caption is padded on both sides with PoolSettings.SpaceText.
-            ChoiceSeven(10 + PoolSettings.SelectedColumnIndex * 14).Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0897") & PoolSettings.SpaceText
-            ChoiceSeven(11 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0898")
-            ChoiceSeven(12 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0899")
+            HeaderLabels(10 + PoolSettings.SelectedColumnIndex * 14).Text = PoolSettings.SpaceText & Utilities.GetLocalizedString("T0897") & PoolSettings.SpaceText
+            HeaderLabels(11 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0898")
+            HeaderLabels(12 + PoolSettings.SelectedColumnIndex * 14).Text = Utilities.GetLocalizedString("T0899")
         Next
 
         ' File number 1 is closed first so the FileOpen below cannot fail because an earlier open
@@ -164,157 +164,157 @@ Partial Class MainForm2
         ' nine control collections, and adds the first row at y = 0, because pendingCount *
         ' rowHeight is 0. Columns 1 to 9 are taken from the grid computed above.
         ActivePanel = Step1Panel
-        ChoiceOne = New LabelCollection(Me)
-        FirstBoxes = New TextBoxCollection(Me)
-        LampSeven = New TextBoxCollection(Me)
-        KnobOne = New ComboBoxList(Me)
-        Row1Buttons = New PictureBoxCollection(Me)
-        MeterOne = New DomainUpDownCollection(Me)
-        KnobSeven = New ComboBoxList(Me)
-        PHMinusBoxes = New TextBoxCollection(Me)
-        Row1Helps = New PictureBoxCollection(Me)
+        RowNumberLabels1 = New LabelCollection(Me)
+        BrandBoxes1 = New TextBoxCollection(Me)
+        DescriptionBoxes1 = New TextBoxCollection(Me)
+        ProductBoxes1 = New ComboBoxList(Me)
+        ProductPictures1 = New PictureBoxCollection(Me)
+        ConcentrationBoxes1 = New DomainUpDownCollection(Me)
+        ReadingBoxes1 = New ComboBoxList(Me)
+        WeightBoxes1 = New TextBoxCollection(Me)
+        HelpPictures1 = New PictureBoxCollection(Me)
         pendingCount = 0
-        ChoiceOne.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
-        FirstBoxes.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
-        LampSeven.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobOne.AddProductBox1(pendingCount * rowHeight, columnX(4), columnWidths(4))
-        MeterOne.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
-        Row1Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobSeven.AddReadingBox1(pendingCount * rowHeight, columnX(7), columnWidths(7))
-        PHMinusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
-        Row1Helps.AddStepPictureOne(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
+        RowNumberLabels1.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
+        BrandBoxes1.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
+        DescriptionBoxes1.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
+        ProductBoxes1.AddProductBox1(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        ConcentrationBoxes1.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
+        ProductPictures1.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
+        ReadingBoxes1.AddReadingBox1(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        WeightBoxes1.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
+        HelpPictures1.AddStepPictureOne(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         ' Only the first row's chemical combo gets items here. It lists every product from 1 to
         ' LastProductIndex whose Parameter is "pHm", so ChemicalProducts(0) is never read. The
         ' other blocks do the same with "pHp", "TAm", "TAp", "CHp" and "ICA".
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHm" Then KnobOne(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHm" Then ProductBoxes1(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
-        HintToolTip.SetToolTip(Row1Helps(0), Utilities.GetLocalizedString("T0879"))
+        HintToolTip.SetToolTip(HelpPictures1(0), Utilities.GetLocalizedString("T0879"))
 
         ActivePanel = Step2Panel
-        ChoiceTwo = New LabelCollection(Me)
-        LampTwo = New TextBoxCollection(Me)
-        LampEight = New TextBoxCollection(Me)
-        KnobTwo = New ComboBoxList(Me)
-        Row2Buttons = New PictureBoxCollection(Me)
-        MeterTwo = New DomainUpDownCollection(Me)
-        KnobEight = New ComboBoxList(Me)
-        PHPlusBoxes = New TextBoxCollection(Me)
-        Row2Helps = New PictureBoxCollection(Me)
+        RowNumberLabels2 = New LabelCollection(Me)
+        BrandBoxes2 = New TextBoxCollection(Me)
+        DescriptionBoxes2 = New TextBoxCollection(Me)
+        ProductBoxes2 = New ComboBoxList(Me)
+        ProductPictures2 = New PictureBoxCollection(Me)
+        ConcentrationBoxes2 = New DomainUpDownCollection(Me)
+        ReadingBoxes2 = New ComboBoxList(Me)
+        WeightBoxes2 = New TextBoxCollection(Me)
+        HelpPictures2 = New PictureBoxCollection(Me)
         pendingCount = 0
-        ChoiceTwo.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
-        LampTwo.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
-        LampEight.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobTwo.AddProductBox2(pendingCount * rowHeight, columnX(4), columnWidths(4))
-        MeterTwo.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
-        Row2Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobEight.AddReadingBox2(pendingCount * rowHeight, columnX(7), columnWidths(7))
-        PHPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
-        Row2Helps.AddStepPictureTwo(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
+        RowNumberLabels2.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
+        BrandBoxes2.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
+        DescriptionBoxes2.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
+        ProductBoxes2.AddProductBox2(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        ConcentrationBoxes2.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
+        ProductPictures2.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
+        ReadingBoxes2.AddReadingBox2(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        WeightBoxes2.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
+        HelpPictures2.AddStepPictureTwo(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHp" Then KnobTwo(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHp" Then ProductBoxes2(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
-        HintToolTip.SetToolTip(Row2Helps(0), Utilities.GetLocalizedString("T0879"))
+        HintToolTip.SetToolTip(HelpPictures2(0), Utilities.GetLocalizedString("T0879"))
 
         ActivePanel = Step3Panel
-        ChoiceThree = New LabelCollection(Me)
-        LampThree = New TextBoxCollection(Me)
-        LampNine = New TextBoxCollection(Me)
-        KnobThree = New ComboBoxList(Me)
-        Row3Buttons = New PictureBoxCollection(Me)
-        MeterThree = New DomainUpDownCollection(Me)
-        KnobNine = New ComboBoxList(Me)
-        Row3Values = New TextBoxCollection(Me)
-        Row3Helps = New PictureBoxCollection(Me)
+        RowNumberLabels3 = New LabelCollection(Me)
+        BrandBoxes3 = New TextBoxCollection(Me)
+        DescriptionBoxes3 = New TextBoxCollection(Me)
+        ProductBoxes3 = New ComboBoxList(Me)
+        ProductPictures3 = New PictureBoxCollection(Me)
+        ConcentrationBoxes3 = New DomainUpDownCollection(Me)
+        ReadingBoxes3 = New ComboBoxList(Me)
+        WeightBoxes3 = New TextBoxCollection(Me)
+        HelpPictures3 = New PictureBoxCollection(Me)
         pendingCount = 0
-        ChoiceThree.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
-        LampThree.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
-        LampNine.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobThree.AddProductBox3(pendingCount * rowHeight, columnX(4), columnWidths(4))
-        MeterThree.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
-        Row3Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobNine.AddReadingBox3(pendingCount * rowHeight, columnX(7), columnWidths(7))
-        Row3Values.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
-        Row3Helps.AddStepPictureThree(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
+        RowNumberLabels3.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
+        BrandBoxes3.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
+        DescriptionBoxes3.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
+        ProductBoxes3.AddProductBox3(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        ConcentrationBoxes3.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
+        ProductPictures3.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
+        ReadingBoxes3.AddReadingBox3(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        WeightBoxes3.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
+        HelpPictures3.AddStepPictureThree(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAm" Then KnobThree(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAm" Then ProductBoxes3(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
-        HintToolTip.SetToolTip(Row3Helps(0), Utilities.GetLocalizedString("T0879"))
+        HintToolTip.SetToolTip(HelpPictures3(0), Utilities.GetLocalizedString("T0879"))
 
         ActivePanel = Step4Panel
-        ChoiceFour = New LabelCollection(Me)
-        FourthBoxes = New TextBoxCollection(Me)
-        LampTen = New TextBoxCollection(Me)
-        KnobFour = New ComboBoxList(Me)
-        Row4Buttons = New PictureBoxCollection(Me)
-        MeterFour = New DomainUpDownCollection(Me)
-        KnobTen = New ComboBoxList(Me)
-        QuaternaryBoxes = New TextBoxCollection(Me)
-        Row4Helps = New PictureBoxCollection(Me)
+        RowNumberLabels4 = New LabelCollection(Me)
+        BrandBoxes4 = New TextBoxCollection(Me)
+        DescriptionBoxes4 = New TextBoxCollection(Me)
+        ProductBoxes4 = New ComboBoxList(Me)
+        ProductPictures4 = New PictureBoxCollection(Me)
+        ConcentrationBoxes4 = New DomainUpDownCollection(Me)
+        ReadingBoxes4 = New ComboBoxList(Me)
+        WeightBoxes4 = New TextBoxCollection(Me)
+        HelpPictures4 = New PictureBoxCollection(Me)
         pendingCount = 0
-        ChoiceFour.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
-        FourthBoxes.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
-        LampTen.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobFour.AddProductBox4(pendingCount * rowHeight, columnX(4), columnWidths(4))
-        MeterFour.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
-        Row4Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobTen.AddReadingBox4(pendingCount * rowHeight, columnX(7), columnWidths(7))
-        QuaternaryBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
-        Row4Helps.AddStepPictureFour(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
+        RowNumberLabels4.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
+        BrandBoxes4.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
+        DescriptionBoxes4.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
+        ProductBoxes4.AddProductBox4(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        ConcentrationBoxes4.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
+        ProductPictures4.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
+        ReadingBoxes4.AddReadingBox4(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        WeightBoxes4.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
+        HelpPictures4.AddStepPictureFour(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAp" Then KnobFour(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAp" Then ProductBoxes4(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
-        HintToolTip.SetToolTip(Row4Helps(0), Utilities.GetLocalizedString("T0879"))
+        HintToolTip.SetToolTip(HelpPictures4(0), Utilities.GetLocalizedString("T0879"))
 
         ActivePanel = Step5Panel
-        ChoiceFive = New LabelCollection(Me)
-        LampFive = New TextBoxCollection(Me)
-        LampEleven = New TextBoxCollection(Me)
-        KnobFive = New ComboBoxList(Me)
-        Row5Buttons = New PictureBoxCollection(Me)
-        MeterFive = New DomainUpDownCollection(Me)
-        KnobEleven = New ComboBoxList(Me)
-        CHPlusBoxes = New TextBoxCollection(Me)
-        Row5Helps = New PictureBoxCollection(Me)
+        RowNumberLabels5 = New LabelCollection(Me)
+        BrandBoxes5 = New TextBoxCollection(Me)
+        DescriptionBoxes5 = New TextBoxCollection(Me)
+        ProductBoxes5 = New ComboBoxList(Me)
+        ProductPictures5 = New PictureBoxCollection(Me)
+        ConcentrationBoxes5 = New DomainUpDownCollection(Me)
+        ReadingBoxes5 = New ComboBoxList(Me)
+        WeightBoxes5 = New TextBoxCollection(Me)
+        HelpPictures5 = New PictureBoxCollection(Me)
         pendingCount = 0
-        ChoiceFive.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
-        LampFive.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
-        LampEleven.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobFive.AddProductBox5(pendingCount * rowHeight, columnX(4), columnWidths(4))
-        MeterFive.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
-        Row5Buttons.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobEleven.AddReadingBox5(pendingCount * rowHeight, columnX(7), columnWidths(7))
-        CHPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
-        Row5Helps.AddStepPictureFive(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
+        RowNumberLabels5.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
+        BrandBoxes5.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
+        DescriptionBoxes5.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
+        ProductBoxes5.AddProductBox5(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        ConcentrationBoxes5.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
+        ProductPictures5.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
+        ReadingBoxes5.AddReadingBox5(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        WeightBoxes5.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
+        HelpPictures5.AddStepPictureFive(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "CHp" Then KnobFive(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "CHp" Then ProductBoxes5(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
-        HintToolTip.SetToolTip(Row5Helps(0), Utilities.GetLocalizedString("T0879"))
+        HintToolTip.SetToolTip(HelpPictures5(0), Utilities.GetLocalizedString("T0879"))
 
         ActivePanel = Step6Panel
-        ChoiceSix = New LabelCollection(Me)
-        LampSix = New TextBoxCollection(Me)
-        LampTwelve = New TextBoxCollection(Me)
-        KnobSix = New ComboBoxList(Me)
-        Section6Flag = New PictureBoxCollection(Me)
-        MeterSix = New DomainUpDownCollection(Me)
-        KnobTwelve = New ComboBoxList(Me)
-        ICAPlusBoxes = New TextBoxCollection(Me)
-        Section6Marker = New PictureBoxCollection(Me)
+        RowNumberLabels6 = New LabelCollection(Me)
+        BrandBoxes6 = New TextBoxCollection(Me)
+        DescriptionBoxes6 = New TextBoxCollection(Me)
+        ProductBoxes6 = New ComboBoxList(Me)
+        ProductPictures6 = New PictureBoxCollection(Me)
+        ConcentrationBoxes6 = New DomainUpDownCollection(Me)
+        ReadingBoxes6 = New ComboBoxList(Me)
+        WeightBoxes6 = New TextBoxCollection(Me)
+        HelpPictures6 = New PictureBoxCollection(Me)
         pendingCount = 0
-        ChoiceSix.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
-        LampSix.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
-        LampTwelve.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
-        KnobSix.AddProductBox6(pendingCount * rowHeight, columnX(4), columnWidths(4))
-        MeterSix.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
-        Section6Flag.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
-        KnobTwelve.AddReadingBox6(pendingCount * rowHeight, columnX(7), columnWidths(7))
-        ICAPlusBoxes.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
-        Section6Marker.AddStepPictureSix(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
+        RowNumberLabels6.AddLabel(pendingCount * rowHeight, columnX(1), columnWidths(1), ControlHeight)
+        BrandBoxes6.AddTextBox(pendingCount * rowHeight, columnX(2), columnWidths(2))
+        DescriptionBoxes6.AddTextEntry(pendingCount * rowHeight, columnX(3), columnWidths(3))
+        ProductBoxes6.AddProductBox6(pendingCount * rowHeight, columnX(4), columnWidths(4))
+        ConcentrationBoxes6.AddDomainUpDown(pendingCount * rowHeight, columnX(5), columnWidths(5))
+        ProductPictures6.AddPictureBox(pendingCount * rowHeight, columnX(6), columnWidths(6), ControlHeight)
+        ReadingBoxes6.AddReadingBox6(pendingCount * rowHeight, columnX(7), columnWidths(7))
+        WeightBoxes6.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
+        HelpPictures6.AddStepPictureSix(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "ICA" Then KnobSix(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Barcode = "ICA" Then ProductBoxes6(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
-        HintToolTip.SetToolTip(Section6Marker(0), Utilities.GetLocalizedString("T0879"))
+        HintToolTip.SetToolTip(HelpPictures6(0), Utilities.GetLocalizedString("T0879"))
 
         ' Every row starts with a rowLimits value of 0 and a currentCounts value of 1, for indexes
         ' 1 to 6.
@@ -351,36 +351,36 @@ Partial Class MainForm2
         ' it, adds row 2, fills it and stops. A count of 0 skips the loop and leaves the one empty
         ' row. The five loops below follow the same pattern.
         For NNN = 1 To PoolSettings.CurrentCounters.PhReducerCount
-            FirstBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).BrandName
-            LampSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Description
-            KnobOne(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).ChemName
-            KnobSeven(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).UnitShape
+            BrandBoxes1(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).BrandName
+            DescriptionBoxes1(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Description
+            ProductBoxes1(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).ChemName
+            ReadingBoxes1(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).UnitShape
             ' The default text stays when ConcentrPcent is 0 or below, or when no list item
             ' matches.
-            MeterOne(NNN - 1).Text = Utilities.GetLocalizedString("X050")
+            ConcentrationBoxes1(NNN - 1).Text = Utilities.GetLocalizedString("X050")
             If PoolSettings.CatalogStore.PhReducers(NNN).ConcentrPcent > 0 Then
-                For lp = 0 To MeterOne(NNN - 1).Items.Count - 1
+                For lp = 0 To ConcentrationBoxes1(NNN - 1).Items.Count - 1
                     ' The match is on text, so a ConcentrPcent of 15 must appear in the list as
                     ' "15%". A fractional value is formatted with the current culture's decimal
                     ' separator before it is compared.
-                    If MeterOne(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhReducers(NNN).ConcentrPcent & "%" Then MeterOne(NNN - 1).SelectedIndex = lp : Exit For
+                    If ConcentrationBoxes1(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhReducers(NNN).ConcentrPcent & "%" Then ConcentrationBoxes1(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
-            If PHMinusBoxes(NNN - 1).Visible Then
+            If WeightBoxes1(NNN - 1).Visible Then
                 ' Weights are converted only between grams and ounces. When WeightSystem is still
                 ' 0, or the item's unit is neither value, no branch matches and the box keeps its
                 ' text.
                 If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHMinusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Weight
+                    WeightBoxes1(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                     ' Ounces are multiplied by OunceToGram and rounded to 2 places for grams. The
                     ' other direction divides and keeps 6 places, so converting back and forth can
                     ' change the last digits.
-                    PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                    WeightBoxes1(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    PHMinusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Weight
+                    WeightBoxes1(NNN - 1).Text = PoolSettings.CatalogStore.PhReducers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHMinusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
+                    WeightBoxes1(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.PhReducerCount Then Exit For
@@ -389,25 +389,25 @@ Partial Class MainForm2
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
-            LampTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).BrandName
-            LampEight(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Description
-            KnobTwo(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).ChemName
-            KnobEight(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).UnitShape
-            MeterTwo(NNN - 1).Text = Utilities.GetLocalizedString("X050")
+            BrandBoxes2(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).BrandName
+            DescriptionBoxes2(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Description
+            ProductBoxes2(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).ChemName
+            ReadingBoxes2(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).UnitShape
+            ConcentrationBoxes2(NNN - 1).Text = Utilities.GetLocalizedString("X050")
             If PoolSettings.CatalogStore.PhIncreasers(NNN).ConcentrPcent > 0 Then
-                For lp = 0 To MeterTwo(NNN - 1).Items.Count - 1
-                    If MeterTwo(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhIncreasers(NNN).ConcentrPcent & "%" Then MeterTwo(NNN - 1).SelectedIndex = lp : Exit For
+                For lp = 0 To ConcentrationBoxes2(NNN - 1).Items.Count - 1
+                    If ConcentrationBoxes2(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.PhIncreasers(NNN).ConcentrPcent & "%" Then ConcentrationBoxes2(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
-            If PHPlusBoxes(NNN - 1).Visible Then
+            If WeightBoxes2(NNN - 1).Visible Then
                 If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Weight
+                    WeightBoxes2(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                    WeightBoxes2(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    PHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Weight
+                    WeightBoxes2(NNN - 1).Text = PoolSettings.CatalogStore.PhIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.PhIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    PHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
+                    WeightBoxes2(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.PhIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.PhIncreaserCount Then Exit For
@@ -415,25 +415,25 @@ Partial Class MainForm2
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
-            LampThree(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).BrandName
-            LampNine(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Description
-            KnobThree(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ChemName
-            KnobNine(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).UnitShape
-            MeterThree(NNN - 1).Text = Utilities.GetLocalizedString("X050")
+            BrandBoxes3(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).BrandName
+            DescriptionBoxes3(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Description
+            ProductBoxes3(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ChemName
+            ReadingBoxes3(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).UnitShape
+            ConcentrationBoxes3(NNN - 1).Text = Utilities.GetLocalizedString("X050")
             If PoolSettings.CatalogStore.AlkalinityReducers(NNN).ConcentrPcent > 0 Then
-                For lp = 0 To MeterThree(NNN - 1).Items.Count - 1
-                    If MeterThree(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ConcentrPcent & "%" Then MeterThree(NNN - 1).SelectedIndex = lp : Exit For
+                For lp = 0 To ConcentrationBoxes3(NNN - 1).Items.Count - 1
+                    If ConcentrationBoxes3(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.AlkalinityReducers(NNN).ConcentrPcent & "%" Then ConcentrationBoxes3(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
-            If Row3Values(NNN - 1).Visible Then
+            If WeightBoxes3(NNN - 1).Visible Then
                 If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    Row3Values(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight
+                    WeightBoxes3(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                    WeightBoxes3(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    Row3Values(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight
+                    WeightBoxes3(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    Row3Values(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
+                    WeightBoxes3(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityReducers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.AlkalinityReducerCount Then Exit For
@@ -441,25 +441,25 @@ Partial Class MainForm2
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
-            FourthBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).BrandName
-            LampTen(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Description
-            KnobFour(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ChemName
-            KnobTen(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).UnitShape
-            MeterFour(NNN - 1).Text = Utilities.GetLocalizedString("X050")
+            BrandBoxes4(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).BrandName
+            DescriptionBoxes4(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Description
+            ProductBoxes4(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ChemName
+            ReadingBoxes4(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).UnitShape
+            ConcentrationBoxes4(NNN - 1).Text = Utilities.GetLocalizedString("X050")
             If PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ConcentrPcent > 0 Then
-                For lp = 0 To MeterFour(NNN - 1).Items.Count - 1
-                    If MeterFour(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ConcentrPcent & "%" Then MeterFour(NNN - 1).SelectedIndex = lp : Exit For
+                For lp = 0 To ConcentrationBoxes4(NNN - 1).Items.Count - 1
+                    If ConcentrationBoxes4(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).ConcentrPcent & "%" Then ConcentrationBoxes4(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
-            If QuaternaryBoxes(NNN - 1).Visible Then
+            If WeightBoxes4(NNN - 1).Visible Then
                 If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    QuaternaryBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight
+                    WeightBoxes4(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                    WeightBoxes4(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    QuaternaryBoxes(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight
+                    WeightBoxes4(NNN - 1).Text = PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    QuaternaryBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
+                    WeightBoxes4(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.AlkalinityIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.AlkalinityIncreaserCount Then Exit For
@@ -467,25 +467,25 @@ Partial Class MainForm2
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
-            LampFive(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).BrandName
-            LampEleven(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Description
-            KnobFive(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ChemName
-            KnobEleven(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).UnitShape
-            MeterFive(NNN - 1).Text = Utilities.GetLocalizedString("X050")
+            BrandBoxes5(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).BrandName
+            DescriptionBoxes5(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Description
+            ProductBoxes5(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ChemName
+            ReadingBoxes5(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).UnitShape
+            ConcentrationBoxes5(NNN - 1).Text = Utilities.GetLocalizedString("X050")
             If PoolSettings.CatalogStore.CalciumIncreasers(NNN).ConcentrPcent > 0 Then
-                For lp = 0 To MeterFive(NNN - 1).Items.Count - 1
-                    If MeterFive(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ConcentrPcent & "%" Then MeterFive(NNN - 1).SelectedIndex = lp : Exit For
+                For lp = 0 To ConcentrationBoxes5(NNN - 1).Items.Count - 1
+                    If ConcentrationBoxes5(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.CalciumIncreasers(NNN).ConcentrPcent & "%" Then ConcentrationBoxes5(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
-            If CHPlusBoxes(NNN - 1).Visible Then
+            If WeightBoxes5(NNN - 1).Visible Then
                 If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    CHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight
+                    WeightBoxes5(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                    WeightBoxes5(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    CHPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight
+                    WeightBoxes5(NNN - 1).Text = PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    CHPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
+                    WeightBoxes5(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CalciumIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.CalciumIncreaserCount Then Exit For
@@ -493,25 +493,25 @@ Partial Class MainForm2
         Next
 
         For NNN = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
-            LampSix(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).BrandName
-            LampTwelve(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Description
-            KnobSix(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ChemName
-            KnobTwelve(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).UnitShape
-            MeterSix(NNN - 1).Text = Utilities.GetLocalizedString("X050")
+            BrandBoxes6(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).BrandName
+            DescriptionBoxes6(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Description
+            ProductBoxes6(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ChemName
+            ReadingBoxes6(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).UnitShape
+            ConcentrationBoxes6(NNN - 1).Text = Utilities.GetLocalizedString("X050")
             If PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ConcentrPcent > 0 Then
-                For lp = 0 To MeterSix(NNN - 1).Items.Count - 1
-                    If MeterSix(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ConcentrPcent & "%" Then MeterSix(NNN - 1).SelectedIndex = lp : Exit For
+                For lp = 0 To ConcentrationBoxes6(NNN - 1).Items.Count - 1
+                    If ConcentrationBoxes6(NNN - 1).Items.Item(lp).ToString = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).ConcentrPcent & "%" Then ConcentrationBoxes6(NNN - 1).SelectedIndex = lp : Exit For
                 Next
             End If
-            If ICAPlusBoxes(NNN - 1).Visible Then
+            If WeightBoxes6(NNN - 1).Visible Then
                 If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    ICAPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight
+                    WeightBoxes6(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
+                    WeightBoxes6(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight * PoolSettings.CurrentAlkalinity.Target, 2)
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                    ICAPlusBoxes(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight
+                    WeightBoxes6(NNN - 1).Text = PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight
                 ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 And PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                    ICAPlusBoxes(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
+                    WeightBoxes6(NNN - 1).Text = Math.Round(PoolSettings.CatalogStore.CyanuricIncreasers(NNN).Weight / PoolSettings.CurrentAlkalinity.Target, 6)
                 End If
             End If
             If NNN = PoolSettings.CurrentCounters.CyanuricIncreaserCount Then Exit For

@@ -41,40 +41,40 @@ Partial Public Class MainForm2
             ' example, 3 rows become 2, row index 2 is hidden, and focus moves to index 1.
             currentCounts(1) -= 1
 
-            ChoiceOne(currentCounts(1)).Visible = False
-            FirstBoxes(currentCounts(1)).Visible = False
+            RowNumberLabels1(currentCounts(1)).Visible = False
+            BrandBoxes1(currentCounts(1)).Visible = False
             ' Text is cleared as well as hidden, so a later add that shows this row again starts
             ' empty.
-            FirstBoxes(currentCounts(1)).Text = ""
-            LampSeven(currentCounts(1)).Visible = False
-            LampSeven(currentCounts(1)).Text = ""
-            KnobOne(currentCounts(1)).Visible = False
-            KnobOne(currentCounts(1)).Text = ""
-            MeterOne(currentCounts(1)).Visible = False
-            MeterOne(currentCounts(1)).Text = ""
-            Row1Buttons(currentCounts(1)).Visible = False
-            KnobSeven(currentCounts(1)).Visible = False
-            KnobSeven(currentCounts(1)).Text = ""
-            PHMinusBoxes(currentCounts(1)).Visible = False
-            PHMinusBoxes(currentCounts(1)).Text = ""
+            BrandBoxes1(currentCounts(1)).Text = ""
+            DescriptionBoxes1(currentCounts(1)).Visible = False
+            DescriptionBoxes1(currentCounts(1)).Text = ""
+            ProductBoxes1(currentCounts(1)).Visible = False
+            ProductBoxes1(currentCounts(1)).Text = ""
+            ConcentrationBoxes1(currentCounts(1)).Visible = False
+            ConcentrationBoxes1(currentCounts(1)).Text = ""
+            ProductPictures1(currentCounts(1)).Visible = False
+            ReadingBoxes1(currentCounts(1)).Visible = False
+            ReadingBoxes1(currentCounts(1)).Text = ""
+            WeightBoxes1(currentCounts(1)).Visible = False
+            WeightBoxes1(currentCounts(1)).Text = ""
 
             ' The help icon is hidden but has no text to clear, so it is missing from the
             ' single-row branch.
-            Row1Helps(currentCounts(1)).Visible = False
+            HelpPictures1(currentCounts(1)).Visible = False
 
             ' Safe here because currentCounts(1) is at least 1 after the decrement.
-            FirstBoxes(currentCounts(1) - 1).Focus()
+            BrandBoxes1(currentCounts(1) - 1).Focus()
 
         ElseIf currentCounts(1) = 1 Then
 
-            FirstBoxes(0).Text = ""
-            LampSeven(0).Text = ""
-            KnobOne(0).Text = ""
-            MeterOne(0).Text = ""
-            KnobSeven(0).Text = ""
-            PHMinusBoxes(0).Text = ""
+            BrandBoxes1(0).Text = ""
+            DescriptionBoxes1(0).Text = ""
+            ProductBoxes1(0).Text = ""
+            ConcentrationBoxes1(0).Text = ""
+            ReadingBoxes1(0).Text = ""
+            WeightBoxes1(0).Text = ""
 
-            FirstBoxes(0).Focus()
+            BrandBoxes1(0).Focus()
 
         End If
 
@@ -112,34 +112,34 @@ Partial Public Class MainForm2
 
             currentCounts(2) -= 1
 
-            ChoiceTwo(currentCounts(2)).Visible = False
-            LampTwo(currentCounts(2)).Visible = False
-            LampTwo(currentCounts(2)).Text = ""
-            LampEight(currentCounts(2)).Visible = False
-            LampEight(currentCounts(2)).Text = ""
-            KnobTwo(currentCounts(2)).Visible = False
-            KnobTwo(currentCounts(2)).Text = ""
-            MeterTwo(currentCounts(2)).Visible = False
-            MeterTwo(currentCounts(2)).Text = ""
-            Row2Buttons(currentCounts(2)).Visible = False
-            KnobEight(currentCounts(2)).Visible = False
-            KnobEight(currentCounts(2)).Text = ""
-            PHPlusBoxes(currentCounts(2)).Visible = False
-            PHPlusBoxes(currentCounts(2)).Text = ""
-            Row2Helps(currentCounts(2)).Visible = False
+            RowNumberLabels2(currentCounts(2)).Visible = False
+            BrandBoxes2(currentCounts(2)).Visible = False
+            BrandBoxes2(currentCounts(2)).Text = ""
+            DescriptionBoxes2(currentCounts(2)).Visible = False
+            DescriptionBoxes2(currentCounts(2)).Text = ""
+            ProductBoxes2(currentCounts(2)).Visible = False
+            ProductBoxes2(currentCounts(2)).Text = ""
+            ConcentrationBoxes2(currentCounts(2)).Visible = False
+            ConcentrationBoxes2(currentCounts(2)).Text = ""
+            ProductPictures2(currentCounts(2)).Visible = False
+            ReadingBoxes2(currentCounts(2)).Visible = False
+            ReadingBoxes2(currentCounts(2)).Text = ""
+            WeightBoxes2(currentCounts(2)).Visible = False
+            WeightBoxes2(currentCounts(2)).Text = ""
+            HelpPictures2(currentCounts(2)).Visible = False
 
-            LampTwo(currentCounts(2) - 1).Focus()
+            BrandBoxes2(currentCounts(2) - 1).Focus()
 
         ElseIf currentCounts(2) = 1 Then
 
-            LampTwo(0).Text = ""
-            LampEight(0).Text = ""
-            KnobTwo(0).Text = ""
-            MeterTwo(0).Text = ""
-            KnobEight(0).Text = ""
-            PHPlusBoxes(0).Text = ""
+            BrandBoxes2(0).Text = ""
+            DescriptionBoxes2(0).Text = ""
+            ProductBoxes2(0).Text = ""
+            ConcentrationBoxes2(0).Text = ""
+            ReadingBoxes2(0).Text = ""
+            WeightBoxes2(0).Text = ""
 
-            LampTwo(0).Focus()
+            BrandBoxes2(0).Focus()
         End If
 
 
@@ -165,35 +165,35 @@ Partial Public Class MainForm2
         ActivePanel = Step3Panel
         If currentCounts(3) > 1 Then
             currentCounts(3) -= 1
-            ChoiceThree(currentCounts(3)).Visible = False
-            LampThree(currentCounts(3)).Visible = False
-            LampThree(currentCounts(3)).Text = ""
-            LampNine(currentCounts(3)).Visible = False
-            LampNine(currentCounts(3)).Text = ""
-            KnobThree(currentCounts(3)).Visible = False
-            KnobThree(currentCounts(3)).Text = ""
-            MeterThree(currentCounts(3)).Visible = False
-            MeterThree(currentCounts(3)).Text = ""
-            Row3Buttons(currentCounts(3)).Visible = False
-            KnobNine(currentCounts(3)).Visible = False
-            KnobNine(currentCounts(3)).Text = ""
-            Row3Values(currentCounts(3)).Visible = False
-            Row3Values(currentCounts(3)).Text = ""
+            RowNumberLabels3(currentCounts(3)).Visible = False
+            BrandBoxes3(currentCounts(3)).Visible = False
+            BrandBoxes3(currentCounts(3)).Text = ""
+            DescriptionBoxes3(currentCounts(3)).Visible = False
+            DescriptionBoxes3(currentCounts(3)).Text = ""
+            ProductBoxes3(currentCounts(3)).Visible = False
+            ProductBoxes3(currentCounts(3)).Text = ""
+            ConcentrationBoxes3(currentCounts(3)).Visible = False
+            ConcentrationBoxes3(currentCounts(3)).Text = ""
+            ProductPictures3(currentCounts(3)).Visible = False
+            ReadingBoxes3(currentCounts(3)).Visible = False
+            ReadingBoxes3(currentCounts(3)).Text = ""
+            WeightBoxes3(currentCounts(3)).Visible = False
+            WeightBoxes3(currentCounts(3)).Text = ""
 
-            Row3Helps(currentCounts(3)).Visible = False
+            HelpPictures3(currentCounts(3)).Visible = False
 
-            LampThree(currentCounts(3) - 1).Focus()
+            BrandBoxes3(currentCounts(3) - 1).Focus()
 
         ElseIf currentCounts(3) = 1 Then
 
-            LampThree(0).Text = ""
-            LampNine(0).Text = ""
-            KnobThree(0).Text = ""
-            MeterThree(0).Text = ""
-            KnobNine(0).Text = ""
-            Row3Values(0).Text = ""
+            BrandBoxes3(0).Text = ""
+            DescriptionBoxes3(0).Text = ""
+            ProductBoxes3(0).Text = ""
+            ConcentrationBoxes3(0).Text = ""
+            ReadingBoxes3(0).Text = ""
+            WeightBoxes3(0).Text = ""
 
-            LampThree(0).Focus()
+            BrandBoxes3(0).Focus()
 
         End If
     End Sub
@@ -218,35 +218,35 @@ Partial Public Class MainForm2
         ActivePanel = Step4Panel
         If currentCounts(4) > 1 Then
             currentCounts(4) -= 1
-            ChoiceFour(currentCounts(4)).Visible = False
-            FourthBoxes(currentCounts(4)).Visible = False
-            FourthBoxes(currentCounts(4)).Text = ""
-            LampTen(currentCounts(4)).Visible = False
-            LampTen(currentCounts(4)).Text = ""
-            KnobFour(currentCounts(4)).Visible = False
-            KnobFour(currentCounts(4)).Text = ""
-            MeterFour(currentCounts(4)).Visible = False
-            MeterFour(currentCounts(4)).Text = ""
-            Row4Buttons(currentCounts(4)).Visible = False
-            KnobTen(currentCounts(4)).Visible = False
-            KnobTen(currentCounts(4)).Text = ""
-            QuaternaryBoxes(currentCounts(4)).Visible = False
-            QuaternaryBoxes(currentCounts(4)).Text = ""
+            RowNumberLabels4(currentCounts(4)).Visible = False
+            BrandBoxes4(currentCounts(4)).Visible = False
+            BrandBoxes4(currentCounts(4)).Text = ""
+            DescriptionBoxes4(currentCounts(4)).Visible = False
+            DescriptionBoxes4(currentCounts(4)).Text = ""
+            ProductBoxes4(currentCounts(4)).Visible = False
+            ProductBoxes4(currentCounts(4)).Text = ""
+            ConcentrationBoxes4(currentCounts(4)).Visible = False
+            ConcentrationBoxes4(currentCounts(4)).Text = ""
+            ProductPictures4(currentCounts(4)).Visible = False
+            ReadingBoxes4(currentCounts(4)).Visible = False
+            ReadingBoxes4(currentCounts(4)).Text = ""
+            WeightBoxes4(currentCounts(4)).Visible = False
+            WeightBoxes4(currentCounts(4)).Text = ""
 
-            Row4Helps(currentCounts(4)).Visible = False
+            HelpPictures4(currentCounts(4)).Visible = False
 
-            FourthBoxes(currentCounts(4) - 1).Focus()
+            BrandBoxes4(currentCounts(4) - 1).Focus()
 
         ElseIf currentCounts(4) = 1 Then
 
-            FourthBoxes(0).Text = ""
-            LampTen(0).Text = ""
-            KnobFour(0).Text = ""
-            MeterFour(0).Text = ""
-            KnobTen(0).Text = ""
-            QuaternaryBoxes(0).Text = ""
+            BrandBoxes4(0).Text = ""
+            DescriptionBoxes4(0).Text = ""
+            ProductBoxes4(0).Text = ""
+            ConcentrationBoxes4(0).Text = ""
+            ReadingBoxes4(0).Text = ""
+            WeightBoxes4(0).Text = ""
 
-            FourthBoxes(0).Focus()
+            BrandBoxes4(0).Focus()
 
         End If
     End Sub
@@ -271,35 +271,35 @@ Partial Public Class MainForm2
         ActivePanel = Step5Panel
         If currentCounts(5) > 1 Then
             currentCounts(5) -= 1
-            ChoiceFive(currentCounts(5)).Visible = False
-            LampFive(currentCounts(5)).Visible = False
-            LampFive(currentCounts(5)).Text = ""
-            LampEleven(currentCounts(5)).Visible = False
-            LampEleven(currentCounts(5)).Text = ""
-            KnobFive(currentCounts(5)).Visible = False
-            KnobFive(currentCounts(5)).Text = ""
-            MeterFive(currentCounts(5)).Visible = False
-            MeterFive(currentCounts(5)).Text = ""
-            Row5Buttons(currentCounts(5)).Visible = False
-            KnobEleven(currentCounts(5)).Visible = False
-            KnobEleven(currentCounts(5)).Text = ""
-            CHPlusBoxes(currentCounts(5)).Visible = False
-            CHPlusBoxes(currentCounts(5)).Text = ""
+            RowNumberLabels5(currentCounts(5)).Visible = False
+            BrandBoxes5(currentCounts(5)).Visible = False
+            BrandBoxes5(currentCounts(5)).Text = ""
+            DescriptionBoxes5(currentCounts(5)).Visible = False
+            DescriptionBoxes5(currentCounts(5)).Text = ""
+            ProductBoxes5(currentCounts(5)).Visible = False
+            ProductBoxes5(currentCounts(5)).Text = ""
+            ConcentrationBoxes5(currentCounts(5)).Visible = False
+            ConcentrationBoxes5(currentCounts(5)).Text = ""
+            ProductPictures5(currentCounts(5)).Visible = False
+            ReadingBoxes5(currentCounts(5)).Visible = False
+            ReadingBoxes5(currentCounts(5)).Text = ""
+            WeightBoxes5(currentCounts(5)).Visible = False
+            WeightBoxes5(currentCounts(5)).Text = ""
 
-            Row5Helps(currentCounts(5)).Visible = False
+            HelpPictures5(currentCounts(5)).Visible = False
 
-            LampFive(currentCounts(5) - 1).Focus()
+            BrandBoxes5(currentCounts(5) - 1).Focus()
 
         ElseIf currentCounts(5) = 1 Then
 
-            LampFive(0).Text = ""
-            LampEleven(0).Text = ""
-            KnobFive(0).Text = ""
-            MeterFive(0).Text = ""
-            KnobEleven(0).Text = ""
-            CHPlusBoxes(0).Text = ""
+            BrandBoxes5(0).Text = ""
+            DescriptionBoxes5(0).Text = ""
+            ProductBoxes5(0).Text = ""
+            ConcentrationBoxes5(0).Text = ""
+            ReadingBoxes5(0).Text = ""
+            WeightBoxes5(0).Text = ""
 
-            LampFive(0).Focus()
+            BrandBoxes5(0).Focus()
 
         End If
     End Sub
@@ -324,35 +324,35 @@ Partial Public Class MainForm2
         ActivePanel = Step6Panel
         If currentCounts(6) > 1 Then
             currentCounts(6) -= 1
-            ChoiceSix(currentCounts(6)).Visible = False
-            LampSix(currentCounts(6)).Visible = False
-            LampSix(currentCounts(6)).Text = ""
-            LampTwelve(currentCounts(6)).Visible = False
-            LampTwelve(currentCounts(6)).Text = ""
-            KnobSix(currentCounts(6)).Visible = False
-            KnobSix(currentCounts(6)).Text = ""
-            MeterSix(currentCounts(6)).Visible = False
-            MeterSix(currentCounts(6)).Text = ""
-            Section6Flag(currentCounts(6)).Visible = False
-            KnobTwelve(currentCounts(6)).Visible = False
-            KnobTwelve(currentCounts(6)).Text = ""
-            ICAPlusBoxes(currentCounts(6)).Visible = False
-            ICAPlusBoxes(currentCounts(6)).Text = ""
+            RowNumberLabels6(currentCounts(6)).Visible = False
+            BrandBoxes6(currentCounts(6)).Visible = False
+            BrandBoxes6(currentCounts(6)).Text = ""
+            DescriptionBoxes6(currentCounts(6)).Visible = False
+            DescriptionBoxes6(currentCounts(6)).Text = ""
+            ProductBoxes6(currentCounts(6)).Visible = False
+            ProductBoxes6(currentCounts(6)).Text = ""
+            ConcentrationBoxes6(currentCounts(6)).Visible = False
+            ConcentrationBoxes6(currentCounts(6)).Text = ""
+            ProductPictures6(currentCounts(6)).Visible = False
+            ReadingBoxes6(currentCounts(6)).Visible = False
+            ReadingBoxes6(currentCounts(6)).Text = ""
+            WeightBoxes6(currentCounts(6)).Visible = False
+            WeightBoxes6(currentCounts(6)).Text = ""
 
-            Section6Marker(currentCounts(6)).Visible = False
+            HelpPictures6(currentCounts(6)).Visible = False
 
-            LampSix(currentCounts(6) - 1).Focus()
+            BrandBoxes6(currentCounts(6) - 1).Focus()
 
         ElseIf currentCounts(6) = 1 Then
 
-            LampSix(0).Text = ""
-            LampTwelve(0).Text = ""
-            KnobSix(0).Text = ""
-            MeterSix(0).Text = ""
-            KnobTwelve(0).Text = ""
-            ICAPlusBoxes(0).Text = ""
+            BrandBoxes6(0).Text = ""
+            DescriptionBoxes6(0).Text = ""
+            ProductBoxes6(0).Text = ""
+            ConcentrationBoxes6(0).Text = ""
+            ReadingBoxes6(0).Text = ""
+            WeightBoxes6(0).Text = ""
 
-            LampSix(0).Focus()
+            BrandBoxes6(0).Focus()
 
         End If
     End Sub
@@ -418,71 +418,71 @@ Partial Public Class MainForm2
             ' Row counts come from PoolSettings.CurrentCounters, not RowCounts. A zero count skips
             ' the loop, and index - 1 maps the 1-based loop to 0-based rows.
             For index = 1 To PoolSettings.CurrentCounters.PhReducerCount
-                KnobOne(index - 1).Focus()
-                KnobSeven(index - 1).Focus()
+                ProductBoxes1(index - 1).Focus()
+                ReadingBoxes1(index - 1).Focus()
             Next
 
             For index = 1 To PoolSettings.CurrentCounters.PhIncreaserCount
-                KnobTwo(index - 1).Focus()
-                KnobEight(index - 1).Focus()
+                ProductBoxes2(index - 1).Focus()
+                ReadingBoxes2(index - 1).Focus()
             Next
 
             For index = 1 To PoolSettings.CurrentCounters.AlkalinityReducerCount
-                KnobThree(index - 1).Focus()
-                KnobNine(index - 1).Focus()
+                ProductBoxes3(index - 1).Focus()
+                ReadingBoxes3(index - 1).Focus()
             Next
 
             For index = 1 To PoolSettings.CurrentCounters.AlkalinityIncreaserCount
-                KnobFour(index - 1).Focus()
-                KnobTen(index - 1).Focus()
+                ProductBoxes4(index - 1).Focus()
+                ReadingBoxes4(index - 1).Focus()
             Next
 
             For index = 1 To PoolSettings.CurrentCounters.CalciumIncreaserCount
-                KnobFive(index - 1).Focus()
-                KnobEleven(index - 1).Focus()
+                ProductBoxes5(index - 1).Focus()
+                ReadingBoxes5(index - 1).Focus()
             Next
 
             For index = 1 To PoolSettings.CurrentCounters.CyanuricIncreaserCount
-                KnobSix(index - 1).Focus()
-                KnobTwelve(index - 1).Focus()
+                ProductBoxes6(index - 1).Focus()
+                ReadingBoxes6(index - 1).Focus()
             Next
 
             ' Each section's first box is focused in turn, sections 2 to 6. Only the last Focus
             ' call decides where focus ends.
             If PoolSettings.CurrentCounters.PhIncreaserCount > 0 Then
-                LampTwo(0).Focus()
+                BrandBoxes2(0).Focus()
             End If
 
             If PoolSettings.CurrentCounters.AlkalinityReducerCount > 0 Then
-                LampThree(0).Focus()
+                BrandBoxes3(0).Focus()
             End If
 
             If PoolSettings.CurrentCounters.AlkalinityIncreaserCount > 0 Then
-                FourthBoxes(0).Focus()
+                BrandBoxes4(0).Focus()
             End If
 
             If PoolSettings.CurrentCounters.CalciumIncreaserCount > 0 Then
-                LampFive(0).Focus()
+                BrandBoxes5(0).Focus()
             End If
 
             If PoolSettings.CurrentCounters.CyanuricIncreaserCount > 0 Then
-                LampSix(0).Focus()
+                BrandBoxes6(0).Focus()
             End If
 
             ' Focus ends on the first box of the lowest-numbered section that has rows. Section 1
             ' is handled last so it takes priority over the section 2 to 6 calls above.
             If PoolSettings.CurrentCounters.PhReducerCount > 0 Then
-                FirstBoxes(0).Focus()
+                BrandBoxes1(0).Focus()
             ElseIf PoolSettings.CurrentCounters.PhIncreaserCount > 0 Then
-                LampTwo(0).Focus()
+                BrandBoxes2(0).Focus()
             ElseIf PoolSettings.CurrentCounters.AlkalinityReducerCount > 0 Then
-                LampThree(0).Focus()
+                BrandBoxes3(0).Focus()
             ElseIf PoolSettings.CurrentCounters.AlkalinityIncreaserCount > 0 Then
-                FourthBoxes(0).Focus()
+                BrandBoxes4(0).Focus()
             ElseIf PoolSettings.CurrentCounters.CalciumIncreaserCount > 0 Then
-                LampFive(0).Focus()
+                BrandBoxes5(0).Focus()
             ElseIf PoolSettings.CurrentCounters.CyanuricIncreaserCount > 0 Then
-                LampSix(0).Focus()
+                BrandBoxes6(0).Focus()
             End If
 
         End If

@@ -93,7 +93,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(1)
             'iterate through controls until group is complete
-            If ValidateRow(c, 1) And FirstBoxes(c).Visible Then
+            If ValidateRow(c, 1) And BrandBoxes1(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(1) += 1
 
@@ -101,13 +101,13 @@ Partial Public Class MainForm2
                 ReDim Preserve PoolSettings.CatalogStore.PhReducers(ChemsUsed(1))
 
                 'fill record identity content
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).BrandName = FirstBoxes(c).Text
-                ' Only rows where ValidateRow(c, 1) is set and FirstBoxes(c) is visible reach
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).BrandName = BrandBoxes1(c).Text
+                ' Only rows where ValidateRow(c, 1) is set and BrandBoxes1(c) is visible reach
                 ' here. Hidden rows are dropped, so the record's new position ChemsUsed(1) can be
                 ' lower than its old position c + 1. The old position is still the one used to
                 ' read the stored weight.
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Description = LampSeven(c).Text
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = KnobOne(c).Text
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Description = DescriptionBoxes1(c).Text
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = ProductBoxes1(c).Text
                 ' The purpose code must equal the Purpose of the matching ChemicalProducts entry,
                 ' or the lookup below finds nothing.
                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Purpose = "pHm"
@@ -115,9 +115,9 @@ Partial Public Class MainForm2
                 ' The box is read only when it is enabled and not showing the localized X050 text.
                 ' Otherwise ConcentrPcent keeps its default of 0, which selects the unscaled ratio
                 ' below.
-                If MeterOne(c).Enabled And MeterOne(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
+                If ConcentrationBoxes1(c).Enabled And ConcentrationBoxes1(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
                     'remove the % suffix
-                    sPcent = MeterOne(c).Text.Replace("%", "")
+                    sPcent = ConcentrationBoxes1(c).Text.Replace("%", "")
 
                     'convert the value to integer
                     nPcent = CInt(sPcent)
@@ -178,7 +178,7 @@ Partial Public Class MainForm2
                     ' sits in ReadingLabels. Up to MonthIndex uses row 2, up to YearIndex uses row
                     ' 1, and up to DayIndex uses row k - (DayIndex - YearIndex). The first test
                     ' that passes wins, so this relies on MonthIndex <= YearIndex <= DayIndex.
-                    If KnobSeven(c).Text = PoolSettings.ReadingLabels(k) Then
+                    If ReadingBoxes1(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
                             PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
@@ -193,12 +193,12 @@ Partial Public Class MainForm2
                         ' UnitShape is set for any matching label, even past DayIndex, where
                         ' UnitSingle and UnitPlural keep their defaults. With no matching label,
                         ' all three keep their defaults.
-                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitShape = KnobSeven(c).Text
+                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitShape = ReadingBoxes1(c).Text
                         Exit For 'break when found
                     End If
                 Next
 
-                If PHMinusBoxes(c).Visible = True Then
+                If WeightBoxes1(c).Visible = True Then
                     ' Row c has a stored record only while c is below the old PhReducerCount. Rows
                     ' beyond it were added on this screen and go to the isRunning branches at the
                     ' bottom, which take the typed value as is. This assumes row c still shows the
@@ -223,8 +223,8 @@ Partial Public Class MainForm2
                             ' CDec throws on empty or non-numeric text. The exception leaves the
                             ' method before file 5 is deleted, but CatalogStore has already been
                             ' cut back and partly refilled by then.
-                            If CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'default to value in it's stored format
@@ -239,8 +239,8 @@ Partial Public Class MainForm2
                             ' 16, so the record stays 16 in ounces. Typing 500 gives 17.64, so 500
                             ' is saved as grams. Changes under about 0.005 after division count as
                             ' unchanged.
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'user did not change weight, use retrieved value
@@ -253,8 +253,8 @@ Partial Public Class MainForm2
                         ElseIf isRunning = False And sChems.PhReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                             ' Both sides in ounces. This uses the same exact comparison at 6
                             ' places as the gram case above.
-                            If CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text)) <> Math.Round(StoredWeight, 6) Then
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -267,8 +267,8 @@ Partial Public Class MainForm2
                             ' 2 decimals. Example with GramsPerOunce at 28.35: typing 16 gives
                             ' 453.60, matching a stored 453.6, so the grams are kept. Typing 17
                             ' gives 481.95, so 17 is saved as ounces.
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -279,7 +279,7 @@ Partial Public Class MainForm2
                             ' A stored record with no unit takes the typed value in whichever unit
                             ' isRunning selects. A stored unit that matches none of these branches
                             ' leaves Weight and Weight_Metric_US at their defaults.
-                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                             PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                             If isRunning = True Then
                                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -290,11 +290,11 @@ Partial Public Class MainForm2
                     ElseIf isRunning = True Then
                         ' Rows added since the last save have no stored record, so the typed value
                         ' is taken in the current unit without any comparison.
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                         PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                     ElseIf isRunning = False Then 'default to english measure
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(c).Text))
                         PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                     End If
@@ -310,7 +310,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(2)
             'iterate through controls until group is complete
-            If ValidateRow(c, 2) And LampTwo(c).Visible Then
+            If ValidateRow(c, 2) And BrandBoxes2(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(2) += 1
 
@@ -318,17 +318,17 @@ Partial Public Class MainForm2
                 ReDim Preserve PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2))
 
                 'fill record identity content
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).BrandName = LampTwo(c).Text
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).BrandName = BrandBoxes2(c).Text
                 ' Same steps as the pH reducer block, for pH increasers: category 2 of ChemVisible
                 ' and ChemsUsed, purpose "pHp", and Dosage from pHp and pHpMax.
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Description = LampEight(c).Text
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = KnobTwo(c).Text
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Description = DescriptionBoxes2(c).Text
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = ProductBoxes2(c).Text
                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Purpose = "pHp"
 
                 'fill in concentration ratio
-                If MeterTwo(c).Enabled And MeterTwo(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
+                If ConcentrationBoxes2(c).Enabled And ConcentrationBoxes2(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
                     'remove the % suffix
-                    sPcent = MeterTwo(c).Text.Replace("%", "")
+                    sPcent = ConcentrationBoxes2(c).Text.Replace("%", "")
 
                     'convert the value to integer
                     nPcent = CInt(sPcent)
@@ -366,7 +366,7 @@ Partial Public Class MainForm2
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
-                    If KnobEight(c).Text = PoolSettings.ReadingLabels(k) Then
+                    If ReadingBoxes2(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
                             PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
@@ -377,12 +377,12 @@ Partial Public Class MainForm2
                             PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
                             PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
-                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitShape = KnobEight(c).Text
+                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitShape = ReadingBoxes2(c).Text
                         Exit For 'break when found
                     End If
                 Next
 
-                If PHPlusBoxes(c).Visible = True Then
+                If WeightBoxes2(c).Visible = True Then
                     If c <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' pH increasers sit right after the pH reducers in the file, so the old
                         ' PhReducerCount is added to the record number. Example: with 3 reducers
@@ -395,8 +395,8 @@ Partial Public Class MainForm2
                         ' Same weight rules as the pH reducer block. Only the box and the record
                         ' offset differ.
                         If isRunning = True And sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'default to value in it's stored format
@@ -404,8 +404,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'user did not change weight, use retrieved value
@@ -413,8 +413,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text)) <> Math.Round(StoredWeight, 6) Then
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -422,8 +422,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -431,7 +431,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf sChems.PhIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.UNDEFINED Then
-                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                             PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                             If isRunning = True Then
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -440,11 +440,11 @@ Partial Public Class MainForm2
                             End If
                         End If
                     ElseIf isRunning = True Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                     ElseIf isRunning = False Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(c).Text))
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                     End If
@@ -458,7 +458,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(3)
             'iterate through controls until group is complete
-            If ValidateRow(c, 3) And LampThree(c).Visible Then
+            If ValidateRow(c, 3) And BrandBoxes3(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(3) += 1
 
@@ -466,16 +466,16 @@ Partial Public Class MainForm2
                 ReDim Preserve PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3))
 
                 'fill record identity content
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).BrandName = LampThree(c).Text
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).BrandName = BrandBoxes3(c).Text
                 ' Alkalinity reducers: category 3, purpose "TAm", and Dosage from TAm and TAmMax.
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Description = LampNine(c).Text
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = KnobThree(c).Text
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Description = DescriptionBoxes3(c).Text
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = ProductBoxes3(c).Text
                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Purpose = "TAm"
 
                 'fill in concentration ratio
-                If MeterThree(c).Enabled And MeterThree(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
+                If ConcentrationBoxes3(c).Enabled And ConcentrationBoxes3(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
                     'remove the % suffix
-                    sPcent = MeterThree(c).Text.Replace("%", "")
+                    sPcent = ConcentrationBoxes3(c).Text.Replace("%", "")
 
                     'convert the value to integer
                     nPcent = CInt(sPcent)
@@ -513,7 +513,7 @@ Partial Public Class MainForm2
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
-                    If KnobNine(c).Text = PoolSettings.ReadingLabels(k) Then
+                    If ReadingBoxes3(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
                             PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
@@ -524,12 +524,12 @@ Partial Public Class MainForm2
                             PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
                             PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
-                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitShape = KnobNine(c).Text
+                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitShape = ReadingBoxes3(c).Text
                         Exit For 'break when found
                     End If
                 Next
 
-                If Row3Values(c).Visible = True Then
+                If WeightBoxes3(c).Visible = True Then
                     If c <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Alkalinity reducers follow both pH blocks, so both old counts are added.
                         ' Example: 3 pH reducers and 2 pH increasers put row 0 at record 6 and row
@@ -539,10 +539,10 @@ Partial Public Class MainForm2
                         'store into chem array
                         StoredWeight = sChems.AlkalinityReducers(c + 1).Weight
 
-                        ' Same weight rules as the pH reducer block, applied to Row3Values.
+                        ' Same weight rules as the pH reducer block, applied to WeightBoxes3.
                         If isRunning = True And sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'default to value in it's stored format
@@ -550,8 +550,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'user did not change weight, use retrieved value
@@ -559,8 +559,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text)) <> Math.Round(StoredWeight, 6) Then
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text)) <> Math.Round(StoredWeight, 6) Then
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -568,8 +568,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -577,7 +577,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf sChems.AlkalinityReducers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.UNDEFINED Then
-                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                             PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                             If isRunning = True Then
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -586,11 +586,11 @@ Partial Public Class MainForm2
                             End If
                         End If
                     ElseIf isRunning = True Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                     ElseIf isRunning = False Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(c).Text))
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                     End If
@@ -604,7 +604,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(4)
             'iterate through controls until group is complete
-            If ValidateRow(c, 4) And FourthBoxes(c).Visible Then
+            If ValidateRow(c, 4) And BrandBoxes4(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(4) += 1
 
@@ -612,17 +612,17 @@ Partial Public Class MainForm2
                 ReDim Preserve PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4))
 
                 'fill record identity content
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).BrandName = FourthBoxes(c).Text
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).BrandName = BrandBoxes4(c).Text
                 ' Alkalinity increasers: category 4, purpose "TAp", and Dosage from TAp and
                 ' TApMax.
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Description = LampTen(c).Text
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = KnobFour(c).Text
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Description = DescriptionBoxes4(c).Text
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = ProductBoxes4(c).Text
                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Purpose = "TAp"
 
                 'fill in concentration ratio
-                If MeterFour(c).Enabled And MeterFour(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
+                If ConcentrationBoxes4(c).Enabled And ConcentrationBoxes4(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
                     'remove the % suffix
-                    sPcent = MeterFour(c).Text.Replace("%", "")
+                    sPcent = ConcentrationBoxes4(c).Text.Replace("%", "")
 
                     'convert the value to integer
                     nPcent = CInt(sPcent)
@@ -660,7 +660,7 @@ Partial Public Class MainForm2
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
-                    If KnobTen(c).Text = PoolSettings.ReadingLabels(k) Then
+                    If ReadingBoxes4(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
                             PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
@@ -671,12 +671,12 @@ Partial Public Class MainForm2
                             PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
                             PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
-                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitShape = KnobTen(c).Text
+                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitShape = ReadingBoxes4(c).Text
                         Exit For 'break when found
                     End If
                 Next
 
-                If QuaternaryBoxes(c).Visible = True Then
+                If WeightBoxes4(c).Visible = True Then
                     If c <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' The offset is the sum of the three earlier old counts. Example: counts
                         ' 3, 2 and 1 put row 0 at record 7.
@@ -685,10 +685,10 @@ Partial Public Class MainForm2
                         'store into chem array
                         StoredWeight = sChems.AlkalinityIncreasers(c + 1).Weight
 
-                        ' Same weight rules as the pH reducer block, applied to QuaternaryBoxes.
+                        ' Same weight rules as the pH reducer block, applied to WeightBoxes4.
                         If isRunning = True And sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'default to value in it's stored format
@@ -696,8 +696,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'user did not change weight, use retrieved value
@@ -705,8 +705,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text)) <> Math.Round(StoredWeight, 6) Then
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -714,8 +714,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -723,7 +723,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf sChems.AlkalinityIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.UNDEFINED Then
-                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                             PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                             If isRunning = True Then
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -732,11 +732,11 @@ Partial Public Class MainForm2
                             End If
                         End If
                     ElseIf isRunning = True Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                     ElseIf isRunning = False Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(c).Text))
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                     End If
@@ -750,7 +750,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(5)
             'iterate through controls until group is complete
-            If ValidateRow(c, 5) And LampFive(c).Visible Then
+            If ValidateRow(c, 5) And BrandBoxes5(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(5) += 1
 
@@ -758,17 +758,17 @@ Partial Public Class MainForm2
                 ReDim Preserve PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5))
 
                 'fill record identity content
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).BrandName = LampFive(c).Text
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).BrandName = BrandBoxes5(c).Text
                 ' Calcium increasers: category 5, purpose "CHp". Unlike the first four blocks, no
                 ' Density is looked up, so it keeps its default.
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Description = LampEleven(c).Text
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemName = KnobFive(c).Text
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Description = DescriptionBoxes5(c).Text
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemName = ProductBoxes5(c).Text
                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Purpose = "CHp"
 
                 'fill in concentration ratio
-                If MeterFive(c).Enabled And MeterFive(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
+                If ConcentrationBoxes5(c).Enabled And ConcentrationBoxes5(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
                     'remove the % suffix
-                    sPcent = MeterFive(c).Text.Replace("%", "")
+                    sPcent = ConcentrationBoxes5(c).Text.Replace("%", "")
 
                     'convert the value to integer
                     nPcent = CInt(sPcent)
@@ -800,7 +800,7 @@ Partial Public Class MainForm2
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
-                    If KnobEleven(c).Text = PoolSettings.ReadingLabels(k) Then
+                    If ReadingBoxes5(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
                             PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
@@ -811,12 +811,12 @@ Partial Public Class MainForm2
                             PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
                             PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
-                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitShape = KnobEleven(c).Text
+                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitShape = ReadingBoxes5(c).Text
                         Exit For 'break when found
                     End If
                 Next
 
-                If CHPlusBoxes(c).Visible = True Then
+                If WeightBoxes5(c).Visible = True Then
                     If c <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' The offset is the sum of the four earlier old counts. Example: counts 3,
                         ' 2, 1 and 2 put row 0 at record 9.
@@ -825,10 +825,10 @@ Partial Public Class MainForm2
                         'store into chem array
                         StoredWeight = sChems.CalciumIncreasers(c + 1).Weight
 
-                        ' Same weight rules as the pH reducer block, applied to CHPlusBoxes.
+                        ' Same weight rules as the pH reducer block, applied to WeightBoxes5.
                         If isRunning = True And sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'default to value in it's stored format
@@ -836,8 +836,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'user did not change weight, use retrieved value
@@ -845,8 +845,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text)) <> Math.Round(StoredWeight, 6) Then
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -854,8 +854,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'OZ to grams
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'OZ to grams
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -863,7 +863,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf sChems.CalciumIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.UNDEFINED Then
-                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                             PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                             If isRunning = True Then
                                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -872,11 +872,11 @@ Partial Public Class MainForm2
                             End If
                         End If
                     ElseIf isRunning = True Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                     ElseIf isRunning = False Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(c).Text))
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                     End If
@@ -890,7 +890,7 @@ Partial Public Class MainForm2
         'iterate through all chem control groups
         For c As Integer = 0 To rowLimits(6)
             'iterate through controls until group is complete
-            If ValidateRow(c, 6) And LampSix(c).Visible Then
+            If ValidateRow(c, 6) And BrandBoxes6(c).Visible Then
                 'increment count of each chem used
                 ChemsUsed(6) += 1
 
@@ -898,17 +898,17 @@ Partial Public Class MainForm2
                 ReDim Preserve PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6))
 
                 'fill record identity content
-                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).BrandName = LampSix(c).Text
+                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).BrandName = BrandBoxes6(c).Text
                 ' Cyanuric increasers: category 6, purpose "ICA". There is no Density lookup, and
                 ' only Dosage is computed.
-                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Description = LampTwelve(c).Text
-                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemName = KnobSix(c).Text
+                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Description = DescriptionBoxes6(c).Text
+                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemName = ProductBoxes6(c).Text
                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Purpose = "ICA"
 
                 'fill in concentration ratio
-                If MeterSix(c).Enabled And MeterSix(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
+                If ConcentrationBoxes6(c).Enabled And ConcentrationBoxes6(c).Text <> Utilities.GetLocalizedString("X050") Then 'if the concentration is specified then process it
                     'remove the % suffix
-                    sPcent = MeterSix(c).Text.Replace("%", "")
+                    sPcent = ConcentrationBoxes6(c).Text.Replace("%", "")
 
                     'convert the value to integer
                     nPcent = CInt(sPcent)
@@ -939,7 +939,7 @@ Partial Public Class MainForm2
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
-                    If KnobTwelve(c).Text = PoolSettings.ReadingLabels(k) Then
+                    If ReadingBoxes6(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
                             PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
                             PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
@@ -950,12 +950,12 @@ Partial Public Class MainForm2
                             PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
                             PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
-                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitShape = KnobTwelve(c).Text
+                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitShape = ReadingBoxes6(c).Text
                         Exit For 'break when found
                     End If
                 Next
 
-                If ICAPlusBoxes(c).Visible = True Then
+                If WeightBoxes6(c).Visible = True Then
                     If c <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then 'handle transition from metric to U.S. on existing file
                         ' Cyanuric records come last, after all five earlier blocks. Every old
                         ' count is needed here, so CurrentCounters must not be updated before this
@@ -965,10 +965,10 @@ Partial Public Class MainForm2
                         'store into chem array
                         StoredWeight = sChems.CyanuricIncreasers(c + 1).Weight
 
-                        ' Same weight rules as the pH reducer block, applied to ICAPlusBoxes.
+                        ' Same weight rules as the pH reducer block, applied to WeightBoxes6.
                         If isRunning = True And sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text)) <> Math.Round(StoredWeight, 6) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'default to value in it's stored format
@@ -976,8 +976,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf isRunning = True And sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))) / PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'user changed weight, use entered value
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             Else 'user did not change weight, use retrieved value
@@ -985,8 +985,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
-                            If CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text)) <> Math.Round(StoredWeight, 6) Then
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                            If CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text)) <> Math.Round(StoredWeight, 6) Then
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -994,8 +994,8 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             End If
                         ElseIf isRunning = False And sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
-                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
-                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                            If Math.Round(Convert.ToDouble(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))) * PoolSettings.CurrentAlkalinity.Target, 2) <> Convert.ToDouble(Math.Round(StoredWeight, 2)) Then 'Ounce to grams
+                                ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                             Else
@@ -1003,7 +1003,7 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                             End If
                         ElseIf sChems.CyanuricIncreasers(c + 1).Weight_Metric_US = PoolSettings.WeightUnit.UNDEFINED Then
-                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                            ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                             PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                             If isRunning = True Then
                                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
@@ -1012,11 +1012,11 @@ Partial Public Class MainForm2
                             End If
                         End If
                     ElseIf isRunning = True Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.gram_1
                     ElseIf isRunning = False Then
-                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(c).Text))
+                        ChemWeight = CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(c).Text))
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight = Math.Round(ChemWeight, 6)
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2
                     End If

@@ -22,7 +22,7 @@ Partial Public Class MainForm2
         ' change.
         Dim test As Boolean = False
         Try
-            test = PHMinusBoxes(0).Visible
+            test = WeightBoxes1(0).Visible
         Catch ex As Exception
             Exit Sub
         End Try
@@ -36,7 +36,7 @@ Partial Public Class MainForm2
         For i = Start_no To rowLimits(1)
 
             ' Hidden boxes are neither read nor changed.
-            If PHMinusBoxes(i).Visible Then
+            If WeightBoxes1(i).Visible Then
                 ' Only the first pHminus_Factor boxes have a stored record. Boxes past that are
                 ' converted without one in the Else branch.
                 If i <= PoolSettings.CurrentCounters.PhReducerCount - 1 Then
@@ -50,13 +50,13 @@ Partial Public Class MainForm2
                             ' Catch clears the box. The Single keeps about seven significant
                             ' digits, so the last of the six rounded places may not be exact for
                             ' larger amounts.
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes1(i).Text)
                             ' The amount is divided by gram_UnitTo and rounded to six places. For
                             ' example, with a factor of 2, "5" becomes 2.5. The Double is turned
                             ' back into box text by implicit conversion.
-                            PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            WeightBoxes1(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            PHMinusBoxes(i).Text = ""
+                            WeightBoxes1(i).Text = ""
                         End Try
                     ElseIf catalog.PhReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
@@ -64,36 +64,36 @@ Partial Public Class MainForm2
                             ' the stored weight, the box shows the stored weight and keeps its
                             ' full precision. For example, a stored 1.234567 against a converted
                             ' 1.2345 both round to 1.23, so the box shows 1.234567.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.PhReducers(i + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.PhReducers(i + 1).Weight, 2) Then
                                 ' Here the box amount differs from the stored weight, so it is
                                 ' converted like the other units.
-                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
-                                PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes1(i).Text)
+                                WeightBoxes1(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
                                 ' The stored weight takes the place of the converted amount, so a
                                 ' box already holding this amount is left unchanged.
-                                PHMinusBoxes(i).Text = Math.Round(catalog.PhReducers(i + 1).Weight, 6)
+                                WeightBoxes1(i).Text = Math.Round(catalog.PhReducers(i + 1).Weight, 6)
                             End If
                         Catch
                             ' Text that isn't a number fails either conversion and clears the box.
-                            PHMinusBoxes(i).Text = ""
+                            WeightBoxes1(i).Text = ""
                         End Try
                     ElseIf catalog.PhReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
-                            PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes1(i).Text)
+                            WeightBoxes1(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            PHMinusBoxes(i).Text = ""
+                            WeightBoxes1(i).Text = ""
                         End Try
                     End If
                 Else
                     ' Rows past the stored records are divided and rounded in the same way. No
                     ' record is read for them.
                     Try
-                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(i).Text)
-                        PHMinusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes1(i).Text)
+                        WeightBoxes1(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
-                        PHMinusBoxes(i).Text = ""
+                        WeightBoxes1(i).Text = ""
                     End Try
                 End If
             End If
@@ -101,97 +101,97 @@ Partial Public Class MainForm2
 
         For i = Start_no To rowLimits(2)
 
-            If PHPlusBoxes(i).Visible Then
+            If WeightBoxes2(i).Visible Then
                 If i <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then
                     ' pH-plus records follow the pH-minus block. For example, with pHminus_Factor
                     ' = 3, box 0 reads record 4.
                     FileGet(5, catalog.PhIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount)
                     If catalog.PhIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                            PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes2(i).Text)
+                            WeightBoxes2(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            PHPlusBoxes(i).Text = ""
+                            WeightBoxes2(i).Text = ""
                         End Try
                     ElseIf catalog.PhIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight as for
                             ' pH-minus.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.PhIncreasers(i + 1).Weight, 2) Then
-                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                                PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.PhIncreasers(i + 1).Weight, 2) Then
+                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes2(i).Text)
+                                WeightBoxes2(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
-                                PHPlusBoxes(i).Text = Math.Round(catalog.PhIncreasers(i + 1).Weight, 6)
+                                WeightBoxes2(i).Text = Math.Round(catalog.PhIncreasers(i + 1).Weight, 6)
                             End If
                         Catch
-                            PHPlusBoxes(i).Text = ""
+                            WeightBoxes2(i).Text = ""
                         End Try
                     ElseIf catalog.PhIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                            PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes2(i).Text)
+                            WeightBoxes2(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            PHPlusBoxes(i).Text = ""
+                            WeightBoxes2(i).Text = ""
                         End Try
                     End If
                 Else
                     ' pH-plus rows past the stored records are converted without a record.
                     Try
-                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(i).Text)
-                        PHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes2(i).Text)
+                        WeightBoxes2(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
-                        PHPlusBoxes(i).Text = ""
+                        WeightBoxes2(i).Text = ""
                     End Try
                 End If
             End If
         Next
 
         For i = Start_no To rowLimits(3)
-            If Row3Values(i).Visible Then
+            If WeightBoxes3(i).Visible Then
                 If i <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then
                     ' Alkalinity-reducer records follow both pH blocks.
                     FileGet(5, catalog.AlkalinityReducers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount)
                     If catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                            Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes3(i).Text)
+                            WeightBoxes3(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            Row3Values(i).Text = ""
+                            WeightBoxes3(i).Text = ""
                         End Try
                     ElseIf catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 2) Then
-                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                                Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 2) Then
+                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes3(i).Text)
+                                WeightBoxes3(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
-                                Row3Values(i).Text = Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 6)
+                                WeightBoxes3(i).Text = Math.Round(catalog.AlkalinityReducers(i + 1).Weight, 6)
                             End If
                         Catch
-                            Row3Values(i).Text = ""
+                            WeightBoxes3(i).Text = ""
                         End Try
                     ElseIf catalog.AlkalinityReducers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                            Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes3(i).Text)
+                            WeightBoxes3(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            Row3Values(i).Text = ""
+                            WeightBoxes3(i).Text = ""
                         End Try
                     End If
                 Else
                     ' Rows past the stored records are converted without a record.
                     Try
-                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(Row3Values(i).Text)
-                        Row3Values(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes3(i).Text)
+                        WeightBoxes3(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
-                        Row3Values(i).Text = ""
+                        WeightBoxes3(i).Text = ""
                     End Try
                 End If
             End If
         Next
 
         For i = Start_no To rowLimits(4)
-            If QuaternaryBoxes(i).Visible Then
+            If WeightBoxes4(i).Visible Then
                 ' The row bound here uses TAplus_Factor.
                 If i <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then
                     ' Alkalinity-increaser records follow the pH-minus, pH-plus and
@@ -199,127 +199,127 @@ Partial Public Class MainForm2
                     FileGet(5, catalog.AlkalinityIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount)
                     If catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                            QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes4(i).Text)
+                            WeightBoxes4(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            QuaternaryBoxes(i).Text = ""
+                            WeightBoxes4(i).Text = ""
                         End Try
                     ElseIf catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 2) Then
-                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                                QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 2) Then
+                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes4(i).Text)
+                                WeightBoxes4(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
-                                QuaternaryBoxes(i).Text = Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 6)
+                                WeightBoxes4(i).Text = Math.Round(catalog.AlkalinityIncreasers(i + 1).Weight, 6)
                             End If
                         Catch
-                            QuaternaryBoxes(i).Text = ""
+                            WeightBoxes4(i).Text = ""
                         End Try
                     ElseIf catalog.AlkalinityIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                            QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes4(i).Text)
+                            WeightBoxes4(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            QuaternaryBoxes(i).Text = ""
+                            WeightBoxes4(i).Text = ""
                         End Try
                     End If
                 Else
                     Try
-                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(i).Text)
-                        QuaternaryBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes4(i).Text)
+                        WeightBoxes4(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
-                        QuaternaryBoxes(i).Text = ""
+                        WeightBoxes4(i).Text = ""
                     End Try
                 End If
             End If
         Next
 
         For i = Start_no To rowLimits(5)
-            If CHPlusBoxes(i).Visible Then
+            If WeightBoxes5(i).Visible Then
                 If i <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then
                     ' Calcium records follow the four earlier blocks. Their offset is the sum of
                     ' those four counts.
                     FileGet(5, catalog.CalciumIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
                     If catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                            CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes5(i).Text)
+                            WeightBoxes5(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            CHPlusBoxes(i).Text = ""
+                            WeightBoxes5(i).Text = ""
                         End Try
                     ElseIf catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 2) Then
-                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                                CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 2) Then
+                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes5(i).Text)
+                                WeightBoxes5(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
-                                CHPlusBoxes(i).Text = Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 6)
+                                WeightBoxes5(i).Text = Math.Round(catalog.CalciumIncreasers(i + 1).Weight, 6)
                             End If
                         Catch
-                            CHPlusBoxes(i).Text = ""
+                            WeightBoxes5(i).Text = ""
                         End Try
                     ElseIf catalog.CalciumIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                            CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes5(i).Text)
+                            WeightBoxes5(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            CHPlusBoxes(i).Text = ""
+                            WeightBoxes5(i).Text = ""
                         End Try
                     End If
                 Else
                     Try
-                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(i).Text)
-                        CHPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes5(i).Text)
+                        WeightBoxes5(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
-                        CHPlusBoxes(i).Text = ""
+                        WeightBoxes5(i).Text = ""
                     End Try
                 End If
             End If
         Next
 
         For i = Start_no To rowLimits(6)
-            If ICAPlusBoxes(i).Visible Then
+            If WeightBoxes6(i).Visible Then
                 If i <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then
                     ' Cyanuric records come last. Their offset is the sum of all five earlier
                     ' counts, so a change to any count moves this block.
                     FileGet(5, catalog.CyanuricIncreasers(i + 1), (i + 1) + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount + PoolSettings.CurrentCounters.AlkalinityIncreaserCount + PoolSettings.CurrentCounters.CalciumIncreaserCount)
                     If catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                            ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes6(i).Text)
+                            WeightBoxes6(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            ICAPlusBoxes(i).Text = ""
+                            WeightBoxes6(i).Text = ""
                         End Try
                     ElseIf catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Try
                             ' This is the same two-place check against the stored weight.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 2) Then
-                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                                ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(i).Text)) / PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 2) Then
+                                Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes6(i).Text)
+                                WeightBoxes6(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                             Else
-                                ICAPlusBoxes(i).Text = Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 6)
+                                WeightBoxes6(i).Text = Math.Round(catalog.CyanuricIncreasers(i + 1).Weight, 6)
                             End If
                         Catch
-                            ICAPlusBoxes(i).Text = ""
+                            WeightBoxes6(i).Text = ""
                         End Try
                     ElseIf catalog.CyanuricIncreasers(i + 1).Weight_Metric_US = PoolSettings.WeightUnit.Metric Then
                         Try
-                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                            ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                            Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes6(i).Text)
+                            WeightBoxes6(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                         Catch
-                            ICAPlusBoxes(i).Text = ""
+                            WeightBoxes6(i).Text = ""
                         End Try
                     End If
                 Else
                     ' Rows past the stored records are converted without a record. Non-numeric
                     ' text clears the box.
                     Try
-                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(i).Text)
-                        ICAPlusBoxes(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
+                        Dim x As Single = Utilities.ReplaceConfiguredSeparator(WeightBoxes6(i).Text)
+                        WeightBoxes6(i).Text = Math.Round(x / PoolSettings.CurrentAlkalinity.Target, 6)
                     Catch
-                        ICAPlusBoxes(i).Text = ""
+                        WeightBoxes6(i).Text = ""
                     End Try
                 End If
             End If

@@ -26,14 +26,14 @@ Partial Public Class MainForm2
 
             ' Only the first pH-minus box is probed. If that collection cannot be read yet, the
             ' sub returns without changing any box.
-            Dim ph = Me.PHMinusBoxes(0).Visible()
+            Dim ph = Me.WeightBoxes1(0).Visible()
         Catch
             Exit Sub
         End Try
 
         ' The upper bound is inclusive, so rowLimits(1) is itself a valid box index.
         For Element = 0 To rowLimits(1)
-            If Me.PHMinusBoxes(Element).Visible Then
+            If Me.WeightBoxes1(Element).Visible Then
                 ' Only boxes that line up with a stored product read a record; later visible boxes
                 ' go to the Else branch.
                 If Element <= PoolSettings.CurrentCounters.PhReducerCount - 1 Then
@@ -50,14 +50,14 @@ Partial Public Class MainForm2
                         Try
                             ' The text is converted to Single implicitly. An empty or non-numeric
                             ' box throws, and the Catch blanks it, so an empty entry stays empty.
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes1(Element).Text))
                             ' Math.Round rounds half to even by default. With a factor of 10, an
                             ' entry of 1.234 becomes 12.34. The result is turned back into text
                             ' with the current culture's decimal separator.
-                            Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            Me.WeightBoxes1(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.PHMinusBoxes(Element).Text = ""
+                            Me.WeightBoxes1(Element).Text = ""
                             Continue For
                         End Try
 
@@ -74,17 +74,17 @@ Partial Public Class MainForm2
                             ' The comparison parses the text as Decimal, while the written value
                             ' parses it as Single. If either parse fails, the Catch blanks the
                             ' box.
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.PhReducers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes1(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.PhReducers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
-                                number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
-                                Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                                number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes1(Element).Text))
+                                Me.WeightBoxes1(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
-                                Me.PHMinusBoxes(Element).Text = Math.Round(buffer.PhReducers(Element + 1).Weight, 2)
+                                Me.WeightBoxes1(Element).Text = Math.Round(buffer.PhReducers(Element + 1).Weight, 2)
                             End If
 
                         Catch
-                            Me.PHMinusBoxes(Element).Text = ""
+                            Me.WeightBoxes1(Element).Text = ""
                         End Try
 
                     End If
@@ -93,11 +93,11 @@ Partial Public Class MainForm2
                     If buffer.PhReducers(Element + 1).Weight_Metric_US = 0 Then
                         Try
                             Dim number As Single
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
-                            Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes1(Element).Text))
+                            Me.WeightBoxes1(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.PHMinusBoxes(Element).Text = ""
+                            Me.WeightBoxes1(Element).Text = ""
 
                         End Try
 
@@ -109,11 +109,11 @@ Partial Public Class MainForm2
                         ' Boxes past the group's stored product count have no record to read. They
                         ' are always scaled, and blanked if unreadable.
                         Dim number As Single
-                        number = (Utilities.ReplaceConfiguredSeparator(Me.PHMinusBoxes(Element).Text))
-                        Me.PHMinusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                        number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes1(Element).Text))
+                        Me.WeightBoxes1(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
-                        Me.PHMinusBoxes(Element).Text = ""
+                        Me.WeightBoxes1(Element).Text = ""
                     End Try
 
                 End If
@@ -124,7 +124,7 @@ Partial Public Class MainForm2
 
         ' Same steps as the pH-minus row. Record numbers start after all pH-minus records.
         For Element = 0 To rowLimits(2)
-            If Me.PHPlusBoxes(Element).Visible Then
+            If Me.WeightBoxes2(Element).Visible Then
                 If Element <= PoolSettings.CurrentCounters.PhIncreaserCount - 1 Then
                     ' With 3 pH-minus products, the first pH-plus box (Element 0) reads record 1 +
                     ' 3 = 4.
@@ -134,11 +134,11 @@ Partial Public Class MainForm2
                     If buffer.PhIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                            Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes2(Element).Text))
+                            Me.WeightBoxes2(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.PHPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes2(Element).Text = ""
                             Continue For
                         End Try
 
@@ -148,18 +148,18 @@ Partial Public Class MainForm2
                     ' Written value and fall-through behave as in the pH-minus gram branch.
                     If buffer.PhIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes2(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
-                                number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                                Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                                number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes2(Element).Text))
+                                Me.WeightBoxes2(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
-                                Me.PHPlusBoxes(Element).Text = Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2)
+                                Me.WeightBoxes2(Element).Text = Math.Round(buffer.PhIncreasers(Element + 1).Weight, 2)
 
                             End If
 
                         Catch
-                            Me.PHPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes2(Element).Text = ""
                         End Try
 
                     End If
@@ -167,11 +167,11 @@ Partial Public Class MainForm2
                     If buffer.PhIncreasers(Element + 1).Weight_Metric_US = 0 Then
                         Try
                             Dim number As Single
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                            Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes2(Element).Text))
+                            Me.WeightBoxes2(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.PHPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes2(Element).Text = ""
 
                         End Try
 
@@ -181,11 +181,11 @@ Partial Public Class MainForm2
                     '---------------EGYÉBKÉNT VAGY FOGALOM- VAGY MENNYISÉGÉRTELMEZETLEM ELEMRŐL VAN SZÓ
                     Try
                         Dim number As Single
-                        number = (Utilities.ReplaceConfiguredSeparator(Me.PHPlusBoxes(Element).Text))
-                        Me.PHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                        number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes2(Element).Text))
+                        Me.WeightBoxes2(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
-                        Me.PHPlusBoxes(Element).Text = ""
+                        Me.WeightBoxes2(Element).Text = ""
                     End Try
 
                 End If
@@ -197,7 +197,7 @@ Partial Public Class MainForm2
 
         ' Third group: its records follow both pH groups.
         For Element = 0 To rowLimits(3)
-            If Me.Row3Values(Element).Visible Then
+            If Me.WeightBoxes3(Element).Visible Then
                 If Element <= PoolSettings.CurrentCounters.AlkalinityReducerCount - 1 Then
                     ' With 3 pH-minus and 2 pH-plus products, Element 0 reads record 1 + 3 + 2 =
                     ' 6.
@@ -207,11 +207,11 @@ Partial Public Class MainForm2
                     If buffer.AlkalinityReducers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                            Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes3(Element).Text))
+                            Me.WeightBoxes3(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.Row3Values(Element).Text = ""
+                            Me.WeightBoxes3(Element).Text = ""
                             Continue For
                         End Try
 
@@ -220,18 +220,18 @@ Partial Public Class MainForm2
 
                     If buffer.AlkalinityReducers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes3(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
-                                number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                                Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                                number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes3(Element).Text))
+                                Me.WeightBoxes3(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
-                                Me.Row3Values(Element).Text = Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2)
+                                Me.WeightBoxes3(Element).Text = Math.Round(buffer.AlkalinityReducers(Element + 1).Weight, 2)
 
                             End If
 
                         Catch
-                            Me.Row3Values(Element).Text = ""
+                            Me.WeightBoxes3(Element).Text = ""
                         End Try
 
                     End If
@@ -239,11 +239,11 @@ Partial Public Class MainForm2
                     If buffer.AlkalinityReducers(Element + 1).Weight_Metric_US = 0 Then
                         Try
                             Dim number As Single
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                            Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes3(Element).Text))
+                            Me.WeightBoxes3(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.Row3Values(Element).Text = ""
+                            Me.WeightBoxes3(Element).Text = ""
 
                         End Try
 
@@ -253,11 +253,11 @@ Partial Public Class MainForm2
                     '---------------EGYÉBKÉNT VAGY FOGALOM- VAGY MENNYISÉGÉRTELMEZETLEM ELEMRŐL VAN SZÓ
                     Try
                         Dim number As Single
-                        number = (Utilities.ReplaceConfiguredSeparator(Me.Row3Values(Element).Text))
-                        Me.Row3Values(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                        number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes3(Element).Text))
+                        Me.WeightBoxes3(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
-                        Me.Row3Values(Element).Text = ""
+                        Me.WeightBoxes3(Element).Text = ""
                     End Try
 
                 End If
@@ -268,7 +268,7 @@ Partial Public Class MainForm2
 
         ' Fourth group: the offset also adds the TA-minus count.
         For Element = 0 To rowLimits(4)
-            If Me.QuaternaryBoxes(Element).Visible Then
+            If Me.WeightBoxes4(Element).Visible Then
                 If Element <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount - 1 Then
                     ' With counts 3, 2 and 1 before it, Element 0 reads record 1 + 6 = 7.
                     FileGet(5, buffer.AlkalinityIncreasers(Element + 1), _
@@ -277,11 +277,11 @@ Partial Public Class MainForm2
                     If buffer.AlkalinityIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                            Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes4(Element).Text))
+                            Me.WeightBoxes4(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.QuaternaryBoxes(Element).Text = ""
+                            Me.WeightBoxes4(Element).Text = ""
                             Continue For
                         End Try
 
@@ -290,18 +290,18 @@ Partial Public Class MainForm2
 
                     If buffer.AlkalinityIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes4(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
-                                number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                                Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                                number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes4(Element).Text))
+                                Me.WeightBoxes4(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
-                                Me.QuaternaryBoxes(Element).Text = Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2)
+                                Me.WeightBoxes4(Element).Text = Math.Round(buffer.AlkalinityIncreasers(Element + 1).Weight, 2)
 
                             End If
 
                         Catch
-                            Me.QuaternaryBoxes(Element).Text = ""
+                            Me.WeightBoxes4(Element).Text = ""
                         End Try
 
                     End If
@@ -309,11 +309,11 @@ Partial Public Class MainForm2
                     If buffer.AlkalinityIncreasers(Element + 1).Weight_Metric_US = 0 Then
                         Try
                             Dim number As Single
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                            Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes4(Element).Text))
+                            Me.WeightBoxes4(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.QuaternaryBoxes(Element).Text = ""
+                            Me.WeightBoxes4(Element).Text = ""
 
                         End Try
 
@@ -323,11 +323,11 @@ Partial Public Class MainForm2
                     '---------------EGYÉBKÉNT VAGY FOGALOM- VAGY MENNYISÉGÉRTELMEZETLEM ELEMRŐL VAN SZÓ
                     Try
                         Dim number As Single
-                        number = (Utilities.ReplaceConfiguredSeparator(Me.QuaternaryBoxes(Element).Text))
-                        Me.QuaternaryBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                        number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes4(Element).Text))
+                        Me.WeightBoxes4(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
-                        Me.QuaternaryBoxes(Element).Text = ""
+                        Me.WeightBoxes4(Element).Text = ""
                     End Try
 
                 End If
@@ -338,7 +338,7 @@ Partial Public Class MainForm2
 
         ' Fifth group: the offset also adds the TA-plus count.
         For Element = 0 To rowLimits(5)
-            If Me.CHPlusBoxes(Element).Visible Then
+            If Me.WeightBoxes5(Element).Visible Then
                 If Element <= PoolSettings.CurrentCounters.CalciumIncreaserCount - 1 Then
                     FileGet(5, buffer.CalciumIncreasers(Element + 1), _
                             Element + 1 + PoolSettings.CurrentCounters.PhReducerCount + PoolSettings.CurrentCounters.PhIncreaserCount + PoolSettings.CurrentCounters.AlkalinityReducerCount _
@@ -347,11 +347,11 @@ Partial Public Class MainForm2
                     If buffer.CalciumIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                            Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes5(Element).Text))
+                            Me.WeightBoxes5(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.CHPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes5(Element).Text = ""
                             Continue For
                         End Try
 
@@ -360,18 +360,18 @@ Partial Public Class MainForm2
 
                     If buffer.CalciumIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes5(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
-                                number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                                Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                                number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes5(Element).Text))
+                                Me.WeightBoxes5(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
-                                Me.CHPlusBoxes(Element).Text = Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2)
+                                Me.WeightBoxes5(Element).Text = Math.Round(buffer.CalciumIncreasers(Element + 1).Weight, 2)
 
                             End If
 
                         Catch
-                            Me.CHPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes5(Element).Text = ""
                         End Try
 
                     End If
@@ -379,11 +379,11 @@ Partial Public Class MainForm2
                     If buffer.CalciumIncreasers(Element + 1).Weight_Metric_US = 0 Then
                         Try
                             Dim number As Single
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                            Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes5(Element).Text))
+                            Me.WeightBoxes5(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.CHPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes5(Element).Text = ""
 
                         End Try
 
@@ -393,11 +393,11 @@ Partial Public Class MainForm2
                     '---------------EGYÉBKÉNT VAGY FOGALOM- VAGY MENNYISÉGÉRTELMEZETLEM ELEMRŐL VAN SZÓ
                     Try
                         Dim number As Single
-                        number = (Utilities.ReplaceConfiguredSeparator(Me.CHPlusBoxes(Element).Text))
-                        Me.CHPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                        number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes5(Element).Text))
+                        Me.WeightBoxes5(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
-                        Me.CHPlusBoxes(Element).Text = ""
+                        Me.WeightBoxes5(Element).Text = ""
                     End Try
 
                 End If
@@ -408,7 +408,7 @@ Partial Public Class MainForm2
 
         ' Last group: the offset is the sum of all five earlier counts.
         For Element = 0 To rowLimits(6)
-            If Me.ICAPlusBoxes(Element).Visible Then
+            If Me.WeightBoxes6(Element).Visible Then
                 If Element <= PoolSettings.CurrentCounters.CyanuricIncreaserCount - 1 Then
                     ' With earlier counts 3, 2, 1, 1 and 2, Element 0 reads record 1 + 9 = 10. The
                     ' record file must hold the groups in exactly this order, or each box reads
@@ -420,11 +420,11 @@ Partial Public Class MainForm2
                     If buffer.CyanuricIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.ounce_2 Then
                         Dim number As Single
                         Try
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                            Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes6(Element).Text))
+                            Me.WeightBoxes6(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.ICAPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes6(Element).Text = ""
                             Continue For
                         End Try
 
@@ -433,18 +433,18 @@ Partial Public Class MainForm2
 
                     If buffer.CyanuricIncreasers(Element + 1).Weight_Metric_US = PoolSettings.WeightUnit.gram_1 Then
                         Try
-                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2) Then
+                            If Math.Round(CDec(Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes6(Element).Text)) * PoolSettings.CurrentAlkalinity.Target, 2) <> Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2) Then
 
                                 Dim number As Single
-                                number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                                Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                                number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes6(Element).Text))
+                                Me.WeightBoxes6(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Else
-                                Me.ICAPlusBoxes(Element).Text = Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2)
+                                Me.WeightBoxes6(Element).Text = Math.Round(buffer.CyanuricIncreasers(Element + 1).Weight, 2)
 
                             End If
 
                         Catch
-                            Me.ICAPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes6(Element).Text = ""
                         End Try
 
                     End If
@@ -452,11 +452,11 @@ Partial Public Class MainForm2
                     If buffer.CyanuricIncreasers(Element + 1).Weight_Metric_US = 0 Then
                         Try
                             Dim number As Single
-                            number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                            Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                            number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes6(Element).Text))
+                            Me.WeightBoxes6(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
                             Continue For
                         Catch
-                            Me.ICAPlusBoxes(Element).Text = ""
+                            Me.WeightBoxes6(Element).Text = ""
 
                         End Try
 
@@ -466,11 +466,11 @@ Partial Public Class MainForm2
                     '---------------EGYÉBKÉNT VAGY FOGALOM- VAGY MENNYISÉGÉRTELMEZETLEM ELEMRŐL VAN SZÓ
                     Try
                         Dim number As Single
-                        number = (Utilities.ReplaceConfiguredSeparator(Me.ICAPlusBoxes(Element).Text))
-                        Me.ICAPlusBoxes(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
+                        number = (Utilities.ReplaceConfiguredSeparator(Me.WeightBoxes6(Element).Text))
+                        Me.WeightBoxes6(Element).Text = Math.Round(number * PoolSettings.CurrentAlkalinity.Target, 2)
 
                     Catch
-                        Me.ICAPlusBoxes(Element).Text = ""
+                        Me.WeightBoxes6(Element).Text = ""
                     End Try
 
                 End If

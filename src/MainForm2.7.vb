@@ -28,8 +28,8 @@ Partial Public Class MainForm2
             Case 1
                 ' An empty row name falls back to the T0873 text, so the report never starts
                 ' blank.
-                If FirstBoxes(row).Text <> "" Then
-                    report = FirstBoxes(row).Text
+                If BrandBoxes1(row).Text <> "" Then
+                    report = BrandBoxes1(row).Text
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
@@ -38,12 +38,12 @@ Partial Public Class MainForm2
                 If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
-                report = report & Utilities.GetLocalizedString("X051") & KnobOne(row).Text
+                report = report & Utilities.GetLocalizedString("X051") & ProductBoxes1(row).Text
                 category = "pHm"
                 ' A disabled meter, or one showing the X050 text, gives no percentage. Percent
                 ' then stays 0 and the base dose is used as is.
-                If MeterOne(row).Enabled And Not MeterOne(row).Text = Utilities.GetLocalizedString("X050") Then
-                    percentText = MeterOne(row).Text.Replace("%", "")
+                If ConcentrationBoxes1(row).Enabled And Not ConcentrationBoxes1(row).Text = Utilities.GetLocalizedString("X050") Then
+                    percentText = ConcentrationBoxes1(row).Text.Replace("%", "")
                     ' The text must be a number once "%" is removed. CInt rounds a decimal to the
                     ' nearest integer, with halves going to the even number.
                     percent = CInt(percentText)
@@ -58,13 +58,13 @@ Partial Public Class MainForm2
                     ' A match needs both the shown name and this panel's category code, so a
                     ' product with the same name in another category is skipped. The first match
                     ' wins because of the Exit For below.
-                    If KnobOne(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes1(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         If percent > 0 Then
                             ' Only the three names T0036, T0038 and T0028 have a strength table,
                             ' each indexed by percent. Any other product keeps strength 0, so the
                             ' concentration line and the liquid volume are left out.
-                            Select Case KnobOne(row).Text
+                            Select Case ProductBoxes1(row).Text
                                 Case Utilities.GetLocalizedString("T0036")
                                     strength = PoolSettings.ChlorineDoseTable(percent)
 
@@ -87,12 +87,12 @@ Partial Public Class MainForm2
                 Next
                 ' The row's amount text is added with a unit that follows isRunning: grams when
                 ' True, ounces when False. It appears only when its box is visible.
-                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & KnobSeven(row).Text
-                If PHMinusBoxes(row).Visible Then
+                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & ReadingBoxes1(row).Text
+                If WeightBoxes1(row).Visible Then
                     If isRunning Then
-                        report = report & "   (" & PHMinusBoxes(row).Text & " g)"
+                        report = report & "   (" & WeightBoxes1(row).Text & " g)"
                     ElseIf isRunning = False Then
-                        report = report & "   (" & PHMinusBoxes(row).Text & " oz)"
+                        report = report & "   (" & WeightBoxes1(row).Text & " oz)"
                     End If
                 End If
                 report = report & newLine
@@ -134,8 +134,8 @@ Partial Public Class MainForm2
             ' This case has the same steps as panel 1. It uses the pH-up controls, category "pHp"
             ' and PhPlusFactor.
             Case 2
-                If LampTwo(row).Text <> "" Then
-                    report = LampTwo(row).Text
+                If BrandBoxes2(row).Text <> "" Then
+                    report = BrandBoxes2(row).Text
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
@@ -143,22 +143,22 @@ Partial Public Class MainForm2
                 If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
-                report = report & Utilities.GetLocalizedString("X051") & KnobTwo(row).Text
+                report = report & Utilities.GetLocalizedString("X051") & ProductBoxes2(row).Text
                 category = "pHp"
-                If MeterTwo(row).Enabled And Not MeterTwo(row).Text = Utilities.GetLocalizedString("X050") Then
-                    percentText = MeterTwo(row).Text.Replace("%", "")
+                If ConcentrationBoxes2(row).Enabled And Not ConcentrationBoxes2(row).Text = Utilities.GetLocalizedString("X050") Then
+                    percentText = ConcentrationBoxes2(row).Text.Replace("%", "")
                     percent = CInt(percentText)
                     report = report & " " & " (" & percentText & "%)"
                 End If
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If KnobTwo(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes2(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
-                            Select Case KnobTwo(row).Text
+                            Select Case ProductBoxes2(row).Text
                                 Case Utilities.GetLocalizedString("T0036")
                                     strength = PoolSettings.ChlorineDoseTable(percent)
 
@@ -178,12 +178,12 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & KnobEight(row).Text
-                If PHPlusBoxes(row).Visible Then
+                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & ReadingBoxes2(row).Text
+                If WeightBoxes2(row).Visible Then
                     If isRunning Then
-                        report = report & "   (" & PHPlusBoxes(row).Text & " g)"
+                        report = report & "   (" & WeightBoxes2(row).Text & " g)"
                     ElseIf isRunning = False Then
-                        report = report & "   (" & PHPlusBoxes(row).Text & " oz)"
+                        report = report & "   (" & WeightBoxes2(row).Text & " oz)"
                     End If
                 End If
                 report = report & newLine
@@ -213,30 +213,30 @@ Partial Public Class MainForm2
             ' This case has the same steps as panel 1. It uses the alkalinity-down controls,
             ' category "TAm" and AlkalinityMinusFactor.
             Case 3
-                If LampThree(row).Text <> "" Then
-                    report = LampThree(row).Text
+                If BrandBoxes3(row).Text <> "" Then
+                    report = BrandBoxes3(row).Text
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
                 If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
-                report = report & Utilities.GetLocalizedString("X051") & KnobThree(row).Text
+                report = report & Utilities.GetLocalizedString("X051") & ProductBoxes3(row).Text
                 category = "TAm"
-                If MeterThree(row).Enabled And Not MeterThree(row).Text = Utilities.GetLocalizedString("X050") Then
-                    percentText = MeterThree(row).Text.Replace("%", "")
+                If ConcentrationBoxes3(row).Enabled And Not ConcentrationBoxes3(row).Text = Utilities.GetLocalizedString("X050") Then
+                    percentText = ConcentrationBoxes3(row).Text.Replace("%", "")
                     percent = CInt(percentText)
                     report = report & " " & " (" & percentText & "%)"
                 End If
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If KnobThree(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes3(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
-                            Select Case KnobThree(row).Text
+                            Select Case ProductBoxes3(row).Text
                                 Case Utilities.GetLocalizedString("T0036")
                                     strength = PoolSettings.ChlorineDoseTable(percent)
 
@@ -255,14 +255,14 @@ Partial Public Class MainForm2
                         Exit For
                     End If
                 Next
-                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & KnobNine(row).Text
-                ' The amount box for this panel is Row3Values. Its unit follows isRunning as in
+                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & ReadingBoxes3(row).Text
+                ' The amount box for this panel is WeightBoxes3. Its unit follows isRunning as in
                 ' the other panels.
-                If Row3Values(row).Visible Then
+                If WeightBoxes3(row).Visible Then
                     If isRunning Then
-                        report = report & "   (" & Row3Values(row).Text & " g)"
+                        report = report & "   (" & WeightBoxes3(row).Text & " g)"
                     ElseIf isRunning = False Then
-                        report = report & "   (" & Row3Values(row).Text & " oz)"
+                        report = report & "   (" & WeightBoxes3(row).Text & " oz)"
                     End If
                 End If
                 report = report & newLine
@@ -292,30 +292,30 @@ Partial Public Class MainForm2
             ' This case has the same steps as panel 1. It uses the alkalinity-up controls,
             ' category "TAp" and AlkalinityPlusFactor.
             Case 4
-                If FourthBoxes(row).Text <> "" Then
-                    report = FourthBoxes(row).Text
+                If BrandBoxes4(row).Text <> "" Then
+                    report = BrandBoxes4(row).Text
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
                 If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
-                report = report & Utilities.GetLocalizedString("X051") & KnobFour(row).Text
+                report = report & Utilities.GetLocalizedString("X051") & ProductBoxes4(row).Text
                 category = "TAp"
-                If MeterFour(row).Enabled And Not MeterFour(row).Text = Utilities.GetLocalizedString("X050") Then
-                    percentText = MeterFour(row).Text.Replace("%", "")
+                If ConcentrationBoxes4(row).Enabled And Not ConcentrationBoxes4(row).Text = Utilities.GetLocalizedString("X050") Then
+                    percentText = ConcentrationBoxes4(row).Text.Replace("%", "")
                     percent = CInt(percentText)
                     report = report & " " & " (" & percentText & "%)"
                 End If
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If KnobFour(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes4(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
-                            Select Case KnobFour(row).Text
+                            Select Case ProductBoxes4(row).Text
                                 Case Utilities.GetLocalizedString("T0036")
                                     strength = PoolSettings.ChlorineDoseTable(percent)
 
@@ -335,12 +335,12 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & KnobTen(row).Text
-                If QuaternaryBoxes(row).Visible Then
+                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & ReadingBoxes4(row).Text
+                If WeightBoxes4(row).Visible Then
                     If isRunning Then
-                        report = report & "   (" & QuaternaryBoxes(row).Text & " g)"
+                        report = report & "   (" & WeightBoxes4(row).Text & " g)"
                     ElseIf isRunning = False Then
-                        report = report & "   (" & QuaternaryBoxes(row).Text & " oz)"
+                        report = report & "   (" & WeightBoxes4(row).Text & " oz)"
                     End If
                 End If
                 report = report & newLine
@@ -368,30 +368,30 @@ Partial Public Class MainForm2
             ' This case has the same steps as panel 1. It uses the hardness-up controls, category
             ' "CHp" and HardnessPlusFactor.
             Case 5
-                If LampFive(row).Text <> "" Then
-                    report = LampFive(row).Text
+                If BrandBoxes5(row).Text <> "" Then
+                    report = BrandBoxes5(row).Text
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
                 If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
-                report = report & Utilities.GetLocalizedString("X051") & KnobFive(row).Text
+                report = report & Utilities.GetLocalizedString("X051") & ProductBoxes5(row).Text
                 category = "CHp"
-                If MeterFive(row).Enabled And Not MeterFive(row).Text = Utilities.GetLocalizedString("X050") Then
-                    percentText = MeterFive(row).Text.Replace("%", "")
+                If ConcentrationBoxes5(row).Enabled And Not ConcentrationBoxes5(row).Text = Utilities.GetLocalizedString("X050") Then
+                    percentText = ConcentrationBoxes5(row).Text.Replace("%", "")
                     percent = CInt(percentText)
                     report = report & " " & " (" & percentText & "%)"
                 End If
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If KnobFive(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes5(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
-                            Select Case KnobFive(row).Text
+                            Select Case ProductBoxes5(row).Text
                                 Case Utilities.GetLocalizedString("T0036")
                                     strength = PoolSettings.ChlorineDoseTable(percent)
 
@@ -411,12 +411,12 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & KnobEleven(row).Text
-                If CHPlusBoxes(row).Visible Then
+                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & ReadingBoxes5(row).Text
+                If WeightBoxes5(row).Visible Then
                     If isRunning Then
-                        report = report & "   (" & CHPlusBoxes(row).Text & " g)"
+                        report = report & "   (" & WeightBoxes5(row).Text & " g)"
                     ElseIf isRunning = False Then
-                        report = report & "   (" & CHPlusBoxes(row).Text & " oz)"
+                        report = report & "   (" & WeightBoxes5(row).Text & " oz)"
                     End If
                 End If
                 report = report & newLine
@@ -445,30 +445,30 @@ Partial Public Class MainForm2
             ' This case has the same steps as panel 1. It uses the stabilizer controls, category
             ' "ICA" and StabilizerFactor.
             Case 6
-                If LampSix(row).Text <> "" Then
-                    report = LampSix(row).Text
+                If BrandBoxes6(row).Text <> "" Then
+                    report = BrandBoxes6(row).Text
                 Else
                     report = Utilities.GetLocalizedString("T0873")
                 End If
                 If Not ValidateRow(row, PanelNumber) Then
                     Return report & Utilities.GetLocalizedString("X051") & Utilities.GetLocalizedString("H071") & newLine & newLine & Utilities.GetLocalizedString("H072")
                 End If
-                report = report & Utilities.GetLocalizedString("X051") & KnobSix(row).Text
+                report = report & Utilities.GetLocalizedString("X051") & ProductBoxes6(row).Text
                 category = "ICA"
-                If MeterSix(row).Enabled And Not MeterSix(row).Text = Utilities.GetLocalizedString("X050") Then
-                    percentText = MeterSix(row).Text.Replace("%", "")
+                If ConcentrationBoxes6(row).Enabled And Not ConcentrationBoxes6(row).Text = Utilities.GetLocalizedString("X050") Then
+                    percentText = ConcentrationBoxes6(row).Text.Replace("%", "")
                     percent = CInt(percentText)
                     report = report & " " & " (" & percentText & "%)"
                 End If
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If KnobSix(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes6(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
                         If percent > 0 Then
-                            Select Case KnobSix(row).Text
+                            Select Case ProductBoxes6(row).Text
                                 Case Utilities.GetLocalizedString("T0036")
                                     strength = PoolSettings.ChlorineDoseTable(percent)
 
@@ -488,12 +488,12 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & KnobTwelve(row).Text
-                If ICAPlusBoxes(row).Visible Then
+                report = report & Utilities.GetLocalizedString("T0878") & PoolSettings.SpaceText & ReadingBoxes6(row).Text
+                If WeightBoxes6(row).Visible Then
                     If isRunning Then
-                        report = report & "   (" & ICAPlusBoxes(row).Text & " g)"
+                        report = report & "   (" & WeightBoxes6(row).Text & " g)"
                     ElseIf isRunning = False Then
-                        report = report & "   (" & ICAPlusBoxes(row).Text & " oz)"
+                        report = report & "   (" & WeightBoxes6(row).Text & " oz)"
                     End If
                 End If
                 report = report & newLine

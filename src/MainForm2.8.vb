@@ -50,27 +50,27 @@ Partial Public Class MainForm2
                 ' A fully blank row is rejected without being counted. A half-filled row is
                 ' rejected and adds one to currentPage. For example, text "3" with no product adds
                 ' 1 and returns False.
-                If Trim(FirstBoxes(rowIndex).Text) = "" Or Trim(KnobOne(rowIndex).Text) = "" Then
-                    If Not (Trim(FirstBoxes(rowIndex).Text) = "" And Trim(KnobOne(rowIndex).Text) = "") Then
+                If Trim(BrandBoxes1(rowIndex).Text) = "" Or Trim(ProductBoxes1(rowIndex).Text) = "" Then
+                    If Not (Trim(BrandBoxes1(rowIndex).Text) = "" And Trim(ProductBoxes1(rowIndex).Text) = "") Then
                         currentPage += 1
                     End If
                     Return False
                 End If
                 ' The value box is hidden whenever a row is shown or built, so it is only checked
                 ' when something else has made it visible.
-                If PHMinusBoxes(rowIndex).Visible Then
+                If WeightBoxes1(rowIndex).Visible Then
                     ' A visible but empty value box counts as one problem.
-                    If Trim(PHMinusBoxes(rowIndex).Text) = "" Then
+                    If Trim(WeightBoxes1(rowIndex).Text) = "" Then
                         currentPage += 1
                         Return False
                     End If
                     Try
                         ' On success the box is rewritten with CStr of the parsed Single, so the
                         ' text takes the current culture's form and trailing zeros are dropped.
-                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(PHMinusBoxes(rowIndex).Text))
-                        PHMinusBoxes(rowIndex).Text = CStr(enteredValue)
+                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(WeightBoxes1(rowIndex).Text))
+                        WeightBoxes1(rowIndex).Text = CStr(enteredValue)
                     Catch ex As Exception
-                        PHMinusBoxes(rowIndex).Text = ""
+                        WeightBoxes1(rowIndex).Text = ""
                         currentPage += 1
                         isValid = False
                         Exit Select
@@ -78,23 +78,23 @@ Partial Public Class MainForm2
                 End If
                 Return True
             Case 2
-                ' Step 2 runs the same checks on LampTwo, KnobTwo and PHPlusBoxes.
-                If Trim(LampTwo(rowIndex).Text) = "" Or Trim(KnobTwo(rowIndex).Text) = "" Then
-                    If Not (Trim(LampTwo(rowIndex).Text) = "" And Trim(KnobTwo(rowIndex).Text) = "") Then
+                ' Step 2 runs the same checks on BrandBoxes2, ProductBoxes2 and WeightBoxes2.
+                If Trim(BrandBoxes2(rowIndex).Text) = "" Or Trim(ProductBoxes2(rowIndex).Text) = "" Then
+                    If Not (Trim(BrandBoxes2(rowIndex).Text) = "" And Trim(ProductBoxes2(rowIndex).Text) = "") Then
                         currentPage += 1
                     End If
                     Return False
                 End If
-                If PHPlusBoxes(rowIndex).Visible Then
-                    If Trim(PHPlusBoxes(rowIndex).Text) = "" Then
+                If WeightBoxes2(rowIndex).Visible Then
+                    If Trim(WeightBoxes2(rowIndex).Text) = "" Then
                         currentPage += 1
                         Return False
                     End If
                     Try
-                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(PHPlusBoxes(rowIndex).Text))
-                        PHPlusBoxes(rowIndex).Text = CStr(enteredValue)
+                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(WeightBoxes2(rowIndex).Text))
+                        WeightBoxes2(rowIndex).Text = CStr(enteredValue)
                     Catch ex As Exception
-                        PHPlusBoxes(rowIndex).Text = ""
+                        WeightBoxes2(rowIndex).Text = ""
                         currentPage += 1
                         isValid = False
                         Exit Select
@@ -102,23 +102,23 @@ Partial Public Class MainForm2
                 End If
                 Return True
             Case 3
-                ' Step 3 runs the same checks on LampThree, KnobThree and Row3Values.
-                If Trim(LampThree(rowIndex).Text) = "" Or Trim(KnobThree(rowIndex).Text) = "" Then
-                    If Not (Trim(LampThree(rowIndex).Text) = "" And Trim(KnobThree(rowIndex).Text) = "") Then
+                ' Step 3 runs the same checks on BrandBoxes3, ProductBoxes3 and WeightBoxes3.
+                If Trim(BrandBoxes3(rowIndex).Text) = "" Or Trim(ProductBoxes3(rowIndex).Text) = "" Then
+                    If Not (Trim(BrandBoxes3(rowIndex).Text) = "" And Trim(ProductBoxes3(rowIndex).Text) = "") Then
                         currentPage += 1
                     End If
                     Return False
                 End If
-                If Row3Values(rowIndex).Visible Then
-                    If Trim(Row3Values(rowIndex).Text) = "" Then
+                If WeightBoxes3(rowIndex).Visible Then
+                    If Trim(WeightBoxes3(rowIndex).Text) = "" Then
                         currentPage += 1
                         Return False
                     End If
                     Try
-                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(Row3Values(rowIndex).Text))
-                        Row3Values(rowIndex).Text = CStr(enteredValue)
+                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(WeightBoxes3(rowIndex).Text))
+                        WeightBoxes3(rowIndex).Text = CStr(enteredValue)
                     Catch ex As Exception
-                        Row3Values(rowIndex).Text = ""
+                        WeightBoxes3(rowIndex).Text = ""
                         currentPage += 1
                         isValid = False
                         Exit Select
@@ -126,23 +126,23 @@ Partial Public Class MainForm2
                 End If
                 Return True
             Case 4
-                ' Step 4 runs the same checks on FourthBoxes, KnobFour and QuaternaryBoxes.
-                If Trim(FourthBoxes(rowIndex).Text) = "" Or Trim(KnobFour(rowIndex).Text) = "" Then
-                    If Not (Trim(FourthBoxes(rowIndex).Text) = "" And Trim(KnobFour(rowIndex).Text) = "") Then
+                ' Step 4 runs the same checks on BrandBoxes4, ProductBoxes4 and WeightBoxes4.
+                If Trim(BrandBoxes4(rowIndex).Text) = "" Or Trim(ProductBoxes4(rowIndex).Text) = "" Then
+                    If Not (Trim(BrandBoxes4(rowIndex).Text) = "" And Trim(ProductBoxes4(rowIndex).Text) = "") Then
                         currentPage += 1
                     End If
                     Return False
                 End If
-                If QuaternaryBoxes(rowIndex).Visible Then
-                    If Trim(QuaternaryBoxes(rowIndex).Text) = "" Then
+                If WeightBoxes4(rowIndex).Visible Then
+                    If Trim(WeightBoxes4(rowIndex).Text) = "" Then
                         currentPage += 1
                         Return False
                     End If
                     Try
-                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(QuaternaryBoxes(rowIndex).Text))
-                        QuaternaryBoxes(rowIndex).Text = CStr(enteredValue)
+                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(WeightBoxes4(rowIndex).Text))
+                        WeightBoxes4(rowIndex).Text = CStr(enteredValue)
                     Catch ex As Exception
-                        QuaternaryBoxes(rowIndex).Text = ""
+                        WeightBoxes4(rowIndex).Text = ""
                         currentPage += 1
                         isValid = False
                         Exit Select
@@ -150,23 +150,23 @@ Partial Public Class MainForm2
                 End If
                 Return True
             Case 5
-                ' Step 5 runs the same checks on LampFive, KnobFive and CHPlusBoxes.
-                If Trim(LampFive(rowIndex).Text) = "" Or Trim(KnobFive(rowIndex).Text) = "" Then
-                    If Not (Trim(LampFive(rowIndex).Text) = "" And Trim(KnobFive(rowIndex).Text) = "") Then
+                ' Step 5 runs the same checks on BrandBoxes5, ProductBoxes5 and WeightBoxes5.
+                If Trim(BrandBoxes5(rowIndex).Text) = "" Or Trim(ProductBoxes5(rowIndex).Text) = "" Then
+                    If Not (Trim(BrandBoxes5(rowIndex).Text) = "" And Trim(ProductBoxes5(rowIndex).Text) = "") Then
                         currentPage += 1
                     End If
                     Return False
                 End If
-                If CHPlusBoxes(rowIndex).Visible Then
-                    If Trim(CHPlusBoxes(rowIndex).Text) = "" Then
+                If WeightBoxes5(rowIndex).Visible Then
+                    If Trim(WeightBoxes5(rowIndex).Text) = "" Then
                         currentPage += 1
                         Return False
                     End If
                     Try
-                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(CHPlusBoxes(rowIndex).Text))
-                        CHPlusBoxes(rowIndex).Text = CStr(enteredValue)
+                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(WeightBoxes5(rowIndex).Text))
+                        WeightBoxes5(rowIndex).Text = CStr(enteredValue)
                     Catch ex As Exception
-                        CHPlusBoxes(rowIndex).Text = ""
+                        WeightBoxes5(rowIndex).Text = ""
                         currentPage += 1
                         isValid = False
                         Exit Select
@@ -174,23 +174,23 @@ Partial Public Class MainForm2
                 End If
                 Return True
             Case 6
-                ' Step 6 runs the same checks on LampSix, KnobSix and ICAPlusBoxes.
-                If Trim(LampSix(rowIndex).Text) = "" Or Trim(KnobSix(rowIndex).Text) = "" Then
-                    If Not (Trim(LampSix(rowIndex).Text) = "" And Trim(KnobSix(rowIndex).Text) = "") Then
+                ' Step 6 runs the same checks on BrandBoxes6, ProductBoxes6 and WeightBoxes6.
+                If Trim(BrandBoxes6(rowIndex).Text) = "" Or Trim(ProductBoxes6(rowIndex).Text) = "" Then
+                    If Not (Trim(BrandBoxes6(rowIndex).Text) = "" And Trim(ProductBoxes6(rowIndex).Text) = "") Then
                         currentPage += 1
                     End If
                     Return False
                 End If
-                If ICAPlusBoxes(rowIndex).Visible Then
-                    If Trim(ICAPlusBoxes(rowIndex).Text) = "" Then
+                If WeightBoxes6(rowIndex).Visible Then
+                    If Trim(WeightBoxes6(rowIndex).Text) = "" Then
                         currentPage += 1
                         Return False
                     End If
                     Try
-                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(ICAPlusBoxes(rowIndex).Text))
-                        ICAPlusBoxes(rowIndex).Text = CStr(enteredValue)
+                        enteredValue = CSng(Utilities.ReplaceConfiguredSeparator(WeightBoxes6(rowIndex).Text))
+                        WeightBoxes6(rowIndex).Text = CStr(enteredValue)
                     Catch ex As Exception
-                        ICAPlusBoxes(rowIndex).Text = ""
+                        WeightBoxes6(rowIndex).Text = ""
                         currentPage += 1
                         isValid = False
                         Exit Select
@@ -204,7 +204,7 @@ Partial Public Class MainForm2
     End Function
 
     ''' <summary>
-    ''' Puts the same localized status text on six ChoiceSeven labels, at indexes 13, 27, 41, 55, 69
+    ''' Puts the same localized status text on six HeaderLabels labels, at indexes 13, 27, 41, 55, 69
     ''' and 83, which is every 14th label from 13.
     ''' </summary>
     Private Sub SetChoiceSevenText(ByVal useFirstText As Boolean)
@@ -217,7 +217,7 @@ Partial Public Class MainForm2
         ' The loop counter is PoolSettings.SelectedColumnIndex itself, so it holds 6 after the
         ' loop for any code that reads it later.
         For PoolSettings.SelectedColumnIndex = 0 To 5
-            ChoiceSeven(13 + PoolSettings.SelectedColumnIndex * 14).Text = statusText
+            HeaderLabels(13 + PoolSettings.SelectedColumnIndex * 14).Text = statusText
         Next
     End Sub
 
@@ -233,45 +233,45 @@ Partial Public Class MainForm2
         If currentCounts(1) <= rowLimits(1) Then
             ' Rows shown on this path keep whatever product list they already hold; the list is
             ' filled only when a row is built below.
-            ChoiceOne(currentCounts(1)).Visible = True
-            FirstBoxes(currentCounts(1)).Visible = True
-            LampSeven(currentCounts(1)).Visible = True
-            KnobOne(currentCounts(1)).Visible = True
-            MeterOne(currentCounts(1)).Visible = True
-            Row1Buttons(currentCounts(1)).Visible = True
-            KnobSeven(currentCounts(1)).Visible = True
-            PHMinusBoxes(currentCounts(1)).Visible = False
-            Row1Helps(currentCounts(1)).Visible = True
-            FirstBoxes(currentCounts(1)).Focus()
+            RowNumberLabels1(currentCounts(1)).Visible = True
+            BrandBoxes1(currentCounts(1)).Visible = True
+            DescriptionBoxes1(currentCounts(1)).Visible = True
+            ProductBoxes1(currentCounts(1)).Visible = True
+            ConcentrationBoxes1(currentCounts(1)).Visible = True
+            ProductPictures1(currentCounts(1)).Visible = True
+            ReadingBoxes1(currentCounts(1)).Visible = True
+            WeightBoxes1(currentCounts(1)).Visible = False
+            HelpPictures1(currentCounts(1)).Visible = True
+            BrandBoxes1(currentCounts(1)).Focus()
             currentCounts(1) += 1
         Else
             ' The last row is focused and pending messages are processed before its Y position is
             ' read, so the new row is placed one rowHeight below where that row ends up.
-            FirstBoxes(rowLimits(1)).Focus()
+            BrandBoxes1(rowLimits(1)).Focus()
             Application.DoEvents()
-            rowTop = FirstBoxes(rowLimits(1)).Location.Y
+            rowTop = BrandBoxes1(rowLimits(1)).Location.Y
             ' All nine controls of the new row share the top rowTop + rowHeight and take their
             ' columns from columnX and columnWidths indexes 1 to 9.
-            ChoiceOne.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
-            FirstBoxes.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
-            LampSeven.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobOne.AddProductBox1(rowTop + rowHeight, columnX(4), columnWidths(4))
-            MeterOne.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
-            Row1Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobSeven.AddReadingBox1(rowTop + rowHeight, columnX(7), columnWidths(7))
-            PHMinusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
-            Row1Helps.AddStepPictureOne(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
+            RowNumberLabels1.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
+            BrandBoxes1.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
+            DescriptionBoxes1.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
+            ProductBoxes1.AddProductBox1(rowTop + rowHeight, columnX(4), columnWidths(4))
+            ConcentrationBoxes1.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
+            ProductPictures1.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
+            ReadingBoxes1.AddReadingBox1(rowTop + rowHeight, columnX(7), columnWidths(7))
+            WeightBoxes1.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
+            HelpPictures1.AddStepPictureOne(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             ' Only products 1 to LastProductIndex of type "pHm" are offered. If
             ' LastProductIndex is below 1, the list stays empty.
             For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHm" Then
                     ' The new combo box is reached at rowLimits(1) + 1, so each Add call above
                     ' must append exactly one control to its collection.
-                    KnobOne(rowLimits(1) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
+                    ProductBoxes1(rowLimits(1) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
-            HintToolTip.SetToolTip(Row1Helps(rowLimits(1) + 1), Utilities.GetLocalizedString("T0879"))
-            FirstBoxes(rowLimits(1) + 1).Focus()
+            HintToolTip.SetToolTip(HelpPictures1(rowLimits(1) + 1), Utilities.GetLocalizedString("T0879"))
+            BrandBoxes1(rowLimits(1) + 1).Focus()
             ' After building, currentCounts = rowLimits + 1, so the next call builds again. For
             ' example, rowLimits 5 becomes 6 and currentCounts becomes 7.
             rowLimits(1) += 1
@@ -280,46 +280,46 @@ Partial Public Class MainForm2
     End Sub
 
     ''' <summary>
-    ''' Same as AddStep1Row for step 2, offering products of type "pHp" and keeping PHPlusBoxes
+    ''' Same as AddStep1Row for step 2, offering products of type "pHp" and keeping WeightBoxes2
     ''' hidden.
     ''' </summary>
     Private Sub AddStep2Row()
         ActivePanel = Step2Panel
         Dim rowTop, productIndex As Integer
         If currentCounts(2) <= rowLimits(2) Then
-            ChoiceTwo(currentCounts(2)).Visible = True
-            LampTwo(currentCounts(2)).Visible = True
-            LampEight(currentCounts(2)).Visible = True
-            KnobTwo(currentCounts(2)).Visible = True
-            MeterTwo(currentCounts(2)).Visible = True
-            Row2Buttons(currentCounts(2)).Visible = True
-            KnobEight(currentCounts(2)).Visible = True
-            PHPlusBoxes(currentCounts(2)).Visible = False
-            Row2Helps(currentCounts(2)).Visible = True
-            LampTwo(currentCounts(2)).Focus()
+            RowNumberLabels2(currentCounts(2)).Visible = True
+            BrandBoxes2(currentCounts(2)).Visible = True
+            DescriptionBoxes2(currentCounts(2)).Visible = True
+            ProductBoxes2(currentCounts(2)).Visible = True
+            ConcentrationBoxes2(currentCounts(2)).Visible = True
+            ProductPictures2(currentCounts(2)).Visible = True
+            ReadingBoxes2(currentCounts(2)).Visible = True
+            WeightBoxes2(currentCounts(2)).Visible = False
+            HelpPictures2(currentCounts(2)).Visible = True
+            BrandBoxes2(currentCounts(2)).Focus()
             currentCounts(2) += 1
         Else
             ' As in step 1, the Y position is read only after focusing and processing pending
             ' messages.
-            LampTwo(rowLimits(2)).Focus()
+            BrandBoxes2(rowLimits(2)).Focus()
             Application.DoEvents()
-            rowTop = LampTwo(rowLimits(2)).Location.Y
-            ChoiceTwo.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
-            LampTwo.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
-            LampEight.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobTwo.AddProductBox2(rowTop + rowHeight, columnX(4), columnWidths(4))
-            MeterTwo.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
-            Row2Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobEight.AddReadingBox2(rowTop + rowHeight, columnX(7), columnWidths(7))
-            PHPlusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
-            Row2Helps.AddStepPictureTwo(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
+            rowTop = BrandBoxes2(rowLimits(2)).Location.Y
+            RowNumberLabels2.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
+            BrandBoxes2.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
+            DescriptionBoxes2.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
+            ProductBoxes2.AddProductBox2(rowTop + rowHeight, columnX(4), columnWidths(4))
+            ConcentrationBoxes2.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
+            ProductPictures2.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
+            ReadingBoxes2.AddReadingBox2(rowTop + rowHeight, columnX(7), columnWidths(7))
+            WeightBoxes2.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
+            HelpPictures2.AddStepPictureTwo(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHp" Then
-                    KnobTwo(rowLimits(2) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
+                    ProductBoxes2(rowLimits(2) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
-            HintToolTip.SetToolTip(Row2Helps(rowLimits(2) + 1), Utilities.GetLocalizedString("T0879"))
-            LampTwo(rowLimits(2) + 1).Focus()
+            HintToolTip.SetToolTip(HelpPictures2(rowLimits(2) + 1), Utilities.GetLocalizedString("T0879"))
+            BrandBoxes2(rowLimits(2) + 1).Focus()
             ' currentCounts(2) ends one past the new limit, so the next call builds another row.
             rowLimits(2) += 1
             currentCounts(2) = rowLimits(2) + 1
@@ -327,46 +327,46 @@ Partial Public Class MainForm2
     End Sub
 
     ''' <summary>
-    ''' Same as AddStep1Row for step 3, offering products of type "TAm" and keeping Row3Values
+    ''' Same as AddStep1Row for step 3, offering products of type "TAm" and keeping WeightBoxes3
     ''' hidden.
     ''' </summary>
     Private Sub AddStep3Row()
         ActivePanel = Step3Panel
         Dim rowTop, productIndex As Integer
         If currentCounts(3) <= rowLimits(3) Then
-            ChoiceThree(currentCounts(3)).Visible = True
-            LampThree(currentCounts(3)).Visible = True
-            LampNine(currentCounts(3)).Visible = True
-            KnobThree(currentCounts(3)).Visible = True
-            MeterThree(currentCounts(3)).Visible = True
-            Row3Buttons(currentCounts(3)).Visible = True
-            KnobNine(currentCounts(3)).Visible = True
-            Row3Values(currentCounts(3)).Visible = False
-            Row3Helps(currentCounts(3)).Visible = True
-            LampThree(currentCounts(3)).Focus()
+            RowNumberLabels3(currentCounts(3)).Visible = True
+            BrandBoxes3(currentCounts(3)).Visible = True
+            DescriptionBoxes3(currentCounts(3)).Visible = True
+            ProductBoxes3(currentCounts(3)).Visible = True
+            ConcentrationBoxes3(currentCounts(3)).Visible = True
+            ProductPictures3(currentCounts(3)).Visible = True
+            ReadingBoxes3(currentCounts(3)).Visible = True
+            WeightBoxes3(currentCounts(3)).Visible = False
+            HelpPictures3(currentCounts(3)).Visible = True
+            BrandBoxes3(currentCounts(3)).Focus()
             currentCounts(3) += 1
         Else
             ' As in step 1, the Y position is read only after focusing and processing pending
             ' messages.
-            LampThree(rowLimits(3)).Focus()
+            BrandBoxes3(rowLimits(3)).Focus()
             Application.DoEvents()
-            rowTop = LampThree(rowLimits(3)).Location.Y
-            ChoiceThree.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
-            LampThree.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
-            LampNine.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobThree.AddProductBox3(rowTop + rowHeight, columnX(4), columnWidths(4))
-            MeterThree.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
-            Row3Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobNine.AddReadingBox3(rowTop + rowHeight, columnX(7), columnWidths(7))
-            Row3Values.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
-            Row3Helps.AddStepPictureThree(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
+            rowTop = BrandBoxes3(rowLimits(3)).Location.Y
+            RowNumberLabels3.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
+            BrandBoxes3.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
+            DescriptionBoxes3.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
+            ProductBoxes3.AddProductBox3(rowTop + rowHeight, columnX(4), columnWidths(4))
+            ConcentrationBoxes3.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
+            ProductPictures3.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
+            ReadingBoxes3.AddReadingBox3(rowTop + rowHeight, columnX(7), columnWidths(7))
+            WeightBoxes3.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
+            HelpPictures3.AddStepPictureThree(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAm" Then
-                    KnobThree(rowLimits(3) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
+                    ProductBoxes3(rowLimits(3) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
-            HintToolTip.SetToolTip(Row3Helps(rowLimits(3) + 1), Utilities.GetLocalizedString("T0879"))
-            LampThree(rowLimits(3) + 1).Focus()
+            HintToolTip.SetToolTip(HelpPictures3(rowLimits(3) + 1), Utilities.GetLocalizedString("T0879"))
+            BrandBoxes3(rowLimits(3) + 1).Focus()
             ' currentCounts(3) ends one past the new limit, so the next call builds another row.
             rowLimits(3) += 1
             currentCounts(3) = rowLimits(3) + 1
@@ -374,46 +374,46 @@ Partial Public Class MainForm2
     End Sub
 
     ''' <summary>
-    ''' Same as AddStep1Row for step 4, offering products of type "TAp" and keeping QuaternaryBoxes
+    ''' Same as AddStep1Row for step 4, offering products of type "TAp" and keeping WeightBoxes4
     ''' hidden.
     ''' </summary>
     Private Sub AddStep4Row()
         ActivePanel = Step4Panel
         Dim rowTop, productIndex As Integer
         If currentCounts(4) <= rowLimits(4) Then
-            ChoiceFour(currentCounts(4)).Visible = True
-            FourthBoxes(currentCounts(4)).Visible = True
-            LampTen(currentCounts(4)).Visible = True
-            KnobFour(currentCounts(4)).Visible = True
-            MeterFour(currentCounts(4)).Visible = True
-            Row4Buttons(currentCounts(4)).Visible = True
-            KnobTen(currentCounts(4)).Visible = True
-            QuaternaryBoxes(currentCounts(4)).Visible = False
-            Row4Helps(currentCounts(4)).Visible = True
-            FourthBoxes(currentCounts(4)).Focus()
+            RowNumberLabels4(currentCounts(4)).Visible = True
+            BrandBoxes4(currentCounts(4)).Visible = True
+            DescriptionBoxes4(currentCounts(4)).Visible = True
+            ProductBoxes4(currentCounts(4)).Visible = True
+            ConcentrationBoxes4(currentCounts(4)).Visible = True
+            ProductPictures4(currentCounts(4)).Visible = True
+            ReadingBoxes4(currentCounts(4)).Visible = True
+            WeightBoxes4(currentCounts(4)).Visible = False
+            HelpPictures4(currentCounts(4)).Visible = True
+            BrandBoxes4(currentCounts(4)).Focus()
             currentCounts(4) += 1
         Else
             ' As in step 1, the Y position is read only after focusing and processing pending
             ' messages.
-            FourthBoxes(rowLimits(4)).Focus()
+            BrandBoxes4(rowLimits(4)).Focus()
             Application.DoEvents()
-            rowTop = FourthBoxes(rowLimits(4)).Location.Y
-            ChoiceFour.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
-            FourthBoxes.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
-            LampTen.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobFour.AddProductBox4(rowTop + rowHeight, columnX(4), columnWidths(4))
-            MeterFour.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
-            Row4Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobTen.AddReadingBox4(rowTop + rowHeight, columnX(7), columnWidths(7))
-            QuaternaryBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
-            Row4Helps.AddStepPictureFour(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
+            rowTop = BrandBoxes4(rowLimits(4)).Location.Y
+            RowNumberLabels4.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
+            BrandBoxes4.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
+            DescriptionBoxes4.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
+            ProductBoxes4.AddProductBox4(rowTop + rowHeight, columnX(4), columnWidths(4))
+            ConcentrationBoxes4.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
+            ProductPictures4.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
+            ReadingBoxes4.AddReadingBox4(rowTop + rowHeight, columnX(7), columnWidths(7))
+            WeightBoxes4.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
+            HelpPictures4.AddStepPictureFour(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAp" Then
-                    KnobFour(rowLimits(4) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
+                    ProductBoxes4(rowLimits(4) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
-            HintToolTip.SetToolTip(Row4Helps(rowLimits(4) + 1), Utilities.GetLocalizedString("T0879"))
-            FourthBoxes(rowLimits(4) + 1).Focus()
+            HintToolTip.SetToolTip(HelpPictures4(rowLimits(4) + 1), Utilities.GetLocalizedString("T0879"))
+            BrandBoxes4(rowLimits(4) + 1).Focus()
             ' currentCounts(4) ends one past the new limit, so the next call builds another row.
             rowLimits(4) += 1
             currentCounts(4) = rowLimits(4) + 1
@@ -421,46 +421,46 @@ Partial Public Class MainForm2
     End Sub
 
     ''' <summary>
-    ''' Same as AddStep1Row for step 5, offering products of type "CHp" and keeping CHPlusBoxes
+    ''' Same as AddStep1Row for step 5, offering products of type "CHp" and keeping WeightBoxes5
     ''' hidden.
     ''' </summary>
     Private Sub AddStep5Row()
         ActivePanel = Step5Panel
         Dim rowTop, productIndex As Integer
         If currentCounts(5) <= rowLimits(5) Then
-            ChoiceFive(currentCounts(5)).Visible = True
-            LampFive(currentCounts(5)).Visible = True
-            LampEleven(currentCounts(5)).Visible = True
-            KnobFive(currentCounts(5)).Visible = True
-            MeterFive(currentCounts(5)).Visible = True
-            Row5Buttons(currentCounts(5)).Visible = True
-            KnobEleven(currentCounts(5)).Visible = True
-            CHPlusBoxes(currentCounts(5)).Visible = False
-            Row5Helps(currentCounts(5)).Visible = True
-            LampFive(currentCounts(5)).Focus()
+            RowNumberLabels5(currentCounts(5)).Visible = True
+            BrandBoxes5(currentCounts(5)).Visible = True
+            DescriptionBoxes5(currentCounts(5)).Visible = True
+            ProductBoxes5(currentCounts(5)).Visible = True
+            ConcentrationBoxes5(currentCounts(5)).Visible = True
+            ProductPictures5(currentCounts(5)).Visible = True
+            ReadingBoxes5(currentCounts(5)).Visible = True
+            WeightBoxes5(currentCounts(5)).Visible = False
+            HelpPictures5(currentCounts(5)).Visible = True
+            BrandBoxes5(currentCounts(5)).Focus()
             currentCounts(5) += 1
         Else
             ' As in step 1, the Y position is read only after focusing and processing pending
             ' messages.
-            LampFive(rowLimits(5)).Focus()
+            BrandBoxes5(rowLimits(5)).Focus()
             Application.DoEvents()
-            rowTop = LampFive(rowLimits(5)).Location.Y
-            ChoiceFive.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
-            LampFive.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
-            LampEleven.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
-            KnobFive.AddProductBox5(rowTop + rowHeight, columnX(4), columnWidths(4))
-            MeterFive.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
-            Row5Buttons.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
-            KnobEleven.AddReadingBox5(rowTop + rowHeight, columnX(7), columnWidths(7))
-            CHPlusBoxes.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
-            Row5Helps.AddStepPictureFive(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
+            rowTop = BrandBoxes5(rowLimits(5)).Location.Y
+            RowNumberLabels5.AddLabel(rowTop + rowHeight, columnX(1), columnWidths(1), ControlHeight)
+            BrandBoxes5.AddTextBox(rowTop + rowHeight, columnX(2), columnWidths(2))
+            DescriptionBoxes5.AddTextEntry(rowTop + rowHeight, columnX(3), columnWidths(3))
+            ProductBoxes5.AddProductBox5(rowTop + rowHeight, columnX(4), columnWidths(4))
+            ConcentrationBoxes5.AddDomainUpDown(rowTop + rowHeight, columnX(5), columnWidths(5))
+            ProductPictures5.AddPictureBox(rowTop + rowHeight, columnX(6), columnWidths(6), ControlHeight)
+            ReadingBoxes5.AddReadingBox5(rowTop + rowHeight, columnX(7), columnWidths(7))
+            WeightBoxes5.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
+            HelpPictures5.AddStepPictureFive(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.ChemicalProducts(productIndex).Barcode = "CHp" Then
-                    KnobFive(rowLimits(5) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
+                    ProductBoxes5(rowLimits(5) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
-            HintToolTip.SetToolTip(Row5Helps(rowLimits(5) + 1), Utilities.GetLocalizedString("T0879"))
-            LampFive(rowLimits(5) + 1).Focus()
+            HintToolTip.SetToolTip(HelpPictures5(rowLimits(5) + 1), Utilities.GetLocalizedString("T0879"))
+            BrandBoxes5(rowLimits(5) + 1).Focus()
             ' currentCounts(5) ends one past the new limit, so the next call builds another row.
             rowLimits(5) += 1
             currentCounts(5) = rowLimits(5) + 1

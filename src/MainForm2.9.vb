@@ -12,51 +12,51 @@ Partial Class MainForm2
         ' first, and a new row is built only once all existing rows are visible.
         If currentCounts(6) <= rowLimits(6) Then
 
-            ChoiceSix(currentCounts(6)).Visible = True
-            LampSix(currentCounts(6)).Visible = True
-            LampTwelve(currentCounts(6)).Visible = True
-            KnobSix(currentCounts(6)).Visible = True
-            MeterSix(currentCounts(6)).Visible = True
-            Section6Flag(currentCounts(6)).Visible = True
-            KnobTwelve(currentCounts(6)).Visible = True
-            ' This row's ICAPlusBoxes entry stays hidden even though the rest of the row is shown.
-            ICAPlusBoxes(currentCounts(6)).Visible = False
-            Section6Marker(currentCounts(6)).Visible = True
-            LampSix(currentCounts(6)).Focus()
+            RowNumberLabels6(currentCounts(6)).Visible = True
+            BrandBoxes6(currentCounts(6)).Visible = True
+            DescriptionBoxes6(currentCounts(6)).Visible = True
+            ProductBoxes6(currentCounts(6)).Visible = True
+            ConcentrationBoxes6(currentCounts(6)).Visible = True
+            ProductPictures6(currentCounts(6)).Visible = True
+            ReadingBoxes6(currentCounts(6)).Visible = True
+            ' This row's WeightBoxes6 entry stays hidden even though the rest of the row is shown.
+            WeightBoxes6(currentCounts(6)).Visible = False
+            HelpPictures6(currentCounts(6)).Visible = True
+            BrandBoxes6(currentCounts(6)).Focus()
             ' Points at the next row to reveal. Once it passes rowLimits(6), later calls build a
             ' new row instead.
             currentCounts(6) += 1
         Else
 
-            LampSix(rowLimits(6)).Focus()
+            BrandBoxes6(rowLimits(6)).Focus()
 
             ' Handles the messages queued by the Focus call before the last row's position is
             ' read.
             System.Windows.Forms.Application.DoEvents()
 
-            Upper = LampSix(rowLimits(6)).Location.Y
-            Left = LampSix(rowLimits(6)).Location.X
+            Upper = BrandBoxes6(rowLimits(6)).Location.Y
+            Left = BrandBoxes6(rowLimits(6)).Location.X
 
             ' Each new control sits one rowHeight below the current last row.
-            ChoiceSix.AddLabel(Upper + rowHeight, columnX(1), columnWidths(1), Me.ControlHeight)
-            LampSix.AddTextBox(Upper + rowHeight, columnX(2), columnWidths(2))
-            LampTwelve.AddTextEntry(Upper + rowHeight, columnX(3), columnWidths(3))
-            KnobSix.AddProductBox6(Upper + rowHeight, columnX(4), columnWidths(4))
-            MeterSix.AddDomainUpDown(Upper + rowHeight, columnX(5), columnWidths(5))
-            Section6Flag.AddPictureBox(Upper + rowHeight, columnX(6), columnWidths(6), Me.ControlHeight)
-            KnobTwelve.AddReadingBox6(Upper + rowHeight, columnX(7), columnWidths(7))
-            ICAPlusBoxes.AddHiddenTextBox(Upper + rowHeight, columnX(8), columnWidths(8))
-            Section6Marker.AddStepPictureSix(Upper + rowHeight, columnX(9), columnWidths(9), Me.ControlHeight)
+            RowNumberLabels6.AddLabel(Upper + rowHeight, columnX(1), columnWidths(1), Me.ControlHeight)
+            BrandBoxes6.AddTextBox(Upper + rowHeight, columnX(2), columnWidths(2))
+            DescriptionBoxes6.AddTextEntry(Upper + rowHeight, columnX(3), columnWidths(3))
+            ProductBoxes6.AddProductBox6(Upper + rowHeight, columnX(4), columnWidths(4))
+            ConcentrationBoxes6.AddDomainUpDown(Upper + rowHeight, columnX(5), columnWidths(5))
+            ProductPictures6.AddPictureBox(Upper + rowHeight, columnX(6), columnWidths(6), Me.ControlHeight)
+            ReadingBoxes6.AddReadingBox6(Upper + rowHeight, columnX(7), columnWidths(7))
+            WeightBoxes6.AddHiddenTextBox(Upper + rowHeight, columnX(8), columnWidths(8))
+            HelpPictures6.AddStepPictureSix(Upper + rowHeight, columnX(9), columnWidths(9), Me.ControlHeight)
 
             ' Only products of type "ICA" go into the new row's list, scanning indexes 1 through
             ' LastProductIndex.
             For X = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(X).Barcode = "ICA" Then KnobSix(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).Code)
+                If PoolSettings.ChemicalProducts(X).Barcode = "ICA" Then ProductBoxes6(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).Code)
             Next
 
-            Me.HintToolTip.SetToolTip(Me.Section6Marker(rowLimits(6) + 1), Utilities.GetLocalizedString("T0879"))
+            Me.HintToolTip.SetToolTip(Me.HelpPictures6(rowLimits(6) + 1), Utilities.GetLocalizedString("T0879"))
 
-            LampSix(rowLimits(6) + 1).Focus()
+            BrandBoxes6(rowLimits(6) + 1).Focus()
 
             rowLimits(6) += 1
             ' The new row becomes the last index. For example, rowLimits 5 becomes 6 and

@@ -32,68 +32,68 @@ Partial Public Class MainForm2
     ''' These are public fields with no property around them, so any caller can replace a whole
     ''' collection, not just its items.
     ''' </summary>
-    Public ChoiceOne As LabelCollection
-    Public ChoiceTwo As LabelCollection
-    Public ChoiceThree As LabelCollection
-    Public ChoiceFour As LabelCollection
-    Public ChoiceFive As LabelCollection
-    Public ChoiceSix As LabelCollection
-    Public ChoiceSeven As LabelCollection
+    Public RowNumberLabels1 As LabelCollection
+    Public RowNumberLabels2 As LabelCollection
+    Public RowNumberLabels3 As LabelCollection
+    Public RowNumberLabels4 As LabelCollection
+    Public RowNumberLabels5 As LabelCollection
+    Public RowNumberLabels6 As LabelCollection
+    Public HeaderLabels As LabelCollection
 
-    Public FirstBoxes As TextBoxCollection
-    Public LampTwo As TextBoxCollection
-    Public LampThree As TextBoxCollection
-    Public FourthBoxes As TextBoxCollection
-    Public LampFive As TextBoxCollection
-    Public LampSix As TextBoxCollection
-    Public LampSeven As TextBoxCollection
-    Public LampEight As TextBoxCollection
-    Public LampNine As TextBoxCollection
-    Public LampTen As TextBoxCollection
-    Public LampEleven As TextBoxCollection
-    Public LampTwelve As TextBoxCollection
+    Public BrandBoxes1 As TextBoxCollection
+    Public BrandBoxes2 As TextBoxCollection
+    Public BrandBoxes3 As TextBoxCollection
+    Public BrandBoxes4 As TextBoxCollection
+    Public BrandBoxes5 As TextBoxCollection
+    Public BrandBoxes6 As TextBoxCollection
+    Public DescriptionBoxes1 As TextBoxCollection
+    Public DescriptionBoxes2 As TextBoxCollection
+    Public DescriptionBoxes3 As TextBoxCollection
+    Public DescriptionBoxes4 As TextBoxCollection
+    Public DescriptionBoxes5 As TextBoxCollection
+    Public DescriptionBoxes6 As TextBoxCollection
 
-    Public KnobOne As ComboBoxList
-    Public KnobTwo As ComboBoxList
-    Public KnobThree As ComboBoxList
-    Public KnobFour As ComboBoxList
-    Public KnobFive As ComboBoxList
-    Public KnobSix As ComboBoxList
+    Public ProductBoxes1 As ComboBoxList
+    Public ProductBoxes2 As ComboBoxList
+    Public ProductBoxes3 As ComboBoxList
+    Public ProductBoxes4 As ComboBoxList
+    Public ProductBoxes5 As ComboBoxList
+    Public ProductBoxes6 As ComboBoxList
 
-    Public Row1Buttons As PictureBoxCollection
-    Public Row2Buttons As PictureBoxCollection
-    Public Row3Buttons As PictureBoxCollection
-    Public Row4Buttons As PictureBoxCollection
-    Public Row5Buttons As PictureBoxCollection
-    Public Section6Flag As PictureBoxCollection
+    Public ProductPictures1 As PictureBoxCollection
+    Public ProductPictures2 As PictureBoxCollection
+    Public ProductPictures3 As PictureBoxCollection
+    Public ProductPictures4 As PictureBoxCollection
+    Public ProductPictures5 As PictureBoxCollection
+    Public ProductPictures6 As PictureBoxCollection
 
-    Public MeterOne As DomainUpDownCollection
-    Public MeterTwo As DomainUpDownCollection
-    Public MeterThree As DomainUpDownCollection
-    Public MeterFour As DomainUpDownCollection
-    Public MeterFive As DomainUpDownCollection
-    Public MeterSix As DomainUpDownCollection
+    Public ConcentrationBoxes1 As DomainUpDownCollection
+    Public ConcentrationBoxes2 As DomainUpDownCollection
+    Public ConcentrationBoxes3 As DomainUpDownCollection
+    Public ConcentrationBoxes4 As DomainUpDownCollection
+    Public ConcentrationBoxes5 As DomainUpDownCollection
+    Public ConcentrationBoxes6 As DomainUpDownCollection
 
-    Public KnobSeven As ComboBoxList
-    Public KnobEight As ComboBoxList
-    Public KnobNine As ComboBoxList
-    Public KnobTen As ComboBoxList
-    Public KnobEleven As ComboBoxList
-    Public KnobTwelve As ComboBoxList
+    Public ReadingBoxes1 As ComboBoxList
+    Public ReadingBoxes2 As ComboBoxList
+    Public ReadingBoxes3 As ComboBoxList
+    Public ReadingBoxes4 As ComboBoxList
+    Public ReadingBoxes5 As ComboBoxList
+    Public ReadingBoxes6 As ComboBoxList
 
-    Public PHMinusBoxes As TextBoxCollection
-    Public PHPlusBoxes As TextBoxCollection
-    Public Row3Values As TextBoxCollection
-    Public QuaternaryBoxes As TextBoxCollection
-    Public CHPlusBoxes As TextBoxCollection
-    Public ICAPlusBoxes As TextBoxCollection
+    Public WeightBoxes1 As TextBoxCollection
+    Public WeightBoxes2 As TextBoxCollection
+    Public WeightBoxes3 As TextBoxCollection
+    Public WeightBoxes4 As TextBoxCollection
+    Public WeightBoxes5 As TextBoxCollection
+    Public WeightBoxes6 As TextBoxCollection
 
-    Public Row1Helps As PictureBoxCollection
-    Public Row2Helps As PictureBoxCollection
-    Public Row3Helps As PictureBoxCollection
-    Public Row4Helps As PictureBoxCollection
-    Public Row5Helps As PictureBoxCollection
-    Public Section6Marker As PictureBoxCollection
+    Public HelpPictures1 As PictureBoxCollection
+    Public HelpPictures2 As PictureBoxCollection
+    Public HelpPictures3 As PictureBoxCollection
+    Public HelpPictures4 As PictureBoxCollection
+    Public HelpPictures5 As PictureBoxCollection
+    Public HelpPictures6 As PictureBoxCollection
 
     Public ControlHeight As Integer
     Private columnIndex As Integer

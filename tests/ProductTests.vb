@@ -32,10 +32,10 @@ Public Class ProductTests
     ''' <summary>Fills the first row of section 1 with a solid pH reducer sold by the unit weight.</summary>
     Private Shared Function FillSolidRow(editor As MainForm2, brand As String) As PoolSettings.ProductRecord
         Dim solid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Barcode = "pHm" AndAlso p.InStock)
-        editor.FirstBoxes(0).Text = brand
-        editor.KnobOne(0).Text = solid.Code
-        editor.KnobSeven(0).SelectedIndex = 4
-        editor.PHMinusBoxes(0).Text = "200"
+        editor.BrandBoxes1(0).Text = brand
+        editor.ProductBoxes1(0).Text = solid.Code
+        editor.ReadingBoxes1(0).SelectedIndex = 4
+        editor.WeightBoxes1(0).Text = "200"
         Return solid
     End Function
 
@@ -46,28 +46,28 @@ Public Class ProductTests
 
         ' Six sections, one empty row each. A liquid acid offers its concentrations; a solid offers its units and
         ' its picture, and from the fifth unit on (tablets and the like) asks for the unit weight.
-        For Each brands As TextBoxCollection In {editor.FirstBoxes, editor.LampTwo, editor.LampThree, editor.FourthBoxes, editor.LampFive, editor.LampSix}
+        For Each brands As TextBoxCollection In {editor.BrandBoxes1, editor.BrandBoxes2, editor.BrandBoxes3, editor.BrandBoxes4, editor.BrandBoxes5, editor.BrandBoxes6}
             Assert.Equal(1, brands.Count)
         Next
         Dim acid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Barcode = "pHm" AndAlso p.MaxOrder > 0)
-        editor.KnobOne(0).Text = acid.Code
-        Assert.Equal(acid.MinOrder & "%", editor.MeterOne(0).Text)
+        editor.ProductBoxes1(0).Text = acid.Code
+        Assert.Equal(acid.MinOrder & "%", editor.ConcentrationBoxes1(0).Text)
         Dim solid As PoolSettings.ProductRecord = FillSolidRow(editor, "Brand A")
-        Assert.Same(PoolSettings.ImageCache(solid.Quantity), editor.Row1Buttons(0).Image)
-        Assert.Equal(PoolSettings.LastReadingLabelIndex - 1, editor.KnobSeven(0).Items.Count)
-        Assert.True(editor.PHMinusBoxes(0).Visible)
+        Assert.Same(PoolSettings.ImageCache(solid.Quantity), editor.ProductPictures1(0).Image)
+        Assert.Equal(PoolSettings.LastReadingLabelIndex - 1, editor.ReadingBoxes1(0).Items.Count)
+        Assert.True(editor.WeightBoxes1(0).Visible)
 
         ' The help icon shows the row's dose report: base dose x section factor.
-        editor.Row1Helps.OnPictureOneClicked(editor.Row1Helps(0), EventArgs.Empty)
+        editor.HelpPictures1.OnPictureOneClicked(editor.HelpPictures1(0), EventArgs.Empty)
         Assert.True(editor.RowPanel7.Visible)
         Assert.Contains(Format(PoolSettings.FlowCurveSettings.FlowAt0 * solid.Markup, "0.00") & " g", editor.Label5.Text & editor.InputTextBox.Text & editor.OutputTextBox.Text)
 
         ' A complete last row lets the section grow by one row; removing hides it again.
         editor.ToolButton2.PerformClick()
-        Assert.Equal(2, editor.FirstBoxes.Count)
-        Assert.True(editor.FirstBoxes(1).Visible)
+        Assert.Equal(2, editor.BrandBoxes1.Count)
+        Assert.True(editor.BrandBoxes1(1).Visible)
         editor.ToolButton3.PerformClick()
-        Assert.False(editor.FirstBoxes(1).Visible)
+        Assert.False(editor.BrandBoxes1(1).Visible)
     End Sub
 
     <Fact>
@@ -87,9 +87,9 @@ Public Class ProductTests
         TestHost.Restart()
         editor = OpenEditor()
         Assert.Equal(1L, PoolSettings.CurrentCounters.PhReducerCount)
-        Assert.Equal("Brand A", editor.FirstBoxes(0).Text)
-        Assert.Equal(solid.Code, editor.KnobOne(0).Text)
-        Assert.Equal("200", editor.PHMinusBoxes(0).Text)
+        Assert.Equal("Brand A", editor.BrandBoxes1(0).Text)
+        Assert.Equal(solid.Code, editor.ProductBoxes1(0).Text)
+        Assert.Equal("200", editor.WeightBoxes1(0).Text)
     End Sub
 
     <Fact>
@@ -99,24 +99,24 @@ Public Class ProductTests
 
         ' A brand without a chemical: no row is added (M217 in section 1, M154 elsewhere), and saving warns
         ' (M150) and, answered No, writes nothing.
-        editor.FirstBoxes(0).Text = "Brand A"
-        editor.LampTwo(0).Text = "Brand B"
+        editor.BrandBoxes1(0).Text = "Brand A"
+        editor.BrandBoxes2(0).Text = "Brand B"
         Dim texts As List(Of String) = TestHost.Answering({DialogResult.OK, DialogResult.OK, DialogResult.No},
             Sub()
                 editor.ToolButton2.PerformClick()
                 editor.ToolButton4.PerformClick()
                 editor.ToolButton1.PerformClick()
             End Sub)
-        Assert.Equal(1, editor.FirstBoxes.Count)
-        Assert.Equal(1, editor.LampTwo.Count)
+        Assert.Equal(1, editor.BrandBoxes1.Count)
+        Assert.Equal(1, editor.BrandBoxes2.Count)
         Assert.Equal({"M217", "M154", "M150" & vbNewLine & vbNewLine & "M151"}, texts.ToArray())
         Assert.Equal(0L, PoolSettings.CurrentCounters.PhReducerCount)
 
         ' The same brand twice in a section is refused before anything is saved (M142).
         FillSolidRow(editor, "Brand A")
         editor.ToolButton2.PerformClick()
-        editor.FirstBoxes(1).Text = "Brand A"
-        editor.KnobOne(1).Text = editor.KnobOne(0).Text
+        editor.BrandBoxes1(1).Text = "Brand A"
+        editor.ProductBoxes1(1).Text = editor.ProductBoxes1(0).Text
         texts = TestHost.Answering({}, Sub() editor.ToolButton1.PerformClick())
         Assert.Equal({"M142" & vbCrLf & "M143"}, texts.ToArray())
         Assert.Equal(0L, PoolSettings.CurrentCounters.PhReducerCount)
@@ -130,9 +130,9 @@ Public Class ProductTests
 
         ' 200 g in ounces and back (grams per ounce from the MDI's unit record).
         editor.SecondOption.Checked = True
-        Assert.Equal(Math.Round(200 / PoolSettings.CurrentAlkalinity.Target, 6), CDbl(editor.PHMinusBoxes(0).Text), 4)
+        Assert.Equal(Math.Round(200 / PoolSettings.CurrentAlkalinity.Target, 6), CDbl(editor.WeightBoxes1(0).Text), 4)
         editor.FirstOption.Checked = True
-        Assert.Equal(200.0, CDbl(editor.PHMinusBoxes(0).Text), 2)
+        Assert.Equal(200.0, CDbl(editor.WeightBoxes1(0).Text), 2)
     End Sub
 
     <Fact>

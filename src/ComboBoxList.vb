@@ -300,13 +300,13 @@ Public Class ComboBoxList
 
         ' A zero at either end means the product has no concentration range; both must be non-zero
         ' to fill the list.
-        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
             App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Enabled = True
 
             ' The loop counter is PoolSettings.SelectedRowIndex itself, so after the loop it holds
             ' MinConcentration - 1 and its earlier value is gone. Items run from the maximum down:
             ' Max 12 and Min 10 give "12%", "11%", "10%".
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
                 App.Forms.MainForm2.ConcentrationBoxes1(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
@@ -323,31 +323,31 @@ Public Class ComboBoxList
 
         ' The picture is replaced on every accepted change, even when the same product is picked
         ' again.
-        App.Forms.MainForm2.ProductPictures1(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures1(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
         ' Without clearing, the reading labels of each newly chosen product would pile up behind
         ' the old ones.
         App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Clear()
 
         ' A non-measurable product offers only ReadingLabels(1); a measurable one offers labels 2
         ' through LastReadingLabelIndex.
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             ' Items are filled before an index is picked. If this reading box was made by
             ' AddReadingBox1, its TextChanged handler therefore sees the new item count and sets
             ' WeightBoxes1 to match.
             App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             ' Label v sits at index v - 2, so a DefaultReading of 2 selects the first entry and 5
             ' selects the fourth. DefaultReading must not exceed LastReadingLabelIndex, or setting SelectedIndex
             ' throws; a value of 1 leaves nothing selected.
-            App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+            App.Forms.MainForm2.ReadingBoxes1(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
         End If
 
         ' Set on every accepted product change, including changes made from code, not only by the
@@ -373,10 +373,10 @@ Public Class ComboBoxList
         App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
             App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
                 App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
@@ -386,21 +386,21 @@ Public Class ComboBoxList
             App.Forms.MainForm2.ConcentrationBoxes2(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.ProductPictures2(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures2(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
         App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
+            App.Forms.MainForm2.ReadingBoxes2(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -424,10 +424,10 @@ Public Class ComboBoxList
         App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
             App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
                 App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
@@ -437,21 +437,21 @@ Public Class ComboBoxList
             App.Forms.MainForm2.ConcentrationBoxes3(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.ProductPictures3(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures3(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
         App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
+            App.Forms.MainForm2.ReadingBoxes3(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -475,10 +475,10 @@ Public Class ComboBoxList
         App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
             App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
                 App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
@@ -488,21 +488,21 @@ Public Class ComboBoxList
             App.Forms.MainForm2.ConcentrationBoxes4(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.ProductPictures4(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures4(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
         App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
+            App.Forms.MainForm2.ReadingBoxes4(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -526,10 +526,10 @@ Public Class ComboBoxList
         App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
             App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
                 App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
@@ -539,21 +539,21 @@ Public Class ComboBoxList
             App.Forms.MainForm2.ConcentrationBoxes5(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.ProductPictures5(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures5(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
         App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
+            App.Forms.MainForm2.ReadingBoxes5(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True
@@ -577,10 +577,10 @@ Public Class ComboBoxList
         App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Items.Clear()
         App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Text = ""
 
-        If PoolSettings.ChemicalProducts(w).MinOrder <> 0 And PoolSettings.ChemicalProducts(w).MaxOrder <> 0 Then
+        If PoolSettings.ChemicalProducts(w).MinConcentration <> 0 And PoolSettings.ChemicalProducts(w).MaxConcentration <> 0 Then
             App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Enabled = True
 
-            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxOrder To PoolSettings.ChemicalProducts(w).MinOrder Step -1
+            For PoolSettings.SelectedRowIndex = PoolSettings.ChemicalProducts(w).MaxConcentration To PoolSettings.ChemicalProducts(w).MinConcentration Step -1
                 App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Items.Add(PoolSettings.SelectedRowIndex & "%")
             Next
 
@@ -590,21 +590,21 @@ Public Class ComboBoxList
             App.Forms.MainForm2.ConcentrationBoxes6(ChannelBoxInt).Enabled = False
         End If
 
-        App.Forms.MainForm2.ProductPictures6(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).Quantity)
+        App.Forms.MainForm2.ProductPictures6(ChannelBoxInt).Image = PoolSettings.ImageCache(PoolSettings.ChemicalProducts(w).ImageIndex)
         App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Clear()
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(1))
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
             For v = 2 To PoolSettings.LastReadingLabelIndex
                 App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).Items.Add(PoolSettings.ReadingLabels(v))
             Next
         End If
 
-        If PoolSettings.ChemicalProducts(w).InStock = False Then
+        If PoolSettings.ChemicalProducts(w).IsSolid = False Then
             App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).SelectedIndex = 0
-        ElseIf PoolSettings.ChemicalProducts(w).InStock = True Then
-            App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).Stock - 2
+        ElseIf PoolSettings.ChemicalProducts(w).IsSolid = True Then
+            App.Forms.MainForm2.ReadingBoxes6(ChannelBoxInt).SelectedIndex = PoolSettings.ChemicalProducts(w).DefaultReading - 2
         End If
 
         App.Forms.MainForm2.HasChanges = True

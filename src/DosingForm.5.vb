@@ -149,7 +149,7 @@ Partial Public Class DosingForm
                 dose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * demand)
                 ' The acid dose is turned back into an alkalinity drop. newAlkalinity is an
                 ' Integer, so the result is rounded.
-                alkalinityDrop = dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volumeFactor
+                alkalinityDrop = dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volumeFactor
                 newAlkalinity = alkalinity - alkalinityDrop
                 result = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, calcium, newAlkalinity, cyanuric, PoolSettings.PoolShape.Corners)
             Loop While result > 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)
@@ -196,7 +196,7 @@ Partial Public Class DosingForm
                 ' Base products whose ChemName matches ChemicalProducts(1) or (2) leave alkalinity
                 ' unchanged.
                 If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
+                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                 Else : alkalinityRise = 0
                 End If
                 newAlkalinity = alkalinity + alkalinityRise
@@ -315,7 +315,7 @@ Partial Public Class DosingForm
                 demand = segment / PoolSettings.TargetAlkalinity
                 dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                 If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
+                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                     ' For products matching ChemicalProducts(1) or (2), newAlkalinity keeps its
                     ' last value, which is the starting pool alkalinity if nothing has changed it.
                     newAlkalinity = baseAlkalinity + alkalinityRise
@@ -367,7 +367,7 @@ Partial Public Class DosingForm
                     Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
                     dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                     If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                        Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
+                        Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                         newAlkalinity = baseAlkalinity + alkalinityRise
                     End If
                     phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
@@ -400,7 +400,7 @@ Partial Public Class DosingForm
                         Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
                         dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                         If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                            Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / volumeFactor
+                            Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                             newAlkalinity = baseAlkalinity + alkalinityRise
                         End If
                         phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)

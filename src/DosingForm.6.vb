@@ -31,7 +31,7 @@ Partial Public Class DosingForm
                 dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                 ' Converts the rounded product dose back into the alkalinity it removes across the
                 ' pool volume. CInt then rounds this to a whole ppm.
-                alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                 newAlkalinity = CInt(alkalinity - alkalinityDrop)
                 saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' A step is recorded only when saturation has come down to the target, or when the
@@ -68,7 +68,7 @@ Partial Public Class DosingForm
                     segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                     ppm = CDec(segment / PoolSettings.TargetChlorine)
                     dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
                     saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Every step at or below MaxPh is recorded. Once pH is under MaxPh, each
@@ -104,7 +104,7 @@ Partial Public Class DosingForm
                     segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                     ppm = CDec(segment / PoolSettings.TargetChlorine)
                     dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
                     saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     If newPh <= PoolSettings.Limits.MinPh Or saturation <= 0 Or dose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
@@ -166,7 +166,7 @@ Partial Public Class DosingForm
             newAlkalinity = newAlkalinity + 1
             amount = newAlkalinity - alkalinity
             bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
-            phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+            phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
             phChange = CDec(LimitDose("TAp", phChange, currentPh))
             newPh = currentPh + phChange
             saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
@@ -217,7 +217,7 @@ Partial Public Class DosingForm
                     End If
                     amount = newAlkalinity - alkalinity
                     bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
-                    phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+                    phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
                     phChange = CDec(LimitDose("TAp", phChange, currentPh))
                     newPh = currentPh + phChange
                     testAlkalinity = newAlkalinity
@@ -236,7 +236,7 @@ Partial Public Class DosingForm
                         amount = CalculateSegmentAmount(factor, CDec(stepPh), testPh, stepAlkalinity)
                         ppm = CDec(amount / PoolSettings.TargetChlorine)
                         acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                        alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                        alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                         testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
                         testSaturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         ' This inner loop tries acid on top of the candidate buffer dose, lowering
@@ -356,7 +356,7 @@ Partial Public Class DosingForm
                 End If
                 amount = newAlkalinity - alkalinity
                 bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
-                phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+                phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
                 phChange = CDec(LimitDose("TAp", phChange, currentPh))
                 newPh = currentPh + phChange
                 testAlkalinity = newAlkalinity
@@ -373,7 +373,7 @@ Partial Public Class DosingForm
                     amount = CalculateSegmentAmount(factor, CDec(stepPh), testPh, stepAlkalinity)
                     ppm = CDec(amount / PoolSettings.TargetChlorine)
                     acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                    alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
                     testSaturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Unlike PlanBufferThenAcid, a step here is accepted only when saturation
@@ -444,7 +444,7 @@ Partial Public Class DosingForm
         Dim phChange As Decimal
         Dim portion, portionCount, remainder, reportedDose, totalDose, i As Integer
         totalDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * increase)
-        phChange = CDec(CSng(FindTargetLevelBetween(CDec(totalDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(PoolSettings.PoolShape.Length), factor, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape + increase)) - PoolSettings.PoolShape.Length)
+        phChange = CDec(CSng(FindTargetLevelBetween(CDec(totalDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(PoolSettings.PoolShape.Length), factor, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape + increase)) - PoolSettings.PoolShape.Length)
         phChange = CDec(LimitDose("TAp", phChange, PoolSettings.PoolShape.Length))
         ' The predicted pH and alkalinity are written to BackupGeometry; this method does not
         ' write PoolShape.

@@ -80,7 +80,7 @@ Partial Public Class DosingForm
             acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
             ' Converts the acid dose into the alkalinity it removes per unit volume. newLevel is
             ' an Integer, so level minus drop is rounded to a whole unit.
-            drop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
+            drop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
             newLevel = level - drop
             balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             ' A step is recorded once the balance index reaches zero or the dose reaches the cap
@@ -199,7 +199,7 @@ Partial Public Class DosingForm
                     dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount
                     ' The pH change is predicted from startLevel, so amount and dose cover
                     ' everything since the last recorded step, not a single unit.
-                    phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio), currentPh, reference, startLevel, level) - currentPh)
+                    phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio), currentPh, reference, startLevel, level) - currentPh)
                     phChange = LimitDose("TAp", phChange, currentPh)
                     ph = currentPh + phChange
                     acidLevel = level
@@ -220,7 +220,7 @@ Partial Public Class DosingForm
                         amount = CalculateSegmentAmount(reference, stepPh, acidPh, stepLevel)
                         acidAmount = amount / PoolSettings.TargetChlorine
                         acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
-                        alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
+                        alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
                         acidLevel = stepLevel - alkalinityDrop
                         balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(acidPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, acidLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                         If balance <= 0 Or CDbl(acidPh) < CDbl(PoolSettings.Limits.MaxPh) - 0.1 Or acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
@@ -308,7 +308,7 @@ samenvoegen:
                 ' startLevel, which moves to the last recorded level.
                 amount = startLevel - level
                 dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).Dosage * amount
-                phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio), ph, reference, startLevel, level) - ph)
+                phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio), ph, reference, startLevel, level) - ph)
                 newPh = ph + phChange
                 balance = CSng(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, level, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' This search stops at a balance of 0.005 or below, slightly above the zero used
@@ -376,7 +376,7 @@ samenvoegen:
         Loop
         ' The summed acid is converted into one alkalinity drop, rounded to an Integer before it
         ' is subtracted.
-        drop = totalDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
+        drop = totalDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
         Return level - drop
     End Function
     Private Function RestoreStabilizer(ByVal volume As Decimal) As String

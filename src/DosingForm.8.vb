@@ -165,7 +165,7 @@ Partial Public Class DosingForm
                         doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * e)
                         ' The pH effect is computed from the pH at the start of the current bolus
                         ' (newPhStep) over the whole bolus, not from the previous one-unit step.
-                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).Markup / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
+                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
                         o = CDec(LimitDose("TAp", o, CSng(newPhStep)))
                         newPH = newPhStep + o
                         ' A bolus is closed when the target is reached or when its dose hits the
@@ -202,7 +202,7 @@ Partial Public Class DosingForm
                         newTA = newTA - 1
                         e = startValue - newTA
                         doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).Dosage * e)
-                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
+                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
                         newPH = newPhStep + o
                         If Not (newTA > PoolSettings.BackupGeometry.Shape And doseAmount < BlendDepthTA * (30 * PoolSettings.CatalogStore.AlkalinityReducers(allowChemDecrease).EquivRatio)) Then
                             bolusIndex = stepIndex
@@ -280,7 +280,7 @@ Partial Public Class DosingForm
                         ' adding no alkalinity. Any other product adds CausesTA units for the dose
                         ' accumulated in this bolus.
                         If Not PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(1).Code And Not PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(2).Code Then
-                            CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).Markup) / ExVolCaDis)
+                            CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / ExVolCaDis)
                         End If
                         newTA = startValue + CausesTA
                         ' As in the alkalinity loop, a bolus is recorded when the target pH is
@@ -314,7 +314,7 @@ Partial Public Class DosingForm
                         VolOneEqBolus = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * CSng(delta_pHmoles)))
                         checkdecA = newPH - newPhStep
                         CausesTA = 0
-                        CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).Markup / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / ExVolCaDis)
+                        CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / ExVolCaDis)
                         newTA = startValue - CausesTA
                         If Not (CSng(newPH) > PoolSettings.BackupGeometry.Length And VolOneEqBolus < ExVolCaDis * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)) Then
                             bolusIndex = stepIndex

@@ -184,10 +184,10 @@ Partial Class MainForm2
         WeightBoxes1.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         HelpPictures1.AddStepPictureOne(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         ' Only the first row's chemical combo gets items here. It lists every product from 1 to
-        ' LastProductIndex whose Parameter is "pHm", so ChemicalProducts(0) is never read. The
+        ' LastProductIndex whose Purpose is "pHm", so ChemicalProducts(0) is never read. The
         ' other blocks do the same with "pHp", "TAm", "TAp", "CHp" and "ICA".
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHm" Then ProductBoxes1(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Purpose = "pHm" Then ProductBoxes1(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(HelpPictures1(0), Utilities.GetLocalizedString("T0879"))
 
@@ -212,7 +212,7 @@ Partial Class MainForm2
         WeightBoxes2.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         HelpPictures2.AddStepPictureTwo(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "pHp" Then ProductBoxes2(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Purpose = "pHp" Then ProductBoxes2(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(HelpPictures2(0), Utilities.GetLocalizedString("T0879"))
 
@@ -237,7 +237,7 @@ Partial Class MainForm2
         WeightBoxes3.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         HelpPictures3.AddStepPictureThree(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAm" Then ProductBoxes3(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Purpose = "TAm" Then ProductBoxes3(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(HelpPictures3(0), Utilities.GetLocalizedString("T0879"))
 
@@ -262,7 +262,7 @@ Partial Class MainForm2
         WeightBoxes4.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         HelpPictures4.AddStepPictureFour(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "TAp" Then ProductBoxes4(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Purpose = "TAp" Then ProductBoxes4(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(HelpPictures4(0), Utilities.GetLocalizedString("T0879"))
 
@@ -287,7 +287,7 @@ Partial Class MainForm2
         WeightBoxes5.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         HelpPictures5.AddStepPictureFive(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "CHp" Then ProductBoxes5(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Purpose = "CHp" Then ProductBoxes5(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(HelpPictures5(0), Utilities.GetLocalizedString("T0879"))
 
@@ -312,7 +312,7 @@ Partial Class MainForm2
         WeightBoxes6.AddHiddenTextBox(pendingCount * rowHeight, columnX(8), columnWidths(8))
         HelpPictures6.AddStepPictureSix(pendingCount * rowHeight, columnX(9), columnWidths(9), ControlHeight)
         For NNN = 1 To PoolSettings.LastProductIndex
-            If PoolSettings.ChemicalProducts(NNN).Barcode = "ICA" Then ProductBoxes6(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
+            If PoolSettings.ChemicalProducts(NNN).Purpose = "ICA" Then ProductBoxes6(0).Items.Add(PoolSettings.ChemicalProducts(NNN).Code)
         Next
         HintToolTip.SetToolTip(HelpPictures6(0), Utilities.GetLocalizedString("T0879"))
 

@@ -133,10 +133,10 @@ Partial Public Class MainForm2
                 ' and EquivRatio keep their defaults, so Dosage and MaxDosage below come out 0.
                 For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
-                    PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                    PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
                         PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
-                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
-                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
+                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ImageIndex
+                        PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
 
                         If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -154,12 +154,12 @@ Partial Public Class MainForm2
                             ' A given concentration scales the catalog ratio by 100 / percent.
                             ' Example: ratio 1.5 at 10% gives 1.5 * 10 = 15. CSng narrows the
                             ' result to Single.
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ConcentrPcent))
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).ConcentrPcent))
                             Exit For 'break
                         Else
                             ' With no concentration given, ConcentrPcent is 0 and the catalog
                             ' ratio is used unscaled.
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
                         End If
                         ' Either branch ends the search, so only the first product matching both
                         ' name and purpose is used.
@@ -338,10 +338,10 @@ Partial Public Class MainForm2
 
                 For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
-                    PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                    PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
-                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
-                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
+                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ImageIndex
+                        PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
 
                         If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -352,10 +352,10 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Density = PoolSettings.AlkalinityDoseTable(PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent)
                             End If
 
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent))
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
                         End If
                         Exit For 'break
                     End If
@@ -485,10 +485,10 @@ Partial Public Class MainForm2
 
                 For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
-                    PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                    PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
-                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
-                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
+                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ImageIndex
+                        PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
 
                         If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -499,10 +499,10 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Density = PoolSettings.AlkalinityDoseTable(PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent)
                             End If
 
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent))
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
                         End If
                         Exit For 'break
                     End If
@@ -632,10 +632,10 @@ Partial Public Class MainForm2
 
                 For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
-                    PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                    PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
-                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
-                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
+                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ImageIndex
+                        PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
 
                         If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent > 0 Then
                             If PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ChemName = Utilities.GetLocalizedString("T0036") Then
@@ -646,10 +646,10 @@ Partial Public Class MainForm2
                                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Density = PoolSettings.AlkalinityDoseTable(PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent)
                             End If
 
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent))
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
                         End If
                         Exit For 'break
                     End If
@@ -778,18 +778,18 @@ Partial Public Class MainForm2
 
                 For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
-                    PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                    PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
-                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
-                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
+                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ImageIndex
+                        PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
 
                         If PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent > 0 Then
                             ' Concentration still scales the ratio here. Example: 2.0 at 80% gives
                             ' 2.0 * 1.25 = 2.5.
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent))
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
                         End If
                         Exit For 'break
                     End If
@@ -918,16 +918,16 @@ Partial Public Class MainForm2
 
                 For j As Integer = 1 To PoolSettings.LastProductIndex
                     If PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemName = PoolSettings.ChemicalProducts(j).Code And _
-                    PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Purpose = PoolSettings.ChemicalProducts(j).Barcode Then
+                    PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Purpose = PoolSettings.ChemicalProducts(j).Purpose Then
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).AddChemNames = PoolSettings.ChemicalProducts(j).Sku
-                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).Quantity
-                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).IsSolid = PoolSettings.ChemicalProducts(j).InStock
+                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ChemFormImaqe = PoolSettings.ChemicalProducts(j).ImageIndex
+                        PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).IsSolid = PoolSettings.ChemicalProducts(j).IsSolid
 
                         If PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent > 0 Then
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).Markup * (100 / PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent))
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = CSng(PoolSettings.ChemicalProducts(j).EquivRatio * (100 / PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).ConcentrPcent))
                             Exit For 'break
                         Else
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = PoolSettings.ChemicalProducts(j).Markup
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio = PoolSettings.ChemicalProducts(j).EquivRatio
                         End If
                         Exit For 'break
                     End If

@@ -58,7 +58,7 @@ Partial Public Class MainForm2
                     ' A match needs both the shown name and this panel's category code, so a
                     ' product with the same name in another category is skipped. The first match
                     ' wins because of the Exit For below.
-                    If ProductBoxes1(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes1(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Purpose Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         If percent > 0 Then
                             ' Only the three names T0036, T0038 and T0028 have a strength table,
@@ -77,10 +77,10 @@ Partial Public Class MainForm2
                             ' The base dose is scaled up for weaker products. In VB, "/" always
                             ' yields a Double, so 100 / 30 is 3.333, not 3. Example: BaseDose 10
                             ' at 25% gives 10 * 4 = 40.
-                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio * (100 / percent)
                         Else
                             ' With no percentage, the product's base dose is taken unchanged.
-                            dose = PoolSettings.ChemicalProducts(i).Markup
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio
                         End If
                         Exit For
                     End If
@@ -153,7 +153,7 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If ProductBoxes2(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes2(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Purpose Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
@@ -170,9 +170,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 10 at 50% gives 20.
-                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).Markup
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio
                         End If
                         Exit For
                     End If
@@ -231,7 +231,7 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If ProductBoxes3(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes3(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Purpose Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
@@ -248,9 +248,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 8 at 40% gives 20.
-                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).Markup
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio
                         End If
                         Exit For
                     End If
@@ -310,7 +310,7 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If ProductBoxes4(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes4(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Purpose Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
@@ -327,9 +327,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 12 at 60% gives 20.
-                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).Markup
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio
                         End If
                         Exit For
                     End If
@@ -386,7 +386,7 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If ProductBoxes5(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes5(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Purpose Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
@@ -403,9 +403,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 5 at 20% gives 25.
-                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).Markup
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio
                         End If
                         Exit For
                     End If
@@ -463,7 +463,7 @@ Partial Public Class MainForm2
                 report = report & newLine & newLine
 
                 For i = 1 To PoolSettings.LastProductIndex
-                    If ProductBoxes6(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Barcode Then
+                    If ProductBoxes6(row).Text = PoolSettings.ChemicalProducts(i).Code And category = PoolSettings.ChemicalProducts(i).Purpose Then
                         report = report & Utilities.GetLocalizedString("H073", "|1", PoolSettings.ChemicalProducts(i).Sku) & newLine
                         ' As in panel 1, a percentage of 0 keeps the base dose and leaves strength
                         ' at 0.
@@ -480,9 +480,9 @@ Partial Public Class MainForm2
 
                             End Select
                             ' Example: BaseDose 6 at 75% gives 8.
-                            dose = PoolSettings.ChemicalProducts(i).Markup * (100 / percent)
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio * (100 / percent)
                         Else
-                            dose = PoolSettings.ChemicalProducts(i).Markup
+                            dose = PoolSettings.ChemicalProducts(i).EquivRatio
                         End If
                         Exit For
                     End If

@@ -264,7 +264,7 @@ Partial Public Class MainForm2
             ' Only products 1 to LastProductIndex of type "pHm" are offered. If
             ' LastProductIndex is below 1, the list stays empty.
             For productIndex = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHm" Then
+                If PoolSettings.ChemicalProducts(productIndex).Purpose = "pHm" Then
                     ' The new combo box is reached at rowLimits(1) + 1, so each Add call above
                     ' must append exactly one control to its collection.
                     ProductBoxes1(rowLimits(1) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
@@ -314,7 +314,7 @@ Partial Public Class MainForm2
             WeightBoxes2.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             HelpPictures2.AddStepPictureTwo(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).Barcode = "pHp" Then
+                If PoolSettings.ChemicalProducts(productIndex).Purpose = "pHp" Then
                     ProductBoxes2(rowLimits(2) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
@@ -361,7 +361,7 @@ Partial Public Class MainForm2
             WeightBoxes3.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             HelpPictures3.AddStepPictureThree(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAm" Then
+                If PoolSettings.ChemicalProducts(productIndex).Purpose = "TAm" Then
                     ProductBoxes3(rowLimits(3) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
@@ -408,7 +408,7 @@ Partial Public Class MainForm2
             WeightBoxes4.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             HelpPictures4.AddStepPictureFour(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).Barcode = "TAp" Then
+                If PoolSettings.ChemicalProducts(productIndex).Purpose = "TAp" Then
                     ProductBoxes4(rowLimits(4) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next
@@ -455,7 +455,7 @@ Partial Public Class MainForm2
             WeightBoxes5.AddHiddenTextBox(rowTop + rowHeight, columnX(8), columnWidths(8))
             HelpPictures5.AddStepPictureFive(rowTop + rowHeight, columnX(9), columnWidths(9), ControlHeight)
             For productIndex = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(productIndex).Barcode = "CHp" Then
+                If PoolSettings.ChemicalProducts(productIndex).Purpose = "CHp" Then
                     ProductBoxes5(rowLimits(5) + 1).Items.Add(PoolSettings.ChemicalProducts(productIndex).Code)
                 End If
             Next

@@ -51,7 +51,7 @@ Partial Class MainForm2
             ' Only products of type "ICA" go into the new row's list, scanning indexes 1 through
             ' LastProductIndex.
             For X = 1 To PoolSettings.LastProductIndex
-                If PoolSettings.ChemicalProducts(X).Barcode = "ICA" Then ProductBoxes6(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).Code)
+                If PoolSettings.ChemicalProducts(X).Purpose = "ICA" Then ProductBoxes6(rowLimits(6) + 1).Items.Add(PoolSettings.ChemicalProducts(X).Code)
             Next
 
             Me.HintToolTip.SetToolTip(Me.HelpPictures6(rowLimits(6) + 1), Utilities.GetLocalizedString("T0879"))

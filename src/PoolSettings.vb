@@ -496,15 +496,15 @@ Module PoolSettings
         Public Position As Integer
         Public Formula As String
         Public Supplier As String
-        Public Stock As Integer
-        Public Barcode As String
+        Public DefaultReading As Integer
+        Public Purpose As String
         Public Sku As String
-        Public Quantity As Integer
-        Public InStock As Boolean
-        Public MinOrder As Integer
-        Public MaxOrder As Integer
+        Public ImageIndex As Integer
+        Public IsSolid As Boolean
+        Public MinConcentration As Integer
+        Public MaxConcentration As Integer
         Public UnitCost As Single
-        Public Markup As Single
+        Public EquivRatio As Single
     End Structure
 
     Public Structure ProductSummary

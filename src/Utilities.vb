@@ -1884,33 +1884,33 @@ Friend Module Utilities
         ' The values of the chemical name and purpose
         Dim ArraUpDwnChemOldLang(PoolSettings.LastProductIndex) As PoolSettings.ProductRecord
         ArraUpDwnChemOldLang(1).Code = GetLocalizedString("T0026")
-        ArraUpDwnChemOldLang(1).Barcode = "pHp"
+        ArraUpDwnChemOldLang(1).Purpose = "pHp"
         ArraUpDwnChemOldLang(2).Code = GetLocalizedString("T0028")
-        ArraUpDwnChemOldLang(2).Barcode = "pHp"
+        ArraUpDwnChemOldLang(2).Purpose = "pHp"
         ArraUpDwnChemOldLang(3).Code = GetLocalizedString("T0030")
-        ArraUpDwnChemOldLang(3).Barcode = "pHp"
+        ArraUpDwnChemOldLang(3).Purpose = "pHp"
         ArraUpDwnChemOldLang(4).Code = GetLocalizedString("T0032")
-        ArraUpDwnChemOldLang(4).Barcode = "pHp"
+        ArraUpDwnChemOldLang(4).Purpose = "pHp"
         ArraUpDwnChemOldLang(10).Code = GetLocalizedString("T0034")
-        ArraUpDwnChemOldLang(10).Barcode = "pHm"
+        ArraUpDwnChemOldLang(10).Purpose = "pHm"
         ArraUpDwnChemOldLang(11).Code = GetLocalizedString("T0036")
-        ArraUpDwnChemOldLang(11).Barcode = "pHm"
+        ArraUpDwnChemOldLang(11).Purpose = "pHm"
         ArraUpDwnChemOldLang(12).Code = GetLocalizedString("T0038")
-        ArraUpDwnChemOldLang(12).Barcode = "pHm"
+        ArraUpDwnChemOldLang(12).Purpose = "pHm"
         ArraUpDwnChemOldLang(20).Code = GetLocalizedString("T0040")
-        ArraUpDwnChemOldLang(20).Barcode = "TAm"
+        ArraUpDwnChemOldLang(20).Purpose = "TAm"
         ArraUpDwnChemOldLang(21).Code = GetLocalizedString("T0042")
-        ArraUpDwnChemOldLang(21).Barcode = "TAm"
+        ArraUpDwnChemOldLang(21).Purpose = "TAm"
         ArraUpDwnChemOldLang(22).Code = GetLocalizedString("T0044")
-        ArraUpDwnChemOldLang(22).Barcode = "TAm"
+        ArraUpDwnChemOldLang(22).Purpose = "TAm"
         ArraUpDwnChemOldLang(30).Code = GetLocalizedString("T0046")
-        ArraUpDwnChemOldLang(30).Barcode = "TAp"
+        ArraUpDwnChemOldLang(30).Purpose = "TAp"
         ArraUpDwnChemOldLang(35).Code = GetLocalizedString("T0048")
-        ArraUpDwnChemOldLang(35).Barcode = "CHp"
+        ArraUpDwnChemOldLang(35).Purpose = "CHp"
         ArraUpDwnChemOldLang(36).Code = GetLocalizedString("T0050")
-        ArraUpDwnChemOldLang(36).Barcode = "CHp"
+        ArraUpDwnChemOldLang(36).Purpose = "CHp"
         ArraUpDwnChemOldLang(40).Code = GetLocalizedString("T0054")
-        ArraUpDwnChemOldLang(40).Barcode = "ICA"
+        ArraUpDwnChemOldLang(40).Purpose = "ICA"
 
         ' start to convert to the new language
         PoolSettings.SecondaryProfile.Language = NewLanguage
@@ -1973,7 +1973,7 @@ Friend Module Utilities
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhReducerCount)
             For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.PhReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.PhReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                PoolSettings.CatalogStore.PhReducers(x).Purpose = ArraUpDwnChemOldLang(y).Purpose Then
 
                     PoolSettings.CatalogStore.PhReducers(x).ChemName = ArraUpDwnChemNewLang(y).Code
                     PoolSettings.CatalogStore.PhReducers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
@@ -2003,7 +2003,7 @@ Friend Module Utilities
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.PhIncreaserCount)
             For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.PhIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.PhIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                PoolSettings.CatalogStore.PhIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Purpose Then
 
                     PoolSettings.CatalogStore.PhIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
                     PoolSettings.CatalogStore.PhIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
@@ -2033,7 +2033,7 @@ Friend Module Utilities
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityReducerCount)
             For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.AlkalinityReducers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.AlkalinityReducers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                PoolSettings.CatalogStore.AlkalinityReducers(x).Purpose = ArraUpDwnChemOldLang(y).Purpose Then
 
                     PoolSettings.CatalogStore.AlkalinityReducers(x).ChemName = ArraUpDwnChemNewLang(y).Code
                     PoolSettings.CatalogStore.AlkalinityReducers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
@@ -2063,7 +2063,7 @@ Friend Module Utilities
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.AlkalinityIncreaserCount)
             For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.AlkalinityIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.AlkalinityIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                PoolSettings.CatalogStore.AlkalinityIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Purpose Then
 
                     PoolSettings.CatalogStore.AlkalinityIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
                     PoolSettings.CatalogStore.AlkalinityIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
@@ -2093,7 +2093,7 @@ Friend Module Utilities
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CalciumIncreaserCount)
             For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.CalciumIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.CalciumIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                PoolSettings.CatalogStore.CalciumIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Purpose Then
 
                     PoolSettings.CatalogStore.CalciumIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
                     PoolSettings.CatalogStore.CalciumIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku
@@ -2123,7 +2123,7 @@ Friend Module Utilities
         For x As Integer = 1 To CInt(PoolSettings.CurrentCounters.CyanuricIncreaserCount)
             For y As Integer = 1 To PoolSettings.LastProductIndex
                 If PoolSettings.CatalogStore.CyanuricIncreasers(x).ChemName = ArraUpDwnChemOldLang(y).Code And _
-                PoolSettings.CatalogStore.CyanuricIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Barcode Then
+                PoolSettings.CatalogStore.CyanuricIncreasers(x).Purpose = ArraUpDwnChemOldLang(y).Purpose Then
 
                     PoolSettings.CatalogStore.CyanuricIncreasers(x).ChemName = ArraUpDwnChemNewLang(y).Code
                     PoolSettings.CatalogStore.CyanuricIncreasers(x).AddChemNames = ArraUpDwnChemNewLang(y).Sku

@@ -31,7 +31,7 @@ Public Class ProductTests
 
     ''' <summary>Fills the first row of section 1 with a solid pH reducer sold by the unit weight.</summary>
     Private Shared Function FillSolidRow(editor As MainForm2, brand As String) As PoolSettings.ProductRecord
-        Dim solid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Barcode = "pHm" AndAlso p.InStock)
+        Dim solid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Purpose = "pHm" AndAlso p.IsSolid)
         editor.BrandBoxes1(0).Text = brand
         editor.ProductBoxes1(0).Text = solid.Code
         editor.ReadingBoxes1(0).SelectedIndex = 4
@@ -49,18 +49,18 @@ Public Class ProductTests
         For Each brands As TextBoxCollection In {editor.BrandBoxes1, editor.BrandBoxes2, editor.BrandBoxes3, editor.BrandBoxes4, editor.BrandBoxes5, editor.BrandBoxes6}
             Assert.Equal(1, brands.Count)
         Next
-        Dim acid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Barcode = "pHm" AndAlso p.MaxOrder > 0)
+        Dim acid As PoolSettings.ProductRecord = PoolSettings.ChemicalProducts.First(Function(p) p.Purpose = "pHm" AndAlso p.MaxConcentration > 0)
         editor.ProductBoxes1(0).Text = acid.Code
-        Assert.Equal(acid.MinOrder & "%", editor.ConcentrationBoxes1(0).Text)
+        Assert.Equal(acid.MinConcentration & "%", editor.ConcentrationBoxes1(0).Text)
         Dim solid As PoolSettings.ProductRecord = FillSolidRow(editor, "Brand A")
-        Assert.Same(PoolSettings.ImageCache(solid.Quantity), editor.ProductPictures1(0).Image)
+        Assert.Same(PoolSettings.ImageCache(solid.ImageIndex), editor.ProductPictures1(0).Image)
         Assert.Equal(PoolSettings.LastReadingLabelIndex - 1, editor.ReadingBoxes1(0).Items.Count)
         Assert.True(editor.WeightBoxes1(0).Visible)
 
         ' The help icon shows the row's dose report: base dose x section factor.
         editor.HelpPictures1.OnPictureOneClicked(editor.HelpPictures1(0), EventArgs.Empty)
         Assert.True(editor.RowPanel7.Visible)
-        Assert.Contains(Format(PoolSettings.FlowCurveSettings.FlowAt0 * solid.Markup, "0.00") & " g", editor.Label5.Text & editor.InputTextBox.Text & editor.OutputTextBox.Text)
+        Assert.Contains(Format(PoolSettings.FlowCurveSettings.FlowAt0 * solid.EquivRatio, "0.00") & " g", editor.Label5.Text & editor.InputTextBox.Text & editor.OutputTextBox.Text)
 
         ' A complete last row lets the section grow by one row; removing hides it again.
         editor.ToolButton2.PerformClick()
@@ -81,7 +81,7 @@ Public Class ProductTests
 
         ' The open acid-demand form now offers the new acid, with its dose from the catalogue.
         Assert.Contains("Brand A", My.Forms.AcidDemandForm.cboAcids.Items.Cast(Of Object).Select(Function(o) o.ToString()))
-        Assert.Equal(PoolSettings.FlowCurveSettings.FlowAt0 * solid.Markup, PoolSettings.CatalogStore.PhReducers(1).Dosage)
+        Assert.Equal(PoolSettings.FlowCurveSettings.FlowAt0 * solid.EquivRatio, PoolSettings.CatalogStore.PhReducers(1).Dosage)
 
         ' The next start reads the counters and Products.daf back: the editor shows the row.
         TestHost.Restart()

@@ -68,21 +68,21 @@ Partial Public Class DosingForm
         count = 0
         ' The target hardness is written to BackupGeometry before the dose is worked out.
         PoolSettings.BackupGeometry.Depth = targetValue
-        ' The total dose is volume × rise × CalciumFactor × EquivRatio. For example, volume 10,
+        ' The total dose is volume × rise × CalciumIncreaserFactor × EquivRatio. For example, volume 10,
         ' rise 50, factor 1.5 and ratio 2 give 1500. Single results are rounded to Integer on
         ' assignment.
-        remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth)) * (PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio)
-        ' The threshold reduces to 30 × CalciumFactor per unit of volume, and the portion to
-        ' volume × 30 × CalciumFactor. With the numbers above, 1500 / 10 = 150 > 45, so the dose
+        remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth)) * (PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio)
+        ' The threshold reduces to 30 × CalciumIncreaserFactor per unit of volume, and the portion to
+        ' volume × 30 × CalciumIncreaserFactor. With the numbers above, 1500 / 10 = 150 > 45, so the dose
         ' splits into 450, 450, 450 and 150, and the function returns 4.
-        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4) Then
+        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumIncreaserFactor) Then
             count = count + 1
             ReDim Preserve lineCounts(count)
             ' A target at or below the current hardness yields a single zero or negative entry
             ' here.
             lineCounts(count) = remaining
         Else
-            portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4)
+            portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumIncreaserFactor)
             ' portion must be above zero, or remaining never falls and this loop does not end.
             ' volume must not be zero, since remaining / volume divides by it.
             Do
@@ -149,7 +149,7 @@ Partial Public Class DosingForm
                 dose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * demand)
                 ' The acid dose is turned back into an alkalinity drop. newAlkalinity is an
                 ' Integer, so the result is rounded.
-                alkalinityDrop = dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volumeFactor
+                alkalinityDrop = dose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volumeFactor
                 newAlkalinity = alkalinity - alkalinityDrop
                 result = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, calcium, newAlkalinity, cyanuric, PoolSettings.PoolShape.Corners)
             Loop While result > 0 And dose < Convert.ToSingle(volumeFactor) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)
@@ -196,7 +196,7 @@ Partial Public Class DosingForm
                 ' Base products whose ChemName matches ChemicalProducts(1) or (2) leave alkalinity
                 ' unchanged.
                 If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
+                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                 Else : alkalinityRise = 0
                 End If
                 newAlkalinity = alkalinity + alkalinityRise
@@ -264,14 +264,14 @@ Partial Public Class DosingForm
             doseHistory = New Integer(0) {}
             count = 0
             PoolSettings.BackupGeometry.Depth = hardness
-            ' Same split as SplitByEquivalence, in portions of volume × 30 × CalciumFactor.
-            total = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth)) * (PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio)
-            If Convert.ToSingle(total / volume) <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4) Then
+            ' Same split as SplitByEquivalence, in portions of volume × 30 × CalciumIncreaserFactor.
+            total = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth)) * (PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio)
+            If Convert.ToSingle(total / volume) <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumIncreaserFactor) Then
                 count = count + 1
                 ReDim Preserve doseHistory(count)
                 doseHistory(count) = total
             Else
-                portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4)
+                portion = Convert.ToSingle(volume) * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumIncreaserFactor)
                 remaining = total
                 Do
                     count = count + 1
@@ -315,7 +315,7 @@ Partial Public Class DosingForm
                 demand = segment / PoolSettings.TargetAlkalinity
                 dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                 If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
+                    alkalinityRise = dose / PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                     ' For products matching ChemicalProducts(1) or (2), newAlkalinity keeps its
                     ' last value, which is the starting pool alkalinity if nothing has changed it.
                     newAlkalinity = baseAlkalinity + alkalinityRise
@@ -367,7 +367,7 @@ Partial Public Class DosingForm
                     Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
                     dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                     If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                        Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
+                        Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                         newAlkalinity = baseAlkalinity + alkalinityRise
                     End If
                     phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
@@ -400,7 +400,7 @@ Partial Public Class DosingForm
                         Dim demand As Decimal = segment / PoolSettings.TargetAlkalinity
                         dose = RoundToUnits(PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio * demand)
                         If PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(1).Code And PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName <> PoolSettings.ChemicalProducts(2).Code Then
-                            Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
+                            Dim alkalinityRise As Decimal = dose / PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / volumeFactor
                             newAlkalinity = baseAlkalinity + alkalinityRise
                         End If
                         phResult = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, currentPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)

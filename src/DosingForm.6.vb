@@ -31,7 +31,7 @@ Partial Public Class DosingForm
                 dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
                 ' Converts the rounded product dose back into the alkalinity it removes across the
                 ' pool volume. CInt then rounds this to a whole ppm.
-                alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                 newAlkalinity = CInt(alkalinity - alkalinityDrop)
                 saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                 ' A step is recorded only when saturation has come down to the target, or when the
@@ -68,7 +68,7 @@ Partial Public Class DosingForm
                     segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                     ppm = CDec(segment / PoolSettings.TargetChlorine)
                     dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
                     saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Every step at or below MaxPh is recorded. Once pH is under MaxPh, each
@@ -104,7 +104,7 @@ Partial Public Class DosingForm
                     segment = CalculateSegmentAmount(factor, ph, CDec(newPh), alkalinity)
                     ppm = CDec(segment / PoolSettings.TargetChlorine)
                     dose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                    alkalinityDrop = CDec(dose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     newAlkalinity = CInt(alkalinity - alkalinityDrop)
                     saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     If newPh <= PoolSettings.Limits.MinPh Or saturation <= 0 Or dose > volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
@@ -236,7 +236,7 @@ Partial Public Class DosingForm
                         amount = CalculateSegmentAmount(factor, CDec(stepPh), testPh, stepAlkalinity)
                         ppm = CDec(amount / PoolSettings.TargetChlorine)
                         acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                        alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                        alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                         testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
                         testSaturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                         ' This inner loop tries acid on top of the candidate buffer dose, lowering
@@ -373,7 +373,7 @@ Partial Public Class DosingForm
                     amount = CalculateSegmentAmount(factor, CDec(stepPh), testPh, stepAlkalinity)
                     ppm = CDec(amount / PoolSettings.TargetChlorine)
                     acidDose = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * ppm))
-                    alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
+                    alkalinityDrop = CDec(acidDose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume)
                     testAlkalinity = CInt(stepAlkalinity - alkalinityDrop)
                     testSaturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(testPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, testAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
                     ' Unlike PlanBufferThenAcid, a step here is accepted only when saturation

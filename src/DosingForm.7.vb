@@ -80,7 +80,7 @@ Partial Public Class DosingForm
             acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
             ' Converts the acid dose into the alkalinity it removes per unit volume. newLevel is
             ' an Integer, so level minus drop is rounded to a whole unit.
-            drop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
+            drop = acidDose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
             newLevel = level - drop
             balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
             ' A step is recorded once the balance index reaches zero or the dose reaches the cap
@@ -220,7 +220,7 @@ Partial Public Class DosingForm
                         amount = CalculateSegmentAmount(reference, stepPh, acidPh, stepLevel)
                         acidAmount = amount / PoolSettings.TargetChlorine
                         acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
-                        alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
+                        alkalinityDrop = acidDose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
                         acidLevel = stepLevel - alkalinityDrop
                         balance = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, CSng(acidPh), PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, acidLevel, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                         If balance <= 0 Or CDbl(acidPh) < CDbl(PoolSettings.Limits.MaxPh) - 0.1 Or acidDose > CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
@@ -376,7 +376,7 @@ samenvoegen:
         Loop
         ' The summed acid is converted into one alkalinity drop, rounded to an Integer before it
         ' is subtracted.
-        drop = totalDose / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
+        drop = totalDose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
         Return level - drop
     End Function
     Private Function RestoreStabilizer(ByVal volume As Decimal) As String

@@ -68,9 +68,9 @@ Partial Public Class DosingForm
                 ReDim doseHistory(0)
                 m = 0
                 PossibleBlend = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
-                ' Example: volume 40, ICA 10 to 20 and IcaFactor 1.5 give 600. CInt rounds halves
+                ' Example: volume 40, ICA 10 to 20 and CyanuricIncreaserFactor 1.5 give 600. CInt rounds halves
                 ' to the nearest even number.
-                CAinDepth = CInt((PossibleBlend * (PoolSettings.BackupGeometry.Capacity - PoolSettings.PoolShape.Capacity)) * PoolSettings.FlowCurveSettings.FlowAt5)
+                CAinDepth = CInt((PossibleBlend * (PoolSettings.BackupGeometry.Capacity - PoolSettings.PoolShape.Capacity)) * PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor)
                 m = 1
                 ReDim Preserve doseHistory(m)
                 doseHistory(m) = CAinDepth
@@ -94,12 +94,12 @@ Partial Public Class DosingForm
                 ReDim doseHistory(0)
                 l = 0
                 PossibleBlend = Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(CInt(App.Forms.PoolChemistryForm.nudPoolDescription.Value)).Balance, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, 2)
-                AddCaHbolus = CInt(PossibleBlend * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth) * (PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio))
+                AddCaHbolus = CInt(PossibleBlend * (PoolSettings.BackupGeometry.Depth - PoolSettings.PoolShape.Depth) * (PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio))
                 EquiAmmOut = AddCaHbolus / PossibleBlend
                 ' The limit simplifies to 30 * HardnessFactor per unit volume, because EquivRatio
                 ' cancels. It is the existing 30 g/m3 single-dose rule expressed in product
                 ' amount.
-                If EquiAmmOut <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4) Then
+                If EquiAmmOut <= 30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumIncreaserFactor) Then
                     l = 1
                     ReDim Preserve doseHistory(l)
                     doseHistory(l) = AddCaHbolus
@@ -107,7 +107,7 @@ Partial Public Class DosingForm
                     ' This is the largest single hardness dose. Example: volume 50, HardnessFactor
                     ' 2 gives intres 3000. A total of 7000 is then recorded as 3000, 3000 and
                     ' 1000, leaving l = 3.
-                    intres = CInt(PossibleBlend * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.FlowAt4))
+                    intres = CInt(PossibleBlend * (30 * PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio) / (PoolSettings.CatalogStore.CalciumIncreasers(allowIntegerIncrease).EquivRatio / PoolSettings.FlowCurveSettings.CalciumIncreaserFactor))
                     subst = AddCaHbolus
                     Do
                         l = l + 1
@@ -280,7 +280,7 @@ Partial Public Class DosingForm
                         ' adding no alkalinity. Any other product adds CausesTA units for the dose
                         ' accumulated in this bolus.
                         If Not PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(1).Code And Not PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).ChemName = PoolSettings.ChemicalProducts(2).Code Then
-                            CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt2 / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / ExVolCaDis)
+                            CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor / (PoolSettings.CatalogStore.PhIncreasers(allowDecimalIncrease).EquivRatio / PoolSettings.ChemicalProducts(4).EquivRatio) / ExVolCaDis)
                         End If
                         newTA = startValue + CausesTA
                         ' As in the alkalinity loop, a bolus is recorded when the target pH is
@@ -314,7 +314,7 @@ Partial Public Class DosingForm
                         VolOneEqBolus = RoundToUnits(CDec(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * CSng(delta_pHmoles)))
                         checkdecA = newPH - newPhStep
                         CausesTA = 0
-                        CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.FlowAt3 * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / ExVolCaDis)
+                        CausesTA = CInt(VolOneEqBolus / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / ExVolCaDis)
                         newTA = startValue - CausesTA
                         If Not (CSng(newPH) > PoolSettings.BackupGeometry.Length And VolOneEqBolus < ExVolCaDis * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio)) Then
                             bolusIndex = stepIndex

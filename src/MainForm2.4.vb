@@ -167,10 +167,10 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                ' Dosage is the category's FlowCurveSettings value times the ratio. Example: pHm
-                ' of 2 with ratio 15 gives 30. MaxDosage uses pHmMax the same way.
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Dosage = PoolSettings.FlowCurveSettings.FlowAt0 * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
-                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt6 * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
+                ' Dosage is the category's FlowCurveSettings value times the ratio. Example: PhReducerFactor
+                ' of 2 with ratio 15 gives 30. MaxDosage uses PhReducerMaxFactor the same way.
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).Dosage = PoolSettings.FlowCurveSettings.PhReducerFactor * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
+                PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).MaxDosage = PoolSettings.FlowCurveSettings.PhReducerMaxFactor * PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
@@ -361,8 +361,8 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Dosage = PoolSettings.FlowCurveSettings.FlowAt1 * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
-                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt7 * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).Dosage = PoolSettings.FlowCurveSettings.PhIncreaserFactor * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
+                PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).MaxDosage = PoolSettings.FlowCurveSettings.PhIncreaserMaxFactor * PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
@@ -508,8 +508,8 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Dosage = PoolSettings.FlowCurveSettings.FlowAt3 * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
-                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt8 * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).Dosage = PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).MaxDosage = PoolSettings.FlowCurveSettings.AlkalinityReducerMaxFactor * PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
@@ -655,8 +655,8 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Dosage = PoolSettings.FlowCurveSettings.FlowAt2 * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
-                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt9 * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).Dosage = PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
+                PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).MaxDosage = PoolSettings.FlowCurveSettings.AlkalinityIncreaserMaxFactor * PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
@@ -795,8 +795,8 @@ Partial Public Class MainForm2
                     End If
                 Next
 
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Dosage = PoolSettings.FlowCurveSettings.FlowAt4 * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
-                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).MaxDosage = PoolSettings.FlowCurveSettings.FlowAt10 * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).Dosage = PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
+                PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).MaxDosage = PoolSettings.FlowCurveSettings.CalciumIncreaserMaxFactor * PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
@@ -935,7 +935,7 @@ Partial Public Class MainForm2
 
                 ' No MaxDosage is set in this category, so every cyanuric record is saved with its
                 ' default.
-                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Dosage = PoolSettings.FlowCurveSettings.FlowAt5 * PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio
+                PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).Dosage = PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor * PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).EquivRatio
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex

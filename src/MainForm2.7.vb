@@ -107,18 +107,18 @@ Partial Public Class MainForm2
                 ' and the liquid volume in ml. Example: factor 2, dose 40, strength 1.6 gives 80 g
                 ' and 50 ml.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt0 * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhReducerFactor * dose, "0.00") & " g"
                     ' This guard also prevents dividing by a zero strength.
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt0 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.PhReducerFactor * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
                     ' Ounces are the same grams divided by CurrentAlkalinity.Target. With
                     ' 28.35 there, 56.7 g prints as 2.0000 oz.
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt0 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhReducerFactor * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt0 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.PhReducerFactor * dose) / strength
                         ' The volume is computed in the same way and then divided by VolumeFactor.
                         ' It is labelled with the CurrentReadings unit instead of ml.
                         report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
@@ -194,15 +194,15 @@ Partial Public Class MainForm2
                 ' Grams and ml here use PhPlusFactor. The ounce branch below divides by the same
                 ' GramsPerOunce.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt1 * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhIncreaserFactor * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt1 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.PhIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt1 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.PhIncreaserFactor * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt1 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.PhIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
@@ -272,15 +272,15 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use AlkalinityMinusFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt3 * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt3 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt3 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt3 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * dose) / strength
                         report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
@@ -350,15 +350,15 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use AlkalinityPlusFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt2 * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt2 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt2 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt2 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
@@ -426,15 +426,15 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use HardnessPlusFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt4 * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt4 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt4 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt4 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.CalciumIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If
@@ -503,15 +503,15 @@ Partial Public Class MainForm2
                 report = report & Utilities.GetLocalizedString("X051")
                 ' Grams and ml here use StabilizerFactor.
                 If isRunning Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt5 * dose, "0.00") & " g"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor * dose, "0.00") & " g"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt5 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume, "0.00") & " ml)"
                     End If
                 ElseIf isRunning = False Then
-                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.FlowAt5 * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
+                    report = report & Utilities.GetLocalizedString("T0875") & PoolSettings.SpaceText & Format(PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor * dose / PoolSettings.CurrentAlkalinity.Target, "0.0000") & " oz"
                     If strength > 0 Then
-                        volume = (PoolSettings.FlowCurveSettings.FlowAt5 * dose) / strength
+                        volume = (PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor * dose) / strength
                         report = report & "    (" & Format(volume / PoolSettings.CurrentReadings.Temperature, "0.0000") & " " & PoolSettings.CurrentReadings.TemperatureNote & ")"
                     End If
                 End If

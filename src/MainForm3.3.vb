@@ -302,17 +302,17 @@ Partial Public Class MainForm3
         PoolSettings.ImageCache(7) = My.Resources.ResLanguageIndep.calcium_chloride
         PoolSettings.ImageCache(8) = My.Resources.ResLanguageIndep.cyanuric_acid
 
-        PoolSettings.FlowCurveSettings.FlowAt0 = 7
-        PoolSettings.FlowCurveSettings.FlowAt1 = 8
-        PoolSettings.FlowCurveSettings.FlowAt2 = 1.68
-        PoolSettings.FlowCurveSettings.FlowAt3 = 2.4
-        PoolSettings.FlowCurveSettings.FlowAt4 = 1.11
-        PoolSettings.FlowCurveSettings.FlowAt5 = 1
-        PoolSettings.FlowCurveSettings.FlowAt6 = 30
-        PoolSettings.FlowCurveSettings.FlowAt7 = 30
-        PoolSettings.FlowCurveSettings.FlowAt8 = 30
-        PoolSettings.FlowCurveSettings.FlowAt9 = 30
-        PoolSettings.FlowCurveSettings.FlowAt10 = 50
+        PoolSettings.FlowCurveSettings.PhReducerFactor = 7
+        PoolSettings.FlowCurveSettings.PhIncreaserFactor = 8
+        PoolSettings.FlowCurveSettings.AlkalinityIncreaserFactor = 1.68
+        PoolSettings.FlowCurveSettings.AlkalinityReducerFactor = 2.4
+        PoolSettings.FlowCurveSettings.CalciumIncreaserFactor = 1.11
+        PoolSettings.FlowCurveSettings.CyanuricIncreaserFactor = 1
+        PoolSettings.FlowCurveSettings.PhReducerMaxFactor = 30
+        PoolSettings.FlowCurveSettings.PhIncreaserMaxFactor = 30
+        PoolSettings.FlowCurveSettings.AlkalinityReducerMaxFactor = 30
+        PoolSettings.FlowCurveSettings.AlkalinityIncreaserMaxFactor = 30
+        PoolSettings.FlowCurveSettings.CalciumIncreaserMaxFactor = 50
 
 
         PoolSettings.HelpImage = My.Resources.ResLanguageIndep.Help

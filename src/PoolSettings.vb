@@ -478,17 +478,17 @@ Module PoolSettings
     End Structure
 
     Public Structure FlowCurve
-        Public FlowAt0 As Single
-        Public FlowAt1 As Single
-        Public FlowAt2 As Single
-        Public FlowAt3 As Single
-        Public FlowAt4 As Single
-        Public FlowAt5 As Single
-        Public FlowAt6 As Single
-        Public FlowAt7 As Single
-        Public FlowAt8 As Single
-        Public FlowAt9 As Single
-        Public FlowAt10 As Single
+        Public PhReducerFactor As Single
+        Public PhIncreaserFactor As Single
+        Public AlkalinityIncreaserFactor As Single
+        Public AlkalinityReducerFactor As Single
+        Public CalciumIncreaserFactor As Single
+        Public CyanuricIncreaserFactor As Single
+        Public PhReducerMaxFactor As Single
+        Public PhIncreaserMaxFactor As Single
+        Public AlkalinityReducerMaxFactor As Single
+        Public AlkalinityIncreaserMaxFactor As Single
+        Public CalciumIncreaserMaxFactor As Single
     End Structure
 
     Public Structure ProductRecord

@@ -60,7 +60,7 @@ Public Class ProductTests
         ' The help icon shows the row's dose report: base dose x section factor.
         editor.HelpPictures1.OnPictureOneClicked(editor.HelpPictures1(0), EventArgs.Empty)
         Assert.True(editor.RowPanel7.Visible)
-        Assert.Contains(Format(PoolSettings.FlowCurveSettings.FlowAt0 * solid.EquivRatio, "0.00") & " g", editor.Label5.Text & editor.InputTextBox.Text & editor.OutputTextBox.Text)
+        Assert.Contains(Format(PoolSettings.FlowCurveSettings.PhReducerFactor * solid.EquivRatio, "0.00") & " g", editor.Label5.Text & editor.InputTextBox.Text & editor.OutputTextBox.Text)
 
         ' A complete last row lets the section grow by one row; removing hides it again.
         editor.ToolButton2.PerformClick()
@@ -81,7 +81,7 @@ Public Class ProductTests
 
         ' The open acid-demand form now offers the new acid, with its dose from the catalogue.
         Assert.Contains("Brand A", My.Forms.AcidDemandForm.cboAcids.Items.Cast(Of Object).Select(Function(o) o.ToString()))
-        Assert.Equal(PoolSettings.FlowCurveSettings.FlowAt0 * solid.EquivRatio, PoolSettings.CatalogStore.PhReducers(1).Dosage)
+        Assert.Equal(PoolSettings.FlowCurveSettings.PhReducerFactor * solid.EquivRatio, PoolSettings.CatalogStore.PhReducers(1).Dosage)
 
         ' The next start reads the counters and Products.daf back: the editor shows the row.
         TestHost.Restart()

@@ -857,76 +857,76 @@ Partial Public Class MainForm3
             Next j
         Next i
 
-        ReDim PoolSettings.DosageSet.Chlorine(53)
-        PoolSettings.DosageSet.Chlorine(0) = 0.00000001
-        PoolSettings.DosageSet.Chlorine(3) = 0.1
-        PoolSettings.DosageSet.Chlorine(8) = 0.2
-        PoolSettings.DosageSet.Chlorine(12) = 0.3
-        PoolSettings.DosageSet.Chlorine(16) = 0.4
-        PoolSettings.DosageSet.Chlorine(19) = 0.5
-        PoolSettings.DosageSet.Chlorine(24) = 0.6
-        PoolSettings.DosageSet.Chlorine(29) = 0.7
-        PoolSettings.DosageSet.Chlorine(34) = 0.8
-        PoolSettings.DosageSet.Chlorine(41) = 0.9
-        PoolSettings.DosageSet.Chlorine(53) = 1
+        ReDim PoolSettings.DosageSet.TemperatureFactor(53)
+        PoolSettings.DosageSet.TemperatureFactor(0) = 0.00000001
+        PoolSettings.DosageSet.TemperatureFactor(3) = 0.1
+        PoolSettings.DosageSet.TemperatureFactor(8) = 0.2
+        PoolSettings.DosageSet.TemperatureFactor(12) = 0.3
+        PoolSettings.DosageSet.TemperatureFactor(16) = 0.4
+        PoolSettings.DosageSet.TemperatureFactor(19) = 0.5
+        PoolSettings.DosageSet.TemperatureFactor(24) = 0.6
+        PoolSettings.DosageSet.TemperatureFactor(29) = 0.7
+        PoolSettings.DosageSet.TemperatureFactor(34) = 0.8
+        PoolSettings.DosageSet.TemperatureFactor(41) = 0.9
+        PoolSettings.DosageSet.TemperatureFactor(53) = 1
 
-        ReDim PoolSettings.DosageSet.Ph(1000)
-        PoolSettings.DosageSet.Ph(0) = 0.3
-        PoolSettings.DosageSet.Ph(20) = 1
-        PoolSettings.DosageSet.Ph(50) = 1.3
-        PoolSettings.DosageSet.Ph(75) = 1.5
-        PoolSettings.DosageSet.Ph(100) = 1.6
-        PoolSettings.DosageSet.Ph(150) = 1.8
-        PoolSettings.DosageSet.Ph(200) = 1.9
-        PoolSettings.DosageSet.Ph(250) = 2
-        PoolSettings.DosageSet.Ph(300) = 2.1
-        PoolSettings.DosageSet.Ph(400) = 2.2
-        PoolSettings.DosageSet.Ph(600) = 2.35
-        PoolSettings.DosageSet.Ph(800) = 2.5
-        PoolSettings.DosageSet.Ph(1000) = 2.6
+        ReDim PoolSettings.DosageSet.CalciumFactor(1000)
+        PoolSettings.DosageSet.CalciumFactor(0) = 0.3
+        PoolSettings.DosageSet.CalciumFactor(20) = 1
+        PoolSettings.DosageSet.CalciumFactor(50) = 1.3
+        PoolSettings.DosageSet.CalciumFactor(75) = 1.5
+        PoolSettings.DosageSet.CalciumFactor(100) = 1.6
+        PoolSettings.DosageSet.CalciumFactor(150) = 1.8
+        PoolSettings.DosageSet.CalciumFactor(200) = 1.9
+        PoolSettings.DosageSet.CalciumFactor(250) = 2
+        PoolSettings.DosageSet.CalciumFactor(300) = 2.1
+        PoolSettings.DosageSet.CalciumFactor(400) = 2.2
+        PoolSettings.DosageSet.CalciumFactor(600) = 2.35
+        PoolSettings.DosageSet.CalciumFactor(800) = 2.5
+        PoolSettings.DosageSet.CalciumFactor(1000) = 2.6
 
-        ReDim PoolSettings.DosageSet.Alkalinity(800)
-        PoolSettings.DosageSet.Alkalinity(0) = 0.7
-        PoolSettings.DosageSet.Alkalinity(5) = 0.7
-        PoolSettings.DosageSet.Alkalinity(25) = 1.4
-        PoolSettings.DosageSet.Alkalinity(50) = 1.7
-        PoolSettings.DosageSet.Alkalinity(75) = 1.9
-        PoolSettings.DosageSet.Alkalinity(100) = 2
-        PoolSettings.DosageSet.Alkalinity(125) = 2.1
-        PoolSettings.DosageSet.Alkalinity(150) = 2.2
-        PoolSettings.DosageSet.Alkalinity(200) = 2.3
-        PoolSettings.DosageSet.Alkalinity(300) = 2.5
-        PoolSettings.DosageSet.Alkalinity(400) = 2.6
-        PoolSettings.DosageSet.Alkalinity(800) = 2.9
+        ReDim PoolSettings.DosageSet.AlkalinityFactor(800)
+        PoolSettings.DosageSet.AlkalinityFactor(0) = 0.7
+        PoolSettings.DosageSet.AlkalinityFactor(5) = 0.7
+        PoolSettings.DosageSet.AlkalinityFactor(25) = 1.4
+        PoolSettings.DosageSet.AlkalinityFactor(50) = 1.7
+        PoolSettings.DosageSet.AlkalinityFactor(75) = 1.9
+        PoolSettings.DosageSet.AlkalinityFactor(100) = 2
+        PoolSettings.DosageSet.AlkalinityFactor(125) = 2.1
+        PoolSettings.DosageSet.AlkalinityFactor(150) = 2.2
+        PoolSettings.DosageSet.AlkalinityFactor(200) = 2.3
+        PoolSettings.DosageSet.AlkalinityFactor(300) = 2.5
+        PoolSettings.DosageSet.AlkalinityFactor(400) = 2.6
+        PoolSettings.DosageSet.AlkalinityFactor(800) = 2.9
 
-        ReDim PoolSettings.DosageSet.Hardness(1200)
-        PoolSettings.DosageSet.Hardness(0) = 12
-        PoolSettings.DosageSet.Hardness(100) = 12.1
-        PoolSettings.DosageSet.Hardness(200) = 12.2
-        PoolSettings.DosageSet.Hardness(300) = 12.25
-        PoolSettings.DosageSet.Hardness(400) = 12.3
-        PoolSettings.DosageSet.Hardness(500) = 12.35
-        PoolSettings.DosageSet.Hardness(600) = 12.4
-        PoolSettings.DosageSet.Hardness(700) = 12.42
-        PoolSettings.DosageSet.Hardness(800) = 12.44
-        PoolSettings.DosageSet.Hardness(900) = 12.45
-        PoolSettings.DosageSet.Hardness(1000) = 12.46
-        PoolSettings.DosageSet.Hardness(1100) = 12.47
-        PoolSettings.DosageSet.Hardness(1200) = 12.48
+        ReDim PoolSettings.DosageSet.TdsFactor(1200)
+        PoolSettings.DosageSet.TdsFactor(0) = 12
+        PoolSettings.DosageSet.TdsFactor(100) = 12.1
+        PoolSettings.DosageSet.TdsFactor(200) = 12.2
+        PoolSettings.DosageSet.TdsFactor(300) = 12.25
+        PoolSettings.DosageSet.TdsFactor(400) = 12.3
+        PoolSettings.DosageSet.TdsFactor(500) = 12.35
+        PoolSettings.DosageSet.TdsFactor(600) = 12.4
+        PoolSettings.DosageSet.TdsFactor(700) = 12.42
+        PoolSettings.DosageSet.TdsFactor(800) = 12.44
+        PoolSettings.DosageSet.TdsFactor(900) = 12.45
+        PoolSettings.DosageSet.TdsFactor(1000) = 12.46
+        PoolSettings.DosageSet.TdsFactor(1100) = 12.47
+        PoolSettings.DosageSet.TdsFactor(1200) = 12.48
 
-        ReDim PoolSettings.DosageSet.Salt(90)
-        PoolSettings.DosageSet.Salt(0) = 0.00000001
-        PoolSettings.DosageSet.Salt(50) = 0.00000001
-        PoolSettings.DosageSet.Salt(60) = 0.0000001
-        PoolSettings.DosageSet.Salt(65) = 0.11
-        PoolSettings.DosageSet.Salt(70) = 0.22
-        PoolSettings.DosageSet.Salt(72) = 0.26
-        PoolSettings.DosageSet.Salt(74) = 0.3
-        PoolSettings.DosageSet.Salt(76) = 0.33
-        PoolSettings.DosageSet.Salt(78) = 0.35
-        PoolSettings.DosageSet.Salt(80) = 0.36
-        PoolSettings.DosageSet.Salt(85) = 0.38
-        PoolSettings.DosageSet.Salt(90) = 0.39
+        ReDim PoolSettings.DosageSet.CyanuricCorrectionFactor(90)
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(0) = 0.00000001
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(50) = 0.00000001
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(60) = 0.0000001
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(65) = 0.11
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(70) = 0.22
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(72) = 0.26
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(74) = 0.3
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(76) = 0.33
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(78) = 0.35
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(80) = 0.36
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(85) = 0.38
+        PoolSettings.DosageSet.CyanuricCorrectionFactor(90) = 0.39
 
 
         ReDim PoolSettings.DosageSet.Cyanuric(300)
@@ -949,13 +949,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 53
-            If PoolSettings.DosageSet.Chlorine(i) = 0 Then
+            If PoolSettings.DosageSet.TemperatureFactor(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 53
-                    If PoolSettings.DosageSet.Chlorine(j) <> 0 Then
+                    If PoolSettings.DosageSet.TemperatureFactor(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -968,7 +968,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.Chlorine(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Chlorine(gapStarts(i) - 1), PoolSettings.DosageSet.Chlorine(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.TemperatureFactor(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.TemperatureFactor(gapStarts(i) - 1), PoolSettings.DosageSet.TemperatureFactor(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -977,13 +977,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 1000
-            If PoolSettings.DosageSet.Ph(i) = 0 Then
+            If PoolSettings.DosageSet.CalciumFactor(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 1000
-                    If PoolSettings.DosageSet.Ph(j) <> 0 Then
+                    If PoolSettings.DosageSet.CalciumFactor(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -996,7 +996,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.Ph(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Ph(gapStarts(i) - 1), PoolSettings.DosageSet.Ph(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.CalciumFactor(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.CalciumFactor(gapStarts(i) - 1), PoolSettings.DosageSet.CalciumFactor(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1005,13 +1005,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 800
-            If PoolSettings.DosageSet.Alkalinity(i) = 0 Then
+            If PoolSettings.DosageSet.AlkalinityFactor(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 800
-                    If PoolSettings.DosageSet.Alkalinity(j) <> 0 Then
+                    If PoolSettings.DosageSet.AlkalinityFactor(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1024,7 +1024,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.Alkalinity(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Alkalinity(gapStarts(i) - 1), PoolSettings.DosageSet.Alkalinity(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.AlkalinityFactor(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.AlkalinityFactor(gapStarts(i) - 1), PoolSettings.DosageSet.AlkalinityFactor(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1033,13 +1033,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 1200
-            If PoolSettings.DosageSet.Hardness(i) = 0 Then
+            If PoolSettings.DosageSet.TdsFactor(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 1200
-                    If PoolSettings.DosageSet.Hardness(j) <> 0 Then
+                    If PoolSettings.DosageSet.TdsFactor(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1052,7 +1052,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.Hardness(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Hardness(gapStarts(i) - 1), PoolSettings.DosageSet.Hardness(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.TdsFactor(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.TdsFactor(gapStarts(i) - 1), PoolSettings.DosageSet.TdsFactor(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 
@@ -1061,13 +1061,13 @@ Partial Public Class MainForm3
         ReDim gapStarts(0)
         ReDim gapEnds(0)
         For i = firstIndex To 90
-            If PoolSettings.DosageSet.Salt(i) = 0 Then
+            If PoolSettings.DosageSet.CyanuricCorrectionFactor(i) = 0 Then
                 gapCount += 1
                 ReDim Preserve gapStarts(gapCount)
                 ReDim Preserve gapEnds(gapCount)
                 gapStarts(gapCount) = i
                 For j = i To 90
-                    If PoolSettings.DosageSet.Salt(j) <> 0 Then
+                    If PoolSettings.DosageSet.CyanuricCorrectionFactor(j) <> 0 Then
                         gapEnds(gapCount) = j - 1
                         i = j
                         Exit For
@@ -1080,7 +1080,7 @@ Partial Public Class MainForm3
             position = 0
             For j = gapStarts(i) To gapEnds(i)
                 position += 1
-                PoolSettings.DosageSet.Salt(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.Salt(gapStarts(i) - 1), PoolSettings.DosageSet.Salt(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
+                PoolSettings.DosageSet.CyanuricCorrectionFactor(j) = Utilities.InterpolateLinear(position, PoolSettings.DosageSet.CyanuricCorrectionFactor(gapStarts(i) - 1), PoolSettings.DosageSet.CyanuricCorrectionFactor(gapEnds(i) + 1), gapEnds(i) - gapStarts(i) + 2)
             Next j
         Next i
 

@@ -1110,11 +1110,11 @@ Module PoolSettings
     End Structure
 
     Public Structure DosageSet2
-        Public Chlorine() As Single
-        Public Ph() As Single
-        Public Alkalinity() As Single
-        Public Hardness() As Single
-        Public Salt() As Single
+        Public TemperatureFactor() As Single
+        Public CalciumFactor() As Single
+        Public AlkalinityFactor() As Single
+        Public TdsFactor() As Single
+        Public CyanuricCorrectionFactor() As Single
         Public Cyanuric() As Single
     End Structure
 

@@ -645,14 +645,14 @@ Friend Module Utilities
 
         Try
             If Not ApplyTAcorrection Then
-                Return pHvalue + PoolSettings.DosageSet.Chlorine(CInt(TempCelsius)) + PoolSettings.DosageSet.Ph(CaHardness) + PoolSettings.DosageSet.Alkalinity(TA) - PoolSettings.DosageSet.Hardness(CInt(TDS / 10))
+                Return pHvalue + PoolSettings.DosageSet.TemperatureFactor(CInt(TempCelsius)) + PoolSettings.DosageSet.CalciumFactor(CaHardness) + PoolSettings.DosageSet.AlkalinityFactor(TA) - PoolSettings.DosageSet.TdsFactor(CInt(TDS / 10))
             End If
             If ApplyTAcorrection Then
-                Dim CorrectedTA As Integer = CInt(TA - PoolSettings.DosageSet.Salt(CInt(pHvalue * 10)) * ICA)
+                Dim CorrectedTA As Integer = CInt(TA - PoolSettings.DosageSet.CyanuricCorrectionFactor(CInt(pHvalue * 10)) * ICA)
                 If CorrectedTA < 0 Then
                     CorrectedTA = 0
                 End If
-                Return pHvalue + PoolSettings.DosageSet.Chlorine(CInt(TempCelsius)) + PoolSettings.DosageSet.Ph(CaHardness) + PoolSettings.DosageSet.Alkalinity(CorrectedTA) - PoolSettings.DosageSet.Hardness(CInt(TDS / 10))
+                Return pHvalue + PoolSettings.DosageSet.TemperatureFactor(CInt(TempCelsius)) + PoolSettings.DosageSet.CalciumFactor(CaHardness) + PoolSettings.DosageSet.AlkalinityFactor(CorrectedTA) - PoolSettings.DosageSet.TdsFactor(CInt(TDS / 10))
             End If
         Catch ex As Exception
             Return -1000

@@ -563,19 +563,19 @@ MessageBoxDefaultButton.Button1)
                 Else
                     PoolSettings.DefaultGeometry.Width = -1.0!
                 End If
-                Dim stCalcDataBy As String
+                Dim saturationIndexText As String
                 ' 1000 is passed as TDS only when UseDefaultTds is on and the cell is empty;
                 ' otherwise the -1 goes through.
                 If PoolSettings.CurrentOptions.ShowNotes = True And PoolSettings.DefaultGeometry.Corners = -1 Then
-                    stCalcDataBy = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
+                    saturationIndexText = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
                 Else
-                    stCalcDataBy = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
+                    saturationIndexText = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
                 End If
 
                 ' The comparison converts the formatted text to a number, so a result of -1000
                 ' leaves the cell blank.
-                If stCalcDataBy <> -1000 Then
-                    Me.DataGrid.Item(12, Me.DataGrid.CurrentCell.RowIndex).Value = stCalcDataBy
+                If saturationIndexText <> -1000 Then
+                    Me.DataGrid.Item(12, Me.DataGrid.CurrentCell.RowIndex).Value = saturationIndexText
                 Else
                     Me.DataGrid.Item(12, Me.DataGrid.CurrentCell.RowIndex).Value = ""
                 End If

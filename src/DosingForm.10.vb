@@ -47,7 +47,7 @@ Partial Public Class DosingForm
         Dim textAreas() As Object
         Dim rightValuesArea, valuesArea As Object
         Dim centerFormat As StringFormat
-        Dim currentCorrectedPh, initialCorrectedPh As Single
+        Dim currentSaturationIndex, initialSaturationIndex As Single
         Dim divisor As Object = 1
         Dim currentTitle, currentLabels, currentValues, initialTitle, initialLabels, initialValues As String
         Dim swapValue As Integer
@@ -452,7 +452,7 @@ Partial Public Class DosingForm
 
             If PoolSettings.LastSaveTicks <= 1 Then
 
-                initialCorrectedPh = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
+                initialSaturationIndex = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 initialTitle = Utilities.GetLocalizedString("T1056") & vbCrLf
                 ' Labels and values are built as separate vbCrLf-joined blocks and drawn side by
                 ' side. The label keys here must keep the same order as the value lines built
@@ -460,7 +460,7 @@ Partial Public Class DosingForm
                 ' stabilizer.
                 initialLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & Utilities.GetLocalizedString("T1390") & vbCrLf & Utilities.GetLocalizedString("T1391") & vbCrLf & Utilities.GetLocalizedString("T1392") & vbCrLf & Utilities.GetLocalizedString("T1393") & vbCrLf & Utilities.GetLocalizedString("T1394") & vbCrLf & Utilities.GetLocalizedString("T1395")
 
-                currentCorrectedPh = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners)
+                currentSaturationIndex = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.BackupGeometry.Length, PoolSettings.BackupGeometry.Width, PoolSettings.BackupGeometry.Depth, PoolSettings.BackupGeometry.Shape, PoolSettings.BackupGeometry.Capacity, PoolSettings.BackupGeometry.Corners)
                 currentTitle = Utilities.GetLocalizedString("T1073") & vbCrLf
                 currentLabels = Utilities.GetLocalizedString("T1066") & vbCrLf & Utilities.GetLocalizedString("T1390") & vbCrLf & Utilities.GetLocalizedString("T1391") & vbCrLf & Utilities.GetLocalizedString("T1392") & vbCrLf & Utilities.GetLocalizedString("T1393") & vbCrLf & Utilities.GetLocalizedString("T1394") & vbCrLf & Utilities.GetLocalizedString("T1395")
 
@@ -482,8 +482,8 @@ Partial Public Class DosingForm
                 If labelWidth < textSize.Width Then labelWidth = CInt(textSize.Width)
 
                 ' Initial values
-                initialValues = Format(initialCorrectedPh, "0.00") & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(initialCorrectedPh, "0.00"), valuesFont, valueWidth, valueFormat)
+                initialValues = Format(initialSaturationIndex, "0.00") & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(initialSaturationIndex, "0.00"), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
                 initialValues = initialValues & Format(PoolSettings.PoolShape.Length, "0.00") & vbCrLf
@@ -520,8 +520,8 @@ Partial Public Class DosingForm
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
                 ' Current values
-                currentValues = Format(currentCorrectedPh, "0.00") & vbCrLf
-                textSize = e.Graphics.MeasureString(Format(currentCorrectedPh, "0.00"), valuesFont, valueWidth, valueFormat)
+                currentValues = Format(currentSaturationIndex, "0.00") & vbCrLf
+                textSize = e.Graphics.MeasureString(Format(currentSaturationIndex, "0.00"), valuesFont, valueWidth, valueFormat)
                 If valueWidth < textSize.Width Then valueWidth = CInt(textSize.Width)
 
                 currentValues = currentValues & Format(PoolSettings.BackupGeometry.Length, "0.00") & vbCrLf

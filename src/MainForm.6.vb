@@ -188,17 +188,17 @@ Partial Public Class MainForm
                     Else : PoolSettings.DefaultGeometry.Width = -1.0!
                     End If
 
-                    Dim l_TotalCO3 As String
+                    Dim saturationIndexText As String
                     ' With UseDefaultTds on and no TDS reading, a TDS of 1000 is passed in its
                     ' place.
                     If PoolSettings.CurrentOptions.ShowNotes = True And PoolSettings.DefaultGeometry.Corners = -1 Then
-                        l_TotalCO3 = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
-                    Else : l_TotalCO3 = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
+                        saturationIndexText = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, 1000), "0.00")
+                    Else : saturationIndexText = Format(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.DefaultGeometry.Length, PoolSettings.DefaultGeometry.Width, PoolSettings.DefaultGeometry.Depth, PoolSettings.DefaultGeometry.Shape, PoolSettings.DefaultGeometry.Capacity, PoolSettings.DefaultGeometry.Corners), "0.00")
                     End If
                     ' The string result is compared numerically here, so "-1000.00" matches; a
                     ' -1000 result from the calculation shows as an empty cell.
-                    If l_TotalCO3 <> -1000 Then
-                        My.Forms.AnalysesTableForm.DataGrid.Item(12, RecordCount - 1).Value = l_TotalCO3
+                    If saturationIndexText <> -1000 Then
+                        My.Forms.AnalysesTableForm.DataGrid.Item(12, RecordCount - 1).Value = saturationIndexText
                     Else : My.Forms.AnalysesTableForm.DataGrid.Item(12, RecordCount - 1).Value = ""
                     End If
                     'at least 1 match found

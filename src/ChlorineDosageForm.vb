@@ -273,18 +273,18 @@ Public Class ChlorineDosageForm
 
         PoolSettings.DefaultPackage.IsSealed = True
         If PoolSettings.DefaultPackage.InStock = False Then
-            PoolSettings.DefaultPackage.Formula = PoolSettings.ReadingGrid(2, 0)
-            PoolSettings.DefaultPackage.Supplier = PoolSettings.ReadingGrid(2, 1)
+            PoolSettings.DefaultPackage.Formula = PoolSettings.DoseUnitNames(2, 0)
+            PoolSettings.DefaultPackage.Supplier = PoolSettings.DoseUnitNames(2, 1)
         Else
-            ' Appearance item n maps to ReadingGrid row n − 1 from index 4 up; for example, label
+            ' Appearance item n maps to DoseUnitNames row n − 1 from index 4 up; for example, label
             ' 6 is item 4 and gives row 3. Lower items share row 1, and products not in stock use
             ' row 2.
             If PhysicalAppearanceCombo.SelectedIndex < 4 Then
-                PoolSettings.DefaultPackage.Formula = PoolSettings.ReadingGrid(1, 0)
-                PoolSettings.DefaultPackage.Supplier = PoolSettings.ReadingGrid(1, 1)
+                PoolSettings.DefaultPackage.Formula = PoolSettings.DoseUnitNames(1, 0)
+                PoolSettings.DefaultPackage.Supplier = PoolSettings.DoseUnitNames(1, 1)
             ElseIf PhysicalAppearanceCombo.SelectedIndex >= 4 Then
-                PoolSettings.DefaultPackage.Formula = PoolSettings.ReadingGrid(PhysicalAppearanceCombo.SelectedIndex - 1, 0)
-                PoolSettings.DefaultPackage.Supplier = PoolSettings.ReadingGrid(PhysicalAppearanceCombo.SelectedIndex - 1, 1)
+                PoolSettings.DefaultPackage.Formula = PoolSettings.DoseUnitNames(PhysicalAppearanceCombo.SelectedIndex - 1, 0)
+                PoolSettings.DefaultPackage.Supplier = PoolSettings.DoseUnitNames(PhysicalAppearanceCombo.SelectedIndex - 1, 1)
             End If
         End If
         ' SelectedItem is set here because CheckSaveValidInput refuses a save with no appearance
@@ -440,16 +440,16 @@ Public Class ChlorineDosageForm
                     Dim msgTitle As String = ""
                     Dim msgAddText As String = ""
                     If PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.gram_1 Then
-                        msgAddText = PoolSettings.ReadingGrid(1, 0)
+                        msgAddText = PoolSettings.DoseUnitNames(1, 0)
                     ElseIf PoolSettings.CurrentOptions.WeightUnits = PoolSettings.WeightUnit.ounce_2 Then
                         msgAddText = PoolSettings.CurrentAlkalinity.TargetNote
                     End If
                     Utilities.CloseOpenForms()
-                    ' Item n is label n + 2, so label 6–8 gives ReadingGrid row 3–5, the same row
+                    ' Item n is label n + 2, so label 6–8 gives DoseUnitNames row 3–5, the same row
                     ' SaveDosageToArray uses for that appearance.
                     For intCtr1 = 6 To 8
                         If PhysicalAppearanceCombo.SelectedItem.ToString = PoolSettings.ReadingLabels(intCtr1) Then
-                            msgTitle = PoolSettings.ReadingGrid(intCtr1 - 3, 1)
+                            msgTitle = PoolSettings.DoseUnitNames(intCtr1 - 3, 1)
                         End If
                     Next intCtr1
                     MessageBox.Show(Utilities.GetLocalizedString("M029", "|1", msgTitle, "|2", msgAddText), Utilities.GetLocalizedString("M008"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -722,7 +722,7 @@ Public Class ChlorineDosageForm
                 ' Counts above 100 packs are not printed, but the T0279 line still is.
                 If lngPacks < 101 Then
                     If lngPacks > 1 Then
-                        ' Counts above one take the text from ReadingGrid column 1 (Supplier); a
+                        ' Counts above one take the text from DoseUnitNames column 1 (Supplier); a
                         ' count of exactly one takes column 0 (Formula).
                         strResult = strResult & PoolSettings.SpaceText & "(" & CStr(lngPacks) & PoolSettings.SpaceText & PoolSettings.DefaultPackage.Supplier & ")"
                     ElseIf lngPacks = 1 Then

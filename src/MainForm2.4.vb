@@ -174,21 +174,21 @@ Partial Public Class MainForm2
 
                 'for new record/chem, add unit shape to chem array
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
-                    ' The unit names come from ReadingGrid, depending on where the matching label
+                    ' The unit names come from DoseUnitNames, depending on where the matching label
                     ' sits in ReadingLabels. Up to MonthIndex uses row 2, up to YearIndex uses row
                     ' 1, and up to DayIndex uses row k - (DayIndex - YearIndex). The first test
                     ' that passes wins, so this relies on MonthIndex <= YearIndex <= DayIndex.
                     If ReadingBoxes1(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.DoseUnitNames(2, 0)
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.DoseUnitNames(2, 1)
                         ElseIf k <= PoolSettings.YearIndex Then
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.ReadingGrid(1, 0)
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.ReadingGrid(1, 1)
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.DoseUnitNames(1, 0)
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.DoseUnitNames(1, 1)
                         ElseIf k <= PoolSettings.DayIndex Then
-                            ' Example: YearIndex 4 and DayIndex 7 send k = 6 to ReadingGrid row 3.
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
-                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
+                            ' Example: YearIndex 4 and DayIndex 7 send k = 6 to DoseUnitNames row 3.
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitSingle = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
+                            PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).UnitPlural = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
                         ' UnitShape is set for any matching label, even past DayIndex, where
                         ' UnitSingle and UnitPlural keep their defaults. With no matching label,
@@ -368,14 +368,14 @@ Partial Public Class MainForm2
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If ReadingBoxes2(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.DoseUnitNames(2, 0)
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.DoseUnitNames(2, 1)
                         ElseIf k <= PoolSettings.YearIndex Then
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.ReadingGrid(1, 0)
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.ReadingGrid(1, 1)
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.DoseUnitNames(1, 0)
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.DoseUnitNames(1, 1)
                         ElseIf k <= PoolSettings.DayIndex Then
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
-                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitSingle = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
+                            PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitPlural = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
                         PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).UnitShape = ReadingBoxes2(c).Text
                         Exit For 'break when found
@@ -515,14 +515,14 @@ Partial Public Class MainForm2
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If ReadingBoxes3(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.DoseUnitNames(2, 0)
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.DoseUnitNames(2, 1)
                         ElseIf k <= PoolSettings.YearIndex Then
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.ReadingGrid(1, 0)
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.ReadingGrid(1, 1)
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.DoseUnitNames(1, 0)
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.DoseUnitNames(1, 1)
                         ElseIf k <= PoolSettings.DayIndex Then
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
-                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitSingle = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
+                            PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitPlural = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
                         PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).UnitShape = ReadingBoxes3(c).Text
                         Exit For 'break when found
@@ -662,14 +662,14 @@ Partial Public Class MainForm2
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If ReadingBoxes4(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.DoseUnitNames(2, 0)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.DoseUnitNames(2, 1)
                         ElseIf k <= PoolSettings.YearIndex Then
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.ReadingGrid(1, 0)
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.ReadingGrid(1, 1)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.DoseUnitNames(1, 0)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.DoseUnitNames(1, 1)
                         ElseIf k <= PoolSettings.DayIndex Then
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
-                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitSingle = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
+                            PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitPlural = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
                         PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).UnitShape = ReadingBoxes4(c).Text
                         Exit For 'break when found
@@ -802,14 +802,14 @@ Partial Public Class MainForm2
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If ReadingBoxes5(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.DoseUnitNames(2, 0)
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.DoseUnitNames(2, 1)
                         ElseIf k <= PoolSettings.YearIndex Then
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.ReadingGrid(1, 0)
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.ReadingGrid(1, 1)
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.DoseUnitNames(1, 0)
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.DoseUnitNames(1, 1)
                         ElseIf k <= PoolSettings.DayIndex Then
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
-                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitSingle = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
+                            PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitPlural = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
                         PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).UnitShape = ReadingBoxes5(c).Text
                         Exit For 'break when found
@@ -941,14 +941,14 @@ Partial Public Class MainForm2
                 For k As Integer = 1 To PoolSettings.LastReadingLabelIndex
                     If ReadingBoxes6(c).Text = PoolSettings.ReadingLabels(k) Then
                         If k <= PoolSettings.MonthIndex Then
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.ReadingGrid(2, 0)
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.ReadingGrid(2, 1)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.DoseUnitNames(2, 0)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.DoseUnitNames(2, 1)
                         ElseIf k <= PoolSettings.YearIndex Then
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.ReadingGrid(1, 0)
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.ReadingGrid(1, 1)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.DoseUnitNames(1, 0)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.DoseUnitNames(1, 1)
                         ElseIf k <= PoolSettings.DayIndex Then
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
-                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.ReadingGrid(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitSingle = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 0)
+                            PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitPlural = PoolSettings.DoseUnitNames(k - (PoolSettings.DayIndex - PoolSettings.YearIndex), 1)
                         End If
                         PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).UnitShape = ReadingBoxes6(c).Text
                         Exit For 'break when found

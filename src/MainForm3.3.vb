@@ -267,17 +267,17 @@ Partial Public Class MainForm3
         PoolSettings.CurrentReadings.TemperatureNote = "fl.oz"
 
         PoolSettings.LastUnitIndex = 5
-        ReDim PoolSettings.ReadingGrid(PoolSettings.LastUnitIndex, 1)
-        PoolSettings.ReadingGrid(1, 0) = "g"
-        PoolSettings.ReadingGrid(1, 1) = "g"
-        PoolSettings.ReadingGrid(2, 0) = "ml"
-        PoolSettings.ReadingGrid(2, 1) = "ml"
-        PoolSettings.ReadingGrid(3, 0) = Utilities.GetLocalizedString("T0012")
-        PoolSettings.ReadingGrid(3, 1) = Utilities.GetLocalizedString("T0013")
-        PoolSettings.ReadingGrid(4, 0) = Utilities.GetLocalizedString("T0014")
-        PoolSettings.ReadingGrid(4, 1) = Utilities.GetLocalizedString("T0015")
-        PoolSettings.ReadingGrid(5, 0) = Utilities.GetLocalizedString("T0016")
-        PoolSettings.ReadingGrid(5, 1) = Utilities.GetLocalizedString("T0017")
+        ReDim PoolSettings.DoseUnitNames(PoolSettings.LastUnitIndex, 1)
+        PoolSettings.DoseUnitNames(1, 0) = "g"
+        PoolSettings.DoseUnitNames(1, 1) = "g"
+        PoolSettings.DoseUnitNames(2, 0) = "ml"
+        PoolSettings.DoseUnitNames(2, 1) = "ml"
+        PoolSettings.DoseUnitNames(3, 0) = Utilities.GetLocalizedString("T0012")
+        PoolSettings.DoseUnitNames(3, 1) = Utilities.GetLocalizedString("T0013")
+        PoolSettings.DoseUnitNames(4, 0) = Utilities.GetLocalizedString("T0014")
+        PoolSettings.DoseUnitNames(4, 1) = Utilities.GetLocalizedString("T0015")
+        PoolSettings.DoseUnitNames(5, 0) = Utilities.GetLocalizedString("T0016")
+        PoolSettings.DoseUnitNames(5, 1) = Utilities.GetLocalizedString("T0017")
 
         PoolSettings.LastReadingLabelIndex = 8
         ReDim PoolSettings.ReadingLabels(PoolSettings.LastReadingLabelIndex)
@@ -320,9 +320,9 @@ Partial Public Class MainForm3
         PoolSettings.LastProductIndex = 40
         ReDim PoolSettings.ChemicalProducts(PoolSettings.LastProductIndex)
         PoolSettings.ChemicalProducts(1).Code = Utilities.GetLocalizedString("T0026")
-        PoolSettings.ChemicalProducts(1).Position = 3
-        PoolSettings.ChemicalProducts(1).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(1).Position, 0)
-        PoolSettings.ChemicalProducts(1).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(1).Position, 1)
+        PoolSettings.ChemicalProducts(1).UnitIndex = 3
+        PoolSettings.ChemicalProducts(1).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(1).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(1).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(1).UnitIndex, 1)
         PoolSettings.ChemicalProducts(1).DefaultReading = 3
         PoolSettings.ChemicalProducts(1).Purpose = "pHp"
         PoolSettings.ChemicalProducts(1).Sku = Utilities.GetLocalizedString("T0027")
@@ -332,9 +332,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(1).MaxConcentration = 0
         PoolSettings.ChemicalProducts(1).EquivRatio = 0.754717
         PoolSettings.ChemicalProducts(2).Code = Utilities.GetLocalizedString("T0028")
-        PoolSettings.ChemicalProducts(2).Position = 1
-        PoolSettings.ChemicalProducts(2).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(2).Position, 0)
-        PoolSettings.ChemicalProducts(2).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(2).Position, 1)
+        PoolSettings.ChemicalProducts(2).UnitIndex = 1
+        PoolSettings.ChemicalProducts(2).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(2).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(2).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(2).UnitIndex, 1)
         PoolSettings.ChemicalProducts(2).DefaultReading = 1
         PoolSettings.ChemicalProducts(2).Purpose = "pHp"
         PoolSettings.ChemicalProducts(2).Sku = Utilities.GetLocalizedString("T0029")
@@ -344,9 +344,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(2).MaxConcentration = 50
         PoolSettings.ChemicalProducts(2).EquivRatio = 0.754717
         PoolSettings.ChemicalProducts(3).Code = Utilities.GetLocalizedString("T0030")
-        PoolSettings.ChemicalProducts(3).Position = 2
-        PoolSettings.ChemicalProducts(3).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(3).Position, 0)
-        PoolSettings.ChemicalProducts(3).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(3).Position, 1)
+        PoolSettings.ChemicalProducts(3).UnitIndex = 2
+        PoolSettings.ChemicalProducts(3).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(3).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(3).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(3).UnitIndex, 1)
         PoolSettings.ChemicalProducts(3).DefaultReading = 2
         PoolSettings.ChemicalProducts(3).Purpose = "pHp"
         PoolSettings.ChemicalProducts(3).Sku = Utilities.GetLocalizedString("T0031")
@@ -356,9 +356,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(3).MaxConcentration = 0
         PoolSettings.ChemicalProducts(3).EquivRatio = 1.0
         PoolSettings.ChemicalProducts(4).Code = Utilities.GetLocalizedString("T0032")
-        PoolSettings.ChemicalProducts(4).Position = 2
-        PoolSettings.ChemicalProducts(4).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(4).Position, 0)
-        PoolSettings.ChemicalProducts(4).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(4).Position, 1)
+        PoolSettings.ChemicalProducts(4).UnitIndex = 2
+        PoolSettings.ChemicalProducts(4).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(4).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(4).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(4).UnitIndex, 1)
         PoolSettings.ChemicalProducts(4).DefaultReading = 2
         PoolSettings.ChemicalProducts(4).Purpose = "pHp"
         PoolSettings.ChemicalProducts(4).Sku = Utilities.GetLocalizedString("T0033")
@@ -368,9 +368,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(4).MaxConcentration = 0
         PoolSettings.ChemicalProducts(4).EquivRatio = 1.584906
         PoolSettings.ChemicalProducts(10).Code = Utilities.GetLocalizedString("T0034")
-        PoolSettings.ChemicalProducts(10).Position = 2
-        PoolSettings.ChemicalProducts(10).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(10).Position, 0)
-        PoolSettings.ChemicalProducts(10).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(10).Position, 1)
+        PoolSettings.ChemicalProducts(10).UnitIndex = 2
+        PoolSettings.ChemicalProducts(10).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(10).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(10).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(10).UnitIndex, 1)
         PoolSettings.ChemicalProducts(10).DefaultReading = 2
         PoolSettings.ChemicalProducts(10).Purpose = "pHm"
         PoolSettings.ChemicalProducts(10).Sku = Utilities.GetLocalizedString("T0035")
@@ -380,9 +380,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(10).MaxConcentration = 0
         PoolSettings.ChemicalProducts(10).EquivRatio = 1
         PoolSettings.ChemicalProducts(11).Code = Utilities.GetLocalizedString("T0036")
-        PoolSettings.ChemicalProducts(11).Position = 1
-        PoolSettings.ChemicalProducts(11).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(11).Position, 0)
-        PoolSettings.ChemicalProducts(11).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(11).Position, 1)
+        PoolSettings.ChemicalProducts(11).UnitIndex = 1
+        PoolSettings.ChemicalProducts(11).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(11).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(11).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(11).UnitIndex, 1)
         PoolSettings.ChemicalProducts(11).DefaultReading = 1
         PoolSettings.ChemicalProducts(11).Purpose = "pHm"
         PoolSettings.ChemicalProducts(11).Sku = Utilities.GetLocalizedString("T0037")
@@ -392,9 +392,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(11).MaxConcentration = 40
         PoolSettings.ChemicalProducts(11).EquivRatio = 0.301
         PoolSettings.ChemicalProducts(12).Code = Utilities.GetLocalizedString("T0038")
-        PoolSettings.ChemicalProducts(12).Position = 1
-        PoolSettings.ChemicalProducts(12).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(12).Position, 0)
-        PoolSettings.ChemicalProducts(12).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(12).Position, 1)
+        PoolSettings.ChemicalProducts(12).UnitIndex = 1
+        PoolSettings.ChemicalProducts(12).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(12).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(12).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(12).UnitIndex, 1)
         PoolSettings.ChemicalProducts(12).DefaultReading = 1
         PoolSettings.ChemicalProducts(12).Purpose = "pHm"
         PoolSettings.ChemicalProducts(12).Sku = Utilities.GetLocalizedString("T0039")
@@ -404,9 +404,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(12).MaxConcentration = 98
         PoolSettings.ChemicalProducts(12).EquivRatio = 0.409
         PoolSettings.ChemicalProducts(20).Code = Utilities.GetLocalizedString("T0040")
-        PoolSettings.ChemicalProducts(20).Position = 2
-        PoolSettings.ChemicalProducts(20).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(20).Position, 0)
-        PoolSettings.ChemicalProducts(20).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(20).Position, 1)
+        PoolSettings.ChemicalProducts(20).UnitIndex = 2
+        PoolSettings.ChemicalProducts(20).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(20).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(20).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(20).UnitIndex, 1)
         PoolSettings.ChemicalProducts(20).DefaultReading = 2
         PoolSettings.ChemicalProducts(20).Purpose = "TAm"
         PoolSettings.ChemicalProducts(20).Sku = Utilities.GetLocalizedString("T0041")
@@ -416,9 +416,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(20).MaxConcentration = 0
         PoolSettings.ChemicalProducts(20).EquivRatio = 1.0
         PoolSettings.ChemicalProducts(21).Code = Utilities.GetLocalizedString("T0042")
-        PoolSettings.ChemicalProducts(21).Position = 1
-        PoolSettings.ChemicalProducts(21).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(21).Position, 0)
-        PoolSettings.ChemicalProducts(21).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(21).Position, 1)
+        PoolSettings.ChemicalProducts(21).UnitIndex = 1
+        PoolSettings.ChemicalProducts(21).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(21).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(21).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(21).UnitIndex, 1)
         PoolSettings.ChemicalProducts(21).DefaultReading = 1
         PoolSettings.ChemicalProducts(21).Purpose = "TAm"
         PoolSettings.ChemicalProducts(21).Sku = Utilities.GetLocalizedString("T0043")
@@ -428,9 +428,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(21).MaxConcentration = 40
         PoolSettings.ChemicalProducts(21).EquivRatio = 0.301
         PoolSettings.ChemicalProducts(22).Code = Utilities.GetLocalizedString("T0044")
-        PoolSettings.ChemicalProducts(22).Position = 1
-        PoolSettings.ChemicalProducts(22).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(22).Position, 0)
-        PoolSettings.ChemicalProducts(22).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(22).Position, 1)
+        PoolSettings.ChemicalProducts(22).UnitIndex = 1
+        PoolSettings.ChemicalProducts(22).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(22).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(22).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(22).UnitIndex, 1)
         PoolSettings.ChemicalProducts(22).DefaultReading = 1
         PoolSettings.ChemicalProducts(22).Purpose = "TAm"
         PoolSettings.ChemicalProducts(22).Sku = Utilities.GetLocalizedString("T0045")
@@ -440,9 +440,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(22).MaxConcentration = 98
         PoolSettings.ChemicalProducts(22).EquivRatio = 0.409
         PoolSettings.ChemicalProducts(30).Code = Utilities.GetLocalizedString("T0046")
-        PoolSettings.ChemicalProducts(30).Position = 2
-        PoolSettings.ChemicalProducts(30).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(30).Position, 0)
-        PoolSettings.ChemicalProducts(30).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(30).Position, 1)
+        PoolSettings.ChemicalProducts(30).UnitIndex = 2
+        PoolSettings.ChemicalProducts(30).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(30).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(30).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(30).UnitIndex, 1)
         PoolSettings.ChemicalProducts(30).DefaultReading = 2
         PoolSettings.ChemicalProducts(30).Purpose = "TAp"
         PoolSettings.ChemicalProducts(30).Sku = Utilities.GetLocalizedString("T0047")
@@ -453,9 +453,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(30).UnitCost = 8.3
         PoolSettings.ChemicalProducts(30).EquivRatio = 1.0
         PoolSettings.ChemicalProducts(35).Code = Utilities.GetLocalizedString("T0048")
-        PoolSettings.ChemicalProducts(35).Position = 4
-        PoolSettings.ChemicalProducts(35).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(35).Position, 0)
-        PoolSettings.ChemicalProducts(35).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(35).Position, 1)
+        PoolSettings.ChemicalProducts(35).UnitIndex = 4
+        PoolSettings.ChemicalProducts(35).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(35).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(35).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(35).UnitIndex, 1)
         PoolSettings.ChemicalProducts(35).DefaultReading = 5
         PoolSettings.ChemicalProducts(35).Purpose = "CHp"
         PoolSettings.ChemicalProducts(35).Sku = Utilities.GetLocalizedString("T0049")
@@ -465,9 +465,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(35).MaxConcentration = 0
         PoolSettings.ChemicalProducts(35).EquivRatio = 1.0
         PoolSettings.ChemicalProducts(36).Code = Utilities.GetLocalizedString("T0050")
-        PoolSettings.ChemicalProducts(36).Position = 4
-        PoolSettings.ChemicalProducts(36).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(36).Position, 0)
-        PoolSettings.ChemicalProducts(36).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(36).Position, 1)
+        PoolSettings.ChemicalProducts(36).UnitIndex = 4
+        PoolSettings.ChemicalProducts(36).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(36).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(36).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(36).UnitIndex, 1)
         PoolSettings.ChemicalProducts(36).DefaultReading = 5
         PoolSettings.ChemicalProducts(36).Purpose = "CHp"
         PoolSettings.ChemicalProducts(36).Sku = Utilities.GetLocalizedString("T0051")
@@ -477,9 +477,9 @@ Partial Public Class MainForm3
         PoolSettings.ChemicalProducts(36).MaxConcentration = 0
         PoolSettings.ChemicalProducts(36).EquivRatio = 1.3247
         PoolSettings.ChemicalProducts(40).Code = Utilities.GetLocalizedString("T0054")
-        PoolSettings.ChemicalProducts(40).Position = 3
-        PoolSettings.ChemicalProducts(40).Formula = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(40).Position, 0)
-        PoolSettings.ChemicalProducts(40).Supplier = PoolSettings.ReadingGrid(PoolSettings.ChemicalProducts(40).Position, 1)
+        PoolSettings.ChemicalProducts(40).UnitIndex = 3
+        PoolSettings.ChemicalProducts(40).UnitSingle = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(40).UnitIndex, 0)
+        PoolSettings.ChemicalProducts(40).UnitPlural = PoolSettings.DoseUnitNames(PoolSettings.ChemicalProducts(40).UnitIndex, 1)
         PoolSettings.ChemicalProducts(40).DefaultReading = 3
         PoolSettings.ChemicalProducts(40).Purpose = "ICA"
         PoolSettings.ChemicalProducts(40).Sku = Utilities.GetLocalizedString("T0055")
@@ -652,8 +652,8 @@ Partial Public Class MainForm3
         ReDim PoolSettings.ProductSummaries(PoolSettings.SummaryCount)
         PoolSettings.ProductSummaries(1).Code = Utilities.GetLocalizedString("T0059")
         PoolSettings.ProductSummaries(1).Position = 1
-        PoolSettings.ProductSummaries(1).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(1).Position, 0)
-        PoolSettings.ProductSummaries(1).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(1).Position, 1)
+        PoolSettings.ProductSummaries(1).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(1).Position, 0)
+        PoolSettings.ProductSummaries(1).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(1).Position, 1)
         PoolSettings.ProductSummaries(1).Stock = 1
         PoolSettings.ProductSummaries(1).Sku = Utilities.GetLocalizedString("T0060")
         PoolSettings.ProductSummaries(1).Quantity = 1
@@ -664,8 +664,8 @@ Partial Public Class MainForm3
 
         PoolSettings.ProductSummaries(2).Code = Utilities.GetLocalizedString("T0061")
         PoolSettings.ProductSummaries(2).Position = 1
-        PoolSettings.ProductSummaries(2).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(2).Position, 0)
-        PoolSettings.ProductSummaries(2).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(2).Position, 1)
+        PoolSettings.ProductSummaries(2).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(2).Position, 0)
+        PoolSettings.ProductSummaries(2).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(2).Position, 1)
         PoolSettings.ProductSummaries(2).Stock = 1
         PoolSettings.ProductSummaries(2).Sku = Utilities.GetLocalizedString("T0062")
         PoolSettings.ProductSummaries(2).Quantity = 1
@@ -676,8 +676,8 @@ Partial Public Class MainForm3
 
         PoolSettings.ProductSummaries(3).Code = Utilities.GetLocalizedString("T0063")
         PoolSettings.ProductSummaries(3).Position = 1
-        PoolSettings.ProductSummaries(3).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(3).Position, 0)
-        PoolSettings.ProductSummaries(3).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(3).Position, 1)
+        PoolSettings.ProductSummaries(3).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(3).Position, 0)
+        PoolSettings.ProductSummaries(3).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(3).Position, 1)
         PoolSettings.ProductSummaries(3).Stock = 1
         PoolSettings.ProductSummaries(3).Sku = Utilities.GetLocalizedString("T0064")
         PoolSettings.ProductSummaries(3).Quantity = 1
@@ -688,8 +688,8 @@ Partial Public Class MainForm3
 
         PoolSettings.ProductSummaries(4).Code = Utilities.GetLocalizedString("T0065")
         PoolSettings.ProductSummaries(4).Position = 1
-        PoolSettings.ProductSummaries(4).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(4).Position, 0)
-        PoolSettings.ProductSummaries(4).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(4).Position, 1)
+        PoolSettings.ProductSummaries(4).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(4).Position, 0)
+        PoolSettings.ProductSummaries(4).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(4).Position, 1)
         PoolSettings.ProductSummaries(4).Stock = 1
         PoolSettings.ProductSummaries(4).Sku = Utilities.GetLocalizedString("T0066")
         PoolSettings.ProductSummaries(4).Quantity = 1
@@ -699,8 +699,8 @@ Partial Public Class MainForm3
 
         PoolSettings.ProductSummaries(5).Code = Utilities.GetLocalizedString("T0067")
         PoolSettings.ProductSummaries(5).Position = 3
-        PoolSettings.ProductSummaries(5).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(5).Position, 0)
-        PoolSettings.ProductSummaries(5).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(5).Position, 1)
+        PoolSettings.ProductSummaries(5).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(5).Position, 0)
+        PoolSettings.ProductSummaries(5).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(5).Position, 1)
         PoolSettings.ProductSummaries(5).Stock = 3
         PoolSettings.ProductSummaries(5).Sku = Utilities.GetLocalizedString("T0068") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0069")
         PoolSettings.ProductSummaries(5).Quantity = 1
@@ -710,8 +710,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(5).Rating = -1
         PoolSettings.ProductSummaries(6).Code = Utilities.GetLocalizedString("T0070")
         PoolSettings.ProductSummaries(6).Position = 3
-        PoolSettings.ProductSummaries(6).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(6).Position, 0)
-        PoolSettings.ProductSummaries(6).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(6).Position, 1)
+        PoolSettings.ProductSummaries(6).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(6).Position, 0)
+        PoolSettings.ProductSummaries(6).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(6).Position, 1)
         PoolSettings.ProductSummaries(6).Stock = 3
         PoolSettings.ProductSummaries(6).Sku = Utilities.GetLocalizedString("T0071") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0072")
         PoolSettings.ProductSummaries(6).Quantity = 1
@@ -721,8 +721,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(6).Rating = 67
         PoolSettings.ProductSummaries(7).Code = Utilities.GetLocalizedString("T0073")
         PoolSettings.ProductSummaries(7).Position = 3
-        PoolSettings.ProductSummaries(7).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(7).Position, 0)
-        PoolSettings.ProductSummaries(7).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(7).Position, 1)
+        PoolSettings.ProductSummaries(7).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(7).Position, 0)
+        PoolSettings.ProductSummaries(7).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(7).Position, 1)
         PoolSettings.ProductSummaries(7).Stock = 3
         PoolSettings.ProductSummaries(7).Sku = Utilities.GetLocalizedString("T0074") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0075")
         PoolSettings.ProductSummaries(7).Quantity = 1
@@ -732,8 +732,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(7).Rating = 73
         PoolSettings.ProductSummaries(8).Code = Utilities.GetLocalizedString("T0076")
         PoolSettings.ProductSummaries(8).Position = 3
-        PoolSettings.ProductSummaries(8).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(8).Position, 0)
-        PoolSettings.ProductSummaries(8).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(8).Position, 1)
+        PoolSettings.ProductSummaries(8).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(8).Position, 0)
+        PoolSettings.ProductSummaries(8).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(8).Position, 1)
         PoolSettings.ProductSummaries(8).Stock = 3
         PoolSettings.ProductSummaries(8).Sku = Utilities.GetLocalizedString("T0077") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0078")
         PoolSettings.ProductSummaries(8).Quantity = 1
@@ -743,8 +743,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(8).Rating = 76
         PoolSettings.ProductSummaries(9).Code = Utilities.GetLocalizedString("T0079")
         PoolSettings.ProductSummaries(9).Position = 3
-        PoolSettings.ProductSummaries(9).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(9).Position, 0)
-        PoolSettings.ProductSummaries(9).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(9).Position, 1)
+        PoolSettings.ProductSummaries(9).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(9).Position, 0)
+        PoolSettings.ProductSummaries(9).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(9).Position, 1)
         PoolSettings.ProductSummaries(9).Stock = 3
         PoolSettings.ProductSummaries(9).Sku = Utilities.GetLocalizedString("T0080")
         PoolSettings.ProductSummaries(9).Quantity = 1
@@ -754,8 +754,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(9).Rating = -1
         PoolSettings.ProductSummaries(10).Code = Utilities.GetLocalizedString("T0081")
         PoolSettings.ProductSummaries(10).Position = 3
-        PoolSettings.ProductSummaries(10).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(10).Position, 0)
-        PoolSettings.ProductSummaries(10).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(10).Position, 1)
+        PoolSettings.ProductSummaries(10).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(10).Position, 0)
+        PoolSettings.ProductSummaries(10).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(10).Position, 1)
         PoolSettings.ProductSummaries(10).Stock = 3
         PoolSettings.ProductSummaries(10).Sku = Utilities.GetLocalizedString("T0082")
         PoolSettings.ProductSummaries(10).Quantity = 1
@@ -765,8 +765,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(10).Rating = 35
         PoolSettings.ProductSummaries(11).Code = Utilities.GetLocalizedString("T0083")
         PoolSettings.ProductSummaries(11).Position = 3
-        PoolSettings.ProductSummaries(11).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(11).Position, 0)
-        PoolSettings.ProductSummaries(11).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(11).Position, 1)
+        PoolSettings.ProductSummaries(11).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(11).Position, 0)
+        PoolSettings.ProductSummaries(11).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(11).Position, 1)
         PoolSettings.ProductSummaries(11).Stock = 3
         PoolSettings.ProductSummaries(11).Sku = Utilities.GetLocalizedString("T0084") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0085")
         PoolSettings.ProductSummaries(11).Quantity = 1
@@ -776,8 +776,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(11).Rating = -1
         PoolSettings.ProductSummaries(12).Code = Utilities.GetLocalizedString("T0086")
         PoolSettings.ProductSummaries(12).Position = 3
-        PoolSettings.ProductSummaries(12).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(12).Position, 0)
-        PoolSettings.ProductSummaries(12).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(12).Position, 1)
+        PoolSettings.ProductSummaries(12).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(12).Position, 0)
+        PoolSettings.ProductSummaries(12).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(12).Position, 1)
         PoolSettings.ProductSummaries(12).Stock = 3
         PoolSettings.ProductSummaries(12).Sku = Utilities.GetLocalizedString("T0087") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0088")
         PoolSettings.ProductSummaries(12).Quantity = 1
@@ -787,8 +787,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(12).Rating = 56
         PoolSettings.ProductSummaries(13).Code = Utilities.GetLocalizedString("T0089")
         PoolSettings.ProductSummaries(13).Position = 3
-        PoolSettings.ProductSummaries(13).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(13).Position, 0)
-        PoolSettings.ProductSummaries(13).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(13).Position, 1)
+        PoolSettings.ProductSummaries(13).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(13).Position, 0)
+        PoolSettings.ProductSummaries(13).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(13).Position, 1)
         PoolSettings.ProductSummaries(13).Stock = 3
         PoolSettings.ProductSummaries(13).Sku = Utilities.GetLocalizedString("T0090")
         PoolSettings.ProductSummaries(13).Quantity = 1
@@ -798,8 +798,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(13).Rating = -1
         PoolSettings.ProductSummaries(14).Code = Utilities.GetLocalizedString("T0091")
         PoolSettings.ProductSummaries(14).Position = 3
-        PoolSettings.ProductSummaries(14).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(14).Position, 0)
-        PoolSettings.ProductSummaries(14).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(14).Position, 1)
+        PoolSettings.ProductSummaries(14).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(14).Position, 0)
+        PoolSettings.ProductSummaries(14).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(14).Position, 1)
         PoolSettings.ProductSummaries(14).Stock = 3
         PoolSettings.ProductSummaries(14).Sku = Utilities.GetLocalizedString("T0092")
         PoolSettings.ProductSummaries(14).Quantity = 1
@@ -809,8 +809,8 @@ Partial Public Class MainForm3
         PoolSettings.ProductSummaries(14).Rating = 62
         PoolSettings.ProductSummaries(15).Code = Utilities.GetLocalizedString("T0093")
         PoolSettings.ProductSummaries(15).Position = 3
-        PoolSettings.ProductSummaries(15).Formula = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(15).Position, 0)
-        PoolSettings.ProductSummaries(15).Supplier = PoolSettings.ReadingGrid(PoolSettings.ProductSummaries(15).Position, 1)
+        PoolSettings.ProductSummaries(15).Formula = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(15).Position, 0)
+        PoolSettings.ProductSummaries(15).Supplier = PoolSettings.DoseUnitNames(PoolSettings.ProductSummaries(15).Position, 1)
         PoolSettings.ProductSummaries(15).Stock = 3
         PoolSettings.ProductSummaries(15).Sku = Utilities.GetLocalizedString("T0094") & PoolSettings.SpaceText & Utilities.GetLocalizedString("T0095")
         PoolSettings.ProductSummaries(15).Quantity = 1

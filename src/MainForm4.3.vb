@@ -202,7 +202,7 @@ Partial Public Class MainForm4
     ''' </summary>
     Private Function ToBaseUnit(ByVal OldMaximum As String, ByVal Old_Code As String) As Decimal
         Select Case Old_Code
-            Case PoolSettings.ReadingGrid(2, 0)
+            Case PoolSettings.DoseUnitNames(2, 0)
                 Return OldMaximum
             Case PoolSettings.ChemicalFormulas(1)
                 Return OldMaximum * 1000

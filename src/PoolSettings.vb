@@ -70,7 +70,7 @@ Module PoolSettings
     Public LastProductIndex As Integer
     Public FlowCurveSettings As PoolSettings.FlowCurve
     Public LastUnitIndex As Integer
-    Public ReadingGrid(,) As String
+    Public DoseUnitNames(,) As String
     Public LastReadingLabelIndex As Integer
     Public ReadingLabels() As String
     Public MonthIndex As Integer
@@ -493,9 +493,9 @@ Module PoolSettings
 
     Public Structure ProductRecord
         Public Code As String
-        Public Position As Integer
-        Public Formula As String
-        Public Supplier As String
+        Public UnitIndex As Integer
+        Public UnitSingle As String
+        Public UnitPlural As String
         Public DefaultReading As Integer
         Public Purpose As String
         Public Sku As String

@@ -23,7 +23,7 @@ Public Class DataModelTests
         FilePut(1, options, 1)
         FileClose(1)
 
-        ' A customer with its contact arrays sized as MainForm3.3 sizes them, its pool, and the counters.
+        ' A customer with its contact arrays sized as MainForm3.FormLoad sizes them, its pool, and the counters.
         Dim customer As New PoolSettings.CustomerRecord With {.CustomerId = 17, .Street2 = "Acme", .Phone2 = "Doe", .Mobile = "Jane", .CreatedOn = #5/6/2024#, .PoolCount = 1}
         ReDim customer.Tags(5), customer.Emails(5), customer.Addresses(5), customer.Phones(5), customer.Pools(5), customer.Services(5), customer.Contacts(5), customer.Invoices(5), customer.Payments(3), customer.Receipts(3)
         customer.Tags(2) = "office"

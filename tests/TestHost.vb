@@ -15,7 +15,7 @@ Friend Module TestHost
             Next
         Next
         If IO.Directory.Exists(Application.StartupPath & "/Memo") Then IO.Directory.Delete(Application.StartupPath & "/Memo", True)
-        ' No version of the program stored yet (MainForm3.2's CheckSoftwareVersion writes it on a first start).
+        ' No version of the program stored yet (MainForm3.StartupChecks's CheckSoftwareVersion writes it on a first start).
         Dim key As String = PoolSettings.ResourceName39 & GetType(MainForm3).Assembly.GetCustomAttribute(Of AssemblyProductAttribute)().Product
         Using stored As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(key.Substring(key.IndexOf("\"c) + 1), True)
             If stored IsNot Nothing Then stored.DeleteValue(PoolSettings.ResourceName47, False)

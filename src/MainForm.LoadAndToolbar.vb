@@ -348,7 +348,7 @@ Partial Public Class MainForm
                                 ' The restored name is the file name with the text "Del" removed, so
                                 ' "Rec5Del.dat" becomes "Rec5.dat". A failed rename is swallowed
                                 ' so that the remaining files are still tried.
-                                Dim restoredPath As String = Path.Combine(Path.GetDirectoryName(DeletedFilePaths(fileIndex)), Path.GetFileName(DeletedFilePaths(fileIndex)).Replace("Del", ""))
+                                Dim restoredPath As String = PathWithoutDeleteMark(DeletedFilePaths(fileIndex))
                                 Rename(DeletedFilePaths(fileIndex), restoredPath)
                             Catch ex As Exception
                                 'Gulp
@@ -410,7 +410,7 @@ Partial Public Class MainForm
                     Dim fileIndex As Integer
                     For fileIndex = 1 To DeletedFileCount
                         Try
-                            Dim restoredPath As String = Path.Combine(Path.GetDirectoryName(DeletedFilePaths(fileIndex)), Path.GetFileName(DeletedFilePaths(fileIndex)).Replace("Del", ""))
+                            Dim restoredPath As String = PathWithoutDeleteMark(DeletedFilePaths(fileIndex))
                             Rename(DeletedFilePaths(fileIndex), restoredPath)
                         Catch ex As Exception
                             'Gulp
@@ -481,5 +481,13 @@ Partial Public Class MainForm
         FilePut(6, PoolSettings.CurrentOptions, 1)
 
     End Sub
+
+    ''' <summary>
+    ''' The path a removed file had before its deletion mark: "Del" is taken out of the file name,
+    ''' not out of the folders above it, so "Rec5Del.dat" becomes "Rec5.dat".
+    ''' </summary>
+    Private Shared Function PathWithoutDeleteMark(ByVal deletedPath As String) As String
+        Return Path.Combine(Path.GetDirectoryName(deletedPath), Path.GetFileName(deletedPath).Replace("Del", ""))
+    End Function
 
 End Class

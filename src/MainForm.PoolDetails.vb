@@ -264,7 +264,7 @@ Partial Public Class MainForm
 
                             ' Replace removes every "Del" in the file name, case-sensitive, not
                             ' in the folders above it.
-                            File_Entrance = IO.Path.Combine(IO.Path.GetDirectoryName(DeletedFilePaths(Index)), IO.Path.GetFileName(DeletedFilePaths(Index)).Replace("Del", ""))
+                            File_Entrance = PathWithoutDeleteMark(DeletedFilePaths(Index))
 
                             Rename(DeletedFilePaths(Index), File_Entrance)
 

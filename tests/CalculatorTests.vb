@@ -199,19 +199,24 @@ Public Class CalculatorTests
             "S 101" & vbCrLf & String.Join(vbCrLf, values) & vbCrLf & vbCrLf & vbLf & vbCrLf & vbLf
     End Function
 
+    ''' <summary>Gives a dump to the photometer window's parser, answering its messages, and returns the window.</summary>
+    Private Shared Function Download(dump As String) As PhotometerForm
+        Dim f As PhotometerForm = OpenPhotometer(My.Forms.MainForm3)
+        f.ReconnectTimer.Enabled = False
+        Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(PhotometerForm).GetField("RECEIVE_DATA", hidden).SetValue(f, "MEMORY" & vbCrLf & vbLf & dump)
+        TestHost.Answering({}, Sub() GetType(PhotometerForm).GetMethod("analyze_data_and_save", hidden).Invoke(f, Nothing))
+        Return f
+    End Function
+
     <Fact>
     Public Sub PhotometerDumpIsGroupedBySeriesAndSaved()
         TestHost.FreshStart()
         TestHost.SaveCustomerWithPool("60")   ' customer 1's pool 1: series 101
-        Dim f As PhotometerForm = OpenPhotometer(My.Forms.MainForm3)
-        f.ReconnectTimer.Enabled = False
 
         ' Chlorine (free, total) and pH within the 120-minute window make one series; a pH four hours later another.
-        Dim dump As String = "MEMORY" & vbCrLf & vbLf & DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l", "--", "  0.60 mg/l") &
-            DumpRecord("330", "24-05-01 10:04", "  7.20 pH") & DumpRecord("330", "24-05-01 14:00", "  7.50 pH")
-        Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        GetType(PhotometerForm).GetField("RECEIVE_DATA", hidden).SetValue(f, dump)
-        GetType(PhotometerForm).GetMethod("analyze_data_and_save", hidden).Invoke(f, Nothing)
+        Dim f As PhotometerForm = Download(DumpRecord("101", "24-05-01 10:00", "  0.45 mg/l", "--", "  0.60 mg/l") &
+            DumpRecord("330", "24-05-01 10:04", "  7.20 pH") & DumpRecord("330", "24-05-01 14:00", "  7.50 pH"))
 
         Assert.Equal(2, f.ResultsGrid.RowCount)
         Assert.Equal(New Object() {1, 1}, New Object() {f.ResultsGrid(0, 0).Value, f.ResultsGrid(1, 0).Value})
@@ -227,16 +232,6 @@ Public Class CalculatorTests
         FileClose()
         Assert.Equal(New Object() {101, "7.50"}, New Object() {series.Sample, series.Values.pH})
     End Sub
-
-    ''' <summary>Gives a dump to the photometer window's parser, answering its messages, and returns the window.</summary>
-    Private Shared Function Download(dump As String) As PhotometerForm
-        Dim f As PhotometerForm = OpenPhotometer(My.Forms.MainForm3)
-        f.ReconnectTimer.Enabled = False
-        Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        GetType(PhotometerForm).GetField("RECEIVE_DATA", hidden).SetValue(f, "MEMORY" & vbCrLf & vbLf & dump)
-        TestHost.Answering({}, Sub() GetType(PhotometerForm).GetMethod("analyze_data_and_save", hidden).Invoke(f, Nothing))
-        Return f
-    End Function
 
     <Fact>
     Public Sub PhotometerTakesALoneChlorineValueAsFree()

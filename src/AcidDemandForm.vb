@@ -622,9 +622,10 @@ Partial Public Class AcidDemandForm
                 End If
             ElseIf PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4 Then
                 ' This rounds the mass to the nearest whole ounce, then adds a quarter-ounce step
-                ' when the part dropped is at least 5% of the total. Example: 2.3 oz gives 2 whole
-                ' ounces. The 0.3 oz dropped is at least 5% of 2.3 (0.115), and 0.3 lies between
-                ' 0.125 and 0.375 of an ounce, so Rslt_oz becomes 2.25.
+                ' (takes it off when the mass was rounded up) when the part dropped is at least 5%
+                ' of the total. Example: 2.3 oz gives 2 whole ounces. The 0.3 oz dropped is at least
+                ' 5% of 2.3 (0.115), and 0.3 lies between 0.125 and 0.375 of an ounce, so Rslt_oz
+                ' becomes 2.25; 2.7 oz gives 3 less 0.25, so 2.75.
                 Rslt_oz_Whole = Math.Round(Rslt_Mass / PoolSettings.CurrentAlkalinity.Target, 0)
                 Rslt_oz_Diff = Math.Abs(Rslt_Mass - Rslt_oz_Whole * PoolSettings.CurrentAlkalinity.Target)
                 ' Small totals keep their fraction, while large totals lose it. Example: 20.4 oz
@@ -646,7 +647,7 @@ Partial Public Class AcidDemandForm
                 End If
                 ' Rslt_oz is in ounces. Every display below multiplies it back by GramsPerOunce,
                 ' because the formatters take grams as text.
-                Rslt_oz = Rslt_oz_Whole + Rslt_oz_Fraction
+                Rslt_oz = Rslt_oz_Whole + Math.Sign(Rslt_Mass - Rslt_oz_Whole * PoolSettings.CurrentAlkalinity.Target) * Rslt_oz_Fraction
                 MaxDose_Mass = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
                 MaxDose_oz = Math.Round(MaxDose_Mass / PoolSettings.CurrentAlkalinity.Target, 0)
                 ' With a maximum dose that rounds to 0 oz, the method returns here before dividing
@@ -781,7 +782,7 @@ Partial Public Class AcidDemandForm
                     End If
                     ' Vol_floz is in fluid ounces and is converted back to ml for every formatter
                     ' call below.
-                    Vol_floz = Vol_floz_Whole + Vol_floz_Fraction
+                    Vol_floz = Vol_floz_Whole + Math.Sign(Vol_ml - Vol_floz_Whole * PoolSettings.CurrentReadings.Temperature) * Vol_floz_Fraction
                     MaxDose_Mass = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
                     MaxDose_ml_Total = Math.Round(CDbl(MaxDose_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density), 0)
                     MaxDose_floz = Math.Round(MaxDose_ml_Total / PoolSettings.CurrentReadings.Temperature, 0)

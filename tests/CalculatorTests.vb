@@ -70,6 +70,26 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub AcidDemandInGallonsKeepsADoseThatRoundsUpToTheNextOunce()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4
+        Dim f As AcidDemandForm = OpenAcidDemand(mdi)
+        ' Tablets of 15.5 g, at most 10 g/m3. 1,100 gal (4,164 L) and 1 drop need 17 x 4.6 = 78 g = 2.75 oz:
+        ' 5 tablets, split in doses of 1 oz. Counted as 3.25 oz (92 g), the tablets would not fit and the brand be refused.
+        With PoolSettings.CatalogStore.PhReducers(1)
+            .EquivRatio = 4.6
+            .MaxDosage = 10
+            .Weight = 15.5D
+            .UnitShape = PoolSettings.ReadingLabels(6)
+        End With
+        f.txtPoolVolume.Text = "1100"
+        f.txtDropCount.Text = "1"
+        f.btnCalculate.PerformClick()
+        Assert.Equal("T0276 T0277 T0279" & vbCrLf & "T0280 T0287" & vbCrLf & "T0281 T0282", f.txtDosageResult.Text)
+    End Sub
+
+    <Fact>
     Public Sub ChlorineDosageKeepsItsProductsAndGivesTheDose()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()

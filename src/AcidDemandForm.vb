@@ -786,6 +786,12 @@ Partial Public Class AcidDemandForm
                     MaxDose_Mass = PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).MaxDosage * (Vol_L / 1000)
                     MaxDose_ml_Total = Math.Round(CDbl(MaxDose_Mass / PoolSettings.CatalogStore.PhReducers(cboAcids.SelectedIndex + 1).Density), 0)
                     MaxDose_floz = Math.Round(MaxDose_ml_Total / PoolSettings.CurrentReadings.Temperature, 0)
+                    ' A maximum dose that rounds to 0 fl oz cannot split the volume: the box shows
+                    ' the split by mass only.
+                    If MaxDose_floz = 0 Then
+                        txtDosageResult.Text = PoolSettings.LastError
+                        Exit Sub
+                    End If
                     ' This splits the fluid-ounce volume into full doses of MaxDose_floz and a
                     ' leftover. As with mass in ounces, there is no merging of a small leftover.
                     FullBox_floz = Int(Vol_floz / MaxDose_floz)

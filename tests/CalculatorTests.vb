@@ -90,6 +90,25 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub AcidDemandInGallonsGivesTheSplitOfALiquidWhoseMaximumIsUnderHalfAFluidOunce()
+        TestHost.FreshStart()
+        Dim mdi As MainForm3 = TestHost.OpenMdi()
+        PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 4
+        Dim f As AcidDemandForm = OpenAcidDemand(mdi)
+        ' A liquid of density 1.16 at most 1 g/m3: in 4,000 gal (15,142 L) at most 15 g, 1 oz but 13 ml, 0 fl oz.
+        With PoolSettings.CatalogStore.PhReducers(1)
+            .IsSolid = False
+            .Density = 1.16
+            .EquivRatio = 2
+            .MaxDosage = 1
+        End With
+        f.txtPoolVolume.Text = "4000"
+        f.txtDropCount.Text = "1"
+        f.btnCalculate.PerformClick()
+        Assert.Equal("T0276 T0279" & vbCrLf & "T0280 T0287" & vbCrLf & "T0281 T0282", f.txtDosageResult.Text)
+    End Sub
+
+    <Fact>
     Public Sub ChlorineDosageKeepsItsProductsAndGivesTheDose()
         TestHost.FreshStart()
         Dim mdi As MainForm3 = TestHost.OpenMdi()

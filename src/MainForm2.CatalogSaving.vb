@@ -99,6 +99,11 @@ Partial Public Class MainForm2
 
                 'increase size of Chems array
                 ReDim Preserve PoolSettings.CatalogStore.PhReducers(ChemsUsed(1))
+                ' The flag of old record c + 1 moves down to the new position, so the restore
+                ' below gives each kept product its own flag. The new position is never above
+                ' c + 1, so no flag is overwritten before it is read. Rows added on this screen
+                ' have no stored record and start unavailable.
+                If ChemsUsed(1) <= PoolSettings.CurrentCounters.PhReducerCount Then PhReducersAvailable(ChemsUsed(1)) = c < PoolSettings.CurrentCounters.PhReducerCount AndAlso PhReducersAvailable(c + 1)
 
                 'fill record identity content
                 PoolSettings.CatalogStore.PhReducers(ChemsUsed(1)).BrandName = BrandBoxes1(c).Text
@@ -316,6 +321,7 @@ Partial Public Class MainForm2
 
                 'increase size of Chems array
                 ReDim Preserve PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2))
+                If ChemsUsed(2) <= PoolSettings.CurrentCounters.PhIncreaserCount Then PhIncreasersAvailable(ChemsUsed(2)) = c < PoolSettings.CurrentCounters.PhIncreaserCount AndAlso PhIncreasersAvailable(c + 1)
 
                 'fill record identity content
                 PoolSettings.CatalogStore.PhIncreasers(ChemsUsed(2)).BrandName = BrandBoxes2(c).Text
@@ -464,6 +470,7 @@ Partial Public Class MainForm2
 
                 'increase size of Chems array
                 ReDim Preserve PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3))
+                If ChemsUsed(3) <= PoolSettings.CurrentCounters.AlkalinityReducerCount Then AlkalinityReducersAvailable(ChemsUsed(3)) = c < PoolSettings.CurrentCounters.AlkalinityReducerCount AndAlso AlkalinityReducersAvailable(c + 1)
 
                 'fill record identity content
                 PoolSettings.CatalogStore.AlkalinityReducers(ChemsUsed(3)).BrandName = BrandBoxes3(c).Text
@@ -610,6 +617,7 @@ Partial Public Class MainForm2
 
                 'increase size of Chems array
                 ReDim Preserve PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4))
+                If ChemsUsed(4) <= PoolSettings.CurrentCounters.AlkalinityIncreaserCount Then AlkalinityIncreasersAvailable(ChemsUsed(4)) = c < PoolSettings.CurrentCounters.AlkalinityIncreaserCount AndAlso AlkalinityIncreasersAvailable(c + 1)
 
                 'fill record identity content
                 PoolSettings.CatalogStore.AlkalinityIncreasers(ChemsUsed(4)).BrandName = BrandBoxes4(c).Text
@@ -756,6 +764,7 @@ Partial Public Class MainForm2
 
                 'increase size of Chems array
                 ReDim Preserve PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5))
+                If ChemsUsed(5) <= PoolSettings.CurrentCounters.CalciumIncreaserCount Then CalciumIncreasersAvailable(ChemsUsed(5)) = c < PoolSettings.CurrentCounters.CalciumIncreaserCount AndAlso CalciumIncreasersAvailable(c + 1)
 
                 'fill record identity content
                 PoolSettings.CatalogStore.CalciumIncreasers(ChemsUsed(5)).BrandName = BrandBoxes5(c).Text
@@ -896,6 +905,7 @@ Partial Public Class MainForm2
 
                 'increase size of Chems array
                 ReDim Preserve PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6))
+                If ChemsUsed(6) <= PoolSettings.CurrentCounters.CyanuricIncreaserCount Then CyanuricIncreasersAvailable(ChemsUsed(6)) = c < PoolSettings.CurrentCounters.CyanuricIncreaserCount AndAlso CyanuricIncreasersAvailable(c + 1)
 
                 'fill record identity content
                 PoolSettings.CatalogStore.CyanuricIncreasers(ChemsUsed(6)).BrandName = BrandBoxes6(c).Text
@@ -1067,8 +1077,8 @@ Partial Public Class MainForm2
         'restore current availability state of chems (expunge old array of data source)
         Try
             ' The rebuilt records start with IsAvailable False, so the flags captured at the start
-            ' are copied back. This uses the old counts and goes by position: entry i gets the
-            ' flag that old entry i had. If fewer rows were kept than before, the first index past
+            ' are copied back. This uses the old counts; entry i gets the flag moved to position i
+            ' while its row was kept above. If fewer rows were kept than before, the first index past
             ' the new array end throws. The empty Catch then ends this category only, after the
             ' earlier entries are restored. A category with no rows kept throws at i = 1.
             For i As Integer = 1 To PoolSettings.CurrentCounters.PhReducerCount

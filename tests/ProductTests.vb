@@ -123,6 +123,37 @@ Public Class ProductTests
     End Sub
 
     <Fact>
+    Public Sub SavingKeepsEachProductsAvailability()
+        TestHost.FreshStart()
+        Dim editor As MainForm2 = OpenEditor()
+        Dim code As String = PoolSettings.ChemicalProducts.First(Function(p) p.Purpose = "pHm" AndAlso p.IsSolid).Code
+        For row As Integer = 0 To 2
+            If row > 0 Then editor.ToolButton2.PerformClick()
+            editor.BrandBoxes1(row).Text = "Brand " & row
+            editor.ProductBoxes1(row).Text = code
+        Next
+        editor.ToolButton1.PerformClick()
+
+        ' The water balance window marks brands 0 and 2 available.
+        TestHost.OpenMdi().SecondButton.PerformClick()
+        Application.DoEvents()
+        Dim wb As PoolChemistryForm = My.Forms.PoolChemistryForm
+        wb.TabCtrl1.SelectedTab = wb.TabProducts
+        wb.ChkListpHMin.SetItemChecked(0, True)
+        wb.ChkListpHMin.SetItemChecked(2, True)
+        wb.btnSaveAvailableProducts.PerformClick()
+
+        ' Emptying the middle row drops it; brand 2 moves up to record 2 and keeps its own flag.
+        editor.BrandBoxes1(1).Text = ""
+        editor.ProductBoxes1(1).Text = ""
+        editor.ToolButton1.PerformClick()
+        TestHost.Restart()
+        Assert.Equal(2L, PoolSettings.CurrentCounters.PhReducerCount)
+        Assert.Equal({"Brand 0", "Brand 2"}, {PoolSettings.CatalogStore.PhReducers(1).BrandName, PoolSettings.CatalogStore.PhReducers(2).BrandName})
+        Assert.Equal({True, True}, {PoolSettings.CatalogStore.PhReducers(1).IsAvailable, PoolSettings.CatalogStore.PhReducers(2).IsAvailable})
+    End Sub
+
+    <Fact>
     Public Sub UnitSwitchConvertsWeights()
         TestHost.FreshStart()
         Dim editor As MainForm2 = OpenEditor()

@@ -20,6 +20,9 @@ Partial Public Class MainForm2
 
         Dim PhReducersAvailable(), PhIncreasersAvailable(), AlkalinityReducersAvailable(), AlkalinityIncreasersAvailable(), CalciumIncreasersAvailable(), CyanuricIncreasersAvailable() As Boolean
         Dim sChems As PoolSettings.ProductCatalog
+        ' The catalogue as it stood, given back if the user stops at the incomplete-row question.
+        ' The rebuild below gives CatalogStore new arrays, so these keep the old ones.
+        Dim storedCatalog As PoolSettings.ProductCatalog = PoolSettings.CatalogStore
 
         ChemMetric = 0
         ChemEnglish = 0
@@ -1055,9 +1058,10 @@ Partial Public Class MainForm2
             msgAns = MessageBox.Show(Utilities.GetLocalizedString("M150", "|1", CStr(currentPage), "|2", s2) & vbNewLine & vbNewLine &
                         Utilities.GetLocalizedString("M151"), Utilities.GetLocalizedString("M152"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
             ' No leaves before file 5 is deleted, so the stored records and counts stay as they
-            ' were. The options record has already been written, though. CatalogStore already
-            ' holds the rebuilt arrays, with IsAvailable not restored.
+            ' were. The options record has already been written, though. CatalogStore gets back
+            ' the arrays it had, which still match the stored records and counts.
             If msgAns = DialogResult.No Then
+                PoolSettings.CatalogStore = storedCatalog
                 currentPage = 0
                 Exit Sub
             End If

@@ -151,6 +151,17 @@ Public Class ProductTests
         Assert.Equal(2L, PoolSettings.CurrentCounters.PhReducerCount)
         Assert.Equal({"Brand 0", "Brand 2"}, {PoolSettings.CatalogStore.PhReducers(1).BrandName, PoolSettings.CatalogStore.PhReducers(2).BrandName})
         Assert.Equal({True, True}, {PoolSettings.CatalogStore.PhReducers(1).IsAvailable, PoolSettings.CatalogStore.PhReducers(2).IsAvailable})
+
+        ' A save given up at the incomplete-row warning (M150, No) leaves the flags for the next save.
+        editor = OpenEditor()
+        editor.ToolButton2.PerformClick()
+        editor.BrandBoxes1(2).Text = "Brand 3"
+        TestHost.Answering({DialogResult.No}, Sub() editor.ToolButton1.PerformClick())
+        editor.ProductBoxes1(2).Text = code
+        editor.ToolButton1.PerformClick()
+        TestHost.Restart()
+        Assert.Equal(3L, PoolSettings.CurrentCounters.PhReducerCount)
+        Assert.Equal({True, True, False}, {PoolSettings.CatalogStore.PhReducers(1).IsAvailable, PoolSettings.CatalogStore.PhReducers(2).IsAvailable, PoolSettings.CatalogStore.PhReducers(3).IsAvailable})
     End Sub
 
     <Fact>

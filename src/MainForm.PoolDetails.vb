@@ -134,7 +134,8 @@ Partial Public Class MainForm
                     App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = Format(Utilities.ConvertVolumeUnits(PoolSettings.CustomerProfiles(i).Rate, PoolSettings.SecondaryProfile.MainParameters.Volume_Main, PoolSettings.SecondaryProfile.MainParameters.Volume_Second), "#,##0")
                 End If
             Else
-                App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = FifthTextBox.Text
+                ' Formatted here as for the main column, since FifthTextBox is filled only further down.
+                App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = Format(PoolSettings.CustomerProfiles(i).Rate, If(PoolSettings.SecondaryProfile.MainParameters.Volume_Main = 2 And PoolSettings.CustomerProfiles(i).Rate < CDec(25), "#,##0.00", "#,##0"))
             End If
         Else
             App.Forms.PoolChemistryForm.lblPpumpcapacitySecond.Text = ""

@@ -162,6 +162,25 @@ Public Class CustomerTests
     End Sub
 
     <Fact>
+    Public Sub WaterBalanceShowsTheChosenPoolsFilterCapacityInBothColumns()
+        w.FirstInputBox.Text = "12"
+        w.MainTextBox.Text = "Acme"
+        w.ThirdTextBox2.Text = "Garden"
+        Enter(w.FourthTextBox, "60")
+        Enter(w.FifthTextBox, "7.5")
+        Click(w.NextButton)
+        w.ThirdTextBox2.Text = "Indoor"
+        Enter(w.FourthTextBox, "30")
+        Enter(w.FifthTextBox, "3")
+        Click(w.FirstToolButton)
+        My.Forms.MainForm3.SecondButton.PerformClick()
+        Application.DoEvents()
+        w.SecondNumericUpDown2.Value = 1
+        Dim balance = My.Forms.PoolChemistryForm
+        Assert.Equal({"7.50", "7.50"}, {balance.lblPpumpcapacityMain.Text, balance.lblPpumpcapacitySecond.Text})
+    End Sub
+
+    <Fact>
     Public Sub AVolumeJustBelowTheFirstSliderRangeIsKept()
         w.FourthTextBox.Text = "4.6"
         Dim thrown = Record.Exception(Sub() GetType(MainForm).GetMethod("ApplyAmountToGroups", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {w.FourthTextBox, EventArgs.Empty}))

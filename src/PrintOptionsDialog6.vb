@@ -71,6 +71,9 @@ Public Class PrintOptionsDialog6
             .ShowNetwork = True
             .Document = App.Forms.DosingForm.PreviewPrintDocument
         End With
+        Dim savedPageSettings As System.Drawing.Printing.PageSettings = _
+            DirectCast(App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.Clone(), System.Drawing.Printing.PageSettings)
+        Dim strSavedPrinterName As String = App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.PrinterSettings.PrinterName
 
         ' An error while loading the saved settings only shows its message. The dialog still
         ' opens.
@@ -126,6 +129,10 @@ Public Class PrintOptionsDialog6
                     FilePut(6, PoolSettings.CurrentOptions, 1)
                 End With
 
+            Else
+                ' Cancel gives the document back the orientation, margins and printer it had before.
+                App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings = savedPageSettings
+                App.Forms.DosingForm.PreviewPrintDocument.DefaultPageSettings.PrinterSettings.PrinterName = strSavedPrinterName
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)

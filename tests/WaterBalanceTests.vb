@@ -204,4 +204,24 @@ Public Class WaterBalanceTests
         Assert.Equal(pdfsBefore + 1, IO.Directory.GetFiles(pdfFolder).Length)
         TestHost.CloseAll()
     End Sub
+
+    <Fact>
+    Public Sub CancelledPageSetupLeavesThePlansOrientationAndMargins()
+        TestHost.FreshStart()
+        TestHost.OpenMdi()
+        Dim document As Printing.PrintDocument = My.Forms.DosingForm.PreviewPrintDocument
+        document.DefaultPageSettings.Landscape = True
+        Dim margins As Object = document.DefaultPageSettings.Margins.Clone()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            My.Forms.PrintOptionsDialog6.Show()
+            TestHost.Answering({DialogResult.Cancel}, Sub() My.Forms.PrintOptionsDialog6.PageSetupButton.PerformClick())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.True(document.DefaultPageSettings.Landscape)
+        Assert.Equal(margins, document.DefaultPageSettings.Margins)
+        TestHost.CloseAll()
+    End Sub
 End Class

@@ -165,7 +165,7 @@ Partial Public Class DosingForm
                         doseAmount = CInt(BlendDepthTA * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * e)
                         ' The pH effect is computed from the pH at the start of the current bolus
                         ' (newPhStep) over the whole bolus, not from the previous one-unit step.
-                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
+                        o = FindTargetLevelBetween(CDec(doseAmount / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), newPhStep, ExVolMatuAsh, startValue, newTA) - newPhStep
                         o = CDec(LimitDose("TAp", o, CSng(newPhStep)))
                         newPH = newPhStep + o
                         ' A bolus is closed when the target is reached or when its dose hits the

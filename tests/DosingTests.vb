@@ -180,4 +180,25 @@ Public Class DosingTests
         Assert.Equal(0.3F, CSng(limitDose.Invoke(plan, {"TAp", 0.5D, 8.0F})), 4)
         Assert.Equal(0.5F, CSng(limitDose.Invoke(plan, {"TAp", 0.5D, 7.0F})), 4)
     End Sub
+
+    <Fact>
+    Public Sub AlkalinityRiseOfAHalfStrengthProductPredictsThePhRiseOfTheFullStrengthOne()
+        ' Alkalinity 60 -> 100 at an unchanged pH of 7.0: the bicarbonate at half strength is dosed twice over
+        ' and adds the same alkalinity, so the plan predicts the same pH rise.
+        Dim w As PoolChemistryForm = OpenWaterBalance()
+        w.radManual.Checked = True
+        Enter(w, "7.0", "26", "300", "60", "1000", "30")
+        w.tsbStartParameters.PerformClick()
+        Enter(w, "7.0", "26", "300", "100", "1000", "30")
+        StartCorrection(w)
+        Dim fullStrength As String = Row("T1327").Handling
+        Assert.Equal("3.34 kg", Row("T1327").Description2)
+
+        PoolSettings.CatalogStore.AlkalinityIncreasers(1).EquivRatio = 2
+        PoolSettings.CatalogStore.AlkalinityIncreasers(1).Dosage = 3.36
+        Enter(w, "7.0", "26", "300", "100", "1000", "30")
+        StartCorrection(w)
+        Assert.Equal("6.68 kg", Row("T1327").Description2)
+        Assert.Equal(fullStrength, Row("T1327").Handling)
+    End Sub
 End Class

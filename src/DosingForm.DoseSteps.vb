@@ -104,7 +104,7 @@ Partial Public Class DosingForm
         Dim portion As Integer, count As Integer, remaining As Integer
         fontSizes = New Integer(0) {}
         count = 0
-        PoolSettings.BackupGeometry.Depth = targetValue
+        PoolSettings.BackupGeometry.Shape = targetValue
         ' This is the dose for the alkalinity gap between BackupGeometry and PoolShape. It is
         ' split below into portions of volume × 30 × EquivRatio, stored in fontSizes.
         remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Shape - PoolSettings.PoolShape.Shape)) * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage

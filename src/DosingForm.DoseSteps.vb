@@ -108,7 +108,7 @@ Partial Public Class DosingForm
         ' This is the dose for the alkalinity gap between BackupGeometry and PoolShape. It is
         ' split below into portions of volume × 30 × EquivRatio, stored in fontSizes.
         remaining = Convert.ToSingle(volume * (PoolSettings.BackupGeometry.Shape - PoolSettings.PoolShape.Shape)) * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage
-        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage Then
+        If Convert.ToSingle(remaining / volume) <= 30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio Then
             count = count + 1
             ReDim Preserve fontSizes(count)
             fontSizes(count) = remaining

@@ -7,14 +7,18 @@ Partial Public Class DosingForm
 
 #Region "Print"
 
+    ' Cleared on the first page of a job and set once the customer boxes or the water values are
+    ' drawn, so that a block that did not fit on the first page is drawn on the next one.
+    Private isCustomerBoxPrinted, isWaterValuesPrinted As Boolean
+
     ''' <summary>
     ''' Draws one page of the dosing report each time the print document raises PrintPage. Pages
     ''' share state through fields. LastSaveTicks counts pages. CurrentPage and FirstPage hold the
-    ''' product row and section to resume at. isPrinting and isPreviewVisible mark blocks printed
-    ''' once per job. minimumDose is the start offset used when cutting text. Every block is
-    ''' measured first and drawn only if it fits below yPos. Otherwise HasMorePages is set and
-    ''' control jumps to PageDone, so the whole block moves to the next page rather than being
-    ''' split.
+    ''' product row and section to resume at. isPrinting, isPreviewVisible, isCustomerBoxPrinted and
+    ''' isWaterValuesPrinted mark blocks printed once per job. minimumDose is the start offset used
+    ''' when cutting text. Every block is measured first and drawn only if it fits below yPos.
+    ''' Otherwise HasMorePages is set and control jumps to PageDone, so the whole block moves to the
+    ''' next page rather than being split.
     ''' </summary>
     Private Sub MainPrintDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles MainPrintDocument.PrintPage
 
@@ -25,13 +29,14 @@ Partial Public Class DosingForm
         Dim printText As String
 
         ' Page counter for the job. It is raised once per page and never reset here, so the first
-        ' page reads 1 only when it held 0 before printing started. The letterhead, date, customer
-        ' boxes and water values test for 1 and appear on the first page only. The same value is
-        ' printed as the page number.
+        ' page reads 1 only when it held 0 before printing started. The letterhead and date test
+        ' for 1 and appear on the first page only. The same value is printed as the page number.
         PoolSettings.LastSaveTicks = PoolSettings.LastSaveTicks + 1
         If PoolSettings.LastSaveTicks = 1 Then
             isPrinting = False
             isPreviewVisible = False
+            isCustomerBoxPrinted = False
+            isWaterValuesPrinted = False
         End If
 
         Dim lineBrushes(12) As Brush
@@ -318,7 +323,7 @@ Partial Public Class DosingForm
 
         ' Customer and pool
         If PoolSettings.CurrentOptions.ShowRanking Then
-            If PoolSettings.LastSaveTicks = 1 Then
+            If Not isCustomerBoxPrinted Then
 
                 boxPen = New Pen(Color.DarkGray, 2)
                 ' Each box is half the print width less 20, and the pool box starts 20 past the
@@ -437,6 +442,7 @@ Partial Public Class DosingForm
                 Else
                     yPos = yPos + (poolHeight + boxFont.Height)
                 End If
+                isCustomerBoxPrinted = True
 
             End If
         End If
@@ -450,7 +456,7 @@ Partial Public Class DosingForm
             valueFormat.Alignment = StringAlignment.Far
             valuesFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
 
-            If PoolSettings.LastSaveTicks <= 1 Then
+            If Not isWaterValuesPrinted Then
 
                 initialSaturationIndex = Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, PoolSettings.PoolShape.Length, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners)
                 initialTitle = Utilities.GetLocalizedString("T1056") & vbCrLf
@@ -650,6 +656,7 @@ Partial Public Class DosingForm
                     If yPos + blockHeight < printHeight Then
                         e.Graphics.DrawString(Mid(printText, minimumDose + 1, charsFitted), valuesFont, textBrush, valuesArea, valueFormat)
                         yPos = yPos + valuesFont.Height * (linesFilled - 1)
+                        isWaterValuesPrinted = True
                         e.HasMorePages = False
                         minimumDose = 0
                     Else
@@ -1047,7 +1054,7 @@ PageDone:
         ' rowIndex and itemIndex name the section that did not fit, so the next page starts with
         ' it. When both loops run to the end, For leaves rowIndex at rowCount + 1 and itemIndex at
         ' 7. A jump taken before the product loop passes on 0, or 1 once the correction block has
-        ' run, so the next page starts with the first product.
+        ' run, so the next page's products start with the first one.
         CurrentPage = rowIndex
         FirstPage = itemIndex
 

@@ -22,12 +22,15 @@ Partial Public Class DosingForm
         ' of a job.
         PoolSettings.LastSaveTicks += 1
 
-        ' The first page clears both flags so the correction text and the first closing note can
-        ' print again. Each is set to True once drawn, which keeps later pages of the same job
-        ' from repeating them.
+        ' The first page clears the flags so the customer boxes, the water table, the correction
+        ' text and the first closing note can print again. Each is set to True once drawn, which
+        ' keeps later pages of the same job from repeating them; a block that did not fit on the
+        ' first page is drawn on the next one.
         If PoolSettings.LastSaveTicks = 1 Then
             isPrinting = False
             isPreviewVisible = False
+            isCustomerBoxPrinted = False
+            isWaterValuesPrinted = False
         End If
 
         Dim highlightBrush As SolidBrush
@@ -421,11 +424,11 @@ Partial Public Class DosingForm
         End If
 
         '------------------------------------------------------------------------------------------
-        ' CUSTOMER AND POOL DETAILS (FIRST PAGE ONLY):
+        ' CUSTOMER AND POOL DETAILS (ONCE PER JOB):
         '------------------------------------------------------------------------------------------
 
         If PoolSettings.CurrentOptions.ShowRanking Then
-            If PoolSettings.LastSaveTicks = 1 Then
+            If Not isCustomerBoxPrinted Then
 
                 boxPen = New Pen(Color.DarkGray, 2)
 
@@ -551,8 +554,7 @@ Partial Public Class DosingForm
                         maximumDose = 0
                     Else
                         e.HasMorePages = True
-                        ' On the next page the counter is above 1, so this whole section is
-                        ' skipped there.
+                        ' The whole section is drawn again on the next page.
                         GoTo PageFooter
                     End If
                 End With
@@ -593,6 +595,8 @@ Partial Public Class DosingForm
                     currentY += poolHeight + customerFont.Height
                 End If
 
+                isCustomerBoxPrinted = True
+
             End If
         End If
 
@@ -610,9 +614,9 @@ Partial Public Class DosingForm
 
             valueFont = New Font(PoolSettings.CurrentOptions.Category, PoolSettings.CurrentOptions.CategorySize, FontStyle.Regular)
 
-            ' The water table is drawn only on the first page. Each column is a title line
+            ' The water table is drawn once per job. Each column is a title line
             ' followed by seven label lines.
-            If PoolSettings.LastSaveTicks <= 1 Then
+            If Not isWaterValuesPrinted Then
 
                 ' The first value line comes from CalculateSaturationIndex over the readings in
                 ' PoolShape; the target column does the same with BackupGeometry.
@@ -928,6 +932,7 @@ Partial Public Class DosingForm
                         e.Graphics.DrawString(Mid(printText, maximumDose + 1, charCount), valueFont, textBrush, blockRect, valueFormat)
                         ' Moves below the table by lineCount - 1 label rows.
                         currentY += valueFont.Height * (lineCount - 1)
+                        isWaterValuesPrinted = True
                         e.HasMorePages = False
                         maximumDose = 0
                     Else

@@ -137,11 +137,12 @@ Public Class DosingTests
 
     <Fact>
     Public Sub PlanWhoseWaterValuesFillThePagePrintsItsProductsAfterThem()
-        ' At 48 points the water values fill the first page; the four products follow on the next ones.
+        ' At 48 points the water values miss the first page and fill the second; the four products follow on the
+        ' next ones.
         Dim plan As DosingForm = ManualPlan(48)
-        Assert.Equal("1 / 5", plan.LabelRight.Text)
+        Assert.Equal("1 / 7", plan.LabelRight.Text)
         TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick())
-        Assert.Equal(5L, PoolSettings.LastSaveTicks)
+        Assert.Equal(7L, PoolSettings.LastSaveTicks)
     End Sub
 
     <Fact>
@@ -152,6 +153,32 @@ Public Class DosingTests
         plan.PrintSetupDialog.PrinterSettings.DefaultPageSettings.Landscape = True
         TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick())
         Assert.Equal(2L, PoolSettings.LastSaveTicks)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerBoxesAndWaterValuesThatMissThePageGoOnTheNext()
+        ' A full letterhead, both fonts at 20 points (the font dialogs' largest). Below a 1.5-inch top margin the
+        ' water values miss the first page, below a 2.5-inch one the customer boxes too: each block takes the next
+        ' page, in the preview and in print, rather than being left out.
+        For Each topAndPages As Integer() In {New Integer() {150, 4}, New Integer() {250, 5}}
+            Dim w As PoolChemistryForm = OpenWaterBalance()
+            With PoolSettings.SecondaryProfile
+                .PoolName = "Pool Service Company" : .OwnerName = "Clear water" : .Location = "1 Main Street" : .Operator = "Springfield"
+                .Technician = "State" : .Notes = "Country" : .Tags = {"0123", "0456"} : .Models = {"0789", "0999"} : .Equipment = {"0111", "0222"}
+                .Manufacturer = "info@example.org" : .Serial = "www.example.org" : .Installer = "Open" & vbCr & "every day" & vbCr & "all year"
+            End With
+            PoolSettings.CurrentOptions.HeadingSize = 20
+            PoolSettings.CurrentOptions.CategorySize = 20
+            PoolSettings.CurrentOptions.ComparisonWidth = topAndPages(0)
+            w.radManual.Checked = True
+            Enter(w, "7.8", "26", "150", "60", "1000", "0")
+            w.tsbStartParameters.PerformClick()
+            Enter(w, "7.2", "26", "300", "120", "1000", "30")
+            Dim plan As DosingForm = StartCorrection(w)
+            Assert.Equal("1 / " & topAndPages(1), plan.LabelRight.Text)
+            TestHost.Answering({}, Sub() plan.ButtonFourth.PerformClick())
+            Assert.Equal(CLng(topAndPages(1)), PoolSettings.LastSaveTicks)
+        Next
     End Sub
 
     <Fact>

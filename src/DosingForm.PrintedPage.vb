@@ -1117,8 +1117,9 @@ Partial Public Class DosingForm
                         ' The dose text depends on Quantity. An empty Quantity gives only the dose
                         ' line, and only when Dose is set. Up to 5 adds the instruction, the
                         ' quantity times the package unit, and the interval. Above 5 adds the
-                        ' instruction and LongDoseText. When pageFlags is set, only the first line
-                        ' of each case prints.
+                        ' instruction and LongDoseText. Both add the row's unrealistic-dose note when
+                        ' rowSelected marks it. When pageFlags is set, only the first line of each
+                        ' case prints.
                         If Trim(PoolSettings.ProductDetailList(index).Usage) = "" Then
 
                             If PoolSettings.ProductDetailList(index).Description2 <> Nothing Then
@@ -1144,15 +1145,16 @@ Partial Public Class DosingForm
                                     printText = printText & PoolSettings.SpaceText & Utilities.GetLocalizedString("T1363") & _
                                                 PoolSettings.SpaceText & PoolSettings.ProductDetailList(index).Disposal & vbCrLf
 
-                                    ' The row's own unrealistic-dose note follows the interval line.
-                                    If rowSelected(index) Then
-                                        printText = printText & vbCrLf & PoolSettings.ProductDetailList(index).Signal
-                                    End If
-
                                 Else
 
                                     printText &= vbCrLf
 
+                                End If
+
+                                ' The row's own unrealistic-dose note follows, with or without an
+                                ' interval.
+                                If rowSelected(index) Then
+                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(index).Signal
                                 End If
 
                             End If
@@ -1165,6 +1167,9 @@ Partial Public Class DosingForm
                             If Not pageFlags(index) Then
                                 printText = printText & PoolSettings.ProductDetailList(index).Warning & vbCrLf
                                 printText = printText & PoolSettings.ProductDetailList(index).Statement & vbCrLf
+                                If rowSelected(index) Then
+                                    printText = printText & vbCrLf & PoolSettings.ProductDetailList(index).Signal
+                                End If
                             End If
 
                         End If

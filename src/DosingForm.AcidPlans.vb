@@ -203,7 +203,7 @@ Partial Public Class DosingForm
                 ' A final first-phase buffer dose smaller than one application is carried forward
                 ' and merged into the next buffer entry, so it is not left as a separate small
                 ' dose.
-                If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio) Then
                     carryDose = doseHistory(doseCount)
                 End If
                 stepNo = 1
@@ -272,7 +272,7 @@ Partial Public Class DosingForm
                     ' carried portion, is still under one application's cap. Nothing is recorded
                     ' in that case; alkalinity keeps rising and the buffer keeps growing from the
                     ' last committed level until it fills a portion.
-                    If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                    If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio) Then
                         Continue Do
                     End If
                     ' A nonzero carry means the last buffer entry from the first phase was under
@@ -343,7 +343,7 @@ Partial Public Class DosingForm
             carryDose = 0
             ' doseCount is always 0 here, so no carry is ever taken and every recorded buffer
             ' portion is a new entry.
-            If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+            If doseCount > 0 AndAlso doseHistory(doseCount) < volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio) Then
                 carryDose = doseHistory(doseCount)
             End If
             newAlkalinity = alkalinity
@@ -405,7 +405,7 @@ Partial Public Class DosingForm
                         End If
                     End If
                 Loop
-                If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                If Not limitReached And bufferDose + carryDose < volume * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio) Then
                     Continue Do
                 End If
                 If carryDose = 0 Then

@@ -249,7 +249,7 @@ Partial Public Class DosingForm
                         End If
                     Loop
 
-                    If dose + carriedDose >= CSng(volume) * (30 * PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) Then
+                    If dose + carriedDose >= CSng(volume) * (30 * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio) Then
 samenvoegen:
                         ' A carried dose means the last history slot is still open, so it is
                         ' overwritten with the sum instead of a new slot being added.

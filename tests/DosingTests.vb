@@ -117,6 +117,26 @@ Public Class DosingTests
     End Sub
 
     <Fact>
+    Public Sub AutomaticBufferThenAcidPlanSplitsTheBufferAtTheBufferCap()
+        ' With an acid of equivalence ratio 2, one acid addition may hold 50 m³ x 30 g x 2 = 3 kg; one bicarbonate
+        ' addition stays at 1.5 kg.
+        Dim w As PoolChemistryForm = OpenWaterBalance()
+        w.radAutomatic.Checked = True
+        PoolSettings.CatalogStore.PhReducers(1).EquivRatio = 2
+
+        ' A high index whose acid would take the alkalinity under its limit: bicarbonate first, then acid.
+        Enter(w, "8.3", "30", "300", "82", "1000", "20")
+        TestHost.Answering({}, Sub() StartCorrection(w))
+        Assert.Equal({"2.10 kg", "1", "1.50 kg", "600 g"}, {Row("T1327").Description2, Row("T1327").Usage, Row("T1327").Storage, Row("T1327").Disposal})
+
+        ' A low index at the pH limit with no calcium product: the bicarbonate lifts pH over it, acid brings it back.
+        PoolSettings.CatalogStore.CalciumIncreasers(1).IsAvailable = False
+        Enter(w, "7.8", "26", "110", "90", "1000", "20")
+        TestHost.Answering({}, Sub() StartCorrection(w))
+        Assert.Equal({"1.75 kg", "1", "1.50 kg", "250 g"}, {Row("T1327").Description2, Row("T1327").Usage, Row("T1327").Storage, Row("T1327").Disposal})
+    End Sub
+
+    <Fact>
     Public Sub PrintingThePlanWritesItToThePrintQueue()
         Dim plan As DosingForm = ManualPlan()
         Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")

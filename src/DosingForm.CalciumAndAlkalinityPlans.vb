@@ -359,6 +359,7 @@ samenvoegen:
             acidAmount = amount / PoolSettings.TargetChlorine
 
             acidDose = RoundToUnits(PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio * acidAmount)
+            nextLevel = stepLevel - acidDose / PoolSettings.FlowCurveSettings.AlkalinityReducerFactor * (PoolSettings.ChemicalProducts(10).EquivRatio / PoolSettings.CatalogStore.PhReducers(allowDecimalDecrease).EquivRatio) / volume
 
             ' pH moves in 0.01 segments, each measured from the last recorded pH. A segment is
             ' taken when it reaches targetPh or its dose reaches the cap.

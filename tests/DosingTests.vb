@@ -137,6 +137,20 @@ Public Class DosingTests
     End Sub
 
     <Fact>
+    Public Sub AutomaticPlanLowersAVeryHighPhOverSeveralAcidAdditions()
+        ' From pH 9 the acid down to the pH limit fills more than one addition; the alkalinity it leaves there
+        ' decides whether acid alone (no calcium product) can lower the index.
+        Dim w As PoolChemistryForm = OpenWaterBalance()
+        w.radAutomatic.Checked = True
+        PoolSettings.CatalogStore.CalciumIncreasers(1).IsAvailable = False
+        Enter(w, "9.0", "20", "90", "180", "1000", "20")
+        Dim shown As List(Of String) = TestHost.Answering({}, Sub() StartCorrection(w))
+        Assert.Empty(shown.Where(Function(text) text.StartsWith("T1383")))
+        Assert.Equal({"Bisulfate"}, PoolSettings.ProductDetailList.Skip(1).Select(Function(r) r.Category))
+        Assert.Equal("3.00 kg", Row("T1344").Description2)
+    End Sub
+
+    <Fact>
     Public Sub PrintingThePlanWritesItToThePrintQueue()
         Dim plan As DosingForm = ManualPlan()
         Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")

@@ -166,7 +166,7 @@ Partial Public Class DosingForm
             newAlkalinity = newAlkalinity + 1
             amount = newAlkalinity - alkalinity
             bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
-            phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+            phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
             phChange = CDec(LimitDose("TAp", phChange, currentPh))
             newPh = currentPh + phChange
             saturation = CDec(Utilities.CalculateSaturationIndex(PoolSettings.CurrentOptions.ShowTotals, newPh, PoolSettings.PoolShape.Width, PoolSettings.PoolShape.Depth, newAlkalinity, PoolSettings.PoolShape.Capacity, PoolSettings.PoolShape.Corners))
@@ -217,7 +217,7 @@ Partial Public Class DosingForm
                     End If
                     amount = newAlkalinity - alkalinity
                     bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
-                    phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+                    phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
                     phChange = CDec(LimitDose("TAp", phChange, currentPh))
                     newPh = currentPh + phChange
                     testAlkalinity = newAlkalinity
@@ -356,7 +356,7 @@ Partial Public Class DosingForm
                 End If
                 amount = newAlkalinity - alkalinity
                 bufferDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount)
-                phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
+                phChange = CDec(CSng(FindTargetLevelBetween(CDec(bufferDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(currentPh), factor, alkalinity, newAlkalinity)) - currentPh)
                 phChange = CDec(LimitDose("TAp", phChange, currentPh))
                 newPh = currentPh + phChange
                 testAlkalinity = newAlkalinity
@@ -444,7 +444,7 @@ Partial Public Class DosingForm
         Dim phChange As Decimal
         Dim portion, portionCount, remainder, reportedDose, totalDose, i As Integer
         totalDose = CInt(volume * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * increase)
-        phChange = CDec(CSng(FindTargetLevelBetween(CDec(totalDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(PoolSettings.PoolShape.Length), factor, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape + increase)) - PoolSettings.PoolShape.Length)
+        phChange = CDec(CSng(FindTargetLevelBetween(CDec(totalDose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio)), CDec(PoolSettings.PoolShape.Length), factor, PoolSettings.PoolShape.Shape, PoolSettings.PoolShape.Shape + increase)) - PoolSettings.PoolShape.Length)
         phChange = CDec(LimitDose("TAp", phChange, PoolSettings.PoolShape.Length))
         ' The predicted pH and alkalinity are written to BackupGeometry; this method does not
         ' write PoolShape.

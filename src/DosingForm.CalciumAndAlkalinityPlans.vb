@@ -199,7 +199,7 @@ Partial Public Class DosingForm
                     dose = CSng(volume) * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).Dosage * amount
                     ' The pH change is predicted from startLevel, so amount and dose cover
                     ' everything since the last recorded step, not a single unit.
-                    phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio / PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio), currentPh, reference, startLevel, level) - currentPh)
+                    phChange = CSng(FindTargetLevelBetween(dose / PoolSettings.CurrentAlkalinity.Target / (PoolSettings.ChemicalProducts(4).EquivRatio * PoolSettings.CatalogStore.AlkalinityIncreasers(agentIndex).EquivRatio), currentPh, reference, startLevel, level) - currentPh)
                     phChange = LimitDose("TAp", phChange, currentPh)
                     ph = currentPh + phChange
                     acidLevel = level

@@ -1747,6 +1747,7 @@ Friend Module Utilities
                 If DecimalAlc > 0.1 Then AddFraction = ToFraction(DecimalAlc, True)
                 If AddFraction = "+1" Then
                     ozORflozValue = TotalUnit + 1
+                    If ozORflozValue < 8 Then Return (TotalUnit + 1).ToString & " " & PoolSettings.CurrentReadings.TemperatureNote
                 Else
                     Return (TotalUnit).ToString & AddFraction & " " & PoolSettings.CurrentReadings.TemperatureNote
                 End If
